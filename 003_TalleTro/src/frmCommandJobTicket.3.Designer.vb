@@ -1,0 +1,8 @@
+Partial Class frmCommandJobTicket
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmCommandJobTicket
+    Inherits System.Windows.Forms.Form
+
+End Class

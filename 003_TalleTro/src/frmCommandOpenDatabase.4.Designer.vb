@@ -1,0 +1,4 @@
+Partial Class frmCommandOpenDatabase
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmCommandQueryDatabase
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuFunctionsAdd2Interactive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTablesAdd2Interactive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuColumnsAdd2Interactive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStatementAdd2Interactive As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsPreviewAutosizeColumns As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsPreviewToggleInteractive As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsExport2Excel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsOutput2Database As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsExport2Text As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsExport2MsExcel As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsExport2XML As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsExport2Word As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents pageBatch As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents navQueries As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents KryptonPage2 As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents gridBatch As ComponentFactory.Krypton.Toolkit.KryptonDataGridView
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents lblInfo As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents listQueries As ComponentFactory.Krypton.Toolkit.KryptonCheckedListBox
+    Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
+    Friend WithEvents tsClearSelection As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsSelectAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsRunbatch As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsSingleStep As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents listStatements As ComponentFactory.Krypton.Toolkit.KryptonListBox
+    Friend WithEvents listTables As ComponentFactory.Krypton.Toolkit.KryptonListBox
+    Friend WithEvents listColumns As ComponentFactory.Krypton.Toolkit.KryptonListBox
+    Friend WithEvents listFunctions As ComponentFactory.Krypton.Toolkit.KryptonListBox
+    Friend WithEvents mnuAddToQueryColumns2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents chkSorted As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents tsQueryCI As System.Windows.Forms.ToolStripButton
+    Friend WithEvents picSQLscript As PictureBox
+    Friend WithEvents cmdBrowseScript As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents OpenFileDialog1 As OpenFileDialog
+    Friend WithEvents KryptonLabel4 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtSQLscript As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents tsImport As ToolStripButton
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents chkQueryRecordSet As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents chkIgnoreErrors As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents txtName As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents picName As PictureBox
+    Friend WithEvents KryptonLabel9 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+End Class

@@ -1,0 +1,5 @@
+Partial Class frmCommandSelectCase
+	Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+#End Region
+End Class

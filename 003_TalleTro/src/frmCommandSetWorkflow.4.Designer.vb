@@ -1,0 +1,4 @@
+Partial Class frmCommandSetWorkflow
+    Inherits System.Windows.Forms.Form
+
+End Class

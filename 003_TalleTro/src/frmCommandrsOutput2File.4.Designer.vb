@@ -1,0 +1,4 @@
+Partial Class frmCommandrsOutput2File
+    Inherits System.Windows.Forms.Form
+
+End Class

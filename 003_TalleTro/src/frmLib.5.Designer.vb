@@ -1,0 +1,4 @@
+Partial Class frmLib
+    Inherits System.Windows.Forms.Form
+
+End Class

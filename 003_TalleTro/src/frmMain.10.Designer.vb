@@ -1,0 +1,60 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsLogFind As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents tsLogFindNext As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsWorkflowArrange As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsWorkflowArrangeLR As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsWorkflowPrint As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator23 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmWorkflowsPropertiesSEP As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmWorkflowsEnable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrQueueInfo As System.Windows.Forms.Timer
+    Friend WithEvents tsWorkflowClearScript As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsWorkflowRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuView As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuFileReload As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowArrangeFromHere As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowArrangeTB As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowArrangeLR As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowArrangeBT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowArrangeRL As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents tsMainWizard As System.Windows.Forms.ToolStripButton
+    Friend WithEvents picLogDirectory As System.Windows.Forms.PictureBox
+    Friend WithEvents dataVariables As System.Data.DataSet
+    Friend WithEvents dtVariables As System.Data.DataTable
+    Friend WithEvents DataColumn1 As System.Data.DataColumn
+    Friend WithEvents DataColumn2 As System.Data.DataColumn
+    Friend WithEvents DataColumn3 As System.Data.DataColumn
+    Friend WithEvents dtSharedVariables As System.Data.DataTable
+    Friend WithEvents DataColumn4 As System.Data.DataColumn
+    Friend WithEvents DataColumn5 As System.Data.DataColumn
+    Friend WithEvents DataColumn6 As System.Data.DataColumn
+    Friend WithEvents dtACR As System.Data.DataTable
+    Friend WithEvents DataColumn9 As System.Data.DataColumn
+    Friend WithEvents DataColumn10 As System.Data.DataColumn
+    Friend WithEvents mnuTools As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents DataColumn11 As System.Data.DataColumn
+    Friend WithEvents DataColumn12 As System.Data.DataColumn
+    Friend WithEvents dtVarGroups As System.Data.DataTable
+    Friend WithEvents DataColumn13 As System.Data.DataColumn
+    Friend WithEvents DataColumn14 As System.Data.DataColumn
+    Friend WithEvents cmDiagramColor As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDiagramColorBlue As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDiagramColorGray As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDiagramColorGreen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDiagramColorRed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmDiagramColorYellow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PropertyGridCommand As System.Windows.Forms.PropertyGrid
+    Friend WithEvents mnuWorkflowTAsep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents DataColumn7 As System.Data.DataColumn
+    Friend WithEvents DataColumn8 As System.Data.DataColumn
+End Class

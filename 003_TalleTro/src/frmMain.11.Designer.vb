@@ -1,0 +1,50 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmDiagramAlignment As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignVertical As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignHorizontal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignHorLeft As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignHorRight As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignHorCenter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignVerTop As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignVerBottom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmAlignVerCenter As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmInstance As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents cmInstanceOpenini As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuHelpBuyOnline As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileImport As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmWorkflowsDisable As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents rtWorkflowInfo As ActiproSoftware.SyntaxEditor.SyntaxEditor
+    Friend WithEvents tsWorkflowPresetDatabases As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsWorkflowQueryDatabase As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsWorkflowSepDatabase As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmrDiagram As Timer
+    Friend WithEvents mnuStyle6 As ToolStripMenuItem
+    Friend WithEvents mnuStyle7 As ToolStripMenuItem
+    Friend WithEvents mnuStyle8 As ToolStripMenuItem
+    Friend WithEvents mnuWorkflowsWizard As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents cmVariables As ContextMenuStrip
+    Friend WithEvents cmVariablesCopy As ToolStripMenuItem
+    Friend WithEvents cmVariablesPaste As ToolStripMenuItem
+    Friend WithEvents cmVariablesShared As ContextMenuStrip
+    Friend WithEvents cmVariablesSharedCopy As ToolStripMenuItem
+    Friend WithEvents cmVariablesSharedPaste As ToolStripMenuItem
+    Friend WithEvents cmVariablesCut As ToolStripMenuItem
+    Friend WithEvents cmVariablesSharedCut As ToolStripMenuItem
+    Friend WithEvents mnuWorkflowRename As ToolStripMenuItem
+    Friend WithEvents ilTriggers As ImageList
+    Friend WithEvents lblStatusName As ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents tsWorkflowExport As ToolStripSplitButton
+    Friend WithEvents tsWorkflowExport2PDF As ToolStripMenuItem
+    Friend WithEvents tsWorkflowExport2Visio As ToolStripMenuItem
+    Friend WithEvents tsWorkflowExport2DXF As ToolStripMenuItem
+    Friend WithEvents tsWorkflowExport2SVG As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator28 As ToolStripSeparator
+    Friend WithEvents ToolStripLabel4 As ToolStripLabel
+    Friend WithEvents tsLogFilter As ToolStripComboBox
+    Friend WithEvents mnuFileOpenRecent As ToolStripMenuItem
+End Class

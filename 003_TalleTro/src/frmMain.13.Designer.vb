@@ -1,0 +1,55 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuWorkflowsGroupsExpand As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuWorkflowsGroupsClose As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsWorkflowsBottom As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel6 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsWorkflowFind As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents tsWorkflowDoFind As System.Windows.Forms.ToolStripButton
+    Friend WithEvents tsWorkflowFindAll As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator34 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator35 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents lblFindInfo As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator36 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsSelectLog As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator37 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel7 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolStripLabel8 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsViewType As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripSeparator38 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripLabel9 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents tsLogViewSize As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents ToolStripLabel10 As System.Windows.Forms.ToolStripLabel
+    Friend WithEvents ToolStripSeparator39 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tsAutoTail As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator10 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator40 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator42 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator41 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuWorkflowsValidate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator43 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmDiagramValidate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsGroups As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsNewMain As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsMainNewWorkflow As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsMainNewHeader As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsMainNewGroup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsNewSEP As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmWorkflowsGroupsAdd As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsEnableDisableSEP As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuWorkflowETsep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents cmWorkflowsTasksUngroup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsTasksValidate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsTasksOpenLogfile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsOptionsRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsOptionsDuplicate As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsOptionsDelete As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmWorkflowsValidateSEP As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents colEnabled As System.Windows.Forms.Label
+    Friend WithEvents colStandby As System.Windows.Forms.Label
+    Friend WithEvents colDisabled As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmWorkflowsMainNewSeparator As ToolStripMenuItem
+    Friend WithEvents colSeparator As Label
+    Friend WithEvents colSubgroup As Label
+    Friend WithEvents colGroup As Label
+    Friend WithEvents tsMainNew As ToolStripDropDownButton
+    Friend WithEvents tsMainNewWorkflow As ToolStripMenuItem
+    Friend WithEvents tsMainNewSeparator As ToolStripMenuItem
+    Friend WithEvents tsMainNewSubgroup As ToolStripMenuItem
+    Friend WithEvents tsMainNewGroup As ToolStripMenuItem
+    Friend WithEvents tsLogOpenLog As ToolStripButton
+    Friend WithEvents ToolStripSeparator6 As ToolStripSeparator
+    Friend WithEvents cmAlignCenter As ToolStripMenuItem
+    Friend WithEvents panelFind As Panel
+    Friend WithEvents myHTML As TheArtOfDev.HtmlRenderer.WinForms.HtmlPanel
+    Friend WithEvents mnuViewDaemonStatus As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents bwServiceStatus As System.ComponentModel.BackgroundWorker
+    Friend WithEvents bwLogging As System.ComponentModel.BackgroundWorker
+    Friend WithEvents cmPoolAutoStart As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents cmPoolAutoStartSep As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents tmrLogRefresh As Timer
+    Friend WithEvents tmrStatusRefresh As Timer
+    Friend WithEvents tsVariables As ToolStrip
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents tsCleanVariables As ToolStripButton
+    Friend WithEvents ToolStripSeparator44 As ToolStripSeparator
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripSeparator45 As ToolStripSeparator
+    Friend WithEvents tsCleanupVariablesShared As ToolStripButton
+    Friend WithEvents ToolStripSeparator46 As ToolStripSeparator
+    Friend WithEvents kSplitMain As SplitContainer
+    Friend WithEvents statusDaemons As StatusStrip
+    Friend WithEvents miniToolStrip As StatusStrip
+    Friend WithEvents dtExceptions As DataTable
+    Friend WithEvents DataColumn17 As DataColumn
+    Friend WithEvents ColEntryDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
+    Friend WithEvents tsMainExpandAll As ToolStripButton
+    Friend WithEvents tsMainCloseAllGroups As ToolStripButton
+    Friend WithEvents ToolStripSeparator48 As ToolStripSeparator
+    Friend WithEvents myDockingManager1 As ComponentFactory.Krypton.Docking.KryptonDockingManager
+    Friend WithEvents Panel1 As Panel
+    Friend WithEvents Panel2 As Panel
+    Friend WithEvents Panel3 As Panel
+    Friend WithEvents Panel4 As Panel
+    Friend WithEvents ToolStripSeparator49 As ToolStripSeparator
+    Friend WithEvents mnuViewRestoreWorkspace As ToolStripMenuItem
+    Friend WithEvents KryptonPanel As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents navDaemons As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents pageOther As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents navWorkflowList As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents dockPageWorkflows As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents navMain As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents navWorkflowScript As ComponentFactory.Krypton.Navigator.KryptonPage
+End Class

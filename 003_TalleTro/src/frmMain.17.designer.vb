@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblTrackingAlert As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel18 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtRCport As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents colGroupName As ComponentFactory.Krypton.Toolkit.KryptonDataGridViewTextBoxColumn
+    Friend WithEvents colGroupDescription As ComponentFactory.Krypton.Toolkit.KryptonDataGridViewTextBoxColumn
+    Friend WithEvents colACRtrigger As ComponentFactory.Krypton.Toolkit.KryptonDataGridViewTextBoxColumn
+    Friend WithEvents colACRdescription As ComponentFactory.Krypton.Toolkit.KryptonDataGridViewTextBoxColumn
+    Friend WithEvents chkTracking As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents cmdTrackingRefresh As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents KryptonLabel20 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtSyslogDaemonPort As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents chkMonitorThread As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents panelMonitor As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents txtMonitorRestartDelay As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents KryptonLabel21 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel22 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents chkMonitorError As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents chkMonitorWarning As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents navPrefsPools As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents txtQueryLogTablename As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents lblQueryLog As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents chkLogOnlineQueries As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents chkOnlyLogErrors As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents KryptonLabel14 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtLog2DatabaseTablename As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents KryptonLabel13 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents navPoolMembers As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents KryptonPage4 As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents panelPooling As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents KryptonNavigator1 As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents KryptonPage6 As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents KryptonLabel23 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents cmbGridlines As ComponentFactory.Krypton.Toolkit.KryptonComboBox
+    Friend WithEvents KryptonLabel24 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents cmbMainFont As ComponentFactory.Krypton.Toolkit.KryptonComboBox
+    Friend WithEvents KryptonLabel25 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel26 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents cmbGroupState As ComponentFactory.Krypton.Toolkit.KryptonComboBox
+    Friend WithEvents chkLogPoolActivity As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents KryptonLabel27 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel28 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents chkWorkflowRowSameColor As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents navAdvanced As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents groupInterface As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents pageAdvancedRuntime As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents pageAdvancedRemoteControl As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents groupSyslog As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents KryptonLabel5 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel29 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel31 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel32 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents KryptonLabel33 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+End Class

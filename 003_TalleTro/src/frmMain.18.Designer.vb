@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents cmdResetSeparators As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents cmdResetSubgroups As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents cmdResetGroups As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents chkBackgroundLogging As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents panelBackground As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents KryptonLabel35 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents cmbBLbuffer As ComponentFactory.Krypton.Toolkit.KryptonComboBox
+    Friend WithEvents KryptonLabel34 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents cmdTrackingReport As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents chkAutosizeWorkflowColumn As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents chkPluginLateBinding As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents pageListExceptions As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents gridExceptions As ComponentFactory.Krypton.Toolkit.KryptonDataGridView
+    Friend WithEvents chkDaemonTabStatus As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents cmbDefaultMonitorView As ComponentFactory.Krypton.Toolkit.KryptonComboBox
+    Friend WithEvents KryptonLabel36 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents myDockableWorkspace1 As ComponentFactory.Krypton.Docking.KryptonDockableWorkspace
+    Friend WithEvents dockMain As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents KryptonNavigator7 As ComponentFactory.Krypton.Navigator.KryptonNavigator
+    Friend WithEvents dockPageLibrary As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents dockPageNavigator As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents dockPageWorkflowInfo As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents dockPageProperties As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents dockLeft As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents navMainSharedVariables As ComponentFactory.Krypton.Navigator.KryptonPage
+    Friend WithEvents bwQueueInfo As System.ComponentModel.BackgroundWorker
+    Friend WithEvents mnuFileSave2Daemon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KryptonLabel38 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtRemoteLoginServerPort As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents KryptonLabel37 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtRemoteLoginServerName As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents panelValidation As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents optValidationRemote As ComponentFactory.Krypton.Toolkit.KryptonRadioButton
+    Friend WithEvents optValidationServer As ComponentFactory.Krypton.Toolkit.KryptonRadioButton
+    Friend WithEvents optValidationLocal As ComponentFactory.Krypton.Toolkit.KryptonRadioButton
+    Friend WithEvents KryptonLabel39 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents panelGeneral As System.Windows.Forms.Panel
+    Friend WithEvents mnuViewShowPasswords As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tmrAutoLogout As System.Windows.Forms.Timer
+    Friend WithEvents tsMainRemoteControl As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents tsMainTime As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tmrTime As System.Windows.Forms.Timer
+    Friend WithEvents mnuOptionsChangePassword As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuToolsFind As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tsMainOpenClose As System.Windows.Forms.ToolStripButton
+End Class

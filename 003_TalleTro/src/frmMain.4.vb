@@ -1,0 +1,153 @@
+Imports GemBox.Spreadsheet
+Imports TalleTro.modCommonAll
+Imports TalleTro.modManagerCommon
+
+Imports System.ServiceModel
+Imports wcfRemoteControl
+Imports System.Security.Cryptography.X509Certificates
+Imports System.ServiceModel.Channels
+Imports System.ServiceModel.Security
+Imports System.Security.Principal
+Imports System.IdentityModel.Selectors
+
+Partial Public Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    'remote control section
+
+    Private Function RemoteControlInit(ByVal strServerName As String) As Boolean
+        Dim salt As String
+
+        If Not server Is Nothing Then
+            Try
+                If gRemoteConnected And lRemoteServer <> "localhost" Or Not gActiveAccount Is Nothing Then
+                    If Not gActiveAccount Is Nothing AndAlso (gActiveAccount.Username.ToUpper = "ADMIN" And lblStatusAccount.Text.Contains("@localhost") = True) Then
+                        LogMessageRemoteControl("Logoff:admin@localhost", LogMessageEnum.eNormal, True)
+                        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusInfoLocal", "")
+                    Else
+                        server.Task(serverSessionID, "requestlogoff", Nothing)
+                    End If
+                End If
+            Catch ex As Exception
+
+            End Try
+
+            Try
+                CType(server, ICommunicationObject).Abort()
+            Catch ex As Exception
+
+            End Try
+            server = Nothing    'remove reference to RCS server
+
+            gRemoteConnected = False
+        Else
+            If Not gActiveAccount Is Nothing AndAlso (gActiveAccount.Username.ToUpper = "ADMIN" And lRemoteServer = "localhost") Then
+                LogMessageRemoteControl("Logoff:admin@localhost", LogMessageEnum.eNormal, True)
+                My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusInfoLocal", "")
+                gRemoteConnected = False
+            End If
+        End If
+
+        gActiveAccount = New clsUserRights
+        My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusInfoLocal", "")
+        Try
+            gConfiguration.RemoteControlPort = gInfo.RemoteControlPort  'initialize with the default
+            'following code allows the default to be modified:
+            '----------------------
+            'By default, we use the RC defined port value in gInfo
+            'This can be over-ridden by putting a separate value
+            'in the Registry at HKLM\Software\<Company>\<Product>\RemoteControl\Port.
+            Dim saltValue As Object = Nothing   'expect a String
+
+            Try
+                saltValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", True).GetValue("Port")
+            Catch ex As Exception
+
+            Finally
+                If Not saltValue Is Nothing Then
+                    If Not saltValue.ToString = "" Then
+                        gConfiguration.RemoteControlPort = saltValue.ToString
+                    End If
+                End If
+            End Try
+            saltValue = Nothing
+
+            salt = gConfiguration.RemoteControlPort
+            If strServerName.Contains(":") Then     'user can override
+                salt = strServerName.Split(":"c)(1)
+                strServerName = strServerName.Split(":"c)(0)
+            End If
+
+            If Not IsHostReachable(strServerName, salt) Then    'first, ensure that server is listening on designated port
+                MessageBox.Show("Server " & strServerName & ":" & salt & " is unreachable!", "Server Unreachable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End
+            End If
+
+            If InstallCertificate() = False Then    'RC client certificate must be in user's store
+                MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End
+            End If
+
+            Dim store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
+            Dim col As X509Certificate2Collection
+
+            store.Open(OpenFlags.ReadOnly)
+            col = store.Certificates.Find(X509FindType.FindByThumbprint, gInfo.CertificateKEY, False)
+
+            store.Close()
+
+            If col.Count = 0 Then
+                MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End
+            End If
+
+            Dim binding As New CustomBinding()
+
+            binding.OpenTimeout = New TimeSpan(0, 1, 0)
+            binding.CloseTimeout = New TimeSpan(0, 1, 0)
+            binding.SendTimeout = New TimeSpan(0, 30, 0)
+            binding.ReceiveTimeout = New TimeSpan(0, 30, 0)
+
+            Dim bindingSsl As New SslStreamSecurityBindingElement()
+            bindingSsl.RequireClientCertificate = True
+            bindingSsl.SslProtocols = Authentication.SslProtocols.Tls12
+            binding.Elements.Add(bindingSsl)
+
+            Dim bindingEncoding As New BinaryMessageEncodingBindingElement()
+            bindingEncoding.CompressionFormat = CompressionFormat.None
+            bindingEncoding.ReaderQuotas.MaxStringContentLength = 262144000
+            binding.Elements.Add(bindingEncoding)
+
+            Dim bindingTransport As New TcpTransportBindingElement()
+            bindingTransport.MaxReceivedMessageSize = 262144000
+            bindingTransport.MaxBufferSize = 262144000
+            bindingTransport.TransferMode = TransferMode.Buffered   'Streamed vs Buffered
+            binding.Elements.Add(bindingTransport)
+
+            binding = New CustomBinding(binding)
+
+            Dim httpsDbKey As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(col(0))
+            Dim myCfac As New ChannelFactory(Of IwcfRemoteControl)(binding, New EndpointAddress(New Uri("net.tcp://" & strServerName & ":" & salt & "/" & gInfo.RemoteControlService),
+                                                                                                httpsDbKey, New AddressHeader() {}))
+
+            myCfac.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = X509CertificateValidationMode.None
+            myCfac.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
+            myCfac.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)  'must match on both ends
+
+            server = myCfac.CreateChannel()
+
+            If server Is Nothing Then
+                Return False
+            Else
+                Return True
+            End If
+
+
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "RemoteControlInit", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
+        End Try
+    End Function
+
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmProperties
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,73 @@
+<System.ComponentModel.RunInstaller(True)> Partial Public Class ProjectInstaller
+    Inherits System.Configuration.Install.Installer
+
+    Public Sub New()
+        MyBase.New()
+
+        'This call is required by the Component Designer.
+        InitializeComponent()
+        'Add initialization code after the call to InitializeComponent
+
+    End Sub
+
+    'Installer overrides dispose to clean up the component list.
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If Not (components Is Nothing) Then
+                components.Dispose()
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Component Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents ServiceProcessInstaller1 As System.ServiceProcess.ServiceProcessInstaller
+    Friend WithEvents ServiceInstaller1 As System.ServiceProcess.ServiceInstaller
+
+
+    'NOTE: The following procedure is required by the Component Designer
+    'It can be modified using the Component Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
+        Me.ServiceProcessInstaller1 = New System.ServiceProcess.ServiceProcessInstaller
+        Me.ServiceInstaller1 = New System.ServiceProcess.ServiceInstaller
+        '
+        'ServiceProcessInstaller1
+        '
+        Me.ServiceProcessInstaller1.Account = System.ServiceProcess.ServiceAccount.LocalSystem
+        Me.ServiceProcessInstaller1.Password = Nothing
+        Me.ServiceProcessInstaller1.Username = Nothing
+        '
+        'ServiceInstaller1
+        '
+        Me.ServiceInstaller1.Description = "Obterel Syslog"
+        Me.ServiceInstaller1.DisplayName = "Obterel Syslog"
+        Me.ServiceInstaller1.ServiceName = "selrodex"
+        Me.ServiceInstaller1.ServicesDependedOn = New String() {"RpcSs", "LanmanWorkstation"}
+        '
+        'ProjectInstaller
+        '
+        Me.Installers.AddRange(New System.Configuration.Install.Installer() {Me.ServiceProcessInstaller1, Me.ServiceInstaller1})
+
+    End Sub
+
+    Private Sub ProjectInstaller_Committed(sender As Object, e As Configuration.Install.InstallEventArgs) Handles Me.Committed
+
+        Try
+            Using oProcess As New Process()
+                oProcess.StartInfo.FileName = "sc"
+                oProcess.StartInfo.Arguments = "failure " & ServiceInstaller1.ServiceName & " reset= 0 actions= restart/120000"
+                oProcess.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
+                oProcess.Start()
+                oProcess.WaitForExit()
+            End Using
+
+
+        Catch ex As Exception
+        End Try
+
+    End Sub
+
+End Class

@@ -1,0 +1,10 @@
+<System.Runtime.InteropServices.ComVisible(False)> Friend Class clsPool
+    Public varName As String = ""
+    Public varDaemons As String = ""
+    Public varClean As Boolean = False
+    Public varRootPosition As String = ""
+    Public varDaemonPositions As String = ""
+    Public varDaemonLabels As String = ""
+    Public varInitialized As Boolean = False
+    Public varAutoStart As Boolean = False
+End Class

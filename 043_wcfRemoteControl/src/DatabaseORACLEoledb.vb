@@ -1,0 +1,342 @@
+Imports System.Data.OleDb
+Imports System.ComponentModel
+
+''' <summary>
+''' Wraps one OLE DB connection to Oracle through the OraOLEDB provider. Failures are reported by
+''' returning False with the text in ErrorMessage, not by throwing.
+''' </summary>
+<System.Runtime.InteropServices.ComVisible(False)> Friend Class DatabaseORACLEoledb
+  Private WithEvents dbCon As OleDbConnection
+  Private dbTrans As OleDbTransaction
+  Private dbAdapter As System.Data.OleDb.OleDbDataAdapter
+  Private dbDataset As System.Data.DataSet
+
+  ''' <summary>
+  ''' Connection timeout is in seconds; the query timeout of 300 seconds gives each command five
+  ''' minutes.
+  ''' </summary>
+  Private dbConnectTimeout As Integer = 30
+  Private dbQueryTimeout As Integer = 300
+
+  Private lOpen As Boolean = False
+  Private lDataSource As String = ""
+  Private lUsername As String = ""
+  Private lPassword As String = ""
+  Private lErrorMessage As String = ""
+  Private lAffectedRecords As Integer = 0
+  Private lIsNonquery As Boolean
+
+  Private lTrusted As Boolean = False
+
+  Private lLastTimeDuration As Integer
+  Private lTransaction As Boolean = False
+  Public ReadOnly Property LastDuration() As Integer
+    Get
+      Return lLastTimeDuration
+    End Get
+  End Property
+  Public WriteOnly Property TrustedConnection() As Boolean
+    Set(ByVal Value As Boolean)
+      lTrusted = Value
+    End Set
+  End Property
+  Public ReadOnly Property isNonQuery() As Boolean
+    Get
+      Return lIsNonquery
+    End Get
+  End Property
+  Public ReadOnly Property AffectedRecords() As Integer
+    Get
+      Return lAffectedRecords
+    End Get
+  End Property
+  Public Property ErrorMessage() As String
+    Get
+      Return lErrorMessage
+    End Get
+    Set(ByVal Value As String)
+      lErrorMessage = Value
+    End Set
+  End Property
+
+  Public ReadOnly Property SchemaTables() As System.Data.DataTable
+    Get
+      ' The restriction slots are catalog, schema, table name and table type; "TABLE" leaves out
+      ' views and system tables.
+      Return dbCon.GetSchema(OleDbMetaDataCollectionNames.Tables, {Nothing, Nothing, Nothing, "TABLE"})
+    End Get
+  End Property
+  Public ReadOnly Property SchemaColumns(Optional ByVal tableName As String = "") As System.Data.DataTable
+    Get
+      If tableName = "" Then
+        Return dbCon.GetSchema(OleDbMetaDataCollectionNames.Columns)
+      Else
+        ' The table name goes in the third restriction slot; an empty name returns the columns of
+        ' every table.
+        Return dbCon.GetSchema(OleDbMetaDataCollectionNames.Columns, {Nothing, Nothing, tableName, Nothing})
+      End If
+    End Get
+  End Property
+
+  Public ReadOnly Property Connection() As System.Data.OleDb.OleDbConnection
+    Get
+      Return dbCon
+    End Get
+  End Property
+  Public WriteOnly Property DataSource() As String
+    Set(ByVal Value As String)
+      lDataSource = Value
+    End Set
+  End Property
+  Public WriteOnly Property Username() As String
+    Set(ByVal Value As String)
+      lUsername = Value
+    End Set
+  End Property
+  Public WriteOnly Property Password() As String
+    Set(ByVal Value As String)
+      lPassword = Value
+    End Set
+  End Property
+  Public ReadOnly Property isOpen() As Boolean
+    Get
+      Return lOpen
+    End Get
+  End Property
+  Public WriteOnly Property ConnectionTimeout() As Integer
+    Set(ByVal Value As Integer)
+      dbConnectTimeout = Value
+    End Set
+  End Property
+  Public WriteOnly Property QueryTimeout() As Integer
+    Set(ByVal Value As Integer)
+      dbQueryTimeout = Value
+    End Set
+  End Property
+
+  Public Sub BeginTransaction()
+    Try
+      ' This fails when the connection is not open; the error is kept and no transaction is
+      ' flagged.
+      dbTrans = dbCon.BeginTransaction()
+      lTransaction = True
+    Catch ex As Exception
+      lErrorMessage = ex.Message
+      lTransaction = False
+    End Try
+  End Sub
+  ''' <summary>
+  ''' With no transaction begun, dbTrans is Nothing and the error lands in ErrorMessage; the flag is
+  ''' cleared either way.
+  ''' </summary>
+  Public Sub CommitTransaction()
+    Try
+      dbTrans.Commit()
+    Catch ex As Exception
+      lErrorMessage = ex.Message
+    End Try
+    lTransaction = False
+  End Sub
+  Public Sub RollbackTransaction()
+    Try
+      dbTrans.Rollback()
+    Catch ex As Exception
+      lErrorMessage = ex.Message
+    End Try
+    lTransaction = False
+  End Sub
+
+  Public Function Open() As Boolean
+    Dim lDtStart As DateTime
+
+    Try
+      lLastTimeDuration = 0
+      lDtStart = Now()
+
+      Dim p_connectionString As String = "Provider=OraOLEDB.Oracle;Connection Timeout=" & dbConnectTimeout.ToString & ";"
+      p_connectionString &= "Data Source=" & lDataSource & ";"
+      ' With OSAuthent=1 the provider logs on with the operating system account, so Username and
+      ' Password are not sent.
+      If lTrusted Then
+        p_connectionString &= "OSAuthent=1;"
+      Else
+        p_connectionString &= "User ID=" & lUsername & ";Password=" & lPassword & ";"
+      End If
+      ' dbCon is declared WithEvents, so assigning a new connection moves the InfoMessage handler
+      ' onto it.
+      dbCon = New OleDbConnection(p_connectionString)
+      dbCon.Open()
+
+      Dim dt As TimeSpan = Now().Subtract(lDtStart)
+      ' Only minutes, seconds and milliseconds are summed; a run of 1 min 2.5 s gives 62500.
+      lLastTimeDuration = (dt.Minutes * 60000) + (dt.Seconds * 1000) + dt.Milliseconds
+    Catch ex As Exception
+      lErrorMessage = "[Open] " & ex.Message
+      Return False
+    End Try
+
+    lOpen = True
+
+    Return True
+  End Function
+  Public Sub Close()
+    ' Any of these objects may be Nothing, for example when no transaction or query ran; failing
+    ' steps are skipped so lOpen is still cleared.
+    On Error Resume Next
+
+    dbTrans.Dispose()
+    dbAdapter.Dispose()
+    dbDataset.Dispose()
+
+    dbCon.Close()
+    dbCon.Dispose()
+
+    lOpen = False
+  End Sub
+
+  Public Function Query(ByVal sqlQuery As String) As Boolean
+    Dim lDtStart As DateTime
+
+    Try
+      'Running query
+      lLastTimeDuration = 0
+      lDtStart = Now()
+
+      dbAdapter = New OleDbDataAdapter()
+      lIsNonquery = False
+
+      dbAdapter.SelectCommand = New System.Data.OleDb.OleDbCommand(sqlQuery, dbCon)
+      dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
+      ' When no transaction was begun dbTrans is Nothing and the command runs outside one.
+      dbAdapter.SelectCommand.Transaction = dbTrans
+
+      dbDataset = New System.Data.DataSet()
+      dbAdapter.Fill(dbDataset)
+      If dbDataset.Tables.Count > 0 Then
+        lAffectedRecords = dbDataset.Tables(0).Rows.Count
+      Else
+        ' An empty table named "Query" is added so callers can always read Tables(0).
+        dbDataset.Tables.Add(New System.Data.DataTable("Query"))
+      End If
+      If lAffectedRecords < 0 Then
+        lAffectedRecords = 0
+      End If
+
+      Dim dt As TimeSpan = Now().Subtract(lDtStart)
+      lLastTimeDuration = (dt.Minutes * 60000) + (dt.Seconds * 1000) + dt.Milliseconds
+    Catch ex As Exception
+      lErrorMessage = "[Query] " & ex.Message
+      Return False
+    End Try
+
+    'Query ended
+    Return True
+  End Function
+  ''' <summary>
+  ''' Always fails with a message; this driver offers no XML export.
+  ''' </summary>
+  Public Function XMLoutput(ByVal XMLfile As String) As Boolean
+    lErrorMessage = "XMLoutput function not supported by driver!"
+    Return False
+  End Function
+  Public Property ReadDataset() As Data.DataSet
+    Set(ByVal Value As Data.DataSet)
+      dbDataset = Value
+    End Set
+    Get
+      ReadDataset = dbDataset
+    End Get
+  End Property
+
+  ''' <summary>
+  ''' The arrays are parallel: entry i of each describes one parameter, and every array must be at
+  ''' least as long as colName. Type and direction text must match enum member names exactly, or
+  ''' Enum.Parse throws and the call returns False.
+  ''' </summary>
+  Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
+    Dim i As Integer
+    Dim paramType As System.Data.OleDb.OleDbType
+
+    Dim lDtStart As DateTime
+
+    Try
+      'Running query
+      lLastTimeDuration = 0
+      lDtStart = Now()
+
+      Dim lCmd As System.Data.OleDb.OleDbCommand
+      lCmd = New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
+      lCmd.CommandType = CommandType.StoredProcedure
+      If colName.Length > 0 Then
+        For i = 0 To colName.Length - 1
+          Select Case colType(i)
+            ' "Int" is not an OleDbType member name, so it is mapped by hand.
+            Case "Int"
+              paramType = OleDbType.Integer
+            Case Else
+              paramType = [Enum].Parse(GetType(System.Data.OleDb.OleDbType), colType(i))
+          End Select
+          lCmd.Parameters.Add(colName(i), paramType, Convert.ToInt32(colSize(i)))
+          lCmd.Parameters(colName(i)).Direction = [Enum].Parse(GetType(System.Data.ParameterDirection), colDirection(i))
+          ' Only direction "Input" gets a value; InputOutput and ReturnValue parameters are sent
+          ' without one.
+          If colDirection(i) = "Input" Then
+            LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, gAutoLog)
+
+            ' Types not listed here get no value. "Char" passes only the first character, and
+            ' "Numeric" is converted as a 32-bit integer, so text like "1.5" throws.
+            Select Case colType(i)
+              Case "Char"
+                lCmd.Parameters(colName(i)).Value = CChar(colValue(i))
+              Case "Date"
+                lCmd.Parameters(colName(i)).Value = Convert.ToDateTime(colValue(i))
+              Case "Decimal"
+                lCmd.Parameters(colName(i)).Value = CDec(colValue(i))
+              Case "Double"
+                lCmd.Parameters(colName(i)).Value = CDbl(colValue(i))
+              Case "Int"
+                lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+              Case "Numeric"
+                lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+              Case "VarChar"
+                lCmd.Parameters(colName(i)).Value = colValue(i)
+            End Select
+          End If
+        Next i
+      End If
+
+
+      lIsNonquery = True
+      lAffectedRecords = lCmd.ExecuteNonQuery
+
+
+      Dim dt As TimeSpan = Now().Subtract(lDtStart)
+      lLastTimeDuration = (dt.Minutes() * 60000) + (dt.Seconds() * 1000) + (dt.Milliseconds())
+
+      'get output parameters
+      For i = 0 To colDirection.Length - 1
+        ' Only exact "Output" parameters are copied back into user variables; a DBNull value logs
+        ' as an empty string.
+        If colDirection(i) = "Output" Then
+          LogMessage("output parameter " & colName(i) & "=" & lCmd.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
+          SetUserVar(colVariable(i), lCmd.Parameters(colName(i)).Value)
+        End If
+      Next i
+
+    Catch ex As Exception
+      lErrorMessage = "[RunStoredProcedure] " & ex.Message
+      Return False
+    End Try
+
+    'Query ended
+    Return True
+  End Function
+  ''' <summary>
+  ''' Provider messages are logged only when gDatabaseShowInfoMessage is set.
+  ''' </summary>
+  Private Sub dbCon_InfoMessage(ByVal sender As Object, ByVal e As OleDbInfoMessageEventArgs) Handles dbCon.InfoMessage
+    If gDatabaseShowInfoMessage Then
+      LogMessage(e.Message, LogMessageEnum.eNormal, gAutoLog)
+    End If
+  End Sub
+End Class

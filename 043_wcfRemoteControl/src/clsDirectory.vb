@@ -1,0 +1,4 @@
+<Runtime.InteropServices.ComVisible(False)> Friend Class clsDirectory
+    Public strDirectory As String = ""
+
+End Class

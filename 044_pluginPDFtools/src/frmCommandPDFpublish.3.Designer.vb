@@ -1,0 +1,12 @@
+Partial Class frmCommandPDFpublish
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+
+        ' This call is required by the designer.
+        InitializeComponent()
+
+        ' Add any initialization after the InitializeComponent() call.
+
+    End Sub
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmCommandPDFpublish
+    Inherits System.Windows.Forms.Form
+
+End Class

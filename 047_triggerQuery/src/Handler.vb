@@ -1,0 +1,45 @@
+Imports System.Collections.Specialized
+Imports MySql.Data.MySqlClient
+
+Module Handler
+    Private Trcctx As String = "Handler."
+
+    'Connection to SQL-Database
+	Public ImpCN As SqlClient.SqlConnection
+
+    Public Function GetMetaObjects() As ListDictionary
+
+        Dim list As New ListDictionary
+
+        Dim Readmode As Data.CommandBehavior = CommandBehavior.Default
+
+        ' Without a connection object the caller gets an empty list rather than an error.
+        If ImpCN Is Nothing Then Return list
+
+        Dim cmd As New SqlClient.SqlCommand
+        cmd.Connection = ImpCN
+        cmd.CommandType = CommandType.Text
+        Try
+            cmd.CommandText = cmd.CommandText
+
+            Dim dr As SqlClient.SqlDataReader
+            dr = cmd.ExecuteReader(Readmode)
+            Do While dr.Read
+                Dim classID As String = NZS(dr("ClassID"))
+                Dim mo As New MetaObject
+                mo.Name = NZS(dr("Name"))
+                mo.ObjectID = classID
+                Dim objtype As Integer = CInt(dr("ClassType"))
+                mo.ObjectType = objtype
+                ' A duplicate ClassID makes Add throw, and the catch then returns only the rows
+                ' added before it.
+                list.Add(classID, mo)
+            Loop
+            dr.Close()
+            Return list
+        Catch ex As Exception
+        End Try
+        Return list
+	End Function
+
+End Module

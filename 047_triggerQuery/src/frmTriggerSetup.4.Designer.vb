@@ -1,0 +1,4 @@
+Partial Class frmTriggerSetup
+    Inherits System.Windows.Forms.Form
+
+End Class

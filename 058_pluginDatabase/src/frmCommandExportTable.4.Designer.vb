@@ -1,0 +1,4 @@
+Partial Class frmCommandExportTable
+    Inherits System.Windows.Forms.Form
+
+End Class

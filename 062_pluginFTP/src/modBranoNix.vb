@@ -1,0 +1,9 @@
+Module modBranoNix
+
+	Friend Sub PluginInit()
+		
+		gInfo.ApplicationDATA = modCommon.ReadSerial(Reflection.Assembly.GetExecutingAssembly.GetName.Name & modCommon.ReadSerial("cpVersion"))
+		
+	End Sub
+	
+End Module

@@ -1,0 +1,4 @@
+Partial Class frmCommandFileDistributor
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,197 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class frmCommandRemoveDirectory
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
+        Me.PictureBox1 = New System.Windows.Forms.PictureBox()
+        Me.chkKeepSubdir = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
+        Me.picIcon = New System.Windows.Forms.PictureBox()
+        Me.chkIncludeSubdir = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
+        Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
+        Me.cmdBrowseDir = New ComponentFactory.Krypton.Toolkit.KryptonButton()
+        Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
+        Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
+        Me.picSource = New System.Windows.Forms.PictureBox()
+        Me.txtDirectory = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
+        Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
+        CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.KryptonPanel.SuspendLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picIcon, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.picSource, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'KryptonPanel
+        '
+        Me.KryptonPanel.Controls.Add(Me.PictureBox1)
+        Me.KryptonPanel.Controls.Add(Me.chkKeepSubdir)
+        Me.KryptonPanel.Controls.Add(Me.picIcon)
+        Me.KryptonPanel.Controls.Add(Me.chkIncludeSubdir)
+        Me.KryptonPanel.Controls.Add(Me.cmdOk)
+        Me.KryptonPanel.Controls.Add(Me.cmdBrowseDir)
+        Me.KryptonPanel.Controls.Add(Me.cmdCancel)
+        Me.KryptonPanel.Controls.Add(Me.KryptonLabel1)
+        Me.KryptonPanel.Controls.Add(Me.picSource)
+        Me.KryptonPanel.Controls.Add(Me.txtDirectory)
+        Me.KryptonPanel.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.KryptonPanel.Location = New System.Drawing.Point(0, 0)
+        Me.KryptonPanel.Name = "KryptonPanel"
+        Me.KryptonPanel.PanelBackStyle = ComponentFactory.Krypton.Toolkit.PaletteBackStyle.PanelAlternate
+        Me.KryptonPanel.Size = New System.Drawing.Size(412, 127)
+        Me.KryptonPanel.TabIndex = 0
+        '
+        'PictureBox1
+        '
+        Me.PictureBox1.BackColor = System.Drawing.Color.Transparent
+        Me.PictureBox1.Image = Global.pluginFile.My.Resources.Resources.is_removedirectory
+        Me.PictureBox1.Location = New System.Drawing.Point(48, 83)
+        Me.PictureBox1.Name = "PictureBox1"
+        Me.PictureBox1.Size = New System.Drawing.Size(16, 16)
+        Me.PictureBox1.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.PictureBox1.TabIndex = 97
+        Me.PictureBox1.TabStop = False
+        Me.PictureBox1.Visible = False
+        '
+        'chkKeepSubdir
+        '
+        Me.chkKeepSubdir.Location = New System.Drawing.Point(231, 57)
+        Me.chkKeepSubdir.Name = "chkKeepSubdir"
+        Me.chkKeepSubdir.Size = New System.Drawing.Size(169, 20)
+        Me.chkKeepSubdir.TabIndex = 84
+        Me.chkKeepSubdir.Values.Text = "Keep Configured Directory"
+        '
+        'picIcon
+        '
+        Me.picIcon.BackColor = System.Drawing.Color.Transparent
+        Me.picIcon.Image = Global.pluginFile.My.Resources.Resources.il_removedirectory
+        Me.picIcon.Location = New System.Drawing.Point(10, 83)
+        Me.picIcon.Name = "picIcon"
+        Me.picIcon.Size = New System.Drawing.Size(32, 32)
+        Me.picIcon.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.picIcon.TabIndex = 76
+        Me.picIcon.TabStop = False
+        '
+        'chkIncludeSubdir
+        '
+        Me.chkIncludeSubdir.Location = New System.Drawing.Point(29, 57)
+        Me.chkIncludeSubdir.Name = "chkIncludeSubdir"
+        Me.chkIncludeSubdir.Size = New System.Drawing.Size(196, 20)
+        Me.chkIncludeSubdir.TabIndex = 83
+        Me.chkIncludeSubdir.Values.Text = "Include Files and Subdirectories"
+        '
+        'cmdOk
+        '
+        Me.cmdOk.Location = New System.Drawing.Point(48, 90)
+        Me.cmdOk.Name = "cmdOk"
+        Me.cmdOk.Size = New System.Drawing.Size(235, 25)
+        Me.cmdOk.TabIndex = 77
+        Me.cmdOk.Values.Text = "&Ok"
+        '
+        'cmdBrowseDir
+        '
+        Me.cmdBrowseDir.AutoSize = True
+        Me.cmdBrowseDir.Location = New System.Drawing.Point(375, 27)
+        Me.cmdBrowseDir.Margin = New System.Windows.Forms.Padding(3, 3, 10, 3)
+        Me.cmdBrowseDir.Name = "cmdBrowseDir"
+        Me.cmdBrowseDir.Size = New System.Drawing.Size(25, 24)
+        Me.cmdBrowseDir.TabIndex = 82
+        Me.cmdBrowseDir.Values.Image = Global.pluginFile.My.Resources.Resources.open2_xp
+        Me.cmdBrowseDir.Values.Text = ""
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.cmdCancel.Location = New System.Drawing.Point(289, 90)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(111, 25)
+        Me.cmdCancel.TabIndex = 78
+        Me.cmdCancel.Values.Text = "&Cancel"
+        '
+        'KryptonLabel1
+        '
+        Me.KryptonLabel1.Location = New System.Drawing.Point(24, 9)
+        Me.KryptonLabel1.Name = "KryptonLabel1"
+        Me.KryptonLabel1.Size = New System.Drawing.Size(66, 20)
+        Me.KryptonLabel1.TabIndex = 81
+        Me.KryptonLabel1.Values.Text = "Directory :"
+        '
+        'picSource
+        '
+        Me.picSource.BackColor = System.Drawing.Color.Transparent
+        Me.picSource.Image = Global.pluginFile.My.Resources.Resources.pin_blue
+        Me.picSource.Location = New System.Drawing.Point(7, 33)
+        Me.picSource.Margin = New System.Windows.Forms.Padding(5, 3, 3, 3)
+        Me.picSource.Name = "picSource"
+        Me.picSource.Size = New System.Drawing.Size(16, 16)
+        Me.picSource.SizeMode = System.Windows.Forms.PictureBoxSizeMode.AutoSize
+        Me.picSource.TabIndex = 79
+        Me.picSource.TabStop = False
+        '
+        'txtDirectory
+        '
+        Me.txtDirectory.Location = New System.Drawing.Point(29, 31)
+        Me.txtDirectory.Margin = New System.Windows.Forms.Padding(3, 10, 3, 3)
+        Me.txtDirectory.Name = "txtDirectory"
+        Me.txtDirectory.Size = New System.Drawing.Size(340, 20)
+        Me.txtDirectory.TabIndex = 80
+        '
+        'ErrorProvider1
+        '
+        Me.ErrorProvider1.ContainerControl = Me
+        '
+        'frmCommandRemoveDirectory
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.CancelButton = Me.cmdCancel
+        Me.ClientSize = New System.Drawing.Size(412, 127)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.KryptonPanel)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Name = "frmCommandRemoveDirectory"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "RemoveDirectory Properties"
+        CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.KryptonPanel.ResumeLayout(False)
+        Me.KryptonPanel.PerformLayout()
+        CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picIcon, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.picSource, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.ErrorProvider1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents KryptonPanel As ComponentFactory.Krypton.Toolkit.KryptonPanel
+    Friend WithEvents cmdCancel As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents cmdOk As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents picIcon As System.Windows.Forms.PictureBox
+    Friend WithEvents cmdBrowseDir As ComponentFactory.Krypton.Toolkit.KryptonButton
+    Friend WithEvents KryptonLabel1 As ComponentFactory.Krypton.Toolkit.KryptonLabel
+    Friend WithEvents txtDirectory As ComponentFactory.Krypton.Toolkit.KryptonTextBox
+    Friend WithEvents picSource As System.Windows.Forms.PictureBox
+    Friend WithEvents chkKeepSubdir As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents chkIncludeSubdir As ComponentFactory.Krypton.Toolkit.KryptonCheckBox
+    Friend WithEvents FolderBrowserDialog As FolderBrowserDialog
+    Friend WithEvents ErrorProvider1 As ErrorProvider
+    Friend WithEvents PictureBox1 As PictureBox
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class Admin
+    Inherits System.Web.UI.Page
+
+End Class

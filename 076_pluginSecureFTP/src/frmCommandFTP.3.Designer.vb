@@ -1,0 +1,4 @@
+Partial Class frmCommandFTP
+    Inherits System.Windows.Forms.Form
+
+End Class
