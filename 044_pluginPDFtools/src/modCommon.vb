@@ -695,7 +695,7 @@ Module modCommon
         Dim strErrorMessage As String = "could not open Logdatabase!"
         Try
             ' With driver nd, nothing is opened and no error is raised.
-            If gDBlog.dbDriver <> DatabaseDriver.nd Then
+            If gDBlog.dbDriver <> DatabaseDriver.dbNotConfigured Then
                 OpenDatabase(gDBlog)
                 If CType(gDatabase.Item("LOGGING"), clsDatabase).isOpen Then
                     ' The instance number is appended to LogTable once and the result upper-cased,
@@ -738,7 +738,7 @@ ErrorHandler:
             End Try
 
             'Call Preset Database Opening
-            If lDatabase.dbDriver <> DatabaseDriver.nd Then
+            If lDatabase.dbDriver <> DatabaseDriver.dbNotConfigured Then
                 modDatabaseObjectsPlugins.gDatabaseError = ""
                 If PresetOpenDatabase(lDatabase, CType(gDatabase.Item(lDatabase.dbName), clsDatabase)) = False Then GoTo ErrorHandler
             End If

@@ -34,7 +34,7 @@ Friend Class frmAddVariable
     Private Sub cmdOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdOk.Click
 
         'controllo validita variabile
-        If CheckUserVar(txtName.Text, False, False, 0) Then
+        If CheckUserVar(txtName.Text, False, False) Then
 
             ' newVar is filled only when the name passes the check, so callers should read it only
             ' after an OK result.
