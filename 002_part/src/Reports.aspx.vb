@@ -17,7 +17,6 @@ Imports System.Windows.Forms
 Imports System.Web.Mail
 Imports System.Data
 Imports System.Data.OleDb
-Imports System.String
 Imports AjaxControlToolkit
 
 Partial Public Class Reports

@@ -444,9 +444,9 @@ Partial Public Class Tickets
                 'Set the compressionBuffer size to the length of the ms object plus 4 for the length prefix
                 Dim compressionBuffer(zipBuffer.Length + 3 + 1 - 1) As Byte
                 'Copy the ms memory stream into the compressionBuffer
-                Buffer.BlockCopy(zipBuffer, 0, compressionBuffer, 4, zipBuffer.Length)
+                System.Buffer.BlockCopy(zipBuffer, 0, compressionBuffer, 4, zipBuffer.Length)
                 'Copy the stringBuffer.length into the compressionBuffer
-                Buffer.BlockCopy(BitConverter.GetBytes(stringBuffer.Length), 0, compressionBuffer, 0, 4)
+                System.Buffer.BlockCopy(BitConverter.GetBytes(stringBuffer.Length), 0, compressionBuffer, 0, 4)
                 'Return the compressionBuffer converted to a base64 string
                 'Base64 string is used so the binary is not compromised when transmitting through html
                 Return Convert.ToBase64String(compressionBuffer)

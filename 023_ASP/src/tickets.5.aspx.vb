@@ -17,7 +17,6 @@ Imports System.ComponentModel
 Imports System.Web.Script.Services
 Imports System.Web.Script.Serialization
 Imports System.Web.HttpContext
-Imports System.Web.HttpCookie
 Imports System.Text.RegularExpressions
 Imports System.Web.Mail.MailMessage
 

@@ -263,7 +263,7 @@ Imports quavinor.modDatabaseObjects
             'start timer
             dStartTime = Now
             Dim dbCommandSP As New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
-            dbCommandSP.CommandType = CommandType.StoredProcedure
+            dbCommandSP.CommandType = Data.CommandType.StoredProcedure
             'add parameters if any
             If colName.Length > 0 Then
                 For i = 0 To colName.Length - 1

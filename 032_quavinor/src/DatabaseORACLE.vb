@@ -311,7 +311,7 @@ Class DatabaseORACLE
 			Dim dateLast As TimeSpan
 			' set database objects
 			Dim dbCmd As New OracleCommand(colSPname, dbCon)
-			dbCmd.CommandType = CommandType.StoredProcedure
+			dbCmd.CommandType = Data.CommandType.StoredProcedure
 			Dim lsType As String
 			' add parameters
 			If colName.Length > 0 Then

@@ -358,7 +358,7 @@ Friend Class DatabaseORACLEmicrosoft
 
             Dim sqlCommand As OleDb.OleDbCommand
             sqlCommand = New OleDb.OleDbCommand(colSPname, dbCon)
-            sqlCommand.CommandType = CommandType.StoredProcedure
+            sqlCommand.CommandType = Data.CommandType.StoredProcedure
 
             ' set parameters if any defined
             If colName.Length > 0 Then

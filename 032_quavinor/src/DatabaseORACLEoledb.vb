@@ -300,7 +300,7 @@ Imports System.Data.OleDb
             lLastTimeDuration = 0
             timeStart = Now
             Dim oCommand As New OleDbCommand(colSPname, dbCon)
-            oCommand.CommandType = CommandType.StoredProcedure
+            oCommand.CommandType = Data.CommandType.StoredProcedure
             ' All column arrays are read at the same index as colName, so each must be at least as
             ' long as colName.
             If colName.Length > 0 Then

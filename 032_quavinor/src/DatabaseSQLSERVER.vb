@@ -483,7 +483,7 @@ Imports System.IO
 
             'init SP
             Dim cmd As New SqlCommand(colSPname, dbCon)
-            cmd.CommandType = CommandType.StoredProcedure
+            cmd.CommandType = Data.CommandType.StoredProcedure
 
             'init SP parameters
             Dim p As SqlParameter

@@ -329,7 +329,7 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
         Dim dbTmptype As MySqlDbType
         Dim dbCMD As MySqlCommand = New MySqlCommand(colSPname, dbCon)
         Dim x As Integer
-        dbCMD.CommandType = CommandType.StoredProcedure
+        dbCMD.CommandType = Data.CommandType.StoredProcedure
         Dim tDuration As TimeSpan
         If colName.Length > 0 Then
             For x = 0 To colName.Length - 1

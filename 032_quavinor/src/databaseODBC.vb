@@ -333,7 +333,7 @@ Friend Class DatabaseODBC
             sStart = DateAndTime.Now
 
             Dim dbCmd As New OdbcCommand(colSPname, dbCon)
-            dbCmd.CommandType = CommandType.StoredProcedure 'stored procedure on server
+            dbCmd.CommandType = Data.CommandType.StoredProcedure 'stored procedure on server
 
             If colName.Length > 0 Then
                 For i As Integer = 0 To colName.Length - 1

@@ -359,6 +359,21 @@ Partial Module modCommonAll
         eAmazonGlacierInventory
         eAmazonGlacierArchive
         eFTP
+        eDirectory
+        eFTPfolder
+        eSecureFTPfolder
+    End Enum
+
+    ''' <summary>
+    ''' The colStatus level of a WEB_MONITOR row (Log2WEB); 0 stays for debug and other lines.
+    ''' </summary>
+    Friend Enum LogLevel
+        eINFO = 1
+        eWARNING = 2
+        eERROR = 3
+        eSYS_INFO = 4
+        eSYS_WARNING = 5
+        eSYS_ERROR = 6
     End Enum
 
     Friend Enum enumTriggerType

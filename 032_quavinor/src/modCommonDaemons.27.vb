@@ -390,7 +390,7 @@ Partial Module modCommonDaemons
                                 Using writer As StreamWriter = New StreamWriter(logDir & "\" & logFilename, True, Encoding.Default)
                                     ' Blank lines are dropped, and each remaining line gets its
                                     ' own timestamp and prefix.
-                                    For Each lLine As String In Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
+                                    For Each lLine As String In Strings.Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
                                         If Not lLine.Trim = "" Then
                                             If Not gPool Is Nothing Then
                                                 writer.WriteLine(poolNameVal & "[" & logData.Timestamp.ToString("dd-MM-yyyy HH:mm:ss.fff") & "]" & logPrefix & " " & lLine)
@@ -417,7 +417,7 @@ Partial Module modCommonDaemons
                                 ' an exception here skips the database, monitor and crash-recovery
                                 ' steps.
                                 Using writer As StreamWriter = New StreamWriter(gConfiguration.LogDirectory & "\" & gPool.varName & "\" & _AllLog, True, Encoding.Default)
-                                    For Each lLine As String In Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
+                                    For Each lLine As String In Strings.Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
                                         If Not lLine.Trim = "" Then
                                             writer.WriteLine("[" & logData.Timestamp.ToString("dd-MM-yyyy HH:mm:ss.fff") & "]" & logPrefix & " " & lLine)
                                         End If
@@ -428,7 +428,7 @@ Partial Module modCommonDaemons
                                     Thread.Sleep(5)
                                 End While
                                 Using writer As StreamWriter = New StreamWriter(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & _AllLog, True, Encoding.Default)
-                                    For Each lLine As String In Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
+                                    For Each lLine As String In Strings.Split(logData.Message, vbNewLine, -1, CompareMethod.Text)
                                         If Not lLine.Trim = "" Then
                                             writer.WriteLine("[" & logData.Timestamp.ToString("dd-MM-yyyy HH:mm:ss.fff") & "]" & logPrefix & " " & lLine)
                                         End If
@@ -455,7 +455,7 @@ Partial Module modCommonDaemons
                 ' Recovery runs only after the message has been written and posted, including the
                 ' appended trigger lines.
                 If triggerACR Then
-                    TriggerACR(logACRText)
+                    modCommonDaemons.TriggerACR(logACRText)
                 End If
             Catch ex As Exception
                 LogEvent(">>> ERROR_LogMessage[2] [" & ex.Message & "]", EventLogEntryType.Error)

@@ -618,7 +618,7 @@ L2:
                                                                         ' ignored.
                                                                         If gActiveWorkflow.Trigger = enumTrigger.eHotfolder And gActiveWorkflow.UseArchiveBit Then
                                                                             Try
-                                                                                If gActiveWorkflow.ArchiveBitOption = enumArchiveBitOption.Mark Then
+                                                                                If gActiveWorkflow.ArchiveBitOption = enumArchiveBitOption.ArchiveBitOn Then
                                                                                     If Not gActiveWorkflow.DirectoryTrigger Then
                                                                                         Dim objFInfo As New System.IO.FileInfo(gActiveWorkflow.FileQueue.DefaultView(x).Item("fldFilePathName").ToString)
                                                                                         If FileExists(gActiveWorkflow.FileQueue.DefaultView(x).Item("fldFilePathName").ToString) Then objFInfo.Attributes = objFInfo.Attributes Or FileAttributes.Archive
@@ -660,7 +660,7 @@ L2:
                                                                         If gOnError Then
                                                                             If gActiveWorkflow.Trigger = enumTrigger.eHotfolder And gActiveWorkflow.UseArchiveBit Then
                                                                                 Try
-                                                                                    If gActiveWorkflow.ArchiveBitOption = enumArchiveBitOption.Mark Then
+                                                                                    If gActiveWorkflow.ArchiveBitOption = enumArchiveBitOption.ArchiveBitOn Then
                                                                                         If Not gActiveWorkflow.DirectoryTrigger Then
                                                                                             Dim objFInfo As New System.IO.FileInfo(gActiveWorkflow.FileQueue.DefaultView(x).Item("fldFilePathName").ToString)
                                                                                             If FileExists(gActiveWorkflow.FileQueue.DefaultView(x).Item("fldFilePathName").ToString) Then objFInfo.Attributes = objFInfo.Attributes And Not FileAttributes.Archive

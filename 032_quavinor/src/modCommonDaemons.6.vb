@@ -177,7 +177,7 @@ ResetEventTimer:
             ' eFixed matches none of these branches, so its EventTimer stays as it was.
             If gActiveWorkflow.TriggerType = modCommonAll.enumTriggerType.eTime Then
                 'reschedule time for tomorrow
-                gActiveWorkflow.EventTimer = DateAdd(DateInterval.Day, 1, DateTime.Now.ToString("dd-MMM-yyyy") & " " & Format(gActiveWorkflow.Interval, "HH:mm:ss")).ToString("dd-MMM-yyyy HH:mm:ss")
+                gActiveWorkflow.EventTimer = DateAdd(DateInterval.Day, 1, CDate(DateTime.Now.ToString("dd-MMM-yyyy") & " " & Format(gActiveWorkflow.Interval, "HH:mm:ss"))).ToString("dd-MMM-yyyy HH:mm:ss")
             ElseIf gActiveWorkflow.TriggerType = modCommonAll.enumTriggerType.eStartup Or gActiveWorkflow.TriggerType = modCommonAll.enumTriggerType.eDate Or gActiveWorkflow.TriggerType = modCommonAll.enumTriggerType.eDateTime Then
                 ' One-shot triggers are not rearmed here; the workflow is marked not runnable.
                 gActiveWorkflow.Runnable = False

@@ -37,7 +37,7 @@ Partial Module modCommonDaemons
             gActiveWorkflow.StartTime = Date.Now
 
             'Update local data
-            UpdateStatistics(False)
+            UpdateStatistics(False, "")
 
             ' Add a new record to the tracking table or update the STEPS item
             ' status to BUSY (write execution start time)

@@ -615,7 +615,7 @@ Partial Public Class Services
     End Sub
 
 
-    Private Function CheckDaemonLicense() As Boolean
+    Friend Function CheckDaemonLicense() As Boolean
 
         Try
             Company = "ExampleVendor"

@@ -395,7 +395,7 @@ Public Class FileManager
     End Sub
 
     ' Returns MIME Type By File Extension
-    Private Function GetMimeType(ByVal extension As String) As String
+    Friend Shared Function GetMimeType(ByVal extension As String) As String
         Dim mimes As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         mimes.Add(".actx", "application/oleobject")
         mimes.Add(".application", "application/x-ms-application")

@@ -236,7 +236,7 @@ Partial Public Class Admin
 
                 ListObjMonitorServers = LoadServers()
                 Dim strMonitorServers As String = ""
-                Dim ObjMonitorServer As clsServer = ListObjMonitorServers.Find(Function(x) x.ServerName = System.Environment.MachineName)
+                Dim ObjMonitorServer As clsServer = ListObjMonitorServers.Find(Function(x) x.Server = System.Environment.MachineName)
                 If Not ObjMonitorServer Is Nothing Then
                     strMonitorServers = ObjMonitorServer.Daemons
                 Else

@@ -10,7 +10,7 @@ Partial Public Class ProcesMonitor
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents StyleSheetTheme As Global.System.Web.UI.HtmlControls.HtmlLink
+    Protected StyleSheetTheme As Global.System.Web.UI.HtmlControls.HtmlLink
 
     '''<summary>
     '''StyleSheetIcons control.
@@ -19,7 +19,7 @@ Partial Public Class ProcesMonitor
     '''Auto-generated field.
     '''To modify move field declaration from designer file to code-behind file.
     '''</remarks>
-    Protected WithEvents StyleSheetIcons As Global.System.Web.UI.HtmlControls.HtmlLink
+    Protected StyleSheetIcons As Global.System.Web.UI.HtmlControls.HtmlLink
 
     '''<summary>
     '''ScriptManager1 control.

@@ -1,0 +1,64 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Web
+Imports System.Web.Hosting
+Imports System.Web.SessionState
+
+''' <summary>
+''' Runs page code inside an ASP.NET application domain of a copy of the site (so Server.MapPath and
+''' Session work), with a request and a session of its own; results come back as plain strings.
+''' </summary>
+Public Class PageDomain
+    Inherits MarshalByRefObject
+
+    ''' <summary>Copies the site (web.config and bin) with this assembly and starts its application domain.</summary>
+    Public Shared Function Create() As PageDomain
+        Dim site As String = Path.Combine(Path.GetTempPath(), "appsite_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(site, "bin"))
+        Dim source As String = Path.Combine(AppSite.SourceDir, "site")
+        File.Copy(Path.Combine(source, "web.config"), Path.Combine(site, "web.config"))
+        For Each dll As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            File.Copy(dll, Path.Combine(site, "bin", Path.GetFileName(dll)), True)
+        Next
+        Return CType(ApplicationHost.CreateApplicationHost(GetType(PageDomain), "/", site), PageDomain)
+    End Function
+
+    Private Shared Function NewPage(Of T As UI.Page)(ByVal pageName As String, ByVal session As IDictionary) As T
+        Dim context As New HttpContext(New SimpleWorkerRequest(pageName, "", New StringWriter()))
+        Dim state As New HttpSessionStateContainer("test", New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False)
+        SessionStateUtility.AddHttpSessionStateToContext(context, state)
+        For Each key As Object In session.Keys
+            context.Session(CStr(key)) = session(key)
+        Next
+        HttpContext.Current = context
+        Return Activator.CreateInstance(Of T)()
+    End Function
+
+    Private Shared Sub SetField(ByVal page As Object, ByVal name As String, ByVal value As Object)
+        page.GetType().GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).SetValue(page, value)
+    End Sub
+
+    Private Shared Function Invoke(ByVal page As Object, ByVal name As String, ParamArray args As Object()) As Object
+        Return page.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(page, args)
+    End Function
+
+    Private Shared Sub Describe(ByVal nodes As UI.WebControls.TreeNodeCollection, ByVal indent As String, ByVal out As List(Of String))
+        For Each node As ComponentArt.Web.UI.TreeViewNode In nodes
+            out.Add(indent & node.Target & ":" & node.Text)
+            Describe(node.Nodes, indent & "  ", out)
+        Next
+    End Sub
+
+    ''' <summary>The file manager's tree of a folder for the given user: "Target:Name" per node, children indented.</summary>
+    Public Function FileManagerTree(ByVal folder As String, ByVal userName As String) As String()
+        Dim page As FileManager = NewPage(Of FileManager)("filemanager.aspx", New Hashtable From {{"username", userName}})
+        Dim tree As New ComponentArt.Web.UI.TreeView
+        SetField(page, "treeview1", tree)
+        SetField(page, "lblMessage", New UI.WebControls.Label)
+        Invoke(page, "PopulateTreeView", New DirectoryInfo(folder), Nothing)
+        Dim out As New List(Of String)
+        Describe(tree.Nodes, "", out)
+        Return out.ToArray()
+    End Function
+
+End Class
