@@ -41,10 +41,7 @@ Public Class PaletteContentImage
 End Class
 
 Public Class PaletteContent
-    Private ReadOnly _owner As Control
-
     Public Sub New(Optional owner As Control = Nothing)
-        _owner = owner
         ShortText = New PaletteText(owner)
     End Sub
 
@@ -95,7 +92,7 @@ End Class
 Public Class PaletteState
     Private ReadOnly _owner As Control
     Private _image As Image
-    Private _sub As New Dictionary(Of String, PaletteState)
+    Private ReadOnly _sub As New Dictionary(Of String, PaletteState)
 
     Public Sub New(Optional owner As Control = Nothing)
         _owner = owner
@@ -183,6 +180,7 @@ End Class
 Public Class ContentValues
     Private ReadOnly _owner As Control
     Private _image As Image
+    Private _painting As Boolean
 
     Public Sub New(owner As Control)
         _owner = owner
@@ -220,11 +218,16 @@ Public Class ContentValues
                 b.ImageAlign = ContentAlignment.MiddleLeft
                 b.TextImageRelation = TextImageRelation.ImageBeforeText
             ElseIf TypeOf _owner Is Label Then
-                Dim l = DirectCast(_owner, Label)
-                l.Image = value
-                l.ImageAlign = ContentAlignment.MiddleLeft
-                l.Padding = New Padding(If(value Is Nothing, 0, value.Width + 2), 0, 0, 0)
+                ' A label draws its image under the text: the image is drawn here, left of the text.
+                If Not _painting Then AddHandler _owner.Paint, AddressOf PaintImage
+                _painting = True
+                _owner.Padding = New Padding(If(value Is Nothing, 0, value.Width + 4), 0, 0, 0)
+                _owner.Invalidate()
             End If
         End Set
     End Property
+
+    Private Sub PaintImage(sender As Object, e As PaintEventArgs)
+        If _image IsNot Nothing Then e.Graphics.DrawImage(_image, 2, (_owner.Height - _image.Height) \ 2)
+    End Sub
 End Class
