@@ -168,7 +168,7 @@ ErrorHandler:
                 key.DeleteSubKey(tvKeys.SelectedNode.Text)
             End Using
 
-            tvKeys.Nodes.Remove(tvKeys.SelectedNode)
+            tvKeys.SelectedNode.Remove()
             MessageBox.Show("The selected license has been removed!", "License Removed", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
             ' If no node is left selected after the removal, the info panel is reset and the
@@ -197,7 +197,7 @@ RemoveNext:
                 Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(MASTER_HIVE & "\" & tvKeys.SelectedNode.Text, True)
                     key.DeleteSubKey(treeitem.Text)
                 End Using
-                tvKeys.Nodes.Remove(treeitem)
+                treeitem.Remove()
                 ' The tree repaints and pauses 150 ms per license, so a pack of 10 takes about 1.5
                 ' seconds.
                 Application.DoEvents()
