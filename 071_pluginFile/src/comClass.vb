@@ -9,8 +9,6 @@ Imports System.Windows.Forms
 ''' SettingsRuntime must be set before Properties, and Init must run before the icon lists are read,
 ''' because they are empty until then.
 ''' </summary>
-<ClassInterface(ClassInterfaceType.None)>
-<Guid("ee3d8457-27df-447f-964e-7c9b5427e251")>
 <ComClass("ee3d8457-27df-447f-964e-7c9b5427e251", "22cf28bb-027d-48c0-87b5-f053fdf7c4b5", "721f7cf5-187d-4d4d-ad13-00ca941707a9")>
 Public Class comClass
     Implements IDisposable
@@ -795,7 +793,7 @@ Public Class comClass
 
     ' Dispose
     Private _disposed As Boolean = False
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overloads Sub Dispose() Implements IDisposable.Dispose
         Dispose(True)
         GC.SuppressFinalize(Me)
     End Sub

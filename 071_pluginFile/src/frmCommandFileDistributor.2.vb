@@ -447,42 +447,42 @@ Partial Class frmCommandFileDistributor
     ''' The sav1 navigator follows its box as a whole; its contents are kept when it is switched
     ''' off.
     ''' </summary>
-    Private Sub chkEnableSave1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave1_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave1.CheckedChanged
         sav1.Enabled = chkEnableSave1.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save2.
     ''' </summary>
-    Private Sub chkEnableSave2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave2_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave2.CheckedChanged
         save2.Enabled = chkEnableSave2.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save3.
     ''' </summary>
-    Private Sub chkEnableSave3_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave3_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave3.CheckedChanged
         save3.Enabled = chkEnableSave3.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save4.
     ''' </summary>
-    Private Sub chkEnableSave4_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave4_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave4.CheckedChanged
         save4.Enabled = chkEnableSave4.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save5.
     ''' </summary>
-    Private Sub chkEnableSave5_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave5_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave5.CheckedChanged
         save5.Enabled = chkEnableSave5.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save6.
     ''' </summary>
-    Private Sub chkEnableSave6_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave6_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave6.CheckedChanged
         save6.Enabled = chkEnableSave6.Checked
     End Sub
 
@@ -490,34 +490,34 @@ Partial Class frmCommandFileDistributor
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save7.
     ''' </summary>
-    Private Sub chkEnableSave7_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave7_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave7.CheckedChanged
         save7.Enabled = chkEnableSave7.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save8.
     ''' </summary>
-    Private Sub chkEnableSave8_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave8_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave8.CheckedChanged
         save8.Enabled = chkEnableSave8.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save9.
     ''' </summary>
-    Private Sub chkEnableSave9_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave9_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave9.CheckedChanged
         save9.Enabled = chkEnableSave9.Checked
     End Sub
 
     ''' <summary>
     ''' Same rule as chkEnableSave1, for save10.
     ''' </summary>
-    Private Sub chkEnableSave10_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chkEnableSave10_CheckedChanged(sender As Object, e As EventArgs) Handles chkEnableSave10.CheckedChanged
         save10.Enabled = chkEnableSave10.Checked
     End Sub
 
 #End Region
 
-    Private Sub cmdReloadVariables_Click(sender As Object, e As EventArgs)
+    Private Sub cmdReloadVariables_Click(sender As Object, e As EventArgs) Handles cmdReloadVariables.Click
         RefreshVariables()
     End Sub
 End Class

@@ -2,6 +2,26 @@ Partial Friend Class frmCommandFileDistributor
     Inherits System.Windows.Forms.Form
 
     ''' <summary>
+    ''' Fills the variable lists (the cycle variable and the ten save variables) with the local
+    ''' variables, then the shared ones, each as "<name>".
+    ''' </summary>
+    Private Sub LoadVariables()
+        Try
+            For Each cmb As KryptonComboBox In {cmbVarName, cmbSave1, cmbSave2, cmbSave3, cmbSave4, cmbSave5, cmbSave6, cmbSave7, cmbSave8, cmbSave9, cmbSave10}
+                cmb.Items.Clear()
+                For Each oVariables As Collection In {gVariables, gVariablesShared}
+                    If oVariables Is Nothing Then Continue For
+                    For Each calcVariable As clsVariable In oVariables
+                        cmb.Items.Add("<" & calcVariable.varName & ">")
+                    Next
+                Next
+            Next
+        Catch ex As Exception
+            'skip
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' Reloads the variable lists while keeping the current choices. The eleven combo texts are
     ''' captured before the reload so they can be put back afterwards.
     ''' </summary>

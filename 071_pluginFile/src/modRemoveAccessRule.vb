@@ -25,15 +25,15 @@ Module modRemoveAccessRule
 
     Try
       LogMessage("-- Removing AccessRule from [" & Data(1) & "] for identity [" & Data(2) & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
-      If Data(5) = "" Then Data(5) = "."
+      If Data(7) = "" Then Data(7) = "."
 
       ' Kept at module level because SetAccessRule is handed to RunAsUser as a parameterless
       ' delegate.
       myData = Data
 
-      ' Other credentials are used only when Data(6) is non-empty. Otherwise the current account
+      ' Other credentials are used only when Data(8) is non-empty. Otherwise the current account
       ' makes the change.
-      If Data(6) = "" Then
+      If Data(8) = "" Then
         SetAccessRule()
       Else
         LogMessage(" • using credentials: " & myData(8) & "@" & myData(7) & " (" & Data(10) & ")", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
@@ -98,7 +98,7 @@ Module modRemoveAccessRule
         inheritFlags = CType([Enum].Parse(GetType(InheritanceFlags), myData(4)), InheritanceFlags)
       End If
 
-      If myData(5) = "" Then
+      If myData(7) = "" OrElse myData(7) = "." Then
         If isFile Then
           fInfo = New FileInfo(myData(1))
           Dim fs As FileSecurity = fInfo.GetAccessControl()
@@ -117,14 +117,14 @@ Module modRemoveAccessRule
           dInfo = New DirectoryInfo(myData(1))
           Dim dSec As DirectorySecurity = dInfo.GetAccessControl()
           If myData(11) = "1" Then
-            dSec.RemoveAccessRuleAll(New FileSystemAccessRule(myData(2), CType([Enum].Parse(GetType(FileSystemRights), myData(3)), FileSystemRights), System.Security.AccessControl.InheritanceFlags.ContainerInherit Or System.Security.AccessControl.InheritanceFlags.ObjectInherit, System.Security.AccessControl.PropagationFlags.None, CType([Enum].Parse(GetType(AccessControlType), myData(4)), AccessControlType)))
+            dSec.RemoveAccessRuleAll(New FileSystemAccessRule(myData(2), CType([Enum].Parse(GetType(FileSystemRights), myData(3)), FileSystemRights), System.Security.AccessControl.InheritanceFlags.ContainerInherit Or System.Security.AccessControl.InheritanceFlags.ObjectInherit, System.Security.AccessControl.PropagationFlags.None, CType([Enum].Parse(GetType(AccessControlType), myData(6)), AccessControlType)))
           Else
             dSec.RemoveAccessRule(New FileSystemAccessRule(myData(2), CType([Enum].Parse(GetType(FileSystemRights), myData(3)), FileSystemRights), inheritFlags, CType([Enum].Parse(GetType(PropagationFlags), myData(5)), PropagationFlags), CType([Enum].Parse(GetType(AccessControlType), myData(6)), AccessControlType)))
           End If
           dInfo.SetAccessControl(dSec)
         End If
 
-      Else  'Data(5) IsNot Nothing
+      Else  'Data(7) names a domain
         If isFile Then
           fInfo = New FileInfo(myData(1))
           Dim fs As FileSecurity = fInfo.GetAccessControl()

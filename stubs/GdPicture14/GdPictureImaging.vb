@@ -8,6 +8,8 @@ Namespace GdPicture14
         OK = 0
         GenericError = 1
         InvalidParameter = 2
+        FileNotFound = 3
+        Aborted = 4
     End Enum
 
     Public Class LicenseManager
@@ -43,8 +45,11 @@ Namespace GdPicture14
             Try
                 Dim bytes As Byte() = IO.File.ReadAllBytes(filePath)
                 Dim img As Image = Image.FromStream(New IO.MemoryStream(bytes))
+                img.Tag = filePath
+                _stat = GdPictureStatus.OK
                 Return GdPictureDocumentUtilities.Add(img)
             Catch ex As Exception
+                _stat = If(IO.File.Exists(filePath), GdPictureStatus.GenericError, GdPictureStatus.FileNotFound)
                 Return 0
             End Try
         End Function

@@ -16,6 +16,10 @@ Namespace GemBox.Spreadsheet
         Content = 1
         Format = 2
         All = 3
+        Values = 1
+        Formats = 2
+        Styles = 2
+        Comments = 4
     End Enum
 
     Public Enum CsvType
@@ -40,6 +44,8 @@ Namespace GemBox.Spreadsheet
         A2 = 66
         A6 = 70
         B5Envelope = 34
+        PaperLetter = 1
+        B5 = 13
     End Enum
 
     Public NotInheritable Class SpreadsheetInfo
@@ -151,7 +157,7 @@ Namespace GemBox.Spreadsheet
         ''' <summary>CSV holds the first sheet's used range.</summary>
         Public Sub Save(ByVal path As String, ByVal options As SaveOptions)
             Dim csvOptions = TryCast(options, CsvSaveOptions)
-            If csvOptions Is Nothing Then Throw New NotSupportedException("PDF output is not available in this build.")
+            If csvOptions Is Nothing Then SaveOther(path, options) : Return
             Dim sheet As ExcelWorksheet = Worksheets(0)
             Dim used As CellRange = sheet.GetUsedCellRange(False)
             Using writer As New StreamWriter(path, False, csvOptions.Encoding),
