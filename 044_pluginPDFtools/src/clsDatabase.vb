@@ -71,6 +71,8 @@ Class clsDatabase
                 dbCONexportSQLserver.Close()
             Case DatabaseDriver.dbSQLSERVERxml
                 dbCONSqlserverXML.Close()
+            Case DatabaseDriver.dbODBCxml
+                dbCONOdbcXML.Close()
         End Select
     End Sub
 
@@ -159,6 +161,8 @@ Class clsDatabase
                     Return dbCONoledb.SchemaTables
                 Case DatabaseDriver.dbSQLSERVERxml
                     Return dbCONSqlserverXML.SchemaTables
+                Case DatabaseDriver.dbODBCxml
+                    Return dbCONOdbcXML.SchemaTables
                 Case Else
                     Return New DataTable
             End Select
@@ -234,6 +238,8 @@ Class clsDatabase
                     Return dbCONoledb.isOpen
                 Case DatabaseDriver.dbSQLSERVERxml
                     Return dbCONSqlserverXML.isOpen
+                Case DatabaseDriver.dbODBCxml
+                    Return dbCONOdbcXML.isOpen
             End Select
 
             Return False
@@ -271,6 +277,8 @@ Class clsDatabase
                     Return dbCONexportSQLserver.Open()
                 Case DatabaseDriver.dbSQLSERVERxml
                     Return dbCONSqlserverXML.Open()
+                Case DatabaseDriver.dbODBCxml
+                    Return dbCONOdbcXML.Open()
             End Select
 
             Return False
@@ -323,6 +331,8 @@ Class clsDatabase
                     Return dbCONoledb.ErrorMessage
                 Case DatabaseDriver.dbSQLSERVERxml
                     Return dbCONSqlserverXML.ErrorMessage
+                Case DatabaseDriver.dbODBCxml
+                    Return dbCONOdbcXML.ErrorMessage
                 Case Else
                     ' This is also the result when dbDriver holds a value none of these cases
                     ' lists.

@@ -18,7 +18,7 @@ Module modPDFCompress
             Debug.Print("Read the serial number and register the SDK")
             Dim objLicenseManager As New LicenseManager
             Dim myASM As System.Reflection.Assembly = System.Reflection.Assembly.GetExecutingAssembly()
-            Using stream As System.IO.Stream = myASM.GetManifestResourceStream("WindowsApp1.serials.txt")
+            Using stream As System.IO.Stream = myASM.GetManifestResourceStream("serials.txt")
                 Using reader As New StreamReader(stream)
                 End Using
             End Using
@@ -63,11 +63,11 @@ Module modPDFCompress
                             ' Data(29). On an empty or wrong password the method returns before
                             ' any save, leaving the input untouched.
                             If Not pdf.SetPassword(Data(29)) = GdPictureStatus.OK Then
-                                modCommon.LogMessage(">>> ERROR: Incorrect password!", LogMessageEnum.eError, bAlert:=True)
+                                modCommon.LogMessage(">>> ERROR: Incorrect password!", LogMessageEnum.eError, True)
                                 Exit Sub
                             End If
                         Else
-                            modCommon.LogMessage(">>> ERROR: Document is password protected!", LogMessageEnum.eError, bAlert:=True)
+                            modCommon.LogMessage(">>> ERROR: Document is password protected!", LogMessageEnum.eError, True)
                             Exit Sub
                         End If
                     End If
@@ -442,12 +442,12 @@ Module modPDFCompress
                         modCommon.LogMessage("--- Done", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                     Else
                         ' GetStat reports the status of the last SDK call, here the failed save.
-                        modCommon.LogMessage(">>> ERROR saving file [" & strOutPDFFilePath & "] Status: " & pdf.GetStat().ToString, LogMessageEnum.eError, bAlert:=True)
+                        modCommon.LogMessage(">>> ERROR saving file [" & strOutPDFFilePath & "] Status: " & pdf.GetStat().ToString, LogMessageEnum.eError, True)
                     End If
 
                     pdf.CloseDocument()
                 Else
-                    modCommon.LogMessage(">>> ERROR: Can't open file [" & strInPDFFilePath & "] Status: " & pdf.GetStat().ToString, LogMessageEnum.eError, bAlert:=True)
+                    modCommon.LogMessage(">>> ERROR: Can't open file [" & strInPDFFilePath & "] Status: " & pdf.GetStat().ToString, LogMessageEnum.eError, True)
                 End If
 
             End Using
@@ -455,7 +455,7 @@ Module modPDFCompress
         Catch ex As Exception
             ' Exceptions from parsing, Substring, file access or the SDK all end here. The command
             ' stops, is logged with an alert, and nothing is rethrown.
-            modCommon.LogMessage(">>> ERROR in " & modCommon.gCommandName & ": " & ex.Message, LogMessageEnum.eError, bAlert:=True)
+            modCommon.LogMessage(">>> ERROR in " & modCommon.gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
         End Try
     End Sub
 

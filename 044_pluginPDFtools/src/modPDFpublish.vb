@@ -29,7 +29,7 @@ Module modPDFpublish
 
         ' A null e.Data marks end of stream. In VB, Nothing = "" is True, so both null and blank
         ' lines are skipped.
-        If Not e.Data = "" Then LogMessage(e.Data, LogMessageEnum.eError)
+        If Not e.Data = "" Then LogMessage(e.Data, LogMessageEnum.eError, True)
 
     End Sub
 
@@ -52,7 +52,7 @@ Module modPDFpublish
             ' The run is refused outright under the SYSTEM account, before any file or process is
             ' touched.
             If SystemInformation.UserName.ToUpper = "SYSTEM" Then
-                LogMessage(">>> ERROR in " & gCommandName & ": function disabled if service is running as SYSTEM!", LogMessageEnum.eError)
+                LogMessage(">>> ERROR in " & gCommandName & ": function disabled if service is running as SYSTEM!", LogMessageEnum.eError, True)
                 Exit Sub
             End If
 
@@ -71,7 +71,7 @@ Module modPDFpublish
                     LogMessage(" • using Flip HTML5", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                     Dim myConverter As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFilesX86) & "\Flip HTML5\FHCMD.exe"
                     If Not FileExists(myConverter) Then
-                        LogMessage(">>> ERROR: Flip HTML5 not found", LogMessageEnum.eError)
+                        LogMessage(">>> ERROR: Flip HTML5 not found", LogMessageEnum.eError, True)
                         Exit Sub
                     End If
                     LogMessage(" • initializing ... ", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
@@ -152,7 +152,7 @@ Module modPDFpublish
                     lTimer.Stop()
 
                     If myProcess.HasExited = False Then
-                        LogMessage(" • timeout: terminating process...", LogMessageEnum.eError)
+                        LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
                         myProcess.Kill()
                     End If
                     If Data(39) = "1" Then myProcess.CancelOutputRead()
@@ -160,7 +160,7 @@ Module modPDFpublish
                     ' Only positive exit codes are logged. The run still goes on as if it had
                     ' succeeded.
                     If myProcess.ExitCode > 0 Then
-                        LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError)
+                        LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
                     End If
                     Dim aDongleCode As New DongleCode
                     aDongleCode.CheckLicense()
@@ -171,7 +171,7 @@ Module modPDFpublish
                     'Step 1: Get the Config Data
                     LogMessage(" • using ePageCreator", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                     If Not FileExists(Data(3)) Then
-                        LogMessage(">>> ERROR: ePageCreator executable not found: [" & Data(3) & "]", LogMessageEnum.eError)
+                        LogMessage(">>> ERROR: ePageCreator executable not found: [" & Data(3) & "]", LogMessageEnum.eError, True)
                         Exit Sub
                     End If
                     LogMessage(" • initializing ... ", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
@@ -212,12 +212,12 @@ Module modPDFpublish
                     lTimer.Stop()
 
                     If myProcess.HasExited = False Then
-                        LogMessage(" • timeout: terminating process...", LogMessageEnum.eError)
+                        LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
                         myProcess.Kill()
                     End If
                     ' bookinfo.xml is rewritten only when the exit code is not positive.
                     If myProcess.ExitCode > 0 Then
-                        LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError)
+                        LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
                     Else
                         ' Update Bookinfo File!
                         UpdateBookinfo(Data)
@@ -227,7 +227,7 @@ Module modPDFpublish
             LogMessage("--- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
         Catch ex As Exception
-            LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError)
+            LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
         Finally
             ' Errors while deleting the temp folder are swallowed so they do not replace the
             ' outcome already logged. The config delete below sits outside this guard.
@@ -321,7 +321,7 @@ Module modPDFpublish
             Next
 
         Catch ex As Exception
-            LogMessage(">>> ERROR in " & gCommandName & "_Post: " & ex.Message, LogMessageEnum.eError)
+            LogMessage(">>> ERROR in " & gCommandName & "_Post: " & ex.Message, LogMessageEnum.eError, True)
         Finally
             ' Dispose runs in Finally, so the imaging object is released even when a page throws.
             GdPictureDocument.Dispose()
@@ -392,7 +392,7 @@ Module modPDFpublish
             Return True
 
         Catch ex As Exception
-            LogMessage(" >>> ERROR in " & gCommandName & ".PrepareFlipHTML5: " & ex.Message, LogMessageEnum.eError)
+            LogMessage(" >>> ERROR in " & gCommandName & ".PrepareFlipHTML5: " & ex.Message, LogMessageEnum.eError, True)
         End Try
         Return False
 
@@ -467,7 +467,7 @@ Module modPDFpublish
             End If
             Return True
         Catch ex As Exception
-            LogMessage(" >>> ERROR in " & gCommandName & ".Prepare: " & ex.Message, LogMessageEnum.eError)
+            LogMessage(" >>> ERROR in " & gCommandName & ".Prepare: " & ex.Message, LogMessageEnum.eError, True)
         End Try
         Return False
     End Function
@@ -607,10 +607,10 @@ Module modPDFpublish
                 ' line, including the last.
                 File.WriteAllText(Data(2) & "\data\bookinfo.xml", newXmlFile, System.Text.Encoding.Default)
             Else
-                LogMessage("ERROR: bookinfo.xml not found!", LogMessageEnum.eError)
+                LogMessage("ERROR: bookinfo.xml not found!", LogMessageEnum.eError, True)
             End If
         Catch ex As Exception
-            LogMessage(" >>> ERROR in " & gCommandName & ".UpdateBookinfo: " & ex.Message, LogMessageEnum.eError)
+            LogMessage(" >>> ERROR in " & gCommandName & ".UpdateBookinfo: " & ex.Message, LogMessageEnum.eError, True)
         End Try
     End Sub
 
