@@ -72,7 +72,7 @@ Friend Class frmXMLconfiguration
             ' Only the third criterion is set, to the table name.
             Dim objCriteria() As String = {Nothing, Nothing, Table}
 
-            Dim tmpTable As DataTable = xmlExternal.SchemaTables(objCriteria, "")
+            Dim tmpTable As DataTable = xmlExternal.SchemaColumns(objCriteria, "")
 
             For Each dr As DataRow In tmpTable.Rows
                 Me.lstColumns.Items.Add(dr("COLUMN_NAME").ToString)

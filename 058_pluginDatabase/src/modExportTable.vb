@@ -322,7 +322,7 @@ Module modExportTable
                                 ' picked by the same test on Data(27). So the three-element
                                 ' restriction array, with the table name third, is the one passed.
                                 If (Data(27) = "ODBC" Or Data(27) = "") Then sRestrictions = New String() {Nothing, Nothing, sTableName}
-                                Dim lTable As DataTable = lDatabase.dbCONexportODBC.GetSchema("INDEXES", sRestrictions)
+                                Dim lTable As DataTable = lDatabase.dbCONexportODBC.SchemaIndexes(sRestrictions)
                                 For Each lRow As DataRow In lTable.Rows
 
                                     ' A later row for an index already collected only adds one
@@ -409,7 +409,7 @@ Module modExportTable
                                 ' array with the table name fifth is passed. Below, only the
                                 ' COLLATION column decides the sort direction.
                                 If (Data(27) = "ODBC" Or Data(27) = "") Then sRestrictions = New String() {Nothing, Nothing, sTableName}
-                                Dim lTable As DataTable = lDatabase.dbCONexportSQLserver.GetSchema("INDEXES", sRestrictions)
+                                Dim lTable As DataTable = lDatabase.dbCONexportSQLserver.SchemaIndexes(sRestrictions)
                                 For Each lRow As DataRow In lTable.Rows
 
                                     If indexExists(lRow("INDEX_NAME").ToString) Then

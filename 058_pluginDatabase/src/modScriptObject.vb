@@ -288,7 +288,7 @@ Module modScriptObject
           tmpText = ""
 
           'get indexes...
-          For Each oRow As System.Data.DataRow In oDatabaseSQLSERVERexport.getSchema(vbNullString, vbNullString, vbNullString, vbNullString, Data(27)).Rows
+          For Each oRow As System.Data.DataRow In oDatabaseSQLSERVERexport.SchemaIndexes(New String() {vbNullString, vbNullString, vbNullString, vbNullString, Data(27)}).Rows
 
             'datensatz schon eingelesen?
             If indexExists(oRow("INDEX_NAME").ToString) = True Then

@@ -569,17 +569,17 @@ Public Class comClass
                     Case "ADDELETEGROUP"
                         RunADdeleteGroup([Data])
                     Case "ADDELETEUSER"
-                        RunADdeleteUser([Data])
+                        modActiveDirectory.RunADdeleteUser([Data])
                     Case "ADCREATEUSER"
-                        RunADcreateUser([Data])
+                        modActiveDirectory.RunADcreateUser([Data])
                     Case "ADMODIFYUSER"
-                        RunADmodifyUser([Data])
+                        modActiveDirectory.RunADmodifyUser([Data])
                     Case "ADCREATECONTACT"
-                        RunADcreateContact([Data])
+                        modActiveDirectory.RunADcreateContact([Data])
                     Case "ADMODIFYCONTACT"
-                        RunADmodifyContact([Data])
+                        modActiveDirectory.RunADmodifyContact([Data])
                     Case "ADDELETECONTACT"
-                        RunADdeleteContact([Data])
+                        modActiveDirectory.RunADdeleteContact([Data])
                     Case "ADMOVEOBJECT"
                         RunADmoveObject([Data])
                     Case "MANAGEEXCHANGEMAILBOX"

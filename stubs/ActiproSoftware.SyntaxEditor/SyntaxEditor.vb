@@ -1,4 +1,4 @@
-' Stand-in for the ActiproSoftware SyntaxEditor control (a UI editor): holds text only; it has no lexer, so loading a language definition fails and callers take their own fallback.
+' Stand-in for the ActiproSoftware SyntaxEditor control (a UI editor): a multi-line TextBox that holds text only; it has no lexer, so loading a language definition fails and callers take their own fallback.
 Namespace ActiproSoftware.SyntaxEditor
 
     Public Enum DocumentModificationType
@@ -43,18 +43,28 @@ Namespace ActiproSoftware.SyntaxEditor
     End Class
 
     Public Class SyntaxEditor
-        Implements IDisposable
+        Inherits System.Windows.Forms.TextBox
+
+        Private _document As Document
 
         Public Sub New()
-            Document = New Document With {.Owner = Me}
+            Multiline = True
+            AcceptsReturn = True
+            AcceptsTab = True
+            WordWrap = False
+            ScrollBars = System.Windows.Forms.ScrollBars.Both
+            Document = New Document
         End Sub
 
-        Public ReadOnly Property Document As Document
-        Public Property Text As String = ""
-        Public Property Visible As Boolean = True
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-        End Sub
+        Public Property Document As Document
+            Get
+                Return _document
+            End Get
+            Set(value As Document)
+                _document = value
+                _document.Owner = Me
+            End Set
+        End Property
     End Class
 
 End Namespace
