@@ -17,7 +17,7 @@ Imports System.Windows.Forms
 Imports Microsoft.VisualBasic.DateAndTime
 
 Module modMain
-    Private gInfo As ProductInfo
+    Friend gInfo As ProductInfo
 
     Friend gRunning As Boolean = False
     Friend gStopped As Boolean = False
@@ -43,6 +43,12 @@ Module modMain
     Private wcfRemoteControlHost2 As ServiceHost
     Private server2 As wcfRemoteControl.IwcfRemoteControl
 
+    ' Mono's WCF lacks the SSL stream security (SslStreamSecurityBindingElement, SslProtocols) and the
+    ' CompressionFormat setting, and opens one listener per net.tcp port: there the channels go without the
+    ' SSL stream and its certificates, with the default compression, and the file-transfer endpoint ("fs")
+    ' shares the first host's listener and buffered binding.
+    Private gMonoWcf As Boolean = (Type.GetType("Mono.Runtime") IsNot Nothing)
+
     Private Sub DisconnectServer()
         Try
             If Not server Is Nothing Then
@@ -61,13 +67,13 @@ Module modMain
 
     Private Function ConnectServer() As Boolean
         Try
-            Dim identity As System.ServiceModel.EndpointIdentity = System.ServiceModel.EndpointIdentity.CreateX509CertificateIdentity(certCollection.Item(0))
+            Dim identity As System.ServiceModel.EndpointIdentity = If(gMonoWcf, Nothing, System.ServiceModel.EndpointIdentity.CreateX509CertificateIdentity(certCollection.Item(0)))
             Dim ch = New ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)(myCustomBinding, New EndpointAddress(New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService), identity))
 
             ch.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
             ch.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
 
-            ch.Credentials.ClientCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+            If Not gMonoWcf Then ch.Credentials.ClientCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
 
             server = ch.CreateChannel()
             Return True
@@ -126,6 +132,19 @@ Module modMain
                 Exit Sub
             End If
 
+            RunRemoteControl()
+        Catch ex As Exception
+            Log("[MAIN] ERROR: " & ex.Message, LogMessageEnum.eError)
+            End
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The service once its licence is checked: the listener on the configured port, its daily reset
+    ''' and the online licence check, until gRunning is cleared.
+    ''' </summary>
+    Friend Sub RunRemoteControl()
+        Try
             Dim bSuccess As Boolean = False
             Dim counter As Integer = 0
             Dim checkInterval As Integer = 40
@@ -161,7 +180,7 @@ Module modMain
                 InitOnlineCheck()
             End If
             UpdateLastUpdate()
-            If (Not InstallCertificate()) Then
+            If (Not gMonoWcf) AndAlso (Not InstallCertificate()) Then
                 Log("[MAIN] ERROR: Could not find required certificate!", LogMessageEnum.eError)
                 End
             End If
@@ -184,11 +203,11 @@ Module modMain
 
                     Dim transportSecurity As New SslStreamSecurityBindingElement
                     transportSecurity.RequireClientCertificate = True
-                    transportSecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-                    myCustomBinding.Elements.Add(transportSecurity)
+                    If Not gMonoWcf Then transportSecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+                    If Not gMonoWcf Then myCustomBinding.Elements.Add(transportSecurity)
 
                     Dim encoding As New BinaryMessageEncodingBindingElement
-                    encoding.CompressionFormat = CompressionFormat.None
+                    If Not gMonoWcf Then encoding.CompressionFormat = CompressionFormat.None
                     encoding.ReaderQuotas.MaxStringContentLength = 262144000
                     myCustomBinding.Elements.Add(encoding)
 
@@ -209,11 +228,11 @@ Module modMain
 
                     Dim transportSecurity2 As New SslStreamSecurityBindingElement
                     transportSecurity2.RequireClientCertificate = True
-                    transportSecurity2.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-                    myCustomBinding2.Elements.Add(transportSecurity2)
+                    If Not gMonoWcf Then transportSecurity2.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+                    If Not gMonoWcf Then myCustomBinding2.Elements.Add(transportSecurity2)
 
                     Dim encoding2 As New BinaryMessageEncodingBindingElement
-                    encoding2.CompressionFormat = CompressionFormat.None
+                    If Not gMonoWcf Then encoding2.CompressionFormat = CompressionFormat.None
                     encoding2.ReaderQuotas.MaxStringContentLength = 262144000
                     myCustomBinding2.Elements.Add(encoding2)
 
@@ -255,7 +274,8 @@ Module modMain
                 '(doesn't start dependend services)
                 If gConfiguration.AutoStartServices Then
                     For RID = 1 To gInfo.NumDaemons
-                        Dim daemon As New ServiceController(gInfo.ServiceName & RID.ToString, ".")
+                        ' Late bound: Mono's ServiceController has no StartType, and the listener must still start there.
+                        Dim daemon As Object = New ServiceController(gInfo.ServiceName & RID.ToString, ".")
                         If (daemon.StartType = ServiceStartMode.Automatic) AndAlso (daemon.Status <> ServiceControllerStatus.Running) Then
                             daemon.Start()
                             Log("[MAIN] Auto-started service " & daemon.ServiceName & " (" & daemon.DisplayName & ")", LogMessageEnum.eNormal)
@@ -974,8 +994,8 @@ Module modMain
         Try
             Log("[LISTENER_START] Starting...", LogMessageEnum.eNormal)
 
-            If InstallCertificate() Then
-                If (certCollection.Count = 1) Then
+            If gMonoWcf OrElse InstallCertificate() Then
+                If gMonoWcf OrElse (certCollection.Count = 1) Then
                     Dim myCustomBinding As New CustomBinding
                     myCustomBinding.OpenTimeout = New TimeSpan(0, 1, 0)
                     myCustomBinding.CloseTimeout = New TimeSpan(0, 1, 0)
@@ -985,11 +1005,11 @@ Module modMain
 
                     Dim transportSecurity As New SslStreamSecurityBindingElement
                     transportSecurity.RequireClientCertificate = True
-                    transportSecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-                    myCustomBinding.Elements.Add(transportSecurity)
+                    If Not gMonoWcf Then transportSecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+                    If Not gMonoWcf Then myCustomBinding.Elements.Add(transportSecurity)
 
                     Dim encoding As New BinaryMessageEncodingBindingElement
-                    encoding.CompressionFormat = CompressionFormat.None
+                    If Not gMonoWcf Then encoding.CompressionFormat = CompressionFormat.None
                     encoding.ReaderQuotas.MaxStringContentLength = 262144000
                     myCustomBinding.Elements.Add(encoding)
 
@@ -1005,8 +1025,9 @@ Module modMain
                     wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
                     wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
 
-                    wcfRemoteControlHost.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+                    If Not gMonoWcf Then wcfRemoteControlHost.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
                     wcfRemoteControlHost.AddServiceEndpoint(GetType(wcfRemoteControl.IwcfRemoteControl), myCustomBinding, New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService))
+                    If gMonoWcf Then wcfRemoteControlHost.AddServiceEndpoint(GetType(wcfRemoteControl.IwcfRemoteControl), myCustomBinding, New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService & "fs"), New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService))
                     wcfRemoteControlHost.Open()
 
 
@@ -1019,11 +1040,11 @@ Module modMain
 
                     Dim transportSecurity2 As New SslStreamSecurityBindingElement
                     transportSecurity2.RequireClientCertificate = True
-                    transportSecurity2.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-                    myCustomBinding2.Elements.Add(transportSecurity2)
+                    If Not gMonoWcf Then transportSecurity2.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+                    If Not gMonoWcf Then myCustomBinding2.Elements.Add(transportSecurity2)
 
                     Dim encoding2 As New BinaryMessageEncodingBindingElement
-                    encoding2.CompressionFormat = CompressionFormat.None
+                    If Not gMonoWcf Then encoding2.CompressionFormat = CompressionFormat.None
                     encoding2.ReaderQuotas.MaxStringContentLength = 262144000
                     myCustomBinding2.Elements.Add(encoding2)
 
@@ -1039,9 +1060,9 @@ Module modMain
                     wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
                     wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
 
-                    wcfRemoteControlHost2.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+                    If Not gMonoWcf Then wcfRemoteControlHost2.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
                     wcfRemoteControlHost2.AddServiceEndpoint(GetType(wcfRemoteControl.IwcfRemoteControl), myCustomBinding2, New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService & "fs"))
-                    wcfRemoteControlHost2.Open()
+                    If Not gMonoWcf Then wcfRemoteControlHost2.Open()
 
                     Dim counter As Integer = 0
                     Do While ConnectServer() = False And counter < 120

@@ -19,7 +19,7 @@ Public Interface IwcfRemoteControl
     Function VersionOK(ByVal strComputername As String, ByVal strVersion As String) As String
 
     <OperationContract()>
-    Function Task(ByVal strSessionID As String, ByVal strTask As String, Optional ByVal strParams() As String = Nothing) As String
+    Function Task(ByVal strSessionID As String, ByVal strTask As String, ByVal ParamArray strParams() As String) As String
 
     <OperationContract()>
     Sub Reset()

@@ -72,23 +72,23 @@ Class clsDatabase
         Get
             Select Case dbDriver
                 Case DatabaseDriver.dbText
-                    Return dbCONtext(strTable)
+                    Return dbCONtext.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOracleMS
-                    Return dbCONoraclems(strTable)
+                    Return dbCONoraclems.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb(strTable)
+                    Return dbCONoracleoledb.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOracleOLEDB
-                    Return dbCONoracle(strTable)
+                    Return dbCONoracle.SchemaColumns(strTable)
                 Case DatabaseDriver.dbODBC
-                    Return dbCONodbc(strTable)
+                    Return dbCONodbc.SchemaColumns(strTable)
                 Case DatabaseDriver.dbSQLserver
-                    Return dbCONsqlserver(strTable)
+                    Return dbCONsqlserver.SchemaColumns(strTable)
                 Case DatabaseDriver.dbMYSQL
-                    Return dbCONmysql(strTable)
+                    Return dbCONmysql.SchemaColumns(strTable)
                 Case DatabaseDriver.dbXML
-                    Return dbCONxml(strTable)
+                    Return dbCONxml.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOLEDB
-                    Return dbCONoledb(strTable)
+                    Return dbCONoledb.SchemaColumns(strTable)
                 Case Else
                     Return New DataTable("_empty")
             End Select

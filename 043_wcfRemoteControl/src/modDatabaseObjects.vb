@@ -160,7 +160,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbOdbc
 
                     lDatabase.dbCONodbc = New DatabaseODBC()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOdbc
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOdbc
                     lDatabase.dbCONodbc.DataSource = lPreset.dbDSN
                     lDatabase.dbCONodbc.Username = lPreset.dbUID
                     lDatabase.dbCONodbc.Password = lPreset.dbPWD
@@ -173,7 +173,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbSQLserver
 
                     lDatabase.dbCONsqlserver = New DatabaseSQLSERVER()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbSQLserver
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbSQLserver
                     lDatabase.dbCONsqlserver.Server = lPreset.dbServer
                     lDatabase.dbCONsqlserver.Username = lPreset.dbUID
                     lDatabase.dbCONsqlserver.Password = lPreset.dbPWD
@@ -188,7 +188,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbOracle
 
                     lDatabase.dbCONoracle = New DatabaseORACLE()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracle
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracle
                     ' All three Oracle variants take the data source from dbDB, not dbServer.
                     lDatabase.dbCONoracle.DataSource = lPreset.dbDB
                     lDatabase.dbCONoracle.Username = lPreset.dbUID
@@ -201,7 +201,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbOracleOLEDB
 
                     lDatabase.dbCONoracleoledb = New DatabaseORACLEoledb()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracleOLEDB
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracleOLEDB
                     lDatabase.dbCONoracleoledb.DataSource = lPreset.dbDB
                     lDatabase.dbCONoracleoledb.Username = lPreset.dbUID
                     lDatabase.dbCONoracleoledb.Password = lPreset.dbPWD
@@ -214,7 +214,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbOracleMS
 
                     lDatabase.dbCONoraclems = New DatabaseORACLEmicrosoft()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracleMS
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOracleMS
                     lDatabase.dbCONoraclems.DataSource = lPreset.dbDB
                     lDatabase.dbCONoraclems.Username = lPreset.dbUID
                     lDatabase.dbCONoraclems.Password = lPreset.dbPWD
@@ -226,7 +226,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbOLEDB
 
                     lDatabase.dbCONoledb = New DatabaseOLEDB()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOLEDB
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbOLEDB
                     lDatabase.dbCONoledb.DataSource = lPreset.dbDB
                     lDatabase.dbCONoledb.ConnectionTimeout = lPreset.dbConnectionTimeout
                     lDatabase.dbCONoledb.QueryTimeout = lPreset.dbQueryTimeout
@@ -236,7 +236,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbMYSQL
 
                     lDatabase.dbCONmysql = New DatabaseMYSQL()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbMYSQL
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbMYSQL
                     lDatabase.dbCONmysql.Server = lPreset.dbServer
                     lDatabase.dbCONmysql.Username = lPreset.dbUID
                     lDatabase.dbCONmysql.Password = lPreset.dbPWD
@@ -249,7 +249,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbText
 
                     lDatabase.dbCONtext = New DatabaseTEXT()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbText
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbText
                     ' For text sources dbDB names the table and dbMDB the schema folder.
                     lDatabase.dbCONtext.Table = lPreset.dbDB
                     lDatabase.dbCONtext.SchemaFolder = lPreset.dbMDB
@@ -261,7 +261,7 @@ Module modDatabaseObjects
                 Case DatabaseDriver.dbXML
 
                     lDatabase.dbCONxml = New DatabaseXML()
-                    lDatabase.dbDriver = wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbXML
+                    lDatabase.dbDriver = Global.wcfRemoteControl.modDatabaseObjects.DatabaseDriver.dbXML
                     lDatabase.dbCONxml.XMLfile = lPreset.dbDB
                     ' clsDBpreset has no XML-specific field, so an XML preset carries its
                     ' horizontal-output flag in dbUseLogonIdentity.

@@ -7,7 +7,7 @@ Imports System.Text
 
 Partial Public Module modMain
 
-    Dim gInfo As ProductInfo
+    Friend gInfo As New ProductInfo
     Friend gLogfile As String
 
     Friend Function Logon(ByVal strUsername As String, ByVal strPassword As String, ByRef newClient As clsClient) As String
@@ -151,10 +151,10 @@ Partial Public Module modMain
                     binding.ReceiveTimeout = New TimeSpan(0, 30, 0)
                     Dim httpTransport = New System.ServiceModel.Channels.SslStreamSecurityBindingElement()
                     httpTransport.RequireClientCertificate = True
-                    httpTransport.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-                    binding.Elements.Add(httpTransport)
+                    If Not gMonoWcf Then httpTransport.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+                    If Not gMonoWcf Then binding.Elements.Add(httpTransport)
                     Dim messageElement = New System.ServiceModel.Channels.BinaryMessageEncodingBindingElement()
-                    messageElement.CompressionFormat = System.ServiceModel.Channels.CompressionFormat.None
+                    If Not gMonoWcf Then messageElement.CompressionFormat = System.ServiceModel.Channels.CompressionFormat.None
                     messageElement.ReaderQuotas.MaxStringContentLength = 262144000
                     binding.Elements.Add(messageElement)
                     Dim sendReceiveTimeout = New System.ServiceModel.Channels.TcpTransportBindingElement()
@@ -169,7 +169,7 @@ Partial Public Module modMain
                     Dim certs As System.Security.Cryptography.X509Certificates.X509Certificate2Collection = store.Certificates.Find(System.Security.Cryptography.X509Certificates.X509FindType.FindByThumbprint, gInfo.CertificateKEY, False)
                     store.Close()
 
-                    Dim ident As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(certs(0))
+                    Dim ident As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(certs(0)))
 
 
                     Dim myChannelFactory As New ChannelFactory(Of IwcfRemoteControl)(binding, _
@@ -177,7 +177,7 @@ Partial Public Module modMain
                                                                                      New Uri("net.tcp://" & strServerName & ":" & strPort & "/" & gInfo.RemoteControlService), ident))
                     myChannelFactory.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = System.ServiceModel.Security.X509CertificateValidationMode.None
                     myChannelFactory.Credentials.ServiceCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
-                    myChannelFactory.Credentials.ClientCertificate.SetCertificate(System.Security.Cryptography.X509Certificates.StoreLocation.LocalMachine, System.Security.Cryptography.X509Certificates.StoreName.My, System.Security.Cryptography.X509Certificates.X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+                    If Not gMonoWcf Then myChannelFactory.Credentials.ClientCertificate.SetCertificate(System.Security.Cryptography.X509Certificates.StoreLocation.LocalMachine, System.Security.Cryptography.X509Certificates.StoreName.My, System.Security.Cryptography.X509Certificates.X509FindType.FindByThumbprint, gInfo.CertificateKEY)
                     server = myChannelFactory.CreateChannel()
 
                     If server Is Nothing Then
@@ -298,7 +298,7 @@ Partial Public Module modMain
         End Try
     End Function
 
-    Friend Sub LogMessage(ByVal strMessage As String, ByVal mStatus As LogMessageEnum, Optional bLog As Boolean = False)
+    Friend Sub LogMessage(ByVal strMessage As String, Optional ByVal mStatus As LogMessageEnum = LogMessageEnum.eNormal, Optional bLog As Boolean = False)
         Try
             _LogMessage(New logClass(strMessage, mStatus.ToString))
         Catch ex As Exception

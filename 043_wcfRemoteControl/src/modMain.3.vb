@@ -6,7 +6,7 @@ Imports System.IO
 
 Partial Module modMain
 
-    Private WithEvents lTimer As System.Timers.Timer
+    Private WithEvents lTimer As New System.Timers.Timer(1000)
     Private lTimerValue As Integer
 
 #Disable Warning BC42105 ' Function does not return a value on all code paths

@@ -136,7 +136,7 @@ Partial Module modMain
 	Private Function DR(ByVal strData As String) As String
 		Return Replace(strData, "'", "''")
 	End Function
-	Private Sub lTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs)
+	Private Sub lTimer_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles lTimer.Elapsed
 		lTimerValue = lTimerValue + 1
 	End Sub
 	Friend Function CommandInterpreter(ByVal strData As String) As String
@@ -439,7 +439,7 @@ Partial Module modMain
 				lDB.intConnectionTimeout = lPresetDB.dbConnectionTimeout
 				lDB.intQueryTimeout = lPresetDB.dbQueryTimeout
 				If PresetOpenDatabase(lPresetDB, lDB) Then
-					lReturn.Tables.Add(lDB.ColumnTables(strTable).Copy)
+					lReturn.Tables.Add(lDB.SchemaColumns(strTable).Copy)
 					Return lReturn
 				End If
 			End If

@@ -15,12 +15,12 @@ Imports System.Resources
 Partial Module modMain
 #Region "Declarations"
     Friend gAccounts As Collection
-    Friend gClients As Collection
-    Friend gPools As Collection
+    Friend gClients As New Collection
+    Friend gPools As New Collection
     Friend gDaemons As Collection
     Friend gPoolingEnabled As Boolean
-    Friend cUsers As Collection
-    Friend gConfiguration As clsConfiguration
+    Friend cUsers As New Collection
+    Friend gConfiguration As New clsConfiguration
     Friend accountFile As String
     Friend server As IwcfRemoteControl
 #End Region

@@ -98,7 +98,7 @@ Imports System.Windows.Forms
         Return ""
     End Function
 
-    Public Function Task(ByVal strSessionID As String, ByVal strTask As String, Optional ByVal strParams() As String = Nothing) As String Implements IwcfRemoteControl.Task
+    Public Function Task(ByVal strSessionID As String, ByVal strTask As String, ByVal ParamArray strParams() As String) As String Implements IwcfRemoteControl.Task
         Dim bUpdateActivityTimer As Boolean = False
         Try
 
@@ -1120,7 +1120,7 @@ Imports System.Windows.Forms
             fTransfer = New clsFileTransfer
 
             Dim ic As OperationContext = OperationContext.Current
-            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty)
+            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = If(TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty), New System.ServiceModel.Channels.RemoteEndpointMessageProperty("", 0))
 
             fTransfer.strFilePath = fInfo.strFilePath
             fTransfer.strRemoteIP = ra.Address
@@ -1194,7 +1194,7 @@ Imports System.Windows.Forms
     Public Function FileTransferStatus(ByVal strKey As String, ByVal strPassword As String, ByVal strFilePath As String) As String Implements IwcfRemoteControl.FileTransferStatus
         Try
             Dim ic As OperationContext = OperationContext.Current
-            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty)
+            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = If(TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty), New System.ServiceModel.Channels.RemoteEndpointMessageProperty("", 0))
 
             If strPassword <> gConfiguration.RemoteControlFileTransferPassword Then
                 LogMessage(">>> ERROR in FileTransferStatus: invalid password from: " & ra.Address)
@@ -1216,7 +1216,7 @@ Imports System.Windows.Forms
     Public Function DownloadFileGetList(ByVal strKey As String, ByVal strPassword As String, ByVal strFilePath As String) As String Implements IwcfRemoteControl.DownloadFileGetList
         Try
             Dim ic As OperationContext = OperationContext.Current
-            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty)
+            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = If(TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty), New System.ServiceModel.Channels.RemoteEndpointMessageProperty("", 0))
             If strPassword <> gConfiguration.RemoteControlFileTransferPassword Then
                 LogMessage(">>> ERROR in DownloadFileOpen: invalid password from: " & ra.Address)
                 Return "ERROR: access denied!"
@@ -1238,7 +1238,7 @@ Imports System.Windows.Forms
 
         Try
             Dim ic As OperationContext = OperationContext.Current
-            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty)
+            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = If(TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty), New System.ServiceModel.Channels.RemoteEndpointMessageProperty("", 0))
 
             If request.strPassword <> gConfiguration.RemoteControlFileTransferPassword Then
                 LogMessage(">>> ERROR in UploadFileOpen: invalid password from: " & ra.Address)
@@ -1266,7 +1266,7 @@ Imports System.Windows.Forms
     Public Function DownloadFileDelete(ByVal strKey As String, ByVal strPassword As String, ByVal strFilename As String) As String Implements IwcfRemoteControl.DownloadFileDelete
         Try
             Dim ic As OperationContext = OperationContext.Current
-            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty)
+            Dim ra As System.ServiceModel.Channels.RemoteEndpointMessageProperty = If(TryCast(ic.IncomingMessageProperties.Item(System.ServiceModel.Channels.RemoteEndpointMessageProperty.Name), System.ServiceModel.Channels.RemoteEndpointMessageProperty), New System.ServiceModel.Channels.RemoteEndpointMessageProperty("", 0))
 
             If strPassword <> gConfiguration.RemoteControlFileTransferPassword Then
                 LogMessage(">>> ERROR in UploadFileOpen: invalid password from: " & ra.Address)
