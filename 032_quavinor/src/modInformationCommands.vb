@@ -46,7 +46,7 @@ Partial Module modCommonDaemons
                     If gLastCommand.ToUpper = "FTPSLIST" Then ftp.Session.Security.EncryptControl = Dart.Ftp.EncryptControl.AuthTLS
                     ftp.Connect()
                     ftp.Authenticate()
-                    For Each e In ftp.ListDirectoryTree(If(Data(6) = "", "/", Data(6)), "", recursive)
+                    For Each e In If(recursive, ftp.ListDirectoryTree(If(Data(6) = "", "/", Data(6)), "", False), ftp.List(If(Data(6) = "", "/", Data(6)), "", Dart.Ftp.ListType.Full))
                         If e.IsDirectory AndAlso Not withDirs Then Continue For
                         If Not e.IsDirectory AndAlso Not e.Name Like pattern Then Continue For
                         t.Rows.Add(e.Name, Path.GetDirectoryName(e.FullName).Replace("\", "/"), e.Size, e.IsDirectory)

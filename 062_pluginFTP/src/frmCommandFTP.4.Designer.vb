@@ -1,6 +1,7 @@
 Partial Class frmCommandFTP
     Inherits System.Windows.Forms.Form
 
+    Private components As System.ComponentModel.IContainer
     Friend WithEvents txtRenameSource As ComponentFactory.Krypton.Toolkit.KryptonTextBox
     Friend WithEvents picRenameSource As System.Windows.Forms.PictureBox
     Friend WithEvents picIconRename As System.Windows.Forms.PictureBox

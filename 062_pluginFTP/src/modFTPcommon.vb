@@ -1288,9 +1288,9 @@ Module modFTPcommon
         ' Both paths get a trailing backslash before the prefix test, so "C:\dl2\x" does not count
         ' as under "C:\dl": "C:\dl2\x\" does not start with "C:\dl\". The comparison ignores case.
         Dim strBaseFull As String = Path.GetFullPath(strBase & "\")
-        If Not strBaseFull.EndsWith("\") Then strBaseFull &= "\"
+        If Not strBaseFull.EndsWith(Path.DirectorySeparatorChar) Then strBaseFull &= Path.DirectorySeparatorChar
         Dim strFull As String = Path.GetFullPath(strPath)
-        If Not strFull.EndsWith("\") Then strFull &= "\"
+        If Not strFull.EndsWith(Path.DirectorySeparatorChar) Then strFull &= Path.DirectorySeparatorChar
         Return strFull.StartsWith(strBaseFull, StringComparison.OrdinalIgnoreCase)
     End Function
     ''' <summary>

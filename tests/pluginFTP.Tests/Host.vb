@@ -1,0 +1,119 @@
+Imports System.IO
+Imports Xunit
+
+' The plugin keeps its state in module globals, so its tests run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Plays the engine's part: builds the settings tables the way 032 modCommonAll does, hands them to a new
+''' comClass as the run path does, and prepares a run as Execute does once the licence check has passed.
+''' The FTP server is Pure-FTPd from .ci/services.d/pluginFTP.sh; its user's home is the server's root.
+''' </summary>
+Friend Module Host
+    Friend ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "pluginFTP.Tests")
+    Friend ReadOnly LogDir As String = Path.Combine(Work, "log")
+    Friend ReadOnly FtpHost As String = Env("PLUGINFTP_HOST", "localhost")
+    Friend ReadOnly FtpPort As String = Env("PLUGINFTP_PORT", "18021")
+    Friend ReadOnly FtpUser As String = Env("PLUGINFTP_USER", "ftptest")
+    Friend ReadOnly FtpPassword As String = Env("PLUGINFTP_PASSWORD", "ftptest-pw1")
+    Friend ReadOnly FtpHome As String = Env("PLUGINFTP_HOME", "/tmp/pluginFTP/home")
+
+    Private Function Env(name As String, fallback As String) As String
+        Return If(Environment.GetEnvironmentVariable(name), fallback)
+    End Function
+
+    Friend Function NewPlugin(command As String) As pluginFTP.comClass
+        Dim plugin As New pluginFTP.comClass
+        plugin.Settings = Settings()
+        plugin.SettingsDB = SettingsDB()
+        plugin.SettingsRuntime = SettingsRuntime()
+        pluginFTP.modCommon.gCommandName = command
+        pluginFTP.modCommon.gError = False
+        pluginFTP.modCommon.gUpdatedVariables.Rows.Clear()
+        Return plugin
+    End Function
+
+    ''' <summary>
+    ''' The run data of the commands that share frmCommandFTP's layout (slot n is the form's field n - 1):
+    ''' this server and user, a 30 s timeout, no retries, image mode, passive, no throttle. The slots
+    ''' given as (index, value) pairs are set on top.
+    ''' </summary>
+    Friend Function FtpData(ParamArray slots() As Object) As String()
+        Dim d(45) As String
+        For i As Integer = 0 To 45 : d(i) = "" : Next
+        d(1) = FtpHost : d(2) = FtpUser : d(3) = FtpPassword : d(4) = FtpPort
+        d(12) = "30" : d(13) = "0" : d(14) = "Image" : d(15) = "1" : d(29) = "0" : d(32) = "0"
+        For i As Integer = 0 To slots.Length - 1 Step 2
+            d(CInt(slots(i))) = CStr(slots(i + 1))
+        Next
+        Return d
+    End Function
+
+    Friend Function ErrorMessage(plugin As pluginFTP.comClass) As String
+        Return plugin.SettingsRuntime.Rows(0)("ErrorMessage").ToString()
+    End Function
+
+    ''' <summary>A fresh directory under the FTP user's home, owned by that user; returns its path on disk.</summary>
+    Friend Function RemoteDir(name As String) As String
+        Dim dir As String = Path.Combine(FtpHome, name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Chown(dir)
+        Return dir
+    End Function
+
+    ''' <summary>Hands files made here to the FTP user, so the server may rename and delete them.</summary>
+    Friend Sub Chown(path As String)
+        Using p As Process = Process.Start(New ProcessStartInfo("chown", "-R " & FtpUser & " " & path) With {.UseShellExecute = False})
+            p.WaitForExit()
+        End Using
+    End Sub
+
+    Friend Function NewDir(name As String) As String
+        Dim dir As String = Path.Combine(Work, name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Private Function Settings() As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"Instance", "Pool", "AllLog", "LogDirectory", "ACRlist"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        For Each c As String In {"BackgroundLogging", "ACR", "LogAll", "AllowAddVar", "AllowAddSharedVar"}
+            t.Columns.Add(c, GetType(Boolean))
+        Next
+        t.Rows.Add(t.NewRow)
+        t.Rows(0)("Instance") = "1" : t.Rows(0)("Pool") = "" : t.Rows(0)("AllLog") = "All.log" : t.Rows(0)("LogDirectory") = LogDir
+        t.Rows(0)("ACRlist") = "" : t.Rows(0)("BackgroundLogging") = False : t.Rows(0)("ACR") = False : t.Rows(0)("LogAll") = False
+        t.Rows(0)("AllowAddVar") = True : t.Rows(0)("AllowAddSharedVar") = True
+        Return t
+    End Function
+
+    Private Function SettingsDB() As DataTable
+        Dim t As New DataTable
+        t.Columns.Add("MonitorWarning", GetType(Boolean)) : t.Columns.Add("MonitorError", GetType(Boolean))
+        t.Columns.Add("Title", GetType(String)) : t.Columns.Add("LogErrors", GetType(Boolean)) : t.Columns.Add("DBlogConfig", GetType(String))
+        t.Rows.Add(False, False, "", False, "")
+        Return t
+    End Function
+
+    Private Function SettingsRuntime() As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"EnableLogging", "AutoLog", "PostRecordDataSet", "PostRecordData", "CollectErrors", "SetupCanceled", "DBO", "Log2Database"}
+            t.Columns.Add(c, GetType(Boolean))
+        Next
+        For Each c As String In {"RecordDataSetName", "RecordDataName", "RecordDataTableName", "ErrorList", "ErrorMessage", "SetupData", "WorkflowName", "WorkflowID", "PresetList", "LogTable"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        t.Columns.Add("ErrorCounter", GetType(Short))
+        Dim r As DataRow = t.NewRow
+        For Each c As DataColumn In t.Columns
+            r(c) = If(c.DataType Is GetType(Boolean), CObj(False), If(c.DataType Is GetType(Short), CObj(0S), CObj("")))
+        Next
+        r("EnableLogging") = True : r("AutoLog") = True : r("WorkflowName") = "Tests" : r("WorkflowID") = "1"
+        t.Rows.Add(r)
+        Return t
+    End Function
+End Module
