@@ -1,0 +1,100 @@
+Imports System.IO
+Imports Xunit
+
+' The plugin keeps its state in module globals, so its tests run one after another.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Plays the engine's part: builds the settings tables the way 032 modCommonAll does, hands them to a new
+''' comClass as the run path (modCommonDaemons.9) does, and prepares a run as Execute does once the licence
+''' check has passed. Tests then call the run module that Execute would call.
+''' </summary>
+Friend Module Host
+    Friend ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "pluginMail.Tests")
+    Friend ReadOnly LogDir As String = Path.Combine(Work, "log")
+    Friend ReadOnly SmtpServer As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTP"), "127.0.0.1")
+    Friend ReadOnly SmtpPort As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPPORT"), "18025")
+    Friend ReadOnly SmtpBox As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPBOX"), "/tmp/pluginMail/smtp")
+    Friend ReadOnly PowerShellUrl As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_PSURL"), "http://127.0.0.1:18054")
+    Friend ReadOnly PowerShellLog As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_PSLOG"), "/tmp/pluginMail/exchange.log")
+
+    Friend Function NewPlugin(command As String) As pluginMail.comClass
+        Dim plugin As New pluginMail.comClass
+        plugin.Settings = Settings()
+        plugin.SettingsDB = SettingsDB()
+        plugin.SettingsRuntime = SettingsRuntime()
+        pluginMail.modCommon.gCommandName = command
+        pluginMail.modCommon.gError = False
+        pluginMail.modCommon.gUpdatedVariables.Rows.Clear()
+        Return plugin
+    End Function
+
+    ''' <summary>Data as the engine passes it: slot 0 is the command, the setup fields follow.</summary>
+    Friend Function Data(ParamArray fields() As String) As String()
+        Return New String() {""}.Concat(fields).ToArray()
+    End Function
+
+    ''' <summary>The message the SMTP sink kept whose Subject header is the given one (Nothing if none).</summary>
+    Friend Function Received(subject As String) As String
+        If Not Directory.Exists(SmtpBox) Then Return Nothing
+        Return Directory.GetFiles(SmtpBox).Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(m) m.Contains(vbCrLf & "Subject: " & subject & vbCrLf))
+    End Function
+
+    Friend Function ErrorMessage(plugin As pluginMail.comClass) As String
+        Return plugin.SettingsRuntime.Rows(0)("ErrorMessage").ToString()
+    End Function
+
+    ''' <summary>Everything the plugin wrote to its workflow logs so far.</summary>
+    Friend Function WorkflowLog() As String
+        If Not Directory.Exists(LogDir) Then Return ""
+        Return String.Join(vbLf, Directory.GetFiles(LogDir, "*.log", SearchOption.AllDirectories).Select(Function(f) File.ReadAllText(f)))
+    End Function
+
+    Friend Function NewDir(name As String) As String
+        Dim dir As String = Path.Combine(Work, name)
+        If Directory.Exists(dir) Then Directory.Delete(dir, True)
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Private Function Settings() As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"Instance", "Pool", "AllLog", "LogDirectory", "ACRlist"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        For Each c As String In {"BackgroundLogging", "ACR", "LogAll", "AllowAddVar", "AllowAddSharedVar"}
+            t.Columns.Add(c, GetType(Boolean))
+        Next
+        t.Rows.Add(t.NewRow)
+        t.Rows(0)("Instance") = "1" : t.Rows(0)("Pool") = "" : t.Rows(0)("AllLog") = "All.log" : t.Rows(0)("LogDirectory") = LogDir
+        t.Rows(0)("ACRlist") = "" : t.Rows(0)("BackgroundLogging") = False : t.Rows(0)("ACR") = False : t.Rows(0)("LogAll") = False
+        t.Rows(0)("AllowAddVar") = True : t.Rows(0)("AllowAddSharedVar") = True
+        Return t
+    End Function
+
+    Private Function SettingsDB() As DataTable
+        Dim t As New DataTable
+        t.Columns.Add("MonitorWarning", GetType(Boolean)) : t.Columns.Add("MonitorError", GetType(Boolean))
+        t.Columns.Add("Title", GetType(String)) : t.Columns.Add("LogErrors", GetType(Boolean)) : t.Columns.Add("DBlogConfig", GetType(String))
+        t.Rows.Add(False, False, "", False, "")
+        Return t
+    End Function
+
+    Private Function SettingsRuntime() As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"EnableLogging", "AutoLog", "PostRecordDataSet", "PostRecordData", "CollectErrors", "SetupCanceled", "DBO", "Log2Database"}
+            t.Columns.Add(c, GetType(Boolean))
+        Next
+        For Each c As String In {"RecordDataSetName", "RecordDataName", "RecordDataTableName", "ErrorList", "ErrorMessage", "SetupData", "WorkflowName", "WorkflowID", "PresetList", "LogTable"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        t.Columns.Add("ErrorCounter", GetType(Short))
+        Dim r As DataRow = t.NewRow
+        For Each c As DataColumn In t.Columns
+            r(c) = If(c.DataType Is GetType(Boolean), CObj(False), If(c.DataType Is GetType(Short), CObj(0S), CObj("")))
+        Next
+        r("EnableLogging") = True : r("AutoLog") = True : r("WorkflowName") = "Tests" : r("WorkflowID") = "1"
+        t.Rows.Add(r)
+        Return t
+    End Function
+End Module
