@@ -542,7 +542,7 @@ Public Class comClass
                     myForm = New frmCommandSharePointTest
                 Case "SHAREPOINTEDIT"
                     myForm = New frmCommandSharePointEdit
-                Case "VILMAUSERIMPORT"
+                Case "ELBENIXUSERIMPORT"
                     myForm = New frmCommandElbenixUserIn
                 Case "S3LIST"
                     myForm = New frmCommandS3list
@@ -646,7 +646,7 @@ Public Class comClass
                             RunSharePointTest(Data, DataOrg)
                         Case "SHAREPOINTEDIT"
                             RunSharePointEdit(Data, DataOrg)
-                        Case "VILMAUSERIMPORT"
+                        Case "ELBENIXUSERIMPORT"
                             RunElbenixUserImport(Data, DataOrg)
                         Case "S3LIST"
                             RunS3list(Data, DataOrg)
