@@ -6,9 +6,7 @@ Imports System.ComponentModel
 ''' The three GUIDs here must match ClassId, InterfaceId and EventsId below, and changing any of
 ''' them breaks COM clients that registered the old ones.
 ''' </summary>
-<System.Runtime.InteropServices.Guid("a78623e3-cce4-4514-bfd7-b1d67196082b"), _
-    System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-    Microsoft.VisualBasic.ComClass("a78623e3-cce4-4514-bfd7-b1d67196082b", "58f6b879-3ae9-4989-9912-02404af338c6", "98bf2fbc-b2bb-47e5-9061-8e8e4165d400")> _
+<Microsoft.VisualBasic.ComClass("a78623e3-cce4-4514-bfd7-b1d67196082b", "58f6b879-3ae9-4989-9912-02404af338c6", "98bf2fbc-b2bb-47e5-9061-8e8e4165d400")> _
 Public Class comClass
     Implements System.IDisposable
     Public Const ClassId As String = "a78623e3-cce4-4514-bfd7-b1d67196082b"

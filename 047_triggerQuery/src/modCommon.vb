@@ -254,7 +254,7 @@ Module modCommon
                             End If
 
                             '--- LOG2DATABASE ---
-                            If CBool(gSettingsTriggersDB.Rows(0).Item("Log2Database")) Then
+                            If CBool(gSettingsTriggersRuntime.Rows(0).Item("Log2Database")) Then
                                 ' TimeOfDay.ToString gives "hh:mm:ss.fffffff"; keeping 13
                                 ' characters leaves four fractional digits, e.g.
                                 ' "14:05:09.1234567" becomes "14:05:09.1234".
@@ -499,7 +499,7 @@ Module modCommon
     Friend Sub OpenLogDatabase()
         Dim strError As String = "could not open Logdatabase!"
         Try
-            If gDBlog.dbDriver <> clsDBpreset.cDatabaseDriver.None Then
+            If gDBlog.dbDriver <> DatabaseDriver.dbNotConfigured Then
                 OpenDatabase(gDBlog)
 
                 If DirectCast(gDatabase("LOGGING"), clsDatabase).isOpen Then
@@ -540,7 +540,7 @@ Module modCommon
             Catch ex As Exception
             End Try
 
-            If lDatabase.dbDriver <> clsDBpreset.cDatabaseDriver.None Then
+            If lDatabase.dbDriver <> DatabaseDriver.dbNotConfigured Then
                 gDatabaseError = ""
                 If Not PresetOpenDatabase(lDatabase, gDatabase(lDatabase.dbName)) Then GoTo ErrorHandler
             End If

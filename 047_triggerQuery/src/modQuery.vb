@@ -324,7 +324,10 @@ Module modQuery
                         For Each strQuery As String In lQueries
                             If strQuery <> "" Then
                                 If dbTEXT.Query(strQuery) = True Then
-                                    bReturn = ProcesData(dbTEXT.ReadDataset, Data)
+                                    ' The Text driver keeps the SELECT's rows in Read(); ReadDataset holds the loaded tables.
+                                    Dim dsResult As New DataSet
+                                    dsResult.Tables.Add(dbTEXT.Read())
+                                    bReturn = ProcesData(dsResult, Data)
                                 Else
                                     LogMessage(">>> [Trigger " & gTriggerName & "][TEXT] ERROR: " & dbTEXT.ErrorMessage, LogMessageEnum.eError, True)
                                 End If
