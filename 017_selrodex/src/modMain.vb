@@ -53,7 +53,7 @@ Module modMain
 
             If OpenMessageQueue() Then
 
-                ConfigurationLoad(Application.StartupPath & "\Config\" & gInfo.SharedIni)
+                ConfigurationLoad(gInfo.StartupDir & "\Config\" & gInfo.SharedIni)
 
                 mySyslog = New nsoftware.IPWorks.Syslog()
                 With mySyslog

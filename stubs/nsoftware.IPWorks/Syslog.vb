@@ -35,10 +35,10 @@ Namespace nsoftware.IPWorks
         Public Event OnError(sender As Object, e As SyslogErrorEventArgs)
 
         Public Property RemoteHost As String = ""
+        ''' <summary>The syslog port, on which it listens (017 gives its SYSLOGDAEMONPORT here).</summary>
         Public Property RemotePort As Integer = 514
         Public Property InvokeThrough As ISynchronizeInvoke
 
-        Private ReadOnly _config As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         Private _udp As UdpClient
         Private _tcp As TcpListener
         Private _active As Boolean
@@ -46,10 +46,8 @@ Namespace nsoftware.IPWorks
         Private Shared ReadOnly Facilities As String() = {"kern", "user", "mail", "daemon", "auth", "syslog", "lpr", "news", "uucp", "cron", "authpriv", "ftp", "ntp", "audit", "alert", "clock", "local0", "local1", "local2", "local3", "local4", "local5", "local6", "local7"}
         Private Shared ReadOnly Severities As String() = {"emerg", "alert", "crit", "err", "warning", "notice", "info", "debug"}
 
-        ''' <summary>Keeps a "name=value" setting (017 sets GuiAvailable=False).</summary>
+        ''' <summary>The one setting given (GuiAvailable=False) is how this receiver works anyway: it needs no window.</summary>
         Public Function Config(setting As String) As String
-            Dim i As Integer = setting.IndexOf("="c)
-            _config(setting.Substring(0, Math.Max(i, 0)).Trim()) = setting.Substring(i + 1).Trim()
             Return ""
         End Function
 

@@ -1,0 +1,84 @@
+' Stand-in for the Windows service control manager as System.ServiceProcess.ServiceController reaches it (Mono leaves that class unimplemented). Linked as source into the parts that control services, where it takes the framework class's place (ServiceBase stays the framework's); a service here is a mono-service process, found and stopped through the WMI stand-in.
+Imports System.Management
+Imports System.Text.RegularExpressions
+
+Namespace Global.System.ServiceProcess
+
+    Friend Class ServiceController
+        Implements IDisposable
+
+        Public Property ServiceName As String = ""
+        Public Property MachineName As String = "."
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(name As String)
+            ServiceName = name
+        End Sub
+
+        Public Sub New(name As String, machineName As String)
+            ServiceName = name
+            Me.MachineName = machineName
+        End Sub
+
+        ''' <summary>Only this machine has services to reach.</summary>
+        Private Shared Sub CheckMachine(machineName As String)
+            Try
+                Dim scope As New ManagementScope("\\" & machineName & "\root\cimv2")
+                scope.Connect()
+            Catch ex As ManagementException
+                Throw New InvalidOperationException("Cannot open Service Control Manager on computer '" & machineName & "'.", ex)
+            End Try
+        End Sub
+
+        Private Shared Function Services(where As String) As ManagementObjectCollection
+            Return New ManagementObjectSearcher("SELECT * FROM Win32_Service" & where).Get()
+        End Function
+
+        Private Function Find() As ManagementObject
+            CheckMachine(MachineName)
+            Return Services(" WHERE Name='" & ServiceName & "'").FirstOrDefault()
+        End Function
+
+        ''' <summary>Running while a mono-service process of that name runs, else Stopped.</summary>
+        Public ReadOnly Property Status As ServiceControllerStatus
+            Get
+                Return If(Find() Is Nothing, ServiceControllerStatus.Stopped, ServiceControllerStatus.Running)
+            End Get
+        End Property
+
+        ''' <summary>
+        ''' Runs the service's program under mono-service, named for the service: the program lies in the
+        ''' folder of the calling one (as an installation keeps them), named as the service or, for a numbered
+        ''' instance such as "name3", as the service without its number.
+        ''' </summary>
+        Public Sub Start()
+            If Find() IsNot Nothing Then Throw New InvalidOperationException("An instance of the service " & ServiceName & " is already running.")
+            Dim folder As String = IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location)
+            Dim program As String = {ServiceName, Regex.Replace(ServiceName, "\d+$", "")}.Select(Function(n) IO.Path.Combine(folder, n & ".exe")).FirstOrDefault(Function(f) IO.File.Exists(f))
+            If program Is Nothing Then Throw New InvalidOperationException("Cannot start service " & ServiceName & " on computer '" & MachineName & "': no program for it in " & folder & ".")
+            Dim start As New Diagnostics.ProcessStartInfo("mono-service", "-m:" & ServiceName & " -l:" & IO.Path.Combine(IO.Path.GetTempPath(), ServiceName & ".lock") & " -d:" & folder & " """ & program & """")
+            start.UseShellExecute = False
+            Using p As Diagnostics.Process = Diagnostics.Process.Start(start)
+                p.WaitForExit()
+            End Using
+        End Sub
+
+        Public Sub [Stop]()
+            Dim service As ManagementObject = Find()
+            If service Is Nothing Then Throw New InvalidOperationException("Cannot stop " & ServiceName & " service on computer '" & MachineName & "'.")
+            service.InvokeMethod("StopService", Nothing)
+        End Sub
+
+        Public Shared Function GetServices(machineName As String) As ServiceController()
+            CheckMachine(machineName)
+            Return Services("").Select(Function(s) New ServiceController(s("Name").ToString(), machineName)).ToArray()
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
+
+    End Class
+
+End Namespace
