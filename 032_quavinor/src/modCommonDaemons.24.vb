@@ -182,7 +182,7 @@ Partial Module modCommonDaemons
                     End If
                 End If
                 Select Case gTriggers(instanceName).[Source]
-                    Case "awsGlacier"
+                    Case "AwsGlacier"
                         If gTriggers(instanceName).Control.GlacierType = "InventoryRetrieval" Then
                             gActiveWorkflow.Trigger = enumTrigger.eAmazonGlacierInventory
                         Else

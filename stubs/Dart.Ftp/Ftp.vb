@@ -10,6 +10,7 @@ Namespace Dart.Ftp
     Public Enum DataDirection
         Receive = 0
         Received = 0
+        Inbound = 0
         Send = 1
     End Enum
 
@@ -83,6 +84,8 @@ Namespace Dart.Ftp
         Simple = Full
         Machine
         Detailed = Machine
+        MLSD = Machine
+        LIST = Full
     End Enum
 
     Public Enum EntryType
@@ -109,7 +112,7 @@ Namespace Dart.Ftp
             Me.New(hostNameOrAddress, port)
         End Sub
         Public ReadOnly Property HostNameOrAddress As String
-        Public ReadOnly Property Port As Integer
+        Public Property Port As Integer
     End Class
 
     Public Class Data
@@ -212,7 +215,6 @@ Namespace Dart.Ftp
 
     Public Class Session
         Public ReadOnly Property Security As New Security
-        Public ReadOnly Property Proxy As New Proxy
         Public ReadOnly Property AsciiExtensions As New AsciiExtensions
         Public Property ProgressSize As Integer
         Public Property ReceiveBufferSize As Integer
@@ -298,7 +300,7 @@ Namespace Dart.Ftp
 
         Public Property Timeout As Integer = 30000
         Public ReadOnly Property Connection As New TcpBase
-        Public ReadOnly Property Session As New Session
+        Public ReadOnly Property Session As New FtpSession
         Public ReadOnly Property Features As New Features
         Public Property Encoding As Text.Encoding = Text.Encoding.ASCII
 

@@ -16,11 +16,6 @@ Namespace SBSSHCommon
         atKeyboardInteractive = 16
     End Enum
 
-    Public Enum TSBSSHCertAuthMode
-        smKeyOnly
-        smCertKey
-    End Enum
-
 End Namespace
 
 Namespace SBSSHKeyStorage
@@ -173,7 +168,7 @@ Namespace SBSimpleSftp
         Public Property KeyStorage As SBSSHKeyStorage.TElSSHMemoryKeyStorage
         Public Property UseInternalSocket As Boolean
         Public Property SocketTimeout As Integer = 60000
-        Public Property CertAuthMode As SBSSHCommon.TSBSSHCertAuthMode
+        Public Property CertAuthMode As SBSSHClient.TSBSSHCertAuthMode
         Public Property AutoAdjustTransferBlock As Boolean
         Public Property AutoAdjustCiphers As Boolean
         Public Property ThreadSafe As Boolean
