@@ -1176,35 +1176,35 @@ Friend Class frmCommandSetVariable
         ' lVarObject is one shared slot for all five pins. It is set before Show, so it names the
         ' combo of the pin last clicked.
         lVarObject = cmbVarName1
-        modSetVariable.ContextPopupMenu().Show(sender, e.Location)
+        modSetVariable.VariablePopupMenu().Show(sender, e.Location)
 
     End Sub
 
     Private Sub picVar2_MouseDown(sender As Object, e As MouseEventArgs) Handles picVar2.MouseDown
 
         lVarObject = cmbVarName2
-        modSetVariable.ContextPopupMenu().Show(sender, e.Location)
+        modSetVariable.VariablePopupMenu().Show(sender, e.Location)
 
     End Sub
 
     Private Sub picVar3_MouseDown(sender As Object, e As MouseEventArgs) Handles picVar3.MouseDown
 
         lVarObject = cmbVarName3
-        modSetVariable.ContextPopupMenu().Show(sender, e.Location)
+        modSetVariable.VariablePopupMenu().Show(sender, e.Location)
 
     End Sub
 
     Private Sub picVar4_MouseDown(sender As Object, e As MouseEventArgs) Handles picVar4.MouseDown
 
         lVarObject = cmbVarName4
-        modSetVariable.ContextPopupMenu().Show(sender, e.Location)
+        modSetVariable.VariablePopupMenu().Show(sender, e.Location)
 
     End Sub
 
     Private Sub picVar5_MouseDown(sender As Object, e As MouseEventArgs) Handles picVar5.MouseDown
 
         lVarObject = cmbVarName5
-        modSetVariable.ContextPopupMenu().Show(sender, e.Location)
+        modSetVariable.VariablePopupMenu().Show(sender, e.Location)
 
     End Sub
 

@@ -57,7 +57,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 1).Style.Font.Bold = True
                         For iColCount = 1 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -111,7 +111,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 2).Style.Font.Bold = True
                         For iColCount = 2 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -132,7 +132,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 2).Style.Font.Bold = True
                         For iColCount = 2 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -164,7 +164,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 2).Style.Font.Bold = True
                         For iColCount = 2 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -189,7 +189,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 2).Style.Font.Bold = True
                         For iColCount = 2 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -238,7 +238,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 1).Style.Font.Bold = True
                         For iColCount = 1 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -281,7 +281,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 1).Style.Font.Bold = True
                         For iColCount = 1 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1
@@ -299,7 +299,7 @@ Partial Module modPaymentAnalyze_BGC
                         oExcelWorksheet.Cells(iExcelRowCounter, 1).Style.Font.Bold = True
                         For iColCount = 1 To iMaxColumn
                             oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oExcelWorksheet.Cells(iExcelRowCounter, iColCount).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iExcelRowCounter += 1

@@ -43,7 +43,7 @@ Partial Module modPaymentAnalyze_BGC
 
                         For iCol = 1 To iMergeFromCol
                             ws.Cells(iRow, iCol).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            ws.Cells(iRow, iCol).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            ws.Cells(iRow, iCol).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRow = iRow + 1
                         ' Pads the giro number to ten digits, e.g. "12345" becomes "0000012345".
@@ -263,7 +263,7 @@ Partial Module modPaymentAnalyze_BGC
 
                         For iCol = 1 To iMergeFromCol
                             ws.Cells(iRow, iCol).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            ws.Cells(iRow, iCol).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            ws.Cells(iRow, iCol).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRow = iRow + 1
                         ws.Cells(iRow, 2).Value = "Number of Payment Records: " & (DirectCast(o, clsBGC_TK29)).NumberOfPaymentRecords

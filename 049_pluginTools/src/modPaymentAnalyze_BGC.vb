@@ -225,7 +225,7 @@ Partial Module modPaymentAnalyze_BGC
                     worksheet.Cells(myLine, 1).Style.Font.Bold = True
                     For i = 1 To myCol
                         worksheet.Cells(myLine, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                        worksheet.Cells(myLine, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                        worksheet.Cells(myLine, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                     Next
                     If TypeOf myData Is clsBGC_TK1 Then
                         myLine = myLine + 1

@@ -59,7 +59,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         xlsWorksheet.Cells(iRowExcel, 1).Style.Font.Bold = True
                         For iColumn As Integer = 1 To intNumberOfSheets
                             xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRowExcel = iRowExcel + 1
                         ' Pads to at least 10 digits, e.g. "12345" becomes "0000012345". Longer
@@ -108,7 +108,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         ' the header band.
                         For iColumn As Integer = 2 To intNumberOfSheets
                             xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRowExcel = iRowExcel + 1
                         ' The amount is concatenated into the label. The cell therefore holds
@@ -222,7 +222,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         xlsWorksheet.Cells(iRowExcel, 1).Style.Font.Bold = True
                         For iColumn As Integer = 1 To intNumberOfSheets
                             xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            xlsWorksheet.Cells(iRowExcel, iColumn).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRowExcel = iRowExcel + 1
                         xlsWorksheet.Cells(iRowExcel, 2).Value = "Number of Payments: " & CType(oNORDEA, clsNORDEA_MT00).NumberOfPayments

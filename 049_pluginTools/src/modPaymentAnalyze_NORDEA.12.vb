@@ -62,7 +62,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                         For nCols1 = 1 To nCols
                             oWs.Cells(nRowIndex, nCols1).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         nRowIndex = nRowIndex + 1
@@ -103,7 +103,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         ' full-width header and trailer bands.
                         For nCols1 = 2 To nCols
                             oWs.Cells(nRowIndex, nCols1).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         nRowIndex = nRowIndex + 1
@@ -254,7 +254,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                         For nCols1 = 1 To nCols
                             oWs.Cells(nRowIndex, nCols1).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWs.Cells(nRowIndex, nCols1).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         nRowIndex = nRowIndex + 1

@@ -56,7 +56,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 1).Style.Font.Bold = True
                         For i As Integer = 1 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1
@@ -109,7 +109,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 2).Style.Font.Bold = True
                         For i As Integer = 2 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1
@@ -144,7 +144,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1
@@ -172,7 +172,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 4).Style.Font.Bold = True
                         For i As Integer = 4 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1
@@ -190,7 +190,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 4).Style.Font.Bold = True
                         For i As Integer = 4 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1
@@ -220,7 +220,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 2).Style.Font.Bold = True
                         For i As Integer = 2 To lngCol
                             oWorksheet.Cells(lngRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWorksheet.Cells(lngRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next i
 
                         lngRow = lngRow + 1

@@ -89,7 +89,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                     ' Only the 00 subtype sets BeneAccount. After other subtypes,
                                     ' the value from an earlier 00 line, or an empty string, is
                                     ' still in place.
-                                    BeneAccount = O.BeneficiaryPlusGiroAccount()
+                                    BeneAccount = O.BeneficiaryPlusGiroAccount
                                     BeneAmount = O.OrderedAmount
                                 Case "02"
                                     Dim O As clsNORDEA_PI00_02 = New clsNORDEA_PI00_02

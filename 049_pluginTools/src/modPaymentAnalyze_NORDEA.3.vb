@@ -9,14 +9,6 @@ Module modPaymentAnalyze_NORDEA
     ''' overwrite each other's reader, line and entries.
     ''' </summary>
     Private myIN As StreamReader
-    Private MAINDEBUG As Boolean
-    Private myLine As String
-    ''' <summary>
-    ''' Parsed entries in file order, one object per recognised record. It is reset at the start of
-    ''' each import.
-    ''' </summary>
-    Private gNORDEA As Collection
-    Private NordeaData As DataTable
 
 
     ''' <summary>

@@ -45,7 +45,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWSDetail.Cells(iRow, 1).Style.Font.Bold = True
                         For y As Integer = 1 To iMaxNumberOfColumns
                             oWSDetail.Cells(iRow, y).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRow += 1
                         oWSDetail.Cells(iRow, 2).Value = "Supplier Number: " & CType(o, clsNORDEA_I00).SupplierNumber
@@ -58,7 +58,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWSDetail.Cells(iRow, 2).Style.Font.Bold = True
                         For y As Integer = 2 To iMaxNumberOfColumns
                             oWSDetail.Cells(iRow, y).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iRow += 1
@@ -154,7 +154,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWSDetail.Cells(iRow, 1).Style.Font.Bold = True
                         For y As Integer = 1 To iMaxNumberOfColumns
                             oWSDetail.Cells(iRow, y).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            oWSDetail.Cells(iRow, y).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         iRow += 1
                         oWSDetail.Cells(iRow, 2).Value = "Supplier Number: " & CType(o, clsNORDEA_S99).SupplierNumber

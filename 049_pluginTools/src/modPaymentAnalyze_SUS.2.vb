@@ -2,10 +2,6 @@ Imports System.Globalization
 Imports System.IO
 Module modPaymentAnalyze_SUS
     Private myIN As StreamReader
-    Private MAINDEBUG As Boolean
-    Private myLine As String
-    Private gToSUS As Collection
-    Private SUSdata As DataTable
 
     ''' <summary>
     ''' Parses the payment file named in Data(2) into gToSUS and writes one summary row into

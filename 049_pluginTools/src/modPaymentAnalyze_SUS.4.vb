@@ -57,7 +57,7 @@ Partial Module modPaymentAnalyze_SUS
                         ' each section reads as one block.
                         For i As Integer = 1 To iLengthTab
                             ws.Cells(iRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iRow += 1
@@ -108,7 +108,7 @@ Partial Module modPaymentAnalyze_SUS
                         ws.Cells(iRow, 1).Style.Font.Bold = True
                         For i As Integer = 1 To iLengthTab
                             ws.Cells(iRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iRow += 1
@@ -175,7 +175,7 @@ Partial Module modPaymentAnalyze_SUS
                         ws.Cells(iRow, 1).Style.Font.Bold = True
                         For i As Integer = 1 To iLengthTab
                             ws.Cells(iRow, i).Style.Fill.PatternType = Style.ExcelFillStyle.Solid
-                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            ws.Cells(iRow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         iRow += 1

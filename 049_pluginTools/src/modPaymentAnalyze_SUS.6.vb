@@ -64,7 +64,7 @@ Partial Module modPaymentAnalyze_SUS
                         ' as the outermost level.
                         For i As Integer = 1 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
                         ' All four opening fields are written unconditionally, so this section is
                         ' always 5 rows. Starting from row 2, a first opening item occupies rows 3
@@ -94,7 +94,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' The <> "" test also skips a field that is Nothing, since Visual Basic
@@ -136,7 +136,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_15).LineNumber <> "" Then
@@ -156,7 +156,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         excelrow = excelrow + 1
@@ -216,7 +216,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_22).DistributionCode1 <> "" Then
@@ -257,7 +257,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_25).DistributionCode1 <> "" Then
@@ -282,7 +282,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' The payment item always writes seven fields: ID, distribution code 1,
@@ -366,7 +366,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' Unlike the domestic payment item, every field here is optional,
@@ -418,7 +418,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_33).IDpayment <> "" Then
@@ -458,7 +458,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' The ID, delivery address and place name are always written, even when
@@ -489,7 +489,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_37).IDpayment <> "" Then
@@ -509,7 +509,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_41).IDpayment <> "" Then
@@ -544,7 +544,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_42).IDpayment <> "" Then
@@ -569,7 +569,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_43).IDpayment <> "" Then
@@ -624,7 +624,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_54).IDpayment <> "" Then
@@ -649,7 +649,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_55).IDpayment <> "" Then
@@ -686,7 +686,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_60).IDpayment <> "" Then
@@ -711,7 +711,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' ID, line number and text are always written. Only the optional second
@@ -737,7 +737,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_66).IDpayment <> "" Then
@@ -762,7 +762,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_70).IDpayment <> "" Then
@@ -787,7 +787,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_73).IDpayment <> "" Then
@@ -857,7 +857,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_75).AMSinfo <> "" Then
@@ -874,7 +874,7 @@ Partial Module modPaymentAnalyze_SUS
                         reportSheet.Cells(excelrow, 3).Style.Font.Bold = True
                         For i As Integer = 3 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         If CType(oRecord, clsSUS_76).DestinationCode <> "" Then
@@ -899,7 +899,7 @@ Partial Module modPaymentAnalyze_SUS
                         ' header.
                         For i As Integer = 2 To Ncol
                             reportSheet.Cells(excelrow, i).Style.Fill.PatternType = ExcelFillStyle.Solid
-                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(Drawing.Color.LightGray)
+                            reportSheet.Cells(excelrow, i).Style.Fill.BackgroundColor.SetColor(System.Drawing.Color.LightGray)
                         Next
 
                         ' Totals are printed as they stand in the record. They are not recomputed

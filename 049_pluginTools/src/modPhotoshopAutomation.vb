@@ -6,6 +6,7 @@ Imports Microsoft.Win32
 Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Runtime.InteropServices
+Imports pluginTools.modCommon.LogMessageEnum
 
 Module modPhotoshopAutomation
 	Public gSaveOptions As String

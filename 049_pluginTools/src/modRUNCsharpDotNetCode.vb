@@ -23,6 +23,7 @@ Module modRUNCsharpDotNetCode
             ' instance so concurrent instances keep separate values; writing under HKLM needs
             ' administrative rights.
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\Tools", "ScriptData" & gSettings.Rows(0)("Instance").ToString(), Replace(Data(1), MASTER_SEP_9, vbNewLine))
+            My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools").Flush() ' stored now: runScript.exe reads it from its own process
             ' Data(3) is the icon argument, "0" when left blank.
             Dim prc = Process.Start(Application.StartupPath & "\Tools\runScript.exe", "-RunCSharp " & Data(3) & " " & gSettings.Rows(0)("Instance").ToString())
             ' Waits with no timeout, so the step blocks until runScript.exe exits.

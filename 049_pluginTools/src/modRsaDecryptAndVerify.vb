@@ -6,6 +6,7 @@ Imports System.IO
 Imports System.Security.Permissions		'v1.9.0.0 added 9/7/2022
 Imports Org.BouncyCastle.Asn1
 Imports System.Timers
+Imports pluginTools.modCommon.LogMessageEnum
 
 Module modRsaDecryptAndVerify
 	Private WithEvents lTimer As New Timers.Timer(1000.0)

@@ -3,6 +3,7 @@ Imports System.Security.Cryptography.Pkcs
 Imports System.Security.Cryptography.X509Certificates
 Imports System.IO
 Imports System.Runtime.Serialization.Formatters.Binary
+Imports pluginTools.modCommon.LogMessageEnum
 
 
 Module modRsaSignAndEncrypt

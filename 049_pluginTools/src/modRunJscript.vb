@@ -2,10 +2,10 @@ Module modRunJscript
 
     Private WithEvents vbScript As MSScriptControl.ScriptControl
 
-    Private Sub vbScript_Error()
+    Private Sub vbScript_Error() Handles vbScript.Error
 	End Sub
 
-    Private Sub vbScript_Timeout()
+    Private Sub vbScript_Timeout() Handles vbScript.Timeout
 		LogMessage(">>> ERROR timeout in RunJscript", LogMessageEnum.eError, True)
 	End Sub
 

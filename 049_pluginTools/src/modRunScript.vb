@@ -25,6 +25,7 @@ Module modRunScript
                         ' by instance so separate instances do not overwrite each other's code.
                         ' MASTER_SEP_9 stands in for line breaks in the stored text.
                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\Tools", "ScriptData" & gSettings.Rows(0).Item("Instance").ToString, Replace(Data(1), MASTER_SEP_9, vbCrLf))
+                        My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools").Flush() ' stored now: runScript.exe reads it from its own process
                         Dim rProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\Tools\runScript.exe", "-RunCSharp " & Data(3) & " " & gSettings.Rows(0).Item("Instance").ToString)
                         ' Blocks with no timeout until the helper ends.
                         rProcess.WaitForExit()
@@ -53,6 +54,7 @@ Module modRunScript
                         LogMessage(" • compiling/executing code ...", LogMessageEnum.eNormal, (gSettingsRuntime.Rows(0).Item("AutoLog")))
                         ' Same instance-keyed handoff as the C# case.
                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\Tools", "ScriptData" & gSettings.Rows(0).Item("Instance").ToString, Replace(Data(5), MASTER_SEP_9, vbCrLf))
+                        My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools").Flush() ' stored now: runScript.exe reads it from its own process
                         Dim rProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\Tools\runScript.exe", "-RunVB " & Data(3) & " " & gSettings.Rows(0).Item("Instance").ToString)
                         rProcess.WaitForExit()
                         Select Case rProcess.ExitCode

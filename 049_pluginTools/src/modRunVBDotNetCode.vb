@@ -19,6 +19,7 @@ Module modRunVBDotNetCode
             End If
             LogMessage(" • compiling/executing code ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\Tools", "ScriptData" & gSettings.Rows(0).Item("Instance").ToString, Replace(Data(1), MASTER_SEP_9, vbCrLf))
+            My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools").Flush() ' stored now: runScript.exe reads it from its own process
             Dim rProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\Tools\runScript.exe", "-RunVB " & Data(3) & " " & gSettings.Rows(0).Item("Instance").ToString)
             rProcess.WaitForExit()
             Select Case rProcess.ExitCode

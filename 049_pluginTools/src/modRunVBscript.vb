@@ -3,7 +3,7 @@ Module modRunVBscript
 
 #Region "External Functions"
 
-    Private Sub vbScript_Timeout()
+    Private Sub vbScript_Timeout() Handles vbScript.Timeout
 
         LogMessage(">>> ERROR timeout in RunVBscript", LogMessageEnum.eError, True)
 

@@ -9,7 +9,7 @@ Module modSetVariable
     ''' combo box in lVarObject. Both menus are added even when empty. Returns Nothing after showing
     ''' the error.
     ''' </summary>
-    Friend Function ContextPopupMenu() As ContextMenuStrip
+    Friend Function VariablePopupMenu() As ContextMenuStrip
 
         Try
 
@@ -125,14 +125,14 @@ Module modSetVariable
                 End If
             End If
             retContext.Items.Add(subMenuShared)
-            ContextPopupMenu = retContext
+            VariablePopupMenu = retContext
 
         Catch e As Exception
             MessageBox.Show(e.Message,
                     "ContextPopupMenu",
                     MessageBoxButtons.OK,
                     MessageBoxIcon.Error)
-            ContextPopupMenu = Nothing
+            VariablePopupMenu = Nothing
         End Try
 
     End Function

@@ -28,6 +28,7 @@ namespace runVBscript
 			// 1 = Error.
 			int Main;
 			Main = 0;
+			AppDomain.CurrentDomain.AssemblyResolve += CompilerAssemblies.Resolve;
 
 			string compName = "quavinor";
 			string companyName = "Obterel AB";
@@ -45,7 +46,7 @@ namespace runVBscript
 				// This failure is only recorded to a fixed file, and execution continues with a
 				// null daemon. Later LogMessage calls then throw and are caught by the outer
 				// handlers.
-				File.AppendAllText(@"c:\runScript.err", "[" + DateAndTime.Now.ToString() + "] " + $"Error creating reference to daemon#{My.MyProject.Application.CommandLineArgs[2]}, {ex.Message}" + "\r\n");
+				File.AppendAllText(Application.StartupPath + "\\runScript.err", "[" + DateAndTime.Now.ToString() + "] " + $"Error creating reference to daemon#{My.MyProject.Application.CommandLineArgs[2]}, {ex.Message}" + "\r\n");
 			}
 
 			try
@@ -175,7 +176,7 @@ namespace runVBscript
 
 			try
 			{
-				using (var myTempProvider = new Microsoft.VisualBasic.VBCodeProvider())
+				using (var myTempProvider = new RoslynVBCodeProvider())
 				{
 					CompilerParameters myCompilerParameters = new CompilerParameters();
 					// The assembly is never written to disk, so the only way to reach it is the
