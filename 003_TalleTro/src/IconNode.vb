@@ -97,23 +97,23 @@ Public Class IconNode
         If lIconLeft Then
 
             ' The id is padded to at least two digits: Id 7 shows "#07" and Id 123 shows "#123".
-            graphics.DrawString("#" & Id.ToString.PadLeft(2, "0"c), Font, New SolidBrush(Color.DarkBlue), New RectangleF(Bounds.X + 13, Bounds.Y + 2, sizeS1.Width, sizeS1.Height), format)
+            graphics.DrawString("#" & Id.ToString.PadLeft(2, "0"c), Font, New System.Drawing.SolidBrush(Color.DarkBlue), New RectangleF(Bounds.X + 13, Bounds.Y + 2, sizeS1.Width, sizeS1.Height), format)
             ' Param1 starts as "0", so the badge is drawn unless Param1 is set to an empty string.
             If Param1 <> "" Then
                 sizeS1 = Parent.MeasureString(Param1, Font, Integer.MaxValue, format)
                 rect = New RectangleF(Bounds.X, Bounds.Y + docSize.Height, sizeS1.Width, sizeS1.Height)
                 rect.Inflate(0, 5)
-                graphics.DrawString(title, Font, New SolidBrush(Color.DarkBlue), New RectangleF(Bounds.X, Bounds.Y + docSize.Height, Parent.MeasureString(title, Font, Integer.MaxValue, format).Width, Parent.MeasureString(title, Font, Integer.MaxValue, format).Height), format)
+                graphics.DrawString(title, Font, New System.Drawing.SolidBrush(Color.DarkBlue), New RectangleF(Bounds.X, Bounds.Y + docSize.Height, Parent.MeasureString(title, Font, Integer.MaxValue, format).Width, Parent.MeasureString(title, Font, Integer.MaxValue, format).Height), format)
                 Dim rect2 As New RectangleF(Bounds.X, Bounds.Y + docSize.Height + textSize.Height, Parent.MeasureString(Param1, Font, Integer.MaxValue, format).Width, textSize.Height + 1)
                 ' In this layout tcolor is the badge background, with white text on top. In the
                 ' other layout it is the title colour.
-                graphics.FillRectangle(New SolidBrush(ColorTranslator.FromHtml(tcolor)), rect2)
-                graphics.DrawString(Param1, Font, New SolidBrush(Color.White), New RectangleF(Bounds.X, Bounds.Y + docSize.Height + textSize.Height + 1, Parent.MeasureString(Param1, Font, Integer.MaxValue, format).Width, Parent.MeasureString(Param1, Font, Integer.MaxValue, format).Height), format)
+                graphics.FillRectangle(New System.Drawing.SolidBrush(ColorTranslator.FromHtml(tcolor)), rect2)
+                graphics.DrawString(Param1, Font, New System.Drawing.SolidBrush(Color.White), New RectangleF(Bounds.X, Bounds.Y + docSize.Height + textSize.Height + 1, Parent.MeasureString(Param1, Font, Integer.MaxValue, format).Width, Parent.MeasureString(Param1, Font, Integer.MaxValue, format).Height), format)
             Else
                 sizeS1 = Parent.MeasureString(Me.title, Font, Integer.MaxValue, format)
                 rect = New RectangleF(Bounds.X, Bounds.Y + docSize.Height, sizeS1.Width, sizeS1.Height)
                 rect.Inflate(0, 5)
-                graphics.DrawString(Me.title, Font, New SolidBrush(Color.DarkBlue), rect, format)
+                graphics.DrawString(Me.title, Font, New System.Drawing.SolidBrush(Color.DarkBlue), rect, format)
             End If
         Else
 
@@ -121,7 +121,7 @@ Public Class IconNode
             rect = New RectangleF(Bounds.X, Bounds.Y + docSize.Height, sizeS1.Width, sizeS1.Height)
             ' The rectangle grows 5 units on every side so the centred title is not clipped.
             rect.Inflate(5, 5)
-            graphics.DrawString(Me.title, Font, New SolidBrush(ColorTranslator.FromHtml(tcolor)), rect, format)
+            graphics.DrawString(Me.title, Font, New System.Drawing.SolidBrush(ColorTranslator.FromHtml(tcolor)), rect, format)
 
         End If
 

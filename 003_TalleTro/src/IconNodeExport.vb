@@ -73,7 +73,7 @@ Public Class IconNodeExport
 
         Dim rect As New RectangleF(Bounds.X, Bounds.Y + docSize.Height, sizeS1.Width, sizeS1.Height)
         rect.Inflate(5, 5)
-        graphics.DrawString(Me.title, Font, New SolidBrush(ColorTranslator.FromHtml(tcolor)), rect, format)
+        graphics.DrawString(Me.title, Font, New System.Drawing.SolidBrush(ColorTranslator.FromHtml(tcolor)), rect, format)
 
     End Sub
 

@@ -37,7 +37,7 @@ Public Class frmAccounts
 
     Private Function RemoteControlInit(strServerName As String, strPort As String) As Boolean
         Try
-            _server.Abort()
+            CType(_server, ICommunicationObject).Abort()
         Catch ex As Exception
         End Try
         _server = Nothing
@@ -109,7 +109,7 @@ Public Class frmAccounts
         Try
             MessageHide(True)
             Try
-                _server.Abort()
+                CType(_server, ICommunicationObject).Abort()
             Catch ex As Exception
             End Try
             _server = Nothing

@@ -482,7 +482,7 @@ Public Class frmCommandList
                         ' If no node has this index, Origin still holds the node from the previous
                         ' entry.
                         For A = 0 To .Nodes.Count - 1
-                            If .Nodes(A).CommandIndex = Integer.Parse(lElements(0)) Then
+                            If CObj(.Nodes(A)).CommandIndex = Integer.Parse(lElements(0)) Then
                                 Origin = .Nodes(A)
                                 Exit For
                             End If
@@ -505,7 +505,7 @@ Public Class frmCommandList
                         End If
 
                         For A = 0 To .Nodes.Count - 1
-                            If .Nodes(A).CommandIndex = iElement Then
+                            If CObj(.Nodes(A)).CommandIndex = iElement Then
                                 Destination = .Nodes(A)
                                 Exit For
                             End If
@@ -547,7 +547,7 @@ Public Class frmCommandList
                         ' HyperLink text. The start node is never an end.
                         For A = 0 To .Nodes.Count - 1
                             If TypeOf .Nodes(A) Is IconNode Then
-                                If .Nodes(A).CommandIndex = Integer.Parse(lElements(0)) Then
+                                If CObj(.Nodes(A)).CommandIndex = Integer.Parse(lElements(0)) Then
                                     Origin = .Nodes(A)
                                     Exit For
                                 End If
@@ -575,7 +575,7 @@ Public Class frmCommandList
 
                         For A = 0 To .Nodes.Count - 1
                             If TypeOf .Nodes(A) Is IconNode Then
-                                If .Nodes(A).CommandIndex = iElement Then
+                                If CObj(.Nodes(A)).CommandIndex = iElement Then
                                     Destination = .Nodes(A)
                                     Exit For
                                 End If

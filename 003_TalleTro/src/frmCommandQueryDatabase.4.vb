@@ -40,7 +40,7 @@ Partial Public Class frmCommandQueryDatabase
                     StatusStrip1.Refresh()
                     ' Copy detaches the column table from localDatabase before it is closed and
                     ' added to ds.
-                    ds.Tables.Add(localDatabase.Item(strTable).Copy)
+                    ds.Tables.Add(localDatabase.SchemaColumns(strTable).Copy)
                     localDatabase.Close()
                 End If
                 ' localDatabase is cleared whether or not the open succeeded, so recordset mode in

@@ -111,7 +111,7 @@ Public Class frmCommandVeLoadSource
                 If lOpenDatabase(lHandle) = True Then
                     sbInfo.Text = "Retrieving column information, please wait..."
                     Me.StatusStrip1.Refresh()
-                    oTs.Tables.Add(localDatabase.Item(strTable).Copy)
+                    oTs.Tables.Add(localDatabase.SchemaColumns(strTable).Copy)
                     localDatabase.Close()
                 End If
                 localDatabase = Nothing

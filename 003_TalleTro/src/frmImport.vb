@@ -238,7 +238,7 @@ Public Class frmImport
                     If bAbort = True Then GoTo abort
 
                     ' cleanup
-                    Call CleanupVariables()
+                    Call modImport.CleanupVariables()
 
                     If bAbort = True Then GoTo abort
 
@@ -326,7 +326,7 @@ Public Class frmImport
                                 End If
 
                                 ' cleanup
-                                Call CleanupVariables()
+                                Call modImport.CleanupVariables()
 
                                 If bAbort = True Then GoTo abort
 

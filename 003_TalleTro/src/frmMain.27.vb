@@ -103,7 +103,7 @@ Partial Public Class frmMain
             ' Only workflows that are not eSubgroup, eGroup or eFalse get a row. Hotfolder
             ' workflows also get a queue cell.
             For Each objWF As clsWorkflow In gWorkflows
-                If objWF.Enabled <> enumEnabled.eSubgroup And objWF.Enabled <> enumEnabled.eGroup And objWF.Enabled <> enumEnabled.eFalse Then
+                If objWF.Enabled <> enumEnabled.eSubgroup And objWF.Enabled <> enumEnabled.eGroup And objWF.Enabled <> enumEnabled.eDisabled Then
                     If objWF.Trigger = enumTrigger.eHotfolder Then
                         ' "???" means the count was not taken because tsMainFileQueues is
                         ' unchecked. Any "???" result is shown as "Unknown queue content".
@@ -241,7 +241,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub tsCleanVariables_Click(sender As System.Object, e As System.EventArgs) Handles tsCleanVariables.Click
-        CleanupVariables()
+        modManagerCommon.CleanupVariables()
     End Sub
 
     Private Sub tsCleanupVariablesShared_Click(sender As System.Object, e As System.EventArgs) Handles tsCleanupVariablesShared.Click

@@ -1,11 +1,6 @@
 Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
-    Private Structure tagLASTINPUTINFO
-        Dim cbSize As UInteger
-        Dim dwTime As Integer
-    End Structure
-
 #Region "Menu workflow changes"
 
     ''' <summary>

@@ -320,7 +320,7 @@ Partial Public Class frmMain
                                                 ' entry, and then its varDaemons are appended.
                                                 Dim ad As String() = gActiveAccount.AuthorizedDaemons.Split(":"c)
                                                 For adm = 0 To ad.Length - 1
-                                                    If ad(adm) = pp.varName() Then
+                                                    If ad(adm) = pp.varName Then
                                                         ' authorized...
                                                         gActiveAccount.AuthorizedDaemons &= pp.varDaemons
                                                     End If

@@ -523,7 +523,7 @@ Partial Public Class frmWizard
         LoadWorkflows(_workflow.Name)
 
         'arrange diagram
-        ArrangeDiagram(Layout.TreeLayoutDirections.LeftToRight, frmMain.diaWorkflow.Items.Item(0))
+        ArrangeDiagram(MindFusion.Diagramming.Layout.TreeLayoutDirections.LeftToRight, frmMain.diaWorkflow.Items.Item(0))
 
         'save diagram
         SaveDiagram()
@@ -553,9 +553,9 @@ Partial Public Class frmWizard
                 objLayout.KeepRootPosition = False
             End If
 
-            objLayout.Type = Layout.TreeLayoutType.Cascading
+            objLayout.Type = MindFusion.Diagramming.Layout.TreeLayoutType.Cascading
             objLayout.Direction = optDirection
-            objLayout.LinkStyle = Layout.TreeLayoutLinkType.Straight
+            objLayout.LinkStyle = MindFusion.Diagramming.Layout.TreeLayoutLinkType.Straight
             objLayout.LevelDistance = 10
 
             objLayout.Arrange(frmMain.diaWorkflow)

@@ -2,8 +2,6 @@ Imports WComm
 
 Module modManagerCommon
 
-    Friend gRemoteConnected As Boolean
-
     Friend Sub RemoteRelease()
         Try
             If gRemoteConnected Then
@@ -45,8 +43,6 @@ Module modManagerCommon
         End Try
     End Sub
 
-    Friend gCategories As Collection
-
     Private Function catExists(ByVal Cat As String) As Boolean
         For Each cCat As clsCategory In gCategories
             If cCat.CategoryName = Cat Then Return True
@@ -54,11 +50,7 @@ Module modManagerCommon
         Return False
     End Function
 
-    Friend gPlugins As Collection
-
     Friend gActiveAccount As clsUserRights
-
-    Friend gCommandListInit As Boolean
 
     Friend Sub InitCommandlist()
         Dim oNode As TreeNode

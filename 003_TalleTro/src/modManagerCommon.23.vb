@@ -275,7 +275,7 @@ Partial Module modManagerCommon
 
             If bSharedOnly = False Then
                 ' Save General config and browse
-                Using objWriter As New System.IO.StreamWriter(sFileCrypted, False, System.Text.Encoding.Default)
+                Using objWriter As New System.IO.StreamWriter(sFileCrypted, False, System.Text.Encoding.Default) With {.NewLine = vbCrLf}
                     ' MAIN.INI or LOCAL.INI
                     objWriter.WriteLine(";")
                     objWriter.WriteLine("; " & gInfo.ProductName & " v" & Application.ProductVersion & " - Configuration v" & frmMain.txtMajor.Text & "." & frmMain.txtMinor.Text & "." & frmMain.txtRevision.Text)
@@ -455,7 +455,7 @@ Partial Module modManagerCommon
             ' 20180705: First save all groups
             If bSharedOnly = False Then
                 ' The file is reopened in append mode so the header block written above is kept.
-                Using objWriter As New System.IO.StreamWriter(sFileCrypted, True, System.Text.Encoding.Default)
+                Using objWriter As New System.IO.StreamWriter(sFileCrypted, True, System.Text.Encoding.Default) With {.NewLine = vbCrLf}
                     objWriter.WriteLine("")
                     objWriter.WriteLine("[GROUPS]")
                 End Using
@@ -645,7 +645,7 @@ SkipNonShared:
                 ' This reuses the temp file: append False discards the local text, which is
                 ' already in gInifile. After this block the file is read back into the builder,
                 ' and the shared non-group workflows are appended to it.
-                Using objWriter As New System.IO.StreamWriter(sFileCrypted, False, System.Text.Encoding.Default)
+                Using objWriter As New System.IO.StreamWriter(sFileCrypted, False, System.Text.Encoding.Default) With {.NewLine = vbCrLf}
                     objWriter.WriteLine(";")
                     objWriter.WriteLine("; " & gInfo.ProductName & " v" & Application.ProductVersion & " - Shared Configuration v" & frmMain.txtMajor.Text & "." & frmMain.txtMinor.Text & "." & frmMain.txtRevision.Text)
                     objWriter.WriteLine("; " & gInfo.MachineInfo & " (" & Environment.GetEnvironmentVariable("PROCESSOR_ARCHITECTURE") & ")")
@@ -741,7 +741,7 @@ SkipNonShared:
                     objWriter.WriteLine("MailServer1Name=" & gConfiguration.MailServer1Name)
                     objWriter.WriteLine("MailServer1Port=" & gConfiguration.MailServer1Port)
                     objWriter.WriteLine("MailServer1Username=" & gConfiguration.MailServer1Username)
-                    objWriter.WriteLine("MailServer1Password=" & psEncrypt(gConfiguration.MailServer1Password))
+                    objWriter.WriteLine("MailServer1Password=" & psEncrypt(gConfiguration.MailServer1Password, "CONFIG_KEY_PLACEHOLDER"))
                     objWriter.WriteLine("MailServer1Timeout=" & gConfiguration.MailServer1Timeout)
                     objWriter.WriteLine("MailServer1SSL=" & gConfiguration.MailServer1SSL)
 

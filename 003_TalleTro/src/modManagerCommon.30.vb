@@ -7,7 +7,6 @@ Imports ComponentOwl.BetterListView
 
 Module modManagerCommon
     Friend gSelectedWorkflow As clsWorkflow
-    Public gDocument As myDocument
 
 #Region "Workflow Approval"
     ''' <summary>

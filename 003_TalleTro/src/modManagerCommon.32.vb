@@ -204,8 +204,8 @@ Partial Module modManagerCommon
                         For mcc = 1 To tWorkflow.CommandsCounter
                             ' Every workflow is scanned, including the one just renamed, so its
                             ' references to itself are updated too.
-                            Dim tData() As String = Split(tWorkflow.Commands.Item(mcc).Data, MASTER_SEP_5, , vbTextCompare)
-                            Dim tCommand As String = tWorkflow.Commands.Item(mcc).Command
+                            Dim tData() As String = Split(tWorkflow.Commands(mcc).Data, MASTER_SEP_5, , vbTextCompare)
+                            Dim tCommand As String = tWorkflow.Commands(mcc).Command
                             ' A leading "!" is removed before matching, so marked commands are
                             ' rewritten the same way as unmarked ones.
                             If tCommand.Substring(0, 1) = "!" Then
@@ -327,9 +327,9 @@ Partial Module modManagerCommon
     ''' </summary>
     Private Sub UpdateWorkflowName(lWorkflow As clsWorkflow, cIndex As Integer, cData() As String)
         Try
-            lWorkflow.Commands.Item(cIndex).Data = ""
+            lWorkflow.Commands(cIndex).Data = ""
             For Each tString In cData
-                lWorkflow.Commands.Item(cIndex).Data &= tString & MASTER_SEP_5
+                lWorkflow.Commands(cIndex).Data &= tString & MASTER_SEP_5
             Next
         Catch ex As Exception
             MessageBox.Show(ex.Message & " (" & lWorkflow.Name & ")", "UpdateWorkflowName", MessageBoxButtons.OK, MessageBoxIcon.Error)

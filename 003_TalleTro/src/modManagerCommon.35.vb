@@ -7,10 +7,6 @@ Imports System.Text.RegularExpressions
 
 Module modManagerCommon
 
-    Friend gSelectedWorkflow As clsWorkflow
-
-    Friend gStartup As Boolean
-
     Friend Sub SelectPageInifile()
         Try
 
@@ -67,8 +63,6 @@ SelectDone:
             MessageBox.Show(ex.Message, "SelectPageInifile", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
-
-    Friend gUserInput As String
 
     Friend Function GetUserInput(strCaption As String, strLabel As String, strDefault As String) As Boolean
 

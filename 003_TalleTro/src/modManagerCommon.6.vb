@@ -557,7 +557,7 @@ Partial Module modManagerCommon
 										If ddd.Text.Contains(daemonid) Then
 											For Each spool1 As clsPool In gPools
 												If spool1.varName = daemonid Then
-													Dim v1() As String = Split(spool1.varDaemons, ":", -1, CompareMethod.Text)
+													Dim v1() As String = Strings.Split(spool1.varDaemons, ":", -1, CompareMethod.Text)
 													For Each v2 As String In v1
 														If v2 <> "" Then
 															frmMain.statusDaemons.Items(Integer.Parse(v2) - 1).Visible = True

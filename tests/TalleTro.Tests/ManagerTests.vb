@@ -1,0 +1,172 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports TalleTro
+Imports Xunit
+
+''' <summary>
+''' The manager's jobs on a configuration, through its own code: the main form loaded as at start
+''' (free mode: no registration data), a configuration file the test writes, opened as the
+''' daemon page opens it (Reload), edited as the menus and the diagram do it, saved (MainSave) and
+''' opened again.
+''' </summary>
+Public Class ManagerTests
+
+    Private Shared ReadOnly Property Main As frmMain
+        Get
+            Return Manager.MainForm
+        End Get
+    End Property
+
+    ''' <summary>Writes a configuration for daemon 1 (a header and empty sections) and opens it.</summary>
+    Private Shared Sub OpenNewConfiguration()
+        gInifile = Path.Combine(Manager.InstallDir, "Config", gInfo.ServiceName & "1.ini")
+        File.WriteAllText(gInifile, "; CFGV2 " & Now.ToString("dd-MMM-yyyy HH:mm:ss") & vbCrLf & "[CONFIGURATION]" & vbCrLf & "FileScanTitle=Test" & vbCrLf & vbCrLf & "[DATABASES]" & vbCrLf & vbCrLf & "[GROUPS]" & vbCrLf, Text.Encoding.Default)
+        dInstance = "1"
+        gDocument.Reset()
+        Reload()
+    End Sub
+
+    Private Shared Function FindWorkflow(name As String) As clsWorkflow
+        Return gWorkflows.Cast(Of clsWorkflow).FirstOrDefault(Function(w) w.Name = name)
+    End Function
+
+    <Fact>
+    Public Sub StartsInFreeModeWithTheLibraryLoaded()
+        Manager.Run(Sub()
+                        ' No registration data: the database commands are unlocked (DBO) and the
+                        ' library holds the built-in commands and the plugins' ones.
+                        Dim shown As String = String.Join(" | ", Manager.MessageCaptions)
+                        Assert.True(gInfo.DBO, shown)
+                        Assert.True(gPlugins.Contains("QUERYDATABASE"), shown)
+                        Assert.True(gPlugins.Contains("LOGMESSAGE"), shown)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AWorkflowWithAnEditedCommandIsSavedAndFoundAgain()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+
+                        Manager.Expect("frmInput", Sub(f) Manager.Fill(f, "txtData", "Nightly"))
+                        Manager.Expect("frmProperties", Sub(f) Manager.Fill(f))
+                        WorkflowNew("")
+                        Dim flow As clsWorkflow = FindWorkflow("Nightly")
+                        Assert.True(flow IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Assert.Same(flow, gSelectedWorkflow)
+
+                        ' Drop LogMessage from the library on the diagram, as a drag from the
+                        ' command tree does.
+                        Dim node As TreeNode = Main.tvCommandList.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(c) c.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "LogMessage")
+                        Dim p As Drawing.Point = Main.dvWorkflow.PointToScreen(New Drawing.Point(200, 150))
+                        Manager.Raise("dvWorkflow_DragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+                        Dim placed As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).Single(Function(n) n.Command = "LogMessage")
+
+                        ' Its Properties dialog is the plugin's own form.
+                        Manager.Expect("frmCommandLogMessage", Sub(f) Manager.Fill(f, "txtMessage", "Nightly run started"))
+                        Manager.Raise("diaWorkflow_NodeDoubleClicked", New MindFusion.Diagramming.NodeEventArgs(placed))
+                        Assert.Contains("Nightly run started", placed.CommandData)
+
+                        SaveDiagram()
+                        MainSave(False, True, False, True, False)
+
+                        OpenNewConfiguration_Reopen()
+                        Dim again As clsWorkflow = FindWorkflow("Nightly")
+                        Assert.NotNull(again)
+                        Assert.Equal(1, again.CommandsCounter)
+                        Assert.Equal("LogMessage", again.Commands(1).Command)
+                        Assert.Contains("Nightly run started", again.Commands(1).Data)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AVariableAddedIsSavedAndFoundAgain()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+
+                        Manager.Expect("frmAddVariable", Sub(f) Manager.Fill(f, "txtName", "Customer", "txtValue", "Acme", "cmbGroup", "DEFAULT"))
+                        AddVariable_Click(Nothing, EventArgs.Empty)
+                        Assert.Equal("Acme", CType(gVariables("Customer"), clsVariable).varValue)
+
+                        MainSave(False, True, False, True, False)
+                        OpenNewConfiguration_Reopen()
+
+                        Dim again As clsVariable = gVariables.Cast(Of clsVariable).FirstOrDefault(Function(v) v.varName = "Customer")
+                        Assert.True(again IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Assert.Equal("Acme", again.varValue)
+                        Assert.Equal("DEFAULT", again.varGroup)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A ForkWorkflow that names a workflow that exists passes; one that names none stops the
+    ''' validation at that command with its problem shown (Fix returns False).
+    ''' </summary>
+    <Fact>
+    Public Sub ValidationStopsAtAForkToAMissingWorkflow()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        Dim target As New clsWorkflow With {.Name = "Target", .Enabled = enumEnabled.eEnabled}
+                        gWorkflows.Add(target, target.Index)
+                        Dim caller As New clsWorkflow With {.Name = "Caller", .Enabled = enumEnabled.eEnabled, .CommandsCounter = 1}
+                        ReDim caller.Commands(1)
+                        caller.Commands(1).Command = "ForkWorkflow"
+                        caller.Commands(1).iTag = 1
+                        caller.Commands(1).Data = "Target" & MASTER_SEP_5
+                        gWorkflows.Add(caller, caller.Index)
+                        Dim toCheck As New Collection From {caller}
+
+                        Assert.True(ValidateWorkflows(True, toCheck))
+
+                        caller.Commands(1).Data = "Ghost" & MASTER_SEP_5
+                        Dim problem As String = "", command As String = ""
+                        Manager.Expect("frmValidate", Sub(f)
+                                                          problem = f.Controls.Find("lblProblem", True)(0).Text
+                                                          command = f.Controls.Find("lblCommand", True)(0).Text
+                                                          CType(f.Controls.Find("cmdFix", True)(0), Button).PerformClick()
+                                                      End Sub)
+                        Assert.False(ValidateWorkflows(True, toCheck))
+                        Assert.Equal("ForkWorkflow", command)
+                        Assert.Contains("Ghost", problem)
+                    End Sub)
+    End Sub
+
+    ''' <summary>An Agent v3 configuration, imported as the import dialog does (ImportV6).</summary>
+    <Fact>
+    Public Sub AnOlderConfigurationIsImported()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        Dim oldFile As String = Path.Combine(Manager.InstallDir, "Config", "agent3.ini")
+                        File.WriteAllText(oldFile, String.Join(vbCrLf,
+                            "[CONFIGURATION]",
+                            "FILESCANTITLE=Old Agent",
+                            "GLOBALCONSTANT=C:\In",
+                            "USERDEFINEDVARIABLE=<Customer>~Acme",
+                            "",
+                            "[Legacy]",
+                            "DESCRIPTION=Imported flow",
+                            "TRIGGER=TIME",
+                            "INTERVAL=60",
+                            "COMMAND=LogMessage]~[1]~[hello",
+                            "",
+                            ""), Text.Encoding.Default)
+
+                        ImportV6(oldFile)
+
+                        Dim legacy As clsWorkflow = FindWorkflow("Legacy")
+                        Assert.True(legacy IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Assert.Equal("Imported flow", legacy.Description)
+                        Assert.Equal(1, legacy.CommandsCounter)
+                        Assert.Equal("LogMessage", legacy.Commands(1).Command)
+                        Assert.Equal("C:\In", CType(gVariables("GC1"), clsVariable).varValue)
+                        Assert.Equal("Acme", CType(gVariables("Customer"), clsVariable).varValue)
+                        Assert.Equal("Old Agent", gConfiguration.Title)
+                    End Sub)
+    End Sub
+
+    ''' <summary>Opens the saved file again (without writing a new one).</summary>
+    Private Shared Sub OpenNewConfiguration_Reopen()
+        gDocument.Reset()
+        Reload()
+    End Sub
+
+End Class
