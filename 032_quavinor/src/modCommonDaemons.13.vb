@@ -17,6 +17,11 @@ Partial Module modCommonDaemons
 
     '---COMMON SUBS (ALL DAEMONS)
 
+    ' Mono's WCF lacks the SSL stream security (SslStreamSecurityBindingElement, SslProtocols), the
+    ' CompressionFormat setting and client certificates: there the file channels go without them, buffered, as
+    ' the remote-control service's file endpoint shares its buffered listener there.
+    Private gMonoWcf As Boolean = (Type.GetType("Mono.Runtime") IsNot Nothing)
+
 
     '- ControlCenter commands--------------------------------------------------
     Private Sub DoCollectErrors(ByVal Data() As String)
@@ -83,7 +88,7 @@ Partial Module modCommonDaemons
                 Return
             End If
             '-Install certificate on current user when not exists
-            If Not InstallCertificate() Then
+            If (Not gMonoWcf) AndAlso (Not InstallCertificate()) Then
                 Return
             End If
             '-Check if required certificate exists
@@ -91,7 +96,7 @@ Partial Module modCommonDaemons
             certStore.Open(OpenFlags.ReadOnly)
             Dim certSearchResult As X509Certificate2Collection = certStore.Certificates.Find(X509FindType.FindByThumbprint, gInfo.CertificateKEY, False)
             certStore.Close()
-            If certSearchResult.Count = 0 Then
+            If (Not gMonoWcf) AndAlso certSearchResult.Count = 0 Then
                 LogMessage(">>> ERROR in SecureFileDownload: Could not find required certificate!", LogMessageEnum.eError, True)
                 Return
             End If
@@ -104,27 +109,27 @@ Partial Module modCommonDaemons
             '-SSL Stream
             Dim SslBindingElement As New SslStreamSecurityBindingElement
             SslBindingElement.RequireClientCertificate = True
-            SslBindingElement.SslProtocols = SslProtocols.Tls12
-            customBinding.Elements.Add(SslBindingElement)
+            If Not gMonoWcf Then SslBindingElement.SslProtocols = SslProtocols.Tls12
+            If Not gMonoWcf Then customBinding.Elements.Add(SslBindingElement)
             '-Binary encoding mode
             Dim BinaryEncodingBindingElement As New BinaryMessageEncodingBindingElement
-            BinaryEncodingBindingElement.CompressionFormat = CompressionFormat.None
+            If Not gMonoWcf Then BinaryEncodingBindingElement.CompressionFormat = CompressionFormat.None
             BinaryEncodingBindingElement.ReaderQuotas.MaxStringContentLength = 262144000
             customBinding.Elements.Add(BinaryEncodingBindingElement)
             '-TCP transport mode
             Dim TCPTransportBindingElement As New TcpTransportBindingElement
             TCPTransportBindingElement.MaxReceivedMessageSize = 262144000
             TCPTransportBindingElement.MaxBufferSize = 262144000
-            TCPTransportBindingElement.TransferMode = TransferMode.Streamed
+            TCPTransportBindingElement.TransferMode = If(gMonoWcf, TransferMode.Buffered, TransferMode.Streamed)
             customBinding.Elements.Add(TCPTransportBindingElement)
             customBinding = New CustomBinding(customBinding)
             '-ClientIdentify
-            Dim clientIdentity As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(certSearchResult(0))
+            Dim clientIdentity As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(certSearchResult(0)))
             '-ChannelFactory
             cFactory = New ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)(customBinding, New EndpointAddress(New Uri("net.tcp://" & strServer & ":" & strPort & "/" & gInfo.RemoteControlService & "fs"), clientIdentity))
             cFactory.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = X509CertificateValidationMode.None
             cFactory.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
-            cFactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+            If Not gMonoWcf Then cFactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
             Proxy = cFactory.CreateChannel
             'Check version
             Dim strVersionOK As String = Proxy.VersionOK(Environment.MachineName, gInfo.rcVersion)
@@ -280,7 +285,7 @@ Partial Module modCommonDaemons
                 Return
             End If
             '-Install certificate on current user when not exists
-            If Not InstallCertificate() Then
+            If (Not gMonoWcf) AndAlso (Not InstallCertificate()) Then
                 Return
             End If
             '-Check if required certificate exists
@@ -288,7 +293,7 @@ Partial Module modCommonDaemons
             certStore.Open(OpenFlags.ReadOnly)
             Dim certSearchResult As X509Certificate2Collection = certStore.Certificates.Find(X509FindType.FindByThumbprint, gInfo.CertificateKEY, False)
             certStore.Close()
-            If certSearchResult.Count = 0 Then
+            If (Not gMonoWcf) AndAlso certSearchResult.Count = 0 Then
                 LogMessage(">>> ERROR in SecureFileUpload: Could not find required certificate!", LogMessageEnum.eError, True)
                 Return
             End If
@@ -310,27 +315,27 @@ Partial Module modCommonDaemons
             '-SSL Stream
             Dim SslBindingElement As New SslStreamSecurityBindingElement
             SslBindingElement.RequireClientCertificate = True
-            SslBindingElement.SslProtocols = SslProtocols.None
-            customBinding.Elements.Add(SslBindingElement)
+            If Not gMonoWcf Then SslBindingElement.SslProtocols = SslProtocols.None
+            If Not gMonoWcf Then customBinding.Elements.Add(SslBindingElement)
             '-Binary encoding mode
             Dim BinaryEncodingBindingElement As New BinaryMessageEncodingBindingElement
-            BinaryEncodingBindingElement.CompressionFormat = CompressionFormat.None
+            If Not gMonoWcf Then BinaryEncodingBindingElement.CompressionFormat = CompressionFormat.None
             BinaryEncodingBindingElement.ReaderQuotas.MaxStringContentLength = 262144000
             customBinding.Elements.Add(BinaryEncodingBindingElement)
             '-TCP transport mode
             Dim TCPTransportBindingElement As New TcpTransportBindingElement
             TCPTransportBindingElement.MaxReceivedMessageSize = 262144000
             TCPTransportBindingElement.MaxBufferSize = 262144000
-            TCPTransportBindingElement.TransferMode = TransferMode.Streamed
+            TCPTransportBindingElement.TransferMode = If(gMonoWcf, TransferMode.Buffered, TransferMode.Streamed)
             customBinding.Elements.Add(TCPTransportBindingElement)
             customBinding = New CustomBinding(customBinding)
             '-ClientIdentify
-            Dim clientIdentity As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(certSearchResult(0))
+            Dim clientIdentity As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(certSearchResult(0)))
             '-ChannelFactory
             cFactory = New ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)(customBinding, New EndpointAddress(New Uri("net.tcp://" & strServer & ":" & strPort & "/" & gInfo.RemoteControlService & "fs"), clientIdentity))
             cFactory.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = X509CertificateValidationMode.None
             cFactory.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
-            cFactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+            If Not gMonoWcf Then cFactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
             Proxy = cFactory.CreateChannel
             'Check version
             Dim strVersionOK As String = Proxy.VersionOK(Environment.MachineName, gInfo.rcVersion)

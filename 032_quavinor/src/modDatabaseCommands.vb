@@ -484,8 +484,8 @@ QueryError:
     End Sub
 
     ''' <summary>
-    ''' rsOutput2File, for the text (10-17), Excel (28-35, 39), XML (42-45, 50), JSON (55-57) parts;
-    ''' the Word output needs Office and is refused.
+    ''' rsOutput2File, as frmCommandrsOutput2File writes it: the text (10-17, 51 folder, 52 encoding), Excel
+    ''' (27-37, 48 cell type), XML (41-44) and JSON (55-57) parts; the Word output needs Office and is refused.
     ''' </summary>
     Private Sub rsOutput2File(Data() As String)
         ReDim Preserve Data(70)
@@ -496,8 +496,8 @@ QueryError:
             If Data(10) = "1" Then
                 Dim sep As String = ReplaceData(Data(12))
                 Dim fixedLengths() As String = Data(6).Split({MASTER_SEP_6}, StringSplitOptions.RemoveEmptyEntries)
-                If Data(53) = "1" Then Directory.CreateDirectory(Path.GetDirectoryName(Data(11)))
-                Using w As New StreamWriter(Data(11), Data(13) <> "1", GetEncoding(If(Data(54) = "", "Default", Data(54))))
+                If Data(51) = "1" Then Directory.CreateDirectory(Path.GetDirectoryName(Data(11)))
+                Using w As New StreamWriter(Data(11), Data(13) <> "1", GetEncoding(If(Data(52) = "", "Default", Data(52))))
                     If Data(14) <> "" Then w.Write(ReplaceData(Data(14)))
                     If Data(4) = "1" Then w.Write(String.Join(sep, t.Columns.Cast(Of DataColumn).Select(Function(c) c.ColumnName)) & ReplaceData(Data(15)) & vbCrLf)
                     For i As Integer = 0 To t.Rows.Count - 1
@@ -514,7 +514,7 @@ QueryError:
                 Dim xls As New clsExcel
                 Dim ok As Boolean = If(Data(30) = "1" AndAlso FileExists(Data(28)), xls.OpenDocument(Data(28), Data(29), Data(31) = "1", False, False, "", False, "AUTODETECT"), xls.CreateDocument(If(Data(29) = "", "Sheet1", Data(29))))
                 If ok Then
-                    If Data(38) = "1" Then xls.ClearCells(Data(36), Data(37))
+                    If Data(37) = "1" Then xls.ClearCells(Data(35), Data(36))
                     Dim startRow As Integer = If(IsNumeric(Data(34)), CInt(Data(34)), 1)
                     If Data(4) = "1" Then
                         For c As Integer = 0 To t.Columns.Count - 1
@@ -524,22 +524,23 @@ QueryError:
                     End If
                     For r As Integer = 0 To t.Rows.Count - 1
                         For c As Integer = 0 To t.Columns.Count - 1
-                            xls.UpdateCellAutoDetect(startRow + r, c + 1, t.Rows(r)(c).ToString, If(Data(50) = "", "DETECT", Data(50)))
+                            xls.UpdateCellAutoDetect(startRow + r, c + 1, t.Rows(r)(c).ToString, If(Data(48) = "", "DETECT", Data(48)))
                         Next
                     Next
                     If xls.SaveDocument(Data(28)) Then LogMessage(" • written " & t.Rows.Count.ToString & " records to [" & Data(28) & "]", LogMessageEnum.eNormal, gAutoLog)
                 End If
             End If
-            If Data(42) = "1" Then
+            If Data(41) = "1" Then
                 Dim copy As DataTable = t.Copy
                 If copy.TableName = "" Then copy.TableName = Data(1)
-                copy.WriteXml(Data(43), If(Data(45) = "1", XmlWriteMode.WriteSchema, XmlWriteMode.IgnoreSchema))
-                LogMessage(" • written " & t.Rows.Count.ToString & " records to [" & Data(43) & "]", LogMessageEnum.eNormal, gAutoLog)
+                copy.WriteXml(Data(42), If(Data(44) = "1", XmlWriteMode.WriteSchema, XmlWriteMode.IgnoreSchema))
+                If Data(43) <> "" Then copy.WriteXmlSchema(Data(43))
+                LogMessage(" • written " & t.Rows.Count.ToString & " records to [" & Data(42) & "]", LogMessageEnum.eNormal, gAutoLog)
             End If
-            If Data(58) = "1" Then
+            If Data(55) = "1" Then
                 Dim rows = t.Rows.Cast(Of DataRow).Select(Function(r) t.Columns.Cast(Of DataColumn).ToDictionary(Function(c) c.ColumnName, Function(c) If(r.IsNull(c), Nothing, r(c))))
-                File.WriteAllText(Data(59), New Web.Script.Serialization.JavaScriptSerializer With {.MaxJsonLength = Integer.MaxValue}.Serialize(rows), GetEncoding(If(Data(60) = "", "UTF8", Data(60))))
-                LogMessage(" • written " & t.Rows.Count.ToString & " records to [" & Data(59) & "]", LogMessageEnum.eNormal, gAutoLog)
+                File.WriteAllText(Data(56), New Web.Script.Serialization.JavaScriptSerializer With {.MaxJsonLength = Integer.MaxValue}.Serialize(rows), GetEncoding(If(Data(57) = "", "UTF8", Data(57))))
+                LogMessage(" • written " & t.Rows.Count.ToString & " records to [" & Data(56) & "]", LogMessageEnum.eNormal, gAutoLog)
             End If
         Catch ex As Exception
             LogMessage(">>> ERROR in rsOutput2File: " & ex.Message, LogMessageEnum.eError, True)
@@ -715,31 +716,35 @@ QueryError:
 #Region "Import"
 
     ''' <summary>
-    ''' EXCEL2DB / CSV2DB: sheet (2) of workbook or CSV (1) into the record set of handle (5); (10)
-    ''' first row holds the column names, (14) custom separator, (17) encoding.
+    ''' EXCEL2DB / CSV2DB (as frmCommandExcel2DB writes it): sheet (2) of workbook or CSV (1) into the
+    ''' record set of handle (4); (3) EXPORT (PIVOT is not supported), (5) skip the first row, (6) use
+    ''' row (9) for the column names, (7) NULL for empty cells, (10) CSV separator, (11) parse numbers,
+    ''' (12) encoding.
     ''' </summary>
     Private Sub RunExcel2DB(Data() As String)
-        ReDim Preserve Data(17)
+        ReDim Preserve Data(12)
         Try
+            If Data(3) = "PIVOT" Then LogMessage(">>> ERROR in Excel2DB: export to a pivot handle is not supported", LogMessageEnum.eError, True) : Exit Sub
             Dim isCsv As Boolean = Path.GetExtension(Data(1)).Equals(".csv", StringComparison.OrdinalIgnoreCase)
             Dim xls As New clsExcel
-            If Not xls.OpenDocument(Data(1), Data(2), False, True, isCsv, Data(14), False, If(Data(17) = "", "AUTODETECT", Data(17))) Then Exit Sub
+            If Not xls.OpenDocument(Data(1), Data(2), False, True, isCsv, Data(10), Data(11) = "1", If(Data(12) = "", "AUTODETECT", Data(12))) Then Exit Sub
             Dim rows As Integer = xls.GetRowCount(), cols As Integer = xls.GetColumnCount()
             Dim t As New DataTable(If(Data(2) = "", xls.sheetName, Data(2)))
-            Dim first As Integer = 0
+            Dim namesRow As Integer = If(Data(6) = "1", If(IsNumeric(Data(9)), CInt(Data(9)), 1) - 1, -1)
             For c As Integer = 0 To cols
-                t.Columns.Add(If(Data(10) = "1", xls.GetCellValue(0, c), "F" & (c + 1).ToString))
+                t.Columns.Add(If(namesRow >= 0, xls.GetCellValue(namesRow, c), "F" & (c + 1).ToString))
             Next
-            If Data(10) = "1" Then first = 1
+            Dim first As Integer = If(namesRow >= 0, namesRow + 1, If(Data(5) = "1", 1, 0))
             For r As Integer = first To rows
                 Dim values(cols) As Object
                 For c As Integer = 0 To cols
-                    values(c) = xls.GetCellValue(r, c)
+                    Dim v As String = xls.GetCellValue(r, c)
+                    values(c) = If(v = "" AndAlso Data(7) = "1", CObj(DBNull.Value), v)
                 Next
                 t.Rows.Add(values)
             Next
-            SaveToRecordHandle(Data(5), t, t.TableName)
-            LogMessage(" • imported " & t.Rows.Count.ToString & " rows into [" & Data(5) & "]", LogMessageEnum.eNormal, gAutoLog)
+            SaveToRecordHandle(Data(4), t, t.TableName)
+            LogMessage(" • imported " & t.Rows.Count.ToString & " rows into [" & Data(4) & "]", LogMessageEnum.eNormal, gAutoLog)
         Catch ex As Exception
             LogMessage(">>> ERROR in Excel2DB: " & ex.Message, LogMessageEnum.eError, True)
         End Try

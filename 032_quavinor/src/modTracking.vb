@@ -167,18 +167,18 @@ Partial Module modCommonDaemons
     End Sub
 
     ''' <summary>
-    ''' TRACKINGADDFLOW: (1) group, (2) flow, (3) description, (4) steps, (5) enabled, (6) delete jobs,
-    ''' (7) the steps as "step MASTER_SEP_A description]#[..." .
+    ''' TRACKINGADDFLOW (as frmCommandTrackingAddFlow writes it): (1) group, (2) flow, (3) description, (4)
+    ''' steps, (5) delete jobs, (6) the steps as "step MASTER_SEP_A description]#[..."; the flow is enabled.
     ''' </summary>
     Private Sub RunTrackingAddFlow(Data() As String)
-        ReDim Preserve Data(7)
+        ReDim Preserve Data(6)
         If Not OpenTrackingDatabase(False) Then Exit Sub
         Dim db As clsDatabase = gDatabase("WEB")
         dbExecute(db, "DELETE FROM WEB_STEPS WHERE colGroup={0} AND colFlow={1}", Data(1), Data(2))
         dbExecute(db, "DELETE FROM WEB_FLOWS WHERE colGroup={0} AND colName={1}", Data(1), Data(2))
-        dbExecute(db, "INSERT INTO WEB_FLOWS (colEnabled,colDeleteJobs,colName,colDescription,colGroup,colSteps,colStatus,colQueueProgress,colServer) VALUES ({0},{1},{2},{3},{4},{5},'STOPPED',0,{6})",
-                  CInt(Val(Data(5))), CInt(Val(Data(6))), Data(2), Data(3), Data(1), CInt(Val(Data(4))), My.Computer.Name)
-        For Each item As String In Split(Data(7), "]#[", -1, CompareMethod.Text)
+        dbExecute(db, "INSERT INTO WEB_FLOWS (colEnabled,colDeleteJobs,colName,colDescription,colGroup,colSteps,colStatus,colQueueProgress,colServer) VALUES (1,{0},{1},{2},{3},{4},'STOPPED',0,{5})",
+                  CInt(Val(Data(5))), Data(2), Data(3), Data(1), CInt(Val(Data(4))), My.Computer.Name)
+        For Each item As String In Split(Data(6), "]#[", -1, CompareMethod.Text)
             If item = "" Then Continue For
             Dim parts() As String = Split(item, MASTER_SEP_A, -1, CompareMethod.Text)
             dbExecute(db, "INSERT INTO WEB_STEPS (colGroup,colFlow,colStep,colDescription,colDaemonStatus,colQueueProgress,colBusy,colServer,colWorkflow,colStatus,colDaemon) VALUES ({0},{1},{2},{3},0,0,0,{4},'','STOPPED',0)",

@@ -8,9 +8,7 @@ Imports quavinor
 Public Class EngineTests
 
     Public Sub New()
-        If gInfo Is Nothing Then gInfo = New ProductInfo
-        dInstance = "1"
-        GetMachineID = "QUAVINOR-TEST"
+        Host.Start()
     End Sub
 
     <Fact>

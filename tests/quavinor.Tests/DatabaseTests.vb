@@ -1,0 +1,117 @@
+Imports System.IO
+Imports Xunit
+Imports quavinor
+
+''' <summary>
+''' The database, record set and tracking commands, run by the engine's command runner on database presets:
+''' MariaDB through the MySQL driver (.ci/services.d/mariadb.sh) and a text file through the Text driver.
+''' The database licence (gInfo.DBO) is set as the licensed start sets it (Host.Start).
+''' </summary>
+Public Class DatabaseTests
+
+    ''' <summary>A [DATABASES] preset line: name, driver, mdb, dsn, uid, pwd, db, timeouts, description, server, flags.</summary>
+    Private Shared Function Preset(name As String, driver As String, mdb As String, uid As String, pwd As String, db As String, server As String) As String
+        Return "DATABASE=" & String.Join(MASTER_SEP_6, name, driver, mdb, "", uid, pwd, db, "30", "60", name, server, "False", "False", "False") & vbCrLf
+    End Function
+
+    Private Shared Function MariaDb(name As String) As String
+        Return Preset(name, "MYSQL", "", MySqlUser, MySqlPassword, MySqlDatabase, MySqlServer)
+    End Function
+
+    ''' <summary>
+    ''' Open a preset, query into a record set, move through it, write it to a file, export it, import an
+    ''' Excel sheet into a table, roll back a transaction and close the handle.
+    ''' </summary>
+    <Fact>
+    Public Sub RecordSetWorkflowOnMariaDb()
+        MySqlRun("DROP TABLE IF EXISTS q032_customers", "DROP TABLE IF EXISTS q032_import",
+                 "CREATE TABLE q032_customers (id INT PRIMARY KEY, name VARCHAR(40), city VARCHAR(40))",
+                 "INSERT INTO q032_customers VALUES (1, 'Ann', 'Oslo'), (2, 'Bob', 'Rome'), (3, 'Cid', 'Oslo')")
+        Dim dir As String = NewDir("database")
+        Dim trace As String = Path.Combine(dir, "trace.txt"), output As String = Path.Combine(dir, "customers.txt")
+        Dim export As String = Path.Combine(dir, "export.csv"), sheet As String = Path.Combine(dir, "prices.xlsx")
+        Using xlsx As New OfficeOpenXml.ExcelPackage(New FileInfo(sheet))
+            Dim ws = xlsx.Workbook.Worksheets.Add("Prices")
+            ws.Cells("A1").Value = "code" : ws.Cells("B1").Value = "price"
+            ws.Cells("A2").Value = "X1" : ws.Cells("B2").Value = "10"
+            ws.Cells("A3").Value = "Y2" : ws.Cells("B3").Value = "25"
+            xlsx.Save()
+        End Using
+        Dim output2File As String() = Enumerable.Repeat("", 63).ToArray()
+        output2File(0) = "TESTDB" : output2File(3) = "1" : output2File(9) = "1" : output2File(10) = output : output2File(11) = ";" : output2File(12) = "1"
+        Load(Workflow("Database", 10, "TIME", "60", "",
+                      Cmd("OpenDatabase", "TESTDB"),
+                      Cmd("QueryDatabase", "TESTDB", "SELECT id, name, city FROM q032_customers ORDER BY id;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("rsMoveNext", "TESTDB"),
+                      Cmd("Write2File", trace, "next <RS:READ:TESTDB:name>}={", "1", "0", "1", "UTF8 NoBOM"),
+                      Cmd("rsMoveTo", "TESTDB", "city", "Oslo"),
+                      Cmd("Write2File", trace, "found <RS:READ:TESTDB:name> of <RS:COUNT:TESTDB>}={", "1", "0", "1", "UTF8 NoBOM"),
+                      Cmd("rsOutput2File", output2File),
+                      Cmd("rsExport2File", "TESTDB", "CSV", export, "0"),
+                      Cmd("Excel2DB", sheet, "Prices", "EXPORT", "SHEET", "0", "1", "0", "", "1", "", "0", ""),
+                      Cmd("rsOutput2Database", "SHEET", "TESTDB", "q032_import", "CREATE", "0", "", "", "", "", "0", "", "0", "0", "0", "0", "", "0"),
+                      Cmd("BeginTransaction", "TESTDB"),
+                      Cmd("QueryDatabase", "TESTDB", "INSERT INTO q032_customers VALUES (4, 'Dan', 'Oslo');", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("RollbackTransaction", "TESTDB"),
+                      Cmd("CloseHandle", "TESTDB")),
+             "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
+        Assert.True(Run("Database"))
+        Assert.Equal({"next Bob", "found Ann of 3"}, File.ReadAllLines(trace))
+        Assert.Equal({"id;name;city", "1;Ann;Oslo", "2;Bob;Rome", "3;Cid;Oslo"}, File.ReadAllLines(output))
+        Assert.Contains("Cid", File.ReadAllText(export))
+        Assert.Equal("X1=10,Y2=25", MySqlScalar("SELECT GROUP_CONCAT(CONCAT(code, '=', price) ORDER BY code) FROM q032_import").ToString())
+        Assert.Equal(3L, Convert.ToInt64(MySqlScalar("SELECT COUNT(*) FROM q032_customers")))
+        Assert.False(HandleUsed("TESTDB"))
+        Assert.DoesNotContain("[2][WF010]", WorkflowLog(10, "Database"))
+    End Sub
+
+    ''' <summary>The Text driver: a delimited file described by its schema.ini, queried into a record set.</summary>
+    <Fact>
+    Public Sub QueryOnTheTextDriver()
+        Dim dir As String = NewDir("text")
+        File.WriteAllText(Path.Combine(dir, "schema.ini"), "[orders.txt]" & vbCrLf & "Format=Delimited(,)" & vbCrLf & "Encoding=Default" & vbCrLf &
+                          "Col1=id Integer Width 4" & vbCrLf & "Col2=status Char Width 20" & vbCrLf & "Col3=amount Integer Width 6" & vbCrLf & vbCrLf)
+        File.WriteAllText(Path.Combine(dir, "orders.txt"), "1,closed,10" & vbCrLf & "2,open,20" & vbCrLf & "3,open,30" & vbCrLf)
+        Dim trace As String = Path.Combine(dir, "trace.txt")
+        Load(Workflow("Text", 11, "TIME", "60", "",
+                      Cmd("OpenDatabase", "ORDERS"),
+                      Cmd("QueryDatabase", "ORDERS", "SELECT * FROM orders WHERE status = 'open';", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("Write2File", trace, "<RS:COUNT:ORDERS> <RS:LIST:ORDERS:amount:+>", "0", "0", "1", "UTF8 NoBOM"),
+                      Cmd("CloseHandle", "ORDERS")),
+             "[DATABASES]" & vbCrLf & Preset("ORDERS", "TEXT", dir, "", "", "orders", ""), registered:={"pluginCore"})
+        Assert.True(Run("Text"))
+        Assert.Equal("2 20+30", File.ReadAllText(trace))
+    End Sub
+
+    ''' <summary>A tracking flow added and updated in the WEB database (its tables made in MariaDB beforehand).</summary>
+    <Fact>
+    Public Sub TrackingFlowAddedAndUpdated()
+        MySqlRun("DROP TABLE IF EXISTS WEB_FLOWS", "DROP TABLE IF EXISTS WEB_STEPS",
+                 "CREATE TABLE WEB_FLOWS (colEnabled int, colServer varchar(20), colName varchar(200), colDescription varchar(1024), colGroup varchar(50), colSteps int, colStatus varchar(50), colDeleteJobs int, colQueueProgress int)",
+                 "CREATE TABLE WEB_STEPS (colGroup varchar(50), colFlow varchar(200), colStep int, colDescription varchar(1024), colServer varchar(50), colDaemon int, colWorkflow varchar(200), colQueueProgress int, colQueue int, colBusy int, colStatus varchar(50), colDaemonStatus int, colLastFinished varchar(20))")
+        Load(Workflow("Tracked", 12, "TIME", "60", "",
+                      Cmd("TrackingAddFlow", "Orders", "Intake", "Order intake", "2", "0", "1" & MASTER_SEP_A & "Receive]#[2" & MASTER_SEP_A & "Book]#["),
+                      Cmd("TrackingUpdateStep", "Orders", "Intake", "BUSY", "50", "2", "", "4"),
+                      Cmd("TrackingUpdateFlow", "Orders", "Intake", "BUSY", "50", "")),
+             "[DATABASES]" & vbCrLf & MariaDb("WEB"))
+        Assert.True(Run("Tracked"))
+        Assert.Equal("1 BUSY 50 2", MySqlScalar("SELECT CONCAT_WS(' ', colEnabled, colStatus, colQueueProgress, colSteps) FROM WEB_FLOWS WHERE colGroup='Orders' AND colName='Intake'").ToString())
+        Assert.Equal("1:Receive:STOPPED, 2:Book:BUSY:4", MySqlScalar("SELECT GROUP_CONCAT(CONCAT_WS(':', colStep, colDescription, colStatus, colQueue) ORDER BY colStep SEPARATOR ', ') FROM WEB_STEPS WHERE colFlow='Intake'").ToString())
+    End Sub
+
+    ''' <summary>A query the database refuses is an error of the workflow; the workflow goes on.</summary>
+    <Fact>
+    Public Sub BadQueryIsAnError()
+        Dim dir As String = NewDir("badquery")
+        Load(Workflow("BadQuery", 13, "TIME", "60", "",
+                      Cmd("OpenDatabase", "TESTDB"),
+                      Cmd("QueryDatabase", "TESTDB", "SELECT nosuchcolumn FROM q032_nosuchtable;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("Write2File", Path.Combine(dir, "after.txt"), "after", "0", "0", "1", "")),
+             "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
+        Assert.True(Run("BadQuery"))
+        Assert.True(File.Exists(Path.Combine(dir, "after.txt")))
+        Assert.Contains("[2][WF013] >>> ERROR in QueryDatabase:", WorkflowLog(13, "BadQuery"))
+        Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).First().ErrorCounter)
+    End Sub
+
+End Class

@@ -1,0 +1,158 @@
+Imports System.IO
+Imports System.Text
+Imports Xunit
+Imports quavinor
+
+''' <summary>
+''' Workflows loaded from the ini files a test writes and run by the engine's own command runner, with the
+''' plugins loaded as LoadPlugins loads them.
+''' </summary>
+Public Class WorkflowTests
+
+    Private Shared Function Variable(name As String, value As String) As String
+        Return "USERDEFINEDVARIABLE=" & String.Join(MASTER_SEP_2, name, value, "", "False", "") & vbCrLf
+    End Function
+
+    <Fact>
+    Public Sub ConfigWithTwoWorkflowsLoadsAndAPluginCommandRuns()
+        Dim dir As String = NewDir("write")
+        Dim target As String = Path.Combine(dir, "out.txt")
+        Load(Workflow("First", 1, "TIME", "60", "", Cmd("Write2File", target, "<WORKFLOWNAME> <SF_UPPERCASE¦<greeting>>", "0", "0", "1", "UTF8 NoBOM")) &
+             Workflow("Second", 2, "FILE", "30", "SCANDIRECTORY=" & dir, Cmd("Write2File", target, "x", "1", "0", "1", "")) &
+             "[CONFIGURATION]" & vbCrLf & Variable("greeting", "hello"), registered:={"pluginCore"})
+        Assert.Equal({"First", "Second"}, gWorkflows.Cast(Of clsWorkflow).Select(Function(w) w.Name).ToArray())
+        Assert.Equal(enumTrigger.eHotfolder, gWorkflows.Cast(Of clsWorkflow)().Last().Trigger)
+        Assert.True(Run("First"))
+        Assert.Equal("First HELLO", File.ReadAllText(target))
+        Assert.Contains("Saving data to [" & target & "]", WorkflowLog(1, "First"))
+    End Sub
+
+    ''' <summary>
+    ''' The main loop (as after a restart: the licence checks of a first start are behind us) fires a workflow
+    ''' scheduled every second and a hot folder workflow for the file that lies in its folder.
+    ''' </summary>
+    <Fact>
+    Public Sub ScheduledAndHotFolderTriggersFire()
+        Dim dir As String = NewDir("triggers")
+        Dim hot As String = Path.Combine(dir, "hot")
+        Directory.CreateDirectory(hot)
+        File.WriteAllText(Path.Combine(hot, "job1.txt"), "1")
+        Dim ticks As String = Path.Combine(dir, "ticks.txt"), seen As String = Path.Combine(dir, "seen.txt")
+        Load(Workflow("Tick", 5, "TIME", "1", "", Cmd("Write2File", ticks, "tick}={", "1", "0", "1", "UTF8 NoBOM")) &
+             Workflow("Hot", 6, "FILE", "1", "SCANDIRECTORY=" & hot,
+                      Cmd("Write2File", seen, "<FILENAME> <FILESIZE>}={", "1", "0", "1", "UTF8 NoBOM"),
+                      Cmd("DeleteFile", "<SCANPATHFILENAME>", "0", "0")),
+             registered:={"pluginCore"})
+        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
+        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
+        mainLoop.Start()
+        Try
+            Dim until As Date = Now.AddSeconds(30)
+            Do Until (File.Exists(seen) AndAlso File.Exists(ticks) AndAlso File.ReadAllLines(ticks).Length >= 2) OrElse Now > until
+                Threading.Thread.Sleep(200)
+            Loop
+        Finally
+            gRunning = False
+            mainLoop.Join(30000)
+            TaskCheckTimer.Stop()
+        End Try
+        Assert.Equal({"job1.txt 1"}, File.ReadAllLines(seen))
+        Assert.Empty(Directory.GetFiles(hot))
+        Assert.True(File.ReadAllLines(ticks).Length >= 2)
+        Assert.False(mainLoop.IsAlive)
+    End Sub
+
+    ''' <summary>
+    ''' SetVariable, IfThenElse, SelectCase, ForNext, ForEach over files, DoWhile and an ErrorAction, each
+    ''' running Write2File (or SetVariable) as its action; the trace file shows what ran, in order.
+    ''' </summary>
+    <Fact>
+    Public Sub FlowCommandsRunTheirActions()
+        Dim dir As String = NewDir("flow")
+        Dim trace As String = Path.Combine(dir, "trace.txt")
+        Dim files As String = Path.Combine(dir, "in")
+        Directory.CreateDirectory(files)
+        File.WriteAllText(Path.Combine(files, "a.txt"), "a")
+        File.WriteAllText(Path.Combine(files, "b.txt"), "b")
+        File.WriteAllText(Path.Combine(files, "c.csv"), "c")
+        Dim none As String() = {"", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", ""}
+        Load(Workflow("Flow", 3, "TIME", "60", "",
+                      Cmd("SetVariable", "0", "<n>", "InitVariable", "2", "", "", "", "<word>", "UpperCase", "abc", "", "", "", "<sum>", "Add", "<n>", "40", "", ""),
+                      Cmd("IfThenElse", "<n>", "Equals", "2", "PLUGIN", "", "", "Write2File", AppendLine(trace, "if <word>"), "0",
+                          "PLUGIN", "", "", "Write2File", AppendLine(trace, "else"), "0", "1"),
+                      Cmd("SelectCase", {"<word>", "XYZ", "PLUGIN", AppendLine(trace, "case XYZ"), "Write2File", "ABC", "PLUGIN", AppendLine(trace, "case ABC"), "Write2File"}.Concat(none.Take(20)).Concat({"1", "DISABLED"}).ToArray()),
+                      Cmd("ForNext", "1", "3", "", "PLUGIN", "", "", "Write2File", AppendLine(trace, "for <ForNextValue>"), "<ForNextValue>"),
+                      Cmd("ForEach", "PLUGIN", "", "", "Write2File", AppendLine(trace, "each <ForEachValue>"), "fileindir", "", "", "", "", "", "", "<ForEachValue>", "", "", files, "False", "*.txt"),
+                      Cmd("DoWhile", "<n>", "LessThen", "", "5", "", "1", "0", "PLUGIN", Opts("0", "<n>", "Add", "<n>", "1", "", ""), "", "SetVariable"),
+                      Cmd("ErrorAction", "PLUGIN", "", "", "Write2File", AppendLine(trace, "error handled"), "RESUME"),
+                      Cmd("Write2File", Path.Combine(dir, "missing", "x.txt"), "x", "1", "0", "0", ""),
+                      Cmd("Write2File", trace, "n=<n> sum=<sum>", "1", "0", "1", "UTF8 NoBOM")) &
+             "[CONFIGURATION]" & vbCrLf & Variable("n", "") & Variable("word", "") & Variable("sum", ""),
+             registered:={"pluginCore", "pluginTools"})
+        Assert.True(Run("Flow"))
+        Dim lines As String() = File.ReadAllLines(trace)
+        Assert.Equal({"if ABC", "case ABC", "for 1", "for 2", "for 3"}, lines.Take(5).ToArray())
+        Assert.Equal({"each a.txt", "each b.txt"}, lines.Skip(5).Take(2).OrderBy(Function(l) l).ToArray())
+        Assert.Equal({"error handled", "n=5 sum=42"}, lines.Skip(7).ToArray())
+    End Sub
+
+    ''' <summary>SendMail takes the mail server of the shared configuration and goes to the SMTP sink (.ci/services.d/pluginMail.sh).</summary>
+    <Fact>
+    Public Sub SendMailGoesThroughTheConfiguredServer()
+        Dim box As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPBOX"), "/tmp/pluginMail/smtp")
+        Dim subject As String = "quavinor " & Guid.NewGuid().ToString("N")
+        Load(Workflow("Mailer", 7, "TIME", "60", "",
+                      Cmd("SendMail", "ignored", "Daemon", "daemon@example.test", "Ops", "ops@example.test", "", "", "", subject & " <WORKFLOWNAME>",
+                          "line one}:{line two", "", "1", "", "", "", "", "0", "Normal", "", "0")),
+             "MAILSERVER1NAME=" & If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTP"), "127.0.0.1") & vbCrLf &
+             "MAILSERVER1PORT=" & If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPPORT"), "18025") & vbCrLf & "MAILSERVER1TIMEOUT=10" & vbCrLf,
+             registered:={"pluginMail"})
+        Assert.True(Run("Mailer"))
+        Dim message As String = Directory.GetFiles(box).Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(m) m.Contains("Subject: " & subject & " Mailer" & vbCrLf))
+        Assert.NotNull(message)
+        Assert.Contains("ops@example.test", message)
+        Assert.Contains("line one" & vbCrLf & "line two", message)
+    End Sub
+
+    ''' <summary>
+    ''' A scheduled workflow with an extra Query trigger (triggerQuery's comClass, on MariaDB) runs only once
+    ''' the trigger's query finds the row it waits for.
+    ''' </summary>
+    <Fact>
+    Public Sub ExternalTriggerFiresThroughItsComClass()
+        MySqlRun("DROP TABLE IF EXISTS q032_jobs", "CREATE TABLE q032_jobs (id INT PRIMARY KEY, status VARCHAR(20))")
+        Dim d(40) As String
+        For i As Integer = 0 To d.Length - 1
+            d(i) = ""
+        Next
+        d(0) = "Query" : d(1) = "MySQL" : d(17) = "SELECT id FROM q032_jobs WHERE status = 'ready';" : d(18) = "NUMREC" : d(19) = "GE" : d(20) = "1"
+        d(24) = "30" : d(25) = "60" : d(31) = MySqlServer : d(32) = MySqlDatabase : d(33) = MySqlUser : d(34) = MySqlPassword
+        Load(Workflow("Waiting", 8, "TIME", "60", "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "Query" & MASTER_SEP_1 & "Query", "1", "0", "0", String.Join(MASTER_SEP_5, d)),
+                      Cmd("Write2File", Path.Combine(NewDir("external"), "x.txt"), "x", "0", "0", "1", "")))
+        RegisterTrigger("Query", New triggerQuery.comClass)
+        gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
+        Assert.True(CBool(Engine("HasExtraTriggers")))
+        Assert.False(CBool(Engine("CheckExtraTriggers", False)))
+        MySqlRun("INSERT INTO q032_jobs VALUES (1, 'ready')")
+        Assert.True(CBool(Engine("CheckExtraTriggers", False)))
+    End Sub
+
+    ''' <summary>An unknown command and a condition that cannot be evaluated are logged as errors; the workflow goes on.</summary>
+    <Fact>
+    Public Sub UnknownCommandAndBadConditionAreLoggedAndTheWorkflowGoesOn()
+        Dim dir As String = NewDir("errors")
+        Dim trace As String = Path.Combine(dir, "trace.txt")
+        Load(Workflow("Faulty", 4, "TIME", "60", "",
+                      Cmd("NoSuchCommand", "x"),
+                      Cmd("IfThenElse", "abc", "Equals", "1", "PLUGIN", "", "", "Write2File", AppendLine(trace, "then"), "0",
+                          "PLUGIN", "", "", "Write2File", AppendLine(trace, "else"), "0", "1"),
+                      Cmd("Write2File", trace, "after", "1", "0", "1", "UTF8 NoBOM")),
+             registered:={"pluginCore"})
+        Assert.True(Run("Faulty"))
+        Assert.Equal({"else", "after"}, File.ReadAllLines(trace))
+        Dim log As String = WorkflowLog(4, "Faulty")
+        Assert.Contains("[2][WF004] >>> ERROR: Command [NoSuchCommand] is unknown!", log)
+        Assert.Contains("[2][WF004] >>> ERROR in ExecuteOperator:", log)
+    End Sub
+
+End Class
