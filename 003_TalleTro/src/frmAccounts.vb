@@ -51,7 +51,7 @@ Public Class frmAccounts
                 MessageBox.Show("Server " + strServerName + ":" + strPort + " is unreachable!", "Server Unreachable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
-            If InstallCertificate() = False Then
+            If (Not gMonoWcf) AndAlso InstallCertificate() = False Then
                 MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End
             End If
@@ -59,7 +59,7 @@ Public Class frmAccounts
             mStore.Open(System.Security.Cryptography.X509Certificates.OpenFlags.ReadOnly)
             Dim fcc As X509Certificate2Collection = mStore.Certificates.Find(System.Security.Cryptography.X509Certificates.X509FindType.FindByThumbprint, gInfo.CertificateKEY, False)
             mStore.Close()
-            If fcc.Count = 0 Then
+            If (Not gMonoWcf) AndAlso fcc.Count = 0 Then
                 MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
@@ -70,10 +70,10 @@ Public Class frmAccounts
             wcfRCbinding.ReceiveTimeout = New TimeSpan(0, 30, 0)
             Dim wcfRCsecurity = New SslStreamSecurityBindingElement()
             wcfRCsecurity.RequireClientCertificate = True
-            wcfRCsecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
-            wcfRCbinding.Elements.Add(wcfRCsecurity)
+            If Not gMonoWcf Then wcfRCsecurity.SslProtocols = System.Security.Authentication.SslProtocols.Tls12
+            If Not gMonoWcf Then wcfRCbinding.Elements.Add(wcfRCsecurity)
             Dim wcfRCtext = New BinaryMessageEncodingBindingElement()
-            wcfRCtext.CompressionFormat = CompressionFormat.None
+            If Not gMonoWcf Then wcfRCtext.CompressionFormat = CompressionFormat.None
             wcfRCtext.ReaderQuotas.MaxStringContentLength = 262144000
             wcfRCbinding.Elements.Add(wcfRCtext)
             Dim wcfRCtransport = New TcpTransportBindingElement()
@@ -82,11 +82,11 @@ Public Class frmAccounts
             wcfRCtransport.TransferMode = TransferMode.Buffered
             wcfRCbinding.Elements.Add(wcfRCtransport)
             wcfRCbinding = New CustomBinding(wcfRCbinding)
-            Dim wcfRCidentity As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(fcc(0))
+            Dim wcfRCidentity As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(fcc(0)))
             Dim wcfRCfactory As New ChannelFactory(Of IwcfRemoteControl)(wcfRCbinding, New EndpointAddress(New Uri("net.tcp://" + strServerName + ":" + strPort + "/" + gInfo.RemoteControlService), wcfRCidentity))
             wcfRCfactory.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = System.ServiceModel.Security.X509CertificateValidationMode.None
             wcfRCfactory.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
-            wcfRCfactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
+            If Not gMonoWcf Then wcfRCfactory.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
             _server = wcfRCfactory.CreateChannel()
             If _server Is Nothing Then Return False
             Dim strVersion As String = _server.VersionOK(System.Environment.MachineName, gInfo.rcVersion)

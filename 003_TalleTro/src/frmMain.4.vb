@@ -83,7 +83,7 @@ Partial Public Class frmMain
                 End
             End If
 
-            If InstallCertificate() = False Then    'RC client certificate must be in user's store
+            If (Not gMonoWcf) AndAlso InstallCertificate() = False Then    'RC client certificate must be in user's store
                 MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End
             End If
@@ -96,7 +96,7 @@ Partial Public Class frmMain
 
             store.Close()
 
-            If col.Count = 0 Then
+            If (Not gMonoWcf) AndAlso col.Count = 0 Then
                 MessageBox.Show("Required certificate for remote-control connection could not be loaded!", "Certificate Missing", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End
             End If
@@ -110,11 +110,11 @@ Partial Public Class frmMain
 
             Dim bindingSsl As New SslStreamSecurityBindingElement()
             bindingSsl.RequireClientCertificate = True
-            bindingSsl.SslProtocols = Authentication.SslProtocols.Tls12
-            binding.Elements.Add(bindingSsl)
+            If Not gMonoWcf Then bindingSsl.SslProtocols = Authentication.SslProtocols.Tls12
+            If Not gMonoWcf Then binding.Elements.Add(bindingSsl)
 
             Dim bindingEncoding As New BinaryMessageEncodingBindingElement()
-            bindingEncoding.CompressionFormat = CompressionFormat.None
+            If Not gMonoWcf Then bindingEncoding.CompressionFormat = CompressionFormat.None
             bindingEncoding.ReaderQuotas.MaxStringContentLength = 262144000
             binding.Elements.Add(bindingEncoding)
 
@@ -126,13 +126,13 @@ Partial Public Class frmMain
 
             binding = New CustomBinding(binding)
 
-            Dim httpsDbKey As EndpointIdentity = EndpointIdentity.CreateX509CertificateIdentity(col(0))
+            Dim httpsDbKey As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(col(0)))
             Dim myCfac As New ChannelFactory(Of IwcfRemoteControl)(binding, New EndpointAddress(New Uri("net.tcp://" & strServerName & ":" & salt & "/" & gInfo.RemoteControlService),
                                                                                                 httpsDbKey, New AddressHeader() {}))
 
             myCfac.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = X509CertificateValidationMode.None
             myCfac.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
-            myCfac.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)  'must match on both ends
+            If Not gMonoWcf Then myCfac.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)  'must match on both ends
 
             server = myCfac.CreateChannel()
 

@@ -1,5 +1,10 @@
 Partial Module modManagerCommon
 
+    ' Mono's WCF lacks the SSL stream security (SslStreamSecurityBindingElement, SslProtocols), the
+    ' CompressionFormat setting and client certificates: there the remote-control channels go without
+    ' them, as the remote-control service (012) listens there.
+    Friend gMonoWcf As Boolean = (Type.GetType("Mono.Runtime") IsNot Nothing)
+
     ''' <summary>
     ''' Encrypts a configuration file in place with this machine's key, the way GetDecrypted reads
     ''' it back. A file that is already encrypted is left as it is.

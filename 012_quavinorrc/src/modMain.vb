@@ -1021,7 +1021,9 @@ Module modMain
 
                     myCustomBinding = New CustomBinding(myCustomBinding)
 
-                    wcfRemoteControlHost = New ServiceModel.ServiceHost(GetType(wcfRemoteControl.wcfRemoteControl))
+                    ' On Mono the single service instance is made here, before calls come: made by the first
+                    ' calls, two at once could each make one and leave it not started.
+                    wcfRemoteControlHost = If(gMonoWcf, New ServiceModel.ServiceHost(New wcfRemoteControl.wcfRemoteControl), New ServiceModel.ServiceHost(GetType(wcfRemoteControl.wcfRemoteControl)))
                     wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
                     wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
 

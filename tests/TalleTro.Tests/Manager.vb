@@ -59,6 +59,10 @@ Friend Module Manager
                      End Sub)
             done.Wait()
         End Using
+        ' Answers the action left unused (it failed before its dialog) do not answer the next one's.
+        Dim unused As KeyValuePair(Of String, Action(Of Form)) = Nothing
+        Do While answers.TryDequeue(unused)
+        Loop
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
 
@@ -92,28 +96,57 @@ Friend Module Manager
         CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
     End Sub
 
+    ''' <summary>
+    ''' Clicks a button or menu item as the user does: its Click event, through the handlers joined
+    ''' to it (also when it sits on a page not shown).
+    ''' </summary>
+    Friend Sub Click(item As Object)
+        item.GetType.GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, New Object() {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Answers a file dialog (Mono's dialog form): the file name, then its Save or Open button.</summary>
+    Friend Sub ChooseFile(f As Form, fileName As String)
+        f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName
+        f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save" OrElse b.Text = "Open").PerformClick()
+    End Sub
+
     ''' <summary>Calls one of the main form's event handlers (as its control would raise it).</summary>
     Friend Sub Raise(handler As String, e As EventArgs)
         GetType(TalleTro.frmMain).GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(MainForm, New Object() {MainForm, e})
     End Sub
 
+    Private ReadOnly answering As New HashSet(Of Form)
+
     Private Sub timer_Tick(sender As Object, e As EventArgs) Handles timer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray
-            If Not f.Visible OrElse Not f.Modal Then Continue For
-            Dim nextAnswer As KeyValuePair(Of String, Action(Of Form)) = Nothing
-            If answers.TryPeek(nextAnswer) AndAlso f.GetType.Name = nextAnswer.Key Then
-                answers.TryDequeue(nextAnswer)
-                nextAnswer.Value.Invoke(f)
-            ElseIf f.GetType.Name.Contains("MessageBox") Then
-                Dim buttons = f.Controls.OfType(Of Button).ToList
-                Dim answer As Button = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes"), buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK"))
-                MessageCaptions.Enqueue(f.Text & ": " & String.Join(" ", f.Controls.OfType(Of Label).Select(Function(l) l.Text)))
-                If answer IsNot Nothing Then answer.PerformClick()
-            Else
-                MessageCaptions.Enqueue("unexpected " & f.GetType.Name)
-                f.DialogResult = DialogResult.Cancel
-            End If
-        Next
+        ' Only the dialog on top answers: one it opened (a message box) is answered first.
+        Dim f As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(x) x.Visible AndAlso x.Modal)
+        If f Is Nothing OrElse answering.Contains(f) Then Exit Sub
+        Dim nextAnswer As KeyValuePair(Of String, Action(Of Form)) = Nothing
+        If answers.TryPeek(nextAnswer) AndAlso f.GetType.Name = nextAnswer.Key Then
+            answers.TryDequeue(nextAnswer)
+            ' Run from the message loop, not from this tick: the timer does not tick while its
+            ' handler runs, and the answer may open dialogs of its own that it must answer.
+            answering.Add(f)
+            f.BeginInvoke(Sub()
+                              Try
+                                  nextAnswer.Value.Invoke(f)
+                              Catch ex As Exception
+                                  MessageCaptions.Enqueue("answer to " & f.GetType.Name & " failed: " & ex.Message)
+                              Finally
+                                  answering.Remove(f)
+                              End Try
+                          End Sub)
+        ElseIf f.GetType.Name.Contains("MessageBox") Then
+            Dim buttons = f.Controls.OfType(Of Button).ToList
+            Dim answer As Button = If(buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes"), buttons.FirstOrDefault(Function(b) b.Text.Replace("&", "") = "OK"))
+            ' Mono's message box draws its text (msgbox_text) without a label.
+            Dim text As FieldInfo = f.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
+            MessageCaptions.Enqueue(f.Text & ": " & If(text Is Nothing, String.Join(" ", f.Controls.OfType(Of Label).Select(Function(l) l.Text)), CStr(text.GetValue(f))))
+            If answer IsNot Nothing Then answer.PerformClick()
+        Else
+            MessageCaptions.Enqueue("unexpected " & f.GetType.Name)
+            f.DialogResult = DialogResult.Cancel
+        End If
     End Sub
 
 End Module

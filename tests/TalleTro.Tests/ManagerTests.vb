@@ -18,7 +18,7 @@ Public Class ManagerTests
     End Property
 
     ''' <summary>Writes a configuration for daemon 1 (a header and empty sections) and opens it.</summary>
-    Private Shared Sub OpenNewConfiguration()
+    Friend Shared Sub OpenNewConfiguration()
         gInifile = Path.Combine(Manager.InstallDir, "Config", gInfo.ServiceName & "1.ini")
         File.WriteAllText(gInifile, "; CFGV2 " & Now.ToString("dd-MMM-yyyy HH:mm:ss") & vbCrLf & "[CONFIGURATION]" & vbCrLf & "FileScanTitle=Test" & vbCrLf & vbCrLf & "[DATABASES]" & vbCrLf & vbCrLf & "[GROUPS]" & vbCrLf, Text.Encoding.Default)
         dInstance = "1"
@@ -26,8 +26,26 @@ Public Class ManagerTests
         Reload()
     End Sub
 
-    Private Shared Function FindWorkflow(name As String) As clsWorkflow
+    Friend Shared Function FindWorkflow(name As String) As clsWorkflow
         Return gWorkflows.Cast(Of clsWorkflow).FirstOrDefault(Function(w) w.Name = name)
+    End Function
+
+    ''' <summary>A new workflow, named in the input dialog and accepted in its properties, as the menu makes it.</summary>
+    Friend Shared Function NewWorkflow(name As String) As clsWorkflow
+        Manager.Expect("frmInput", Sub(f) Manager.Fill(f, "txtData", name))
+        Manager.Expect("frmProperties", Sub(f) Manager.Fill(f))
+        WorkflowNew("")
+        Dim flow As clsWorkflow = FindWorkflow(name)
+        Assert.True(flow IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+        Return flow
+    End Function
+
+    ''' <summary>Drops a command from the library on the diagram, as a drag from the command tree does.</summary>
+    Friend Shared Function DropCommand(command As String) As IconNode
+        Dim node As TreeNode = Main.tvCommandList.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(c) c.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = command)
+        Dim p As Drawing.Point = Main.dvWorkflow.PointToScreen(New Drawing.Point(200, 150))
+        Manager.Raise("dvWorkflow_DragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+        Return Main.diaWorkflow.Nodes.OfType(Of IconNode).Last(Function(n) n.Command = command)
     End Function
 
     <Fact>
@@ -47,19 +65,9 @@ Public Class ManagerTests
         Manager.Run(Sub()
                         OpenNewConfiguration()
 
-                        Manager.Expect("frmInput", Sub(f) Manager.Fill(f, "txtData", "Nightly"))
-                        Manager.Expect("frmProperties", Sub(f) Manager.Fill(f))
-                        WorkflowNew("")
-                        Dim flow As clsWorkflow = FindWorkflow("Nightly")
-                        Assert.True(flow IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Dim flow As clsWorkflow = NewWorkflow("Nightly")
                         Assert.Same(flow, gSelectedWorkflow)
-
-                        ' Drop LogMessage from the library on the diagram, as a drag from the
-                        ' command tree does.
-                        Dim node As TreeNode = Main.tvCommandList.Nodes(0).Nodes.Cast(Of TreeNode).SelectMany(Function(c) c.Nodes.Cast(Of TreeNode)).First(Function(n) n.Text = "LogMessage")
-                        Dim p As Drawing.Point = Main.dvWorkflow.PointToScreen(New Drawing.Point(200, 150))
-                        Manager.Raise("dvWorkflow_DragDrop", New DragEventArgs(New DataObject(node), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
-                        Dim placed As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).Single(Function(n) n.Command = "LogMessage")
+                        Dim placed As IconNode = DropCommand("LogMessage")
 
                         ' Its Properties dialog is the plugin's own form.
                         Manager.Expect("frmCommandLogMessage", Sub(f) Manager.Fill(f, "txtMessage", "Nightly run started"))
@@ -161,6 +169,42 @@ Public Class ManagerTests
                         Assert.Equal("Acme", CType(gVariables("Customer"), clsVariable).varValue)
                         Assert.Equal("Old Agent", gConfiguration.Title)
                     End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Activation asks the licence server (here its stand-in on this machine, where the URL setting
+    ''' points) for a licence; the refusal is shown and nothing is installed.
+    ''' </summary>
+    <Fact>
+    Public Sub ActivationIsRefusedByTheLicenceServer()
+        ' The server runs off the manager's thread (a service opened there would wait for it).
+        Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        listener.Start()
+        Dim url As String = "127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port & "/service/License.svc"
+        listener.Stop()
+        Dim host As ServiceModel.ServiceHost = MelvomexLicenseServer.MelvomexLicenseServer.Start("http://" & url)
+        Try
+            Manager.Run(Sub()
+                            Dim savedUrl As String = gInfo.OnlineCheckURL
+                            gInfo.OnlineCheckURL = url
+                            Try
+                                Manager.Expect("frmActivate", Sub(f)
+                                                                  f.Controls.Find("txtName", True)(0).Text = "Jane Doe"
+                                                                  f.Controls.Find("txtCompany", True)(0).Text = "Acme"
+                                                                  Manager.Click(f.Controls.Find("cmdActivate", True)(0))
+                                                                  Manager.Click(f.Controls.Find("cmdCancel", True)(0))
+                                                              End Sub)
+                                Using activate As New frmActivate
+                                    Assert.Equal(DialogResult.Cancel, activate.ShowDialog(Main))
+                                End Using
+                                Assert.Contains(Manager.MessageCaptions, Function(m) m.StartsWith("Error Activating License: " & MelvomexLicenseServer.MelvomexLicenseServer.REFUSED))
+                            Finally
+                                gInfo.OnlineCheckURL = savedUrl
+                            End Try
+                        End Sub)
+        Finally
+            host.Close()
+        End Try
     End Sub
 
     ''' <summary>Opens the saved file again (without writing a new one).</summary>

@@ -46,12 +46,20 @@ Public Class ServiceFixture
             Do
                 Try
                     Server = Connect()
+                    ' Mono's service may lose the reply to a call that comes while it opens its
+                    ' instance: the try then ends after a while instead of the binding's 30 minutes.
+                    CType(Server, IContextChannel).OperationTimeout = TimeSpan.FromSeconds(10)
                     If Server.Started() Then Exit Do
+                    ' Not started yet: this session is closed before the next try (the service takes
+                    ' only so many open sessions), and the wait below applies.
+                    CType(Server, ICommunicationObject).Abort()
+                    Throw New TimeoutException("not started yet")
                 Catch ex As Exception
                     If Date.Now > until OrElse host.HasExited Then Throw New Exception("quavinorrc did not start: " & ex.Message, ex)
                     Threading.Thread.Sleep(500)
                 End Try
             Loop
+            CType(Server, IContextChannel).OperationTimeout = New TimeSpan(0, 30, 0)
             Dim logon As String = Server.Task("", "requestlogon", Environment.MachineName.ToUpper, "admin", AdminPassword)
             Assert.StartsWith("OK:", logon)
             SessionID = logon.Substring(3)

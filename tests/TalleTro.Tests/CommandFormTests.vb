@@ -1,0 +1,95 @@
+Imports System.Windows.Forms
+Imports TalleTro
+Imports Xunit
+
+''' <summary>
+''' Command dialogs as EditCommand opens them for a command on the diagram: the data they return on
+''' OK is what the engine reads (fields joined by MASTER_SEP_5, in its order).
+''' </summary>
+Public Class CommandFormTests
+
+    ''' <summary>Fills the dialog's fields in order and presses OK.</summary>
+    Private Shared Sub FillFields(f As Form, values As String())
+        Dim fields As List(Of Control) = f.Controls.Cast(Of Control).Where(Function(c) TypeOf c Is TextBox OrElse TypeOf c Is ComboBox).ToList
+        For i As Integer = 0 To values.Length - 1
+            fields(i).Text = values(i)
+        Next
+        CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+    End Sub
+
+    <Theory>
+    <InlineData("CollectErrors", "EXPORT|/tmp/errors.csv|1|;")>
+    <InlineData("StopDaemon", "other|3")>
+    <InlineData("Tracking", "Orders|Intake|2|DONE|Job42|Checked")>
+    <InlineData("TrackingAddGroup", "Orders|Order handling")>
+    <InlineData("CloseHandle", "CUSTOMERS")>
+    <InlineData("rsMoveTo", "CUSTOMERS|Name|Acme")>
+    Public Sub TheCommandFormReturnsItsFieldsInTheEnginesOrder(command As String, fields As String)
+        Manager.Run(Sub()
+                        Dim values() As String = fields.Split("|"c)
+                        Manager.Expect("frmCommand" & command, Sub(f) FillFields(f, values))
+                        Assert.Equal(String.Join(MASTER_SEP_5, values), EditCommand(command, ""))
+
+                        ' Opened again on that data, the fields show it, and OK returns it unchanged.
+                        Manager.Expect("frmCommand" & command, Sub(f) CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick())
+                        Assert.Equal(String.Join(MASTER_SEP_5, values), EditCommand(command, String.Join(MASTER_SEP_5, values)))
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AbortWorkflowTreeOpensNoDialog()
+        Manager.Run(Sub()
+                        Dim captions As Integer = Manager.MessageCaptions.Count
+                        Assert.Equal("", EditCommand("AbortWorkflowTree", ""))
+                        Assert.StartsWith("Abort Workflow Tree:", Manager.MessageCaptions.Last())
+                        Assert.Equal(captions + 1, Manager.MessageCaptions.Count)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The SFTP list dialog: algorithms toggled and set back to their defaults, the data returned on
+    ''' OK in the slots its load reads, and read back by it; Cancel returns nothing.
+    ''' </summary>
+    <Fact>
+    Public Sub TheSftpListFormReturnsItsDataAndReadsItBack()
+        Manager.Run(Sub()
+                        Dim macCount As Integer = modCommonAll.MAClist.Count
+                        Dim checkedAfterToggles As New List(Of Integer)
+                        Manager.Expect("frmCommandFTPlist", Sub(f)
+                                                                Dim form As frmCommandFTPlist = CType(f, frmCommandFTPlist)
+                                                                form.cmbHandle.Text = "LISTING"
+                                                                form.txtHostname.Text = "127.0.0.1"
+                                                                form.txtPassword.Text = "pw"
+                                                                ' The first MAC is on by default: toggling clears all, again sets all.
+                                                                Manager.Click(form.cmdToggleMAC)
+                                                                checkedAfterToggles.Add(form.chkMAC.CheckedIndices.Count)
+                                                                Manager.Click(form.cmdToggleMAC)
+                                                                checkedAfterToggles.Add(form.chkMAC.CheckedIndices.Count)
+                                                                Manager.Click(form.cmdTogglePK)
+                                                                Manager.Click(form.cmdDefaultPK)
+                                                                Manager.Click(form.cmdOk)
+                                                            End Sub)
+                        Dim data As String = EditCommand("SFTPlist", "")
+                        Assert.Equal({0, macCount}, checkedAfterToggles)
+                        Dim slots() As String = Split(data, MASTER_SEP_5)
+                        Assert.Equal({"LISTING", "127.0.0.1", "22", "", "pw_$PW$_"}, slots.Take(5))
+                        Assert.Equal("PASSWORD", slots(16))
+                        Assert.Equal("11111100000000000000000", slots(21))
+                        Assert.Equal(New String("1"c, macCount), slots(23))
+                        Assert.Equal("111111110000000000000", slots(24))
+
+                        Dim shown As String = ""
+                        Manager.Expect("frmCommandFTPlist", Sub(f)
+                                                                Dim form As frmCommandFTPlist = CType(f, frmCommandFTPlist)
+                                                                shown = form.txtHostname.Text & " " & form.chkMAC.CheckedIndices.Count
+                                                                Manager.Click(form.cmdOk)
+                                                            End Sub)
+                        Assert.Equal(data, EditCommand("SFTPlist", data))
+                        Assert.Equal("127.0.0.1 " & macCount, shown)
+
+                        Manager.Expect("frmCommandFTPlist", Sub(f) Manager.Click(CType(f, frmCommandFTPlist).cmdCancel))
+                        Assert.Equal("", EditCommand("SFTPlist", data))
+                    End Sub)
+    End Sub
+
+End Class

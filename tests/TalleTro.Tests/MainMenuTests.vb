@@ -1,0 +1,163 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports MindFusion.Diagramming
+Imports TalleTro
+Imports Xunit
+
+''' <summary>
+''' The main window's menus on an open configuration, clicked as the user clicks them (their Click
+''' events and the handlers joined to them).
+''' </summary>
+Public Class MainMenuTests
+
+    Private Shared ReadOnly Property Main As frmMain
+        Get
+            Return Manager.MainForm
+        End Get
+    End Property
+
+    <Fact>
+    Public Sub CommandsAreCopiedCutAndPastedOnTheDiagram()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Copies")
+                        Dim placed As IconNode = ManagerTests.DropCommand("LogMessage")
+                        Dim count As Func(Of Integer) = Function() Main.diaWorkflow.Nodes.OfType(Of IconNode).Count(Function(n) n.Command = "LogMessage")
+
+                        ' A right click on a command opens the diagram menu for it; its selection enables
+                        ' Cut and Copy while the diagram has the focus (UpdateEditMenu), as in the window shown.
+                        Manager.Raise("diaWorkflow_NodeClicked", New NodeEventArgs(placed, Drawing.PointF.Empty, MouseButtons.Right))
+                        placed.Selected = True
+                        Main.mnuWorkflowCopy.Enabled = True
+                        Manager.Click(Main.mnuWorkflowCopy)
+                        Manager.Click(Main.mnuWorkflowPaste)
+                        Assert.Equal(2, count())
+
+                        ' The pasted copy is the selection: cut it, then paste it back.
+                        Dim copy As IconNode = Main.diaWorkflow.Selection.Items.OfType(Of IconNode).Single()
+                        Assert.NotSame(placed, copy)
+                        Main.mnuWorkflowCut.Enabled = True
+                        Manager.Click(Main.mnuWorkflowCut)
+                        Assert.Equal(1, count())
+                        Manager.Click(Main.mnuWorkflowPaste)
+                        Assert.Equal(2, count())
+                    End Sub)
+    End Sub
+
+    ''' <summary>Disable and enable all workflows; hiding leaves the disabled ones out of the list.</summary>
+    <Fact>
+    Public Sub WorkflowsAreDisabledEnabledAndHidden()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Dim alpha As clsWorkflow = ManagerTests.NewWorkflow("Alpha")
+                        Dim beta As clsWorkflow = ManagerTests.NewWorkflow("Beta")
+
+                        Manager.Click(Main.mnuDisableWorkflows)
+                        Assert.Equal(enumEnabled.eDisabled, alpha.Enabled)
+                        Assert.Equal(enumEnabled.eDisabled, beta.Enabled)
+                        Manager.Click(Main.mnuEnableWorkflows)
+                        Assert.Equal(enumEnabled.eEnabled, alpha.Enabled)
+                        Assert.Equal(enumEnabled.eEnabled, beta.Enabled)
+
+                        Dim item As Func(Of clsWorkflow, ComponentOwl.BetterListView.BetterListViewItem) =
+                            Function(w) Main.myView.Items.Cast(Of ComponentOwl.BetterListView.BetterListViewItem).Single(Function(i) SelectWorkflow(i.Tag.ToString) Is w)
+                        alpha.Enabled = enumEnabled.eDisabled
+                        Manager.Click(Main.mnuWorkflowsHide)
+                        Try
+                            Assert.True(Main.mnuWorkflowsHide.Checked)
+                            Assert.False(item(alpha).Visible)
+                            Assert.True(item(beta).Visible)
+                        Finally
+                            Manager.Click(Main.mnuWorkflowsHide)
+                        End Try
+                        Assert.True(item(alpha).Visible)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ThePropertyGridShowsPasswordsOnlyWhenAsked()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Secrets")
+                        Dim placed As IconNode = ManagerTests.DropCommand("LogMessage")
+                        placed.CommandData = "hello" & MASTER_SEP_5 & "s3cret_$PW$_"
+                        Manager.Raise("diaWorkflow_NodeSelected", New NodeEventArgs(placed))
+                        Assert.Equal({"hello", "{password}"}, Main.selectedProps.Settings)
+
+                        Manager.Click(Main.mnuViewShowPasswords)
+                        Try
+                            Assert.Equal({"hello", "s3cret_$PW$_"}, Main.selectedProps.Settings)
+                        Finally
+                            Manager.Click(Main.mnuViewShowPasswords)
+                        End Try
+                        Assert.Equal({"hello", "{password}"}, Main.selectedProps.Settings)
+                    End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FindListsTheConfigurationThatMatches()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Manager.Click(Main.mnuToolsFind)
+                        Dim search As frmSearch = Global.TalleTro.My.MyProject.Forms.frmSearch
+                        Try
+                            Assert.True(search.Visible)
+                            search.txtSearch.Text = "FileScanTitle=T.st"
+                            Manager.Click(search.cmdFind)
+                            Assert.Equal(gInifile, search.listResults.Items.Cast(Of ComponentOwl.BetterListView.BetterListViewItem).Single().Tag)
+
+                            search.txtSearch.Text = "NoSuchSetting"
+                            Manager.Click(search.cmdFind)
+                            Assert.Empty(search.listResults.Items)
+                        Finally
+                            Manager.Click(search.cmdClose)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The status refresh (timer, then its background pass): no daemon service runs here, so each
+    ''' daemon shows as not running and the open daemon can be started, not stopped.
+    ''' </summary>
+    <Fact>
+    Public Sub TheStatusRefreshShowsTheDaemonsStopped()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Main.tsMainServiceStop.Enabled = True
+                        Manager.Raise("tmrStatusRefresh_Tick", EventArgs.Empty)
+                        Dim until As Date = Date.Now.AddSeconds(30)
+                        Do Until Main.tmrStatusRefresh.Enabled OrElse Date.Now > until
+                            Application.DoEvents()
+                        Loop
+                        Assert.Equal(Drawing.Color.Red, Main.statusDaemons.Items(0).BackColor)
+                        Assert.Equal(Drawing.Color.Red, Main.statusDaemons.Items(gInfo.NumDaemons - 1).BackColor)
+                        Assert.True(Main.tsMainServiceStart.Enabled)
+                        Assert.Equal("Start Daemon", Main.tsMainServiceStart.ToolTipText)
+                        Assert.False(Main.tsMainServiceStop.Enabled)
+                    End Sub)
+    End Sub
+
+    ''' <summary>"Save As (old format)": the configuration saved, and a copy with the old separators.</summary>
+    <Fact>
+    Public Sub SaveAsOldFormatWritesTheOldSeparators()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Legacy")
+                        Dim placed As IconNode = ManagerTests.DropCommand("LogMessage")
+                        placed.CommandData = "first" & MASTER_SEP_5 & "second"
+                        SaveDiagram()
+
+                        Dim target As String = Path.Combine(Manager.InstallDir, "Config", "old-format.ini")
+                        File.Delete(target)
+                        Manager.Expect("DialogForm", Sub(f) Manager.ChooseFile(f, target))
+                        Manager.Click(Main.mnuFileSaveAsOld)
+
+                        Assert.Contains("first|-2-|second", File.ReadAllText(gInifile, Text.Encoding.Default))
+                        Dim old As String = File.ReadAllText(target, Text.Encoding.Default)
+                        Assert.Contains("[Legacy]", old)
+                        Assert.Contains("first]~[second", old)
+                        Assert.DoesNotContain("|-2-|", old)
+                    End Sub)
+    End Sub
+
+End Class
