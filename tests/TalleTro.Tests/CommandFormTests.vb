@@ -14,7 +14,7 @@ Public Class CommandFormTests
         For i As Integer = 0 To values.Length - 1
             fields(i).Text = values(i)
         Next
-        CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick()
+        Manager.Fill(f)
     End Sub
 
     <Theory>
@@ -31,7 +31,7 @@ Public Class CommandFormTests
                         Assert.Equal(String.Join(MASTER_SEP_5, values), EditCommand(command, ""))
 
                         ' Opened again on that data, the fields show it, and OK returns it unchanged.
-                        Manager.Expect("frmCommand" & command, Sub(f) CType(f.Controls.Find("cmdOk", True)(0), Button).PerformClick())
+                        Manager.Expect("frmCommand" & command, Sub(f) Manager.Fill(f))
                         Assert.Equal(String.Join(MASTER_SEP_5, values), EditCommand(command, String.Join(MASTER_SEP_5, values)))
                     End Sub)
     End Sub

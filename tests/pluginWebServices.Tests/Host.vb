@@ -21,9 +21,9 @@ Friend Module Host
         ' The Glacier stand-in, like the SDK, finds the endpoint in the environment.
         If Environment.GetEnvironmentVariable("AWS_ENDPOINT_URL") Is Nothing Then Environment.SetEnvironmentVariable("AWS_ENDPOINT_URL", MotoUrl)
         Dim plugin As New pluginWebServices.comClass
-        plugin.Settings = Settings()
-        plugin.SettingsDB = SettingsDB()
-        plugin.SettingsRuntime = SettingsRuntime()
+        plugin.Settings = EngineTables.Settings(LogDir)
+        plugin.SettingsDB = EngineTables.SettingsDB()
+        plugin.SettingsRuntime = EngineTables.SettingsRuntime()
         pluginWebServices.modCommon.gCommandName = command
         pluginWebServices.modCommon.gError = False
         pluginWebServices.modCommon.gUpdatedVariables.Rows.Clear()
@@ -60,44 +60,4 @@ Friend Module Host
         Return prefix & "-" & Guid.NewGuid().ToString("N").Substring(0, 12)
     End Function
 
-    Private Function Settings() As DataTable
-        Dim t As New DataTable
-        For Each c As String In {"Instance", "Pool", "AllLog", "LogDirectory", "ACRlist"}
-            t.Columns.Add(c, GetType(String))
-        Next
-        For Each c As String In {"BackgroundLogging", "ACR", "LogAll", "AllowAddVar", "AllowAddSharedVar"}
-            t.Columns.Add(c, GetType(Boolean))
-        Next
-        t.Rows.Add(t.NewRow)
-        t.Rows(0)("Instance") = "1" : t.Rows(0)("Pool") = "" : t.Rows(0)("AllLog") = "All.log" : t.Rows(0)("LogDirectory") = LogDir
-        t.Rows(0)("ACRlist") = "" : t.Rows(0)("BackgroundLogging") = False : t.Rows(0)("ACR") = False : t.Rows(0)("LogAll") = False
-        t.Rows(0)("AllowAddVar") = True : t.Rows(0)("AllowAddSharedVar") = True
-        Return t
-    End Function
-
-    Private Function SettingsDB() As DataTable
-        Dim t As New DataTable
-        t.Columns.Add("MonitorWarning", GetType(Boolean)) : t.Columns.Add("MonitorError", GetType(Boolean))
-        t.Columns.Add("Title", GetType(String)) : t.Columns.Add("LogErrors", GetType(Boolean)) : t.Columns.Add("DBlogConfig", GetType(String))
-        t.Rows.Add(False, False, "", False, "")
-        Return t
-    End Function
-
-    Private Function SettingsRuntime() As DataTable
-        Dim t As New DataTable
-        For Each c As String In {"EnableLogging", "AutoLog", "PostRecordDataSet", "PostRecordData", "CollectErrors", "SetupCanceled", "DBO", "Log2Database"}
-            t.Columns.Add(c, GetType(Boolean))
-        Next
-        For Each c As String In {"RecordDataSetName", "RecordDataName", "RecordDataTableName", "ErrorList", "ErrorMessage", "SetupData", "WorkflowName", "WorkflowID", "PresetList", "LogTable"}
-            t.Columns.Add(c, GetType(String))
-        Next
-        t.Columns.Add("ErrorCounter", GetType(Short))
-        Dim r As DataRow = t.NewRow
-        For Each c As DataColumn In t.Columns
-            r(c) = If(c.DataType Is GetType(Boolean), CObj(False), If(c.DataType Is GetType(Short), CObj(0S), CObj("")))
-        Next
-        r("EnableLogging") = True : r("AutoLog") = True : r("WorkflowName") = "Tests" : r("WorkflowID") = "1"
-        t.Rows.Add(r)
-        Return t
-    End Function
 End Module
