@@ -42,4 +42,10 @@ Module Handler
         Return list
 	End Function
 
+    ' A database field as text: Null (DBNull or Nothing) becomes "".
+    Public Function NZS(ByVal value As Object) As String
+        If value Is Nothing OrElse IsDBNull(value) Then Return ""
+        Return value.ToString
+    End Function
+
 End Module

@@ -12,7 +12,7 @@ Public Class clsTFTP
         Try
             byteReceived = e.BytesTransferred
         Catch ex As Exception
-            LogMessage(">>> ERROR in OnBytesTransferredHandler: " & ex.Message, LogMessageEnum.eError)
+            LogMessage(">>> ERROR in OnBytesTransferredHandler: " & ex.Message, LogMessageEnum.eError, True)
         End Try
     End Sub
 End Class

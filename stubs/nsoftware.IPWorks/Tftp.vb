@@ -13,6 +13,12 @@ Namespace nsoftware.IPWorks
     Public Class Tftp
         Implements IDisposable
         Public Event OnEndTransfer(sender As Object, e As TftpEndTransferEventArgs)
+        ''' <summary>Raised after each DATA block with the bytes moved so far.</summary>
+        Public Event BytesTransferred(sender As Object, e As BytesTransferredEventArgs)
+        Public Class BytesTransferredEventArgs
+            Inherits EventArgs
+            Public Property BytesTransferred As Long
+        End Class
         ''' <summary>The server, "host" or "host:port" (port 69 unless given).</summary>
         Public Property TFTPServer As String = ""
         Public Property LocalFile As String = ""
@@ -82,12 +88,15 @@ Namespace nsoftware.IPWorks
 
                     If opcode = 1 Then
                         receive(reply.Skip(4).ToArray(), reply.Length - 4)
+                        offset += reply.Length - 4
+                        RaiseEvent BytesTransferred(Me, New BytesTransferredEventArgs With {.BytesTransferred = offset})
                         packet = New Byte() {0, 4, reply(2), reply(3)}
                         If reply.Length - 4 < 512 Then
                             udp.Send(packet, packet.Length, peer)
                             Exit Do
                         End If
                     Else
+                        If block > 0 Then RaiseEvent BytesTransferred(Me, New BytesTransferredEventArgs With {.BytesTransferred = offset})
                         If block > 0 AndAlso lastSize < 512 Then Exit Do
                         Dim size As Integer = Math.Min(512, send.Length - offset)
                         lastSize = size
