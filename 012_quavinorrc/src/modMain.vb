@@ -866,12 +866,12 @@ Module modMain
         Try
             Dim searcher As New ManagementObjectSearcher("Select SerialNumber FROM Win32_BaseBoard")
             For Each wmi As ManagementObject In searcher.Get
-                Return wmi("SerialNumber").ToString & SystemInformation.ComputerName
+                Return wmi("SerialNumber").ToString & SystemInformation.ComputerName.ToUpper
             Next
         Catch ex As Exception
 
         End Try
-        Return SystemInformation.ComputerName
+        Return SystemInformation.ComputerName.ToUpper
     End Function
 
     Private Function IsHostReachable(ByVal strServer As String, ByVal strPort As String) As Boolean

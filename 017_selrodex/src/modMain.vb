@@ -277,9 +277,9 @@ Module modMain
             For Each info As Management.ManagementObject In search.Get()
                 bSn = info("SerialNumber").ToString()
             Next
-            Return bSn & Environment.MachineName
+            Return bSn & Environment.MachineName.ToUpper
         Catch ex As Exception
-            GetMachineID = Environment.MachineName
+            GetMachineID = Environment.MachineName.ToUpper
         End Try
     End Function
 

@@ -1124,9 +1124,9 @@ Module modMain
                 machineID = mItm("SerialNumber").ToString
             Next
 
-            Return machineID + Environment.MachineName
+            Return machineID + Environment.MachineName.ToUpper
         Catch ex As Exception
-            Return Environment.MachineName
+            Return Environment.MachineName.ToUpper
         End Try
     End Function
 

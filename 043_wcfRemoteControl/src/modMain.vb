@@ -156,12 +156,12 @@ Partial Module modMain
     Friend Function GetMachineID() As String
         Try
             For Each queryObj As ManagementObject In New ManagementObjectSearcher("Select SerialNumber FROM Win32_BaseBoard").Get
-                Return queryObj("SerialNumber").ToString & Windows.Forms.SystemInformation.ComputerName
+                Return queryObj("SerialNumber").ToString & Windows.Forms.SystemInformation.ComputerName.ToUpper
             Next
         Catch ex As Exception
         End Try
 
-        Return Windows.Forms.SystemInformation.ComputerName
+        Return Windows.Forms.SystemInformation.ComputerName.ToUpper
     End Function
 
 #Region "Accounts"

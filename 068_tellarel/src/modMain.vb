@@ -1124,11 +1124,11 @@ Module modMain
             Next
             ' The string passed as the decryption key depends on the baseboard serial and the
             ' machine name. If several boards are returned, the last one wins.
-            Return strSerial & System.Environment.MachineName
+            Return strSerial & System.Environment.MachineName.ToUpper
         Catch ex As Exception
             ' When WMI fails, the key is the machine name alone, which differs from the normal
             ' key.
-            Return System.Environment.MachineName
+            Return System.Environment.MachineName.ToUpper
         End Try
     End Function
 

@@ -71,6 +71,14 @@ Namespace Global.System.ServiceProcess
             service.InvokeMethod("StopService", Nothing)
         End Sub
 
+        ''' <summary>A mono-service process depends on no other service; a service that does not run is not found.</summary>
+        Public ReadOnly Property ServicesDependedOn As ServiceController()
+            Get
+                If Find() Is Nothing Then Throw New InvalidOperationException("Service " & ServiceName & " was not found on computer '" & MachineName & "'.")
+                Return {}
+            End Get
+        End Property
+
         Public Shared Function GetServices(machineName As String) As ServiceController()
             CheckMachine(machineName)
             Return Services("").Select(Function(s) New ServiceController(s("Name").ToString(), machineName)).ToArray()

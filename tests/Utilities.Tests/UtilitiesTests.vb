@@ -61,11 +61,11 @@ Public Class UtilitiesTests
 
     <Fact>
     Public Sub RollbackRemovesTheShortcutAndDecryptsTheConfiguration()
-        ' The daemon configuration is encrypted with the machine ID, which is the computer name
-        ' where the baseboard serial cannot be read; the shared ini is left plain.
+        ' The daemon configuration is encrypted with the machine ID, which is the computer name in
+        ' upper case where the baseboard serial cannot be read; the shared ini is left plain.
         Dim strDaemon As String = ";" & vbNewLine & "[Settings]" & vbNewLine & "Name=Daemon 01"
         Dim strShared As String = ";" & vbNewLine & "[Shared]"
-        File.WriteAllText(Path.Combine(installDir, "Config", "quavinor1.ini"), newEncrypt(strDaemon, Environment.MachineName), Text.Encoding.Default)
+        File.WriteAllText(Path.Combine(installDir, "Config", "quavinor1.ini"), newEncrypt(strDaemon, Environment.MachineName.ToUpper), Text.Encoding.Default)
         File.WriteAllText(Path.Combine(installDir, "Config", "obterel5shared.ini"), strShared, Text.Encoding.Default)
         File.WriteAllText(shortcut, "")
 

@@ -19,6 +19,8 @@ Public Class ServiceFixture
     Friend ReadOnly Port As String = If(Environment.GetEnvironmentVariable("RC043_PORT"), "18012")
     Friend ReadOnly Info As New ProductInfo
     Friend ReadOnly SharedIni As String
+    ''' <summary>The machine key as the engine and the manager make it (032/003 GetComputerID): the board's serial number, if any, and the host's name in upper case.</summary>
+    Friend ReadOnly MachineKey As String = Windows.Forms.SystemInformation.ComputerName.ToUpper
     Friend Server As IwcfRemoteControl
     Friend SessionID As String
     Friend ServerKey As String
@@ -34,7 +36,12 @@ Public Class ServiceFixture
         Directory.CreateDirectory(Path.Combine(Bin, "Logging"))
         File.WriteAllText(Path.Combine(Bin, "Config", Info.SharedIni), SharedIni, Text.Encoding.Default)
         savedPort = SetRegistry("RemoteControl", "Port", Port)
-        savedAdmin = SetRegistry("Manager", "AdminPassword", EncryptString128Bit(AdminPassword, "AdminPassword" & GetMachineID()))
+        For Each board As Management.ManagementObject In New Management.ManagementObjectSearcher("Select SerialNumber FROM Win32_BaseBoard").Get
+            MachineKey = board("SerialNumber").ToString & MachineKey
+            Exit For
+        Next
+        ' The admin password as the manager sets it (003 frmMain.17).
+        savedAdmin = SetRegistry("Manager", "AdminPassword", EncryptString128Bit(AdminPassword, "AdminPassword" & MachineKey))
 
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Bin, "quavinorrc.TestHost.exe") & """")
         start.UseShellExecute = False

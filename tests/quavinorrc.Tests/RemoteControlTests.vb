@@ -48,9 +48,9 @@ Public Class RemoteControlTests
 
         Dim changed As String = text & "AUTOBACKUP=False" & vbCrLf
         Assert.Equal("1", rc.Server.Task(rc.SessionID, "saveconfiguration", "shared", changed))
-        ' Stored encrypted with the server's key, and handed out again as saved.
+        ' Stored encrypted with the machine key the engine reads it with, and handed out again as saved.
         Assert.NotEqual(";", File.ReadAllLines(ini, Encoding.Default)(0))
-        Assert.Equal(changed, newDecrypt(File.ReadAllText(ini, Encoding.Default), rc.ServerKey))
+        Assert.Equal(changed, newDecrypt(File.ReadAllText(ini, Encoding.Default), rc.MachineKey))
         Assert.Equal(changed, newDecrypt(rc.Server.Task(rc.SessionID, "downloadconfiguration", "shared"), rc.ServerKey))
         ' A daemon without a configuration file gives nothing.
         Assert.Equal("", rc.Server.Task(rc.SessionID, "downloadconfiguration", "9"))
