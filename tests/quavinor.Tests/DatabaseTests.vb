@@ -114,4 +114,39 @@ Public Class DatabaseTests
         Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).First().ErrorCounter)
     End Sub
 
+    ''' <summary>
+    ''' Mono has no OLE DB: an Excel workbook that needs converting and an Access open fail, are logged, and the
+    ''' workflow goes on. The dropped connection's finalizer throws; the engine's config (its
+    ''' legacyUnhandledExceptionPolicy) keeps the process alive, so the test also runs in xunit's own runner,
+    ''' whose config lacks the CI runner's setting.
+    ''' </summary>
+    <Fact>
+    Public Sub FailingOleDbOpenIsLoggedAndTheWorkflowGoesOn()
+        Dim dir As String = NewDir("oledb")
+        Dim access As String() = Enumerable.Repeat("", 19).ToArray()
+        access(0) = "ACC" : access(2) = "30" : access(3) = "60" : access(4) = "ACCESS" : access(18) = Path.Combine(dir, "none.mdb")
+        Load(Workflow("OleDb", 14, "TIME", "60", "",
+                      Cmd("ExportXLS2CSV", Path.Combine(dir, "missing.xls"), Path.Combine(dir, "out.csv"), "1", "0", "", "", "", "0", "0", "0", "0", "", "0", ""),
+                      Cmd("OpenDatabase", access),
+                      Cmd("Write2File", Path.Combine(dir, "after.txt"), "after", "0", "0", "1", "")),
+             "", registered:={"pluginCore", "pluginFile"})
+        Assert.True(Run("OleDb"))
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Assert.True(File.Exists(Path.Combine(dir, "after.txt")))
+        Assert.Contains(">>> ERROR in ConvertFile:", WorkflowLog(14, "OleDb"))
+        Assert.Contains(">>> ERROR in OpenDatabase: could not open [ACC]", WorkflowLog(14, "OleDb"))
+        If Environment.GetEnvironmentVariable("QUAVINOR_TESTS_CHILD") = "1" Then Return
+        Dim runner As String = Path.Combine(If(Environment.GetEnvironmentVariable("NUGET_PACKAGES"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".nuget", "packages")), "xunit.runner.console", "2.9.3", "tools", "net48", "xunit.console.exe")
+        Dim start As New ProcessStartInfo("mono", """" & runner & """ """ & GetType(DatabaseTests).Assembly.Location & """ -method " & GetType(DatabaseTests).FullName & ".FailingOleDbOpenIsLoggedAndTheWorkflowGoesOn")
+        start.UseShellExecute = False
+        start.RedirectStandardOutput = True
+        start.EnvironmentVariables("QUAVINOR_TESTS_CHILD") = "1"
+        start.EnvironmentVariables("TMPDIR") = dir
+        Using child As Process = Process.Start(start)
+            Dim output As String = child.StandardOutput.ReadToEnd()
+            child.WaitForExit()
+            Assert.True(child.ExitCode = 0, output)
+        End Using
+    End Sub
+
 End Class
