@@ -74,11 +74,45 @@ Partial Module modCommonDaemons
         WriteTrackingLog(gActiveWorkflow.TrackingGroup, gActiveWorkflow.TrackingFlow, CInt(Val(gActiveWorkflow.TrackingStep)), strStatus, strMessage, IO.Path.Combine(strJobPath, strJobName))
     End Sub
 
+    ''' <summary>
+    ''' The rows of a SELECT whose values are given apart from the text, as dbExecute takes them: parameters
+    ''' where the driver has a connection, quoted literals on the file-based ones; no rows when it fails.
+    ''' </summary>
+    Private Function dbSelect(db As clsDatabase, sql As String, ParamArray values() As Object) As DataTable
+        Dim con As Common.DbConnection = Nothing
+        Dim positional As Boolean = False
+        Select Case db.dbDriver
+            Case DatabaseDriver.dbSQLserver : con = db.dbCONsqlserver.Connection
+            Case DatabaseDriver.dbMYSQL : con = db.dbCONmysql.Connection
+            Case DatabaseDriver.dbOdbc : con = db.dbCONodbc.Connection : positional = True
+            Case DatabaseDriver.dbOLEDB : con = db.dbCONoledb.Connection : positional = True
+            Case DatabaseDriver.dbOracleMS : con = db.dbCONoracleMS.Connection : positional = True
+            Case DatabaseDriver.dbOracleOLEDB : con = db.dbCONoracleOLEDB.Connection : positional = True
+        End Select
+        If con Is Nothing Then
+            Return If(db.Query(String.Format(sql, values.Select(Function(v) CObj("'" & DR(Convert.ToString(v)) & "'")).ToArray())), db.ReadDataset.Tables(0), New DataTable)
+        End If
+        Using cmd As Common.DbCommand = con.CreateCommand()
+            Dim marks(values.Length - 1) As Object
+            For i As Integer = 0 To values.Length - 1
+                Dim p As Common.DbParameter = cmd.CreateParameter()
+                p.ParameterName = "@p" & i.ToString
+                p.Value = If(values(i), DBNull.Value)
+                cmd.Parameters.Add(p)
+                marks(i) = If(positional, "?", p.ParameterName)
+            Next
+            cmd.CommandText = String.Format(sql, marks)
+            Dim rows As New DataTable
+            rows.Load(cmd.ExecuteReader())
+            Return rows
+        End Using
+    End Function
+
     Private Sub WriteTrackingLog(strGroup As String, strFlow As String, iStep As Integer, strStatus As String, strMessage As String, strJobName As String)
         Try
             Dim db As clsDatabase = gDatabase("WEB")
             Dim stepCol As String = "colStep" & Math.Max(1, Math.Min(25, iStep)).ToString
-            If db.Query("SELECT colID FROM WEB_LOG WHERE colGroup='" & DR(strGroup) & "' AND colFlow='" & DR(strFlow) & "' AND colJobName='" & DR(strJobName) & "'") AndAlso db.ReadDataset.Tables.Count > 0 AndAlso db.ReadDataset.Tables(0).Rows.Count > 0 Then
+            If dbSelect(db, "SELECT colID FROM WEB_LOG WHERE colGroup={0} AND colFlow={1} AND colJobName={2}", strGroup, strFlow, strJobName).Rows.Count > 0 Then
                 dbExecute(db, "UPDATE WEB_LOG SET colStatus={0},colProgress={1}," & stepCol & "Timestamp={2}," & stepCol & "Info={3},colJobDone={4} WHERE colGroup={5} AND colFlow={6} AND colJobName={7}",
                           strStatus, strMessage, Now, strMessage, If(strStatus.ToUpper = "DONE", 1, 0), strGroup, strFlow, strJobName)
             Else
@@ -101,9 +135,9 @@ Partial Module modCommonDaemons
         Try
             Dim db As clsDatabase = gDatabase("WEB")
             Dim flow As String = "Daemon" & dInstance.PadLeft(2, "0"c)
-            Dim sql As String = "UPDATE WEB_STEPS SET colStatus={0},colBusy={1}" & If(iQueue >= 0, ",colQueue=" & iQueue.ToString, "") & If(bFinished, ",colLastFinished={4}", "") & " WHERE colGroup={2} AND colFlow={3} AND colServer={5}"
+            Dim sql As String = "UPDATE WEB_STEPS SET colStatus={0},colBusy={1}" & If(iQueue >= 0, ",colQueue={7}", "") & If(bFinished, ",colLastFinished={4}", "") & " WHERE colGroup={2} AND colFlow={3} AND colServer={5}"
             If myWorkflow IsNot Nothing Then sql &= " AND colWorkflow={6}"
-            dbExecute(db, sql, strStatus, CInt(Val(strBusy)), SYSTEM_TRACKING, flow, Now.ToString("yyyy-MM-dd HH:mm:ss"), My.Computer.Name, If(myWorkflow Is Nothing, "", myWorkflow.Name))
+            dbExecute(db, sql, strStatus, CInt(Val(strBusy)), SYSTEM_TRACKING, flow, Now.ToString("yyyy-MM-dd HH:mm:ss"), My.Computer.Name, If(myWorkflow Is Nothing, "", myWorkflow.Name), iQueue)
         Catch ex As Exception
             LogMessage(">>> ERROR in TrackingUpdateStatusSteps: " & ex.Message, LogMessageEnum.eError, True)
         Finally
@@ -134,7 +168,7 @@ Partial Module modCommonDaemons
             Next
             If gConfiguration.AutoTracking Then
                 Dim flow As String = "Daemon" & dInstance.PadLeft(2, "0"c)
-                If Not db.Query("SELECT colName FROM WEB_GROUPS WHERE colName='" & SYSTEM_TRACKING & "'") OrElse db.ReadDataset.Tables(0).Rows.Count = 0 Then
+                If dbSelect(db, "SELECT colName FROM WEB_GROUPS WHERE colName={0}", SYSTEM_TRACKING).Rows.Count = 0 Then
                     dbExecute(db, "INSERT INTO WEB_GROUPS (colName,colDescription) VALUES ({0},{1})", SYSTEM_TRACKING, "System Tracking")
                 End If
                 dbExecute(db, "DELETE FROM WEB_STEPS WHERE colGroup={0} AND colFlow={1} AND colServer={2}", SYSTEM_TRACKING, flow, My.Computer.Name)

@@ -86,17 +86,22 @@ Public Class DatabaseTests
     ''' <summary>A tracking flow added and updated in the WEB database (its tables made in MariaDB beforehand).</summary>
     <Fact>
     Public Sub TrackingFlowAddedAndUpdated()
-        MySqlRun("DROP TABLE IF EXISTS WEB_FLOWS", "DROP TABLE IF EXISTS WEB_STEPS",
+        MySqlRun("DROP TABLE IF EXISTS WEB_FLOWS", "DROP TABLE IF EXISTS WEB_STEPS", "DROP TABLE IF EXISTS WEB_LOG",
+                 "CREATE TABLE WEB_LOG (colID int, colTimestamp datetime, colServer varchar(25), colDaemon int, colGroup varchar(50), colFlow varchar(200), colJobName varchar(1024), colStatus varchar(50), colProgress varchar(1024), colJobDone int, colStep1Timestamp datetime, colStep1Info varchar(1024), colStep2Timestamp datetime, colStep2Info varchar(1024))",
                  "CREATE TABLE WEB_FLOWS (colEnabled int, colServer varchar(20), colName varchar(200), colDescription varchar(1024), colGroup varchar(50), colSteps int, colStatus varchar(50), colDeleteJobs int, colQueueProgress int)",
                  "CREATE TABLE WEB_STEPS (colGroup varchar(50), colFlow varchar(200), colStep int, colDescription varchar(1024), colServer varchar(50), colDaemon int, colWorkflow varchar(200), colQueueProgress int, colQueue int, colBusy int, colStatus varchar(50), colDaemonStatus int, colLastFinished varchar(20))")
         Load(Workflow("Tracked", 12, "TIME", "60", "",
                       Cmd("TrackingAddFlow", "Orders", "Intake", "Order intake", "2", "0", "1" & MASTER_SEP_A & "Receive]#[2" & MASTER_SEP_A & "Book]#["),
                       Cmd("TrackingUpdateStep", "Orders", "Intake", "BUSY", "50", "2", "", "4"),
-                      Cmd("TrackingUpdateFlow", "Orders", "Intake", "BUSY", "50", "")),
+                      Cmd("TrackingUpdateFlow", "Orders", "Intake", "BUSY", "50", ""),
+                      Cmd("TrackingUpdateJob", "Orders", "Intake", "1", "BUSY", "received", "in\order 7's.pdf"),
+                      Cmd("TrackingUpdateJob", "Orders", "Intake", "2", "DONE", "booked", "in\order 7's.pdf")),
              "[DATABASES]" & vbCrLf & MariaDb("WEB"))
         Assert.True(Run("Tracked"))
         Assert.Equal("1 BUSY 50 2", MySqlScalar("SELECT CONCAT_WS(' ', colEnabled, colStatus, colQueueProgress, colSteps) FROM WEB_FLOWS WHERE colGroup='Orders' AND colName='Intake'").ToString())
         Assert.Equal("1:Receive:STOPPED, 2:Book:BUSY:4", MySqlScalar("SELECT GROUP_CONCAT(CONCAT_WS(':', colStep, colDescription, colStatus, colQueue) ORDER BY colStep SEPARATOR ', ') FROM WEB_STEPS WHERE colFlow='Intake'").ToString())
+        ' one WEB_LOG line per job: the second step finds the job's line by its name (a backslash and a quote in it)
+        Assert.Equal("1 in\order 7's.pdf received booked 1", MySqlScalar("SELECT CONCAT_WS(' ', COUNT(*), MAX(colJobName), MAX(colStep1Info), MAX(colStep2Info), MAX(colJobDone)) FROM WEB_LOG").ToString())
     End Sub
 
     ''' <summary>A query the database refuses is an error of the workflow; the workflow goes on.</summary>
