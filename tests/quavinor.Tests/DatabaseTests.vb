@@ -86,17 +86,22 @@ Public Class DatabaseTests
     ''' <summary>A tracking flow added and updated in the WEB database (its tables made in MariaDB beforehand).</summary>
     <Fact>
     Public Sub TrackingFlowAddedAndUpdated()
-        MySqlRun("DROP TABLE IF EXISTS WEB_FLOWS", "DROP TABLE IF EXISTS WEB_STEPS",
+        MySqlRun("DROP TABLE IF EXISTS WEB_FLOWS", "DROP TABLE IF EXISTS WEB_STEPS", "DROP TABLE IF EXISTS WEB_LOG",
+                 "CREATE TABLE WEB_LOG (colID int, colTimestamp datetime, colServer varchar(25), colDaemon int, colGroup varchar(50), colFlow varchar(200), colJobName varchar(1024), colStatus varchar(50), colProgress varchar(1024), colJobDone int, colStep1Timestamp datetime, colStep1Info varchar(1024), colStep2Timestamp datetime, colStep2Info varchar(1024))",
                  "CREATE TABLE WEB_FLOWS (colEnabled int, colServer varchar(20), colName varchar(200), colDescription varchar(1024), colGroup varchar(50), colSteps int, colStatus varchar(50), colDeleteJobs int, colQueueProgress int)",
                  "CREATE TABLE WEB_STEPS (colGroup varchar(50), colFlow varchar(200), colStep int, colDescription varchar(1024), colServer varchar(50), colDaemon int, colWorkflow varchar(200), colQueueProgress int, colQueue int, colBusy int, colStatus varchar(50), colDaemonStatus int, colLastFinished varchar(20))")
         Load(Workflow("Tracked", 12, "TIME", "60", "",
                       Cmd("TrackingAddFlow", "Orders", "Intake", "Order intake", "2", "0", "1" & MASTER_SEP_A & "Receive]#[2" & MASTER_SEP_A & "Book]#["),
                       Cmd("TrackingUpdateStep", "Orders", "Intake", "BUSY", "50", "2", "", "4"),
-                      Cmd("TrackingUpdateFlow", "Orders", "Intake", "BUSY", "50", "")),
+                      Cmd("TrackingUpdateFlow", "Orders", "Intake", "BUSY", "50", ""),
+                      Cmd("TrackingUpdateJob", "Orders", "Intake", "1", "BUSY", "received", "in\order 7's.pdf"),
+                      Cmd("TrackingUpdateJob", "Orders", "Intake", "2", "DONE", "booked", "in\order 7's.pdf")),
              "[DATABASES]" & vbCrLf & MariaDb("WEB"))
         Assert.True(Run("Tracked"))
         Assert.Equal("1 BUSY 50 2", MySqlScalar("SELECT CONCAT_WS(' ', colEnabled, colStatus, colQueueProgress, colSteps) FROM WEB_FLOWS WHERE colGroup='Orders' AND colName='Intake'").ToString())
         Assert.Equal("1:Receive:STOPPED, 2:Book:BUSY:4", MySqlScalar("SELECT GROUP_CONCAT(CONCAT_WS(':', colStep, colDescription, colStatus, colQueue) ORDER BY colStep SEPARATOR ', ') FROM WEB_STEPS WHERE colFlow='Intake'").ToString())
+        ' one WEB_LOG line per job: the second step finds the job's line by its name (a backslash and a quote in it)
+        Assert.Equal("1 in\order 7's.pdf received booked 1", MySqlScalar("SELECT CONCAT_WS(' ', COUNT(*), MAX(colJobName), MAX(colStep1Info), MAX(colStep2Info), MAX(colJobDone)) FROM WEB_LOG").ToString())
     End Sub
 
     ''' <summary>A query the database refuses is an error of the workflow; the workflow goes on.</summary>
@@ -112,6 +117,41 @@ Public Class DatabaseTests
         Assert.True(File.Exists(Path.Combine(dir, "after.txt")))
         Assert.Contains("[2][WF013] >>> ERROR in QueryDatabase:", WorkflowLog(13, "BadQuery"))
         Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).First().ErrorCounter)
+    End Sub
+
+    ''' <summary>
+    ''' Mono has no OLE DB: an Excel workbook that needs converting and an Access open fail, are logged, and the
+    ''' workflow goes on. The dropped connection's finalizer throws; the engine's config (its
+    ''' legacyUnhandledExceptionPolicy) keeps the process alive, so the test also runs in xunit's own runner,
+    ''' whose config lacks the CI runner's setting.
+    ''' </summary>
+    <Fact>
+    Public Sub FailingOleDbOpenIsLoggedAndTheWorkflowGoesOn()
+        Dim dir As String = NewDir("oledb")
+        Dim access As String() = Enumerable.Repeat("", 19).ToArray()
+        access(0) = "ACC" : access(2) = "30" : access(3) = "60" : access(4) = "ACCESS" : access(18) = Path.Combine(dir, "none.mdb")
+        Load(Workflow("OleDb", 14, "TIME", "60", "",
+                      Cmd("ExportXLS2CSV", Path.Combine(dir, "missing.xls"), Path.Combine(dir, "out.csv"), "1", "0", "", "", "", "0", "0", "0", "0", "", "0", ""),
+                      Cmd("OpenDatabase", access),
+                      Cmd("Write2File", Path.Combine(dir, "after.txt"), "after", "0", "0", "1", "")),
+             "", registered:={"pluginCore", "pluginFile"})
+        Assert.True(Run("OleDb"))
+        GC.Collect() : GC.WaitForPendingFinalizers()
+        Assert.True(File.Exists(Path.Combine(dir, "after.txt")))
+        Assert.Contains(">>> ERROR in ConvertFile:", WorkflowLog(14, "OleDb"))
+        Assert.Contains(">>> ERROR in OpenDatabase: could not open [ACC]", WorkflowLog(14, "OleDb"))
+        If Environment.GetEnvironmentVariable("QUAVINOR_TESTS_CHILD") = "1" Then Return
+        Dim runner As String = Path.Combine(If(Environment.GetEnvironmentVariable("NUGET_PACKAGES"), Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), ".nuget", "packages")), "xunit.runner.console", "2.9.3", "tools", "net48", "xunit.console.exe")
+        Dim start As New ProcessStartInfo("mono", """" & runner & """ """ & GetType(DatabaseTests).Assembly.Location & """ -method " & GetType(DatabaseTests).FullName & ".FailingOleDbOpenIsLoggedAndTheWorkflowGoesOn")
+        start.UseShellExecute = False
+        start.RedirectStandardOutput = True
+        start.EnvironmentVariables("QUAVINOR_TESTS_CHILD") = "1"
+        start.EnvironmentVariables("TMPDIR") = dir
+        Using child As Process = Process.Start(start)
+            Dim output As String = child.StandardOutput.ReadToEnd()
+            child.WaitForExit()
+            Assert.True(child.ExitCode = 0, output)
+        End Using
     End Sub
 
 End Class
