@@ -1,4 +1,4 @@
-<%@ Page Language="C#" AutoEventWireup="false" CodeFile="install.aspx.cs" Inherits="Install" %>
+<%@ Page Language="C#" AutoEventWireup="false" Inherits="Install" %>
 <%@ Register Assembly="AjaxControlToolkit" Namespace="AjaxControlToolkit" TagPrefix="cc1" %>
 <html>
 <head runat="server">

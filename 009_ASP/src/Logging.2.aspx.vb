@@ -79,7 +79,7 @@ Public Class Logging
                 chkRefresh.Checked = (ConfigurationManager.AppSettings("ViewLogfilesAutoRefresh") = "1")
                 tmrRefresh.Enabled = chkRefresh.Checked
                 chkCompleteFile.Checked = (ConfigurationManager.AppSettings("LoggingLoadCompleteFile") = "1")
-                If cmbFontSize.Items.FindByText(ConfigurationManager.AppSettings("LoggingDefaultFontSize") & "") IsNot Nothing Then
+                If cmbFontSize.Items.FindByValue(ConfigurationManager.AppSettings("LoggingDefaultFontSize") & "") IsNot Nothing Then
                     cmbFontSize.Text = ConfigurationManager.AppSettings("LoggingDefaultFontSize")
                 End If
                 LoadServers()

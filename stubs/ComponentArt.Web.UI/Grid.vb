@@ -135,7 +135,6 @@ Public Class Grid
     <PersistenceMode(PersistenceMode.InnerProperty)>
     Public ReadOnly Property Levels As List(Of GridLevel)
         Get
-            If mLevels.Count = 0 Then mLevels.Add(New GridLevel)
             Return mLevels
         End Get
     End Property
@@ -299,7 +298,7 @@ Public Class Grid
 
     ''' <summary>The shown columns; a grid without columns shows every data column.</summary>
     Private Function VisibleColumns() As List(Of GridColumn)
-        If Levels(0).Columns.Count = 0 Then Return (From n In mNames Select New GridColumn With {.DataField = n, .HeadingText = n}).ToList()
+        If Levels.Count = 0 OrElse Levels(0).Columns.Count = 0 Then Return (From n In mNames Select New GridColumn With {.DataField = n, .HeadingText = n}).ToList()
         Return (From c In Levels(0).Columns Where c.Visible).ToList()
     End Function
 

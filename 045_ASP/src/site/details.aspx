@@ -7,9 +7,9 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" Text="OK" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" Text="Message 1" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <asp:DropDownList ID="cmbGroupsDetails" runat="server" />
@@ -17,8 +17,8 @@
         <asp:DropDownList ID="cmbServers" runat="server" />
         <asp:Literal ID="litServer" runat="server" />
         <asp:DropDownList ID="cmbFlowsDetails" runat="server" />
-        <asp:CheckBox ID="chkHide" runat="server" Text="chkHide" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
+        <asp:CheckBox ID="chkHide" runat="server" Text="Nascondi completi" />
+        <asp:Button ID="cmdRefresh" runat="server" Text="Aggiorna" />
         <ComponentArt:ClientTemplate ID="statusTemplate" runat="server" />
         <ComponentArt:ClientTemplate ID="progressTemplate" runat="server" />
         <ComponentArt:DataGrid ID="gridDetails" runat="server">

@@ -2,7 +2,7 @@
 <!DOCTYPE html>
 <html>
 <head runat="server">
-    <title>Error</title>
+    <title></title>
 </head>
 <body>
     <form id="form1" runat="server">
@@ -13,10 +13,10 @@
             </asp:Panel>
             <p><%= Session["ErrorMessage"] %></p>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="OK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
         <ajaxToolkit:DropShadowExtender ID="DropShadowExtender5" runat="server" TargetControlID="panelMessage" />
-        <asp:Button ID="ButtonMessage" runat="server" Text="Message" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="modalPopupMessage" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
     </form>
 </body>

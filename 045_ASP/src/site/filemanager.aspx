@@ -7,15 +7,15 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Panel ID="panelMessageBusy" runat="server">
             <asp:Label ID="lblMessageBusy" runat="server" />
         </asp:Panel>
         <asp:UpdatePanel ID="UpdatePanelBusy" runat="server" UpdateMode="Conditional"><ContentTemplate></ContentTemplate></asp:UpdatePanel>
-        <asp:Button ID="cmdPopupMessageLog" runat="server" Text="cmdPopupMessageLog" />
+        <asp:Button ID="cmdPopupMessageLog" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="popupMessageBusy" runat="server" />
         <asp:Label ID="lblHeader2" runat="server" />
         <asp:Panel ID="Panel1" runat="server" />
@@ -31,7 +31,7 @@
         <asp:Label ID="lblUploadInfo" runat="server" />
         <asp:Label ID="lblAllowedFiletypes" runat="server" />
         <ajaxToolkit:AjaxFileUpload ID="ajaxFileUpload1" runat="server" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
+        <asp:Button ID="cmdRefresh" runat="server" />
         <asp:Panel ID="PanelUpload" runat="server" />
         <asp:UpdatePanel ID="UpdatePanelUpload" runat="server" UpdateMode="Conditional"><ContentTemplate></ContentTemplate></asp:UpdatePanel>
         <asp:Panel ID="panelMain" runat="server" />

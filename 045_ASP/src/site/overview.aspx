@@ -7,13 +7,13 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:DropDownList ID="cmbGroupsOverview" runat="server" />
         <asp:DropDownList ID="cmbServersOverview" runat="server" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
+        <asp:Button ID="cmdRefresh" runat="server" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <ComponentArt:ClientTemplate ID="statusTemplateOverview" runat="server" />
         <ComponentArt:ClientTemplate ID="progressTemplateOverview" runat="server" />
@@ -23,12 +23,12 @@
                     <Columns>
                         <ComponentArt:GridColumn DataField="colGroup" Visible="false" />
                         <ComponentArt:GridColumn DataField="colServer" Visible="false" />
-                        <ComponentArt:GridColumn DataField="colStatus" HeadingText="" />
-                        <ComponentArt:GridColumn DataField="colServer" HeadingText="Server" />
-                        <ComponentArt:GridColumn DataField="colName" HeadingText="Server" />
-                        <ComponentArt:GridColumn DataField="colDescription" HeadingText="Description" />
-                        <ComponentArt:GridColumn DataField="colProgress" HeadingText="%" />
-                        <ComponentArt:GridColumn DataField="colGroup" HeadingText="Group" />
+                        <ComponentArt:GridColumn DataField="colStatus" />
+                        <ComponentArt:GridColumn DataField="colServer" />
+                        <ComponentArt:GridColumn DataField="colName" />
+                        <ComponentArt:GridColumn DataField="colDescription" />
+                        <ComponentArt:GridColumn DataField="colProgress" />
+                        <ComponentArt:GridColumn DataField="colGroup" />
                     </Columns>
                 </ComponentArt:GridLevel>
             </Levels>

@@ -2,7 +2,7 @@
 <!DOCTYPE html>
 <html>
 <head runat="server">
-    <title>ProcesMonitor</title>
+    <title></title>
     <link id="StyleSheetTheme" runat="server" rel="stylesheet" href="" />
     <link id="StyleSheetIcons" runat="server" rel="stylesheet" href="" />
 </head>
@@ -15,20 +15,20 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Image ID="Image100" runat="server" />
         <asp:Label ID="lblHeader" runat="server" />
-        <asp:CheckBox ID="chkAutoSwitch" runat="server" Text="chkAutoSwitch" />
-        <asp:CheckBox ID="chkOk" runat="server" Text="chkOk" />
-        <asp:CheckBox ID="chkWarning" runat="server" Text="chkWarning" />
-        <asp:CheckBox ID="chkError" runat="server" Text="chkError" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
-        <asp:Button ID="cmdMonitor" runat="server" Text="cmdMonitor" />
+        <asp:CheckBox ID="chkAutoSwitch" runat="server" />
+        <asp:CheckBox ID="chkOk" runat="server" />
+        <asp:CheckBox ID="chkWarning" runat="server" />
+        <asp:CheckBox ID="chkError" runat="server" />
+        <asp:Button ID="cmdRefresh" runat="server" />
+        <asp:Button ID="cmdMonitor" runat="server" />
         <asp:Literal ID="litMonitor" runat="server" />
-        <asp:Button ID="cmdBack" runat="server" Text="cmdBack" />
+        <asp:Button ID="cmdBack" runat="server" />
         <asp:Panel ID="panelProcesMonitor" runat="server" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <asp:PlaceHolder ID="phPMcontrols" runat="server" />

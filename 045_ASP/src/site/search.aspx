@@ -7,13 +7,13 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <asp:TextBox ID="txtFind" runat="server" />
-        <asp:Button ID="cmdFind" runat="server" Text="cmdFind" />
+        <asp:Button ID="cmdFind" runat="server" />
         <ComponentArt:ClientTemplate ID="buttonTemplate" runat="server" />
         <ComponentArt:DataGrid ID="gridResult" runat="server" AutoPostBackOnSelect="true" />
         <asp:Panel ID="panelMainSearch" runat="server" />

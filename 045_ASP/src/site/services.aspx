@@ -7,9 +7,9 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <ComponentArt:ClientTemplate ID="statusTemplate" runat="server" />
@@ -17,9 +17,9 @@
             <ServerTemplates>
                 <ComponentArt:GridServerTemplate ID="commandTemplate" runat="server">
                     <Template>
-                        <asp:LinkButton ID="btnStart" runat="server" Text="Start" CommandName="Start" />
-                        <asp:LinkButton ID="btnStop" runat="server" Text="Stop" CommandName="Stop" />
-                        <asp:LinkButton ID="btnRestart" runat="server" Text="Restart" CommandName="Restart" />
+                        <asp:LinkButton ID="btnStart" runat="server" CommandName="Start" />
+                        <asp:LinkButton ID="btnStop" runat="server" CommandName="Stop" />
+                        <asp:LinkButton ID="btnRestart" runat="server" CommandName="Restart" />
                     </Template>
                 </ComponentArt:GridServerTemplate>
             </ServerTemplates>
@@ -28,9 +28,9 @@
                     <Columns>
                         <ComponentArt:GridColumn DataField="ServiceName" Visible="false" />
                         <ComponentArt:GridColumn DataField="Status" Visible="false" />
-                        <ComponentArt:GridColumn DataField="Status" HeadingText="Status" />
-                        <ComponentArt:GridColumn DataField="KeyField" HeadingText="Service" />
-                        <ComponentArt:GridColumn DataField="Description" HeadingText="Description" />
+                        <ComponentArt:GridColumn DataField="Status" />
+                        <ComponentArt:GridColumn DataField="KeyField" />
+                        <ComponentArt:GridColumn DataField="Description" />
                         <ComponentArt:GridColumn DataCellServerTemplateId="commandTemplate" />
                     </Columns>
                 </ComponentArt:GridLevel>
@@ -43,9 +43,9 @@
             <ServerTemplates>
                 <ComponentArt:GridServerTemplate ID="commandTemplate2" runat="server">
                     <Template>
-                        <asp:LinkButton ID="btnStart" runat="server" Text="Start" CommandName="Start" />
-                        <asp:LinkButton ID="btnStop" runat="server" Text="Stop" CommandName="Stop" />
-                        <asp:LinkButton ID="btnRestart" runat="server" Text="Restart" CommandName="Restart" />
+                        <asp:LinkButton ID="btnStart" runat="server" CommandName="Start" />
+                        <asp:LinkButton ID="btnStop" runat="server" CommandName="Stop" />
+                        <asp:LinkButton ID="btnRestart" runat="server" CommandName="Restart" />
                     </Template>
                 </ComponentArt:GridServerTemplate>
             </ServerTemplates>
@@ -54,9 +54,9 @@
                     <Columns>
                         <ComponentArt:GridColumn DataField="ServiceName" Visible="false" />
                         <ComponentArt:GridColumn DataField="Status" Visible="false" />
-                        <ComponentArt:GridColumn DataField="Status" HeadingText="Status" />
-                        <ComponentArt:GridColumn DataField="KeyField" HeadingText="Service" />
-                        <ComponentArt:GridColumn DataField="Description" HeadingText="Description" />
+                        <ComponentArt:GridColumn DataField="Status" />
+                        <ComponentArt:GridColumn DataField="KeyField" />
+                        <ComponentArt:GridColumn DataField="Description" />
                         <ComponentArt:GridColumn DataCellServerTemplateId="commandTemplate2" />
                     </Columns>
                 </ComponentArt:GridLevel>
@@ -69,9 +69,9 @@
             <ServerTemplates>
                 <ComponentArt:GridServerTemplate ID="commandTemplate3" runat="server">
                     <Template>
-                        <asp:LinkButton ID="btnStart" runat="server" Text="Start" CommandName="Start" />
-                        <asp:LinkButton ID="btnStop" runat="server" Text="Stop" CommandName="Stop" />
-                        <asp:LinkButton ID="btnRestart" runat="server" Text="Restart" CommandName="Restart" />
+                        <asp:LinkButton ID="btnStart" runat="server" CommandName="Start" />
+                        <asp:LinkButton ID="btnStop" runat="server" CommandName="Stop" />
+                        <asp:LinkButton ID="btnRestart" runat="server" CommandName="Restart" />
                     </Template>
                 </ComponentArt:GridServerTemplate>
             </ServerTemplates>
@@ -80,9 +80,9 @@
                     <Columns>
                         <ComponentArt:GridColumn DataField="ServiceName" Visible="false" />
                         <ComponentArt:GridColumn DataField="Status" Visible="false" />
-                        <ComponentArt:GridColumn DataField="Status" HeadingText="Status" />
-                        <ComponentArt:GridColumn DataField="KeyField" HeadingText="Service" />
-                        <ComponentArt:GridColumn DataField="Description" HeadingText="Description" />
+                        <ComponentArt:GridColumn DataField="Status" />
+                        <ComponentArt:GridColumn DataField="KeyField" />
+                        <ComponentArt:GridColumn DataField="Description" />
                         <ComponentArt:GridColumn DataCellServerTemplateId="commandTemplate3" />
                     </Columns>
                 </ComponentArt:GridLevel>
@@ -90,13 +90,13 @@
         </ComponentArt:DataGrid>
         <asp:Panel ID="panelMainDaemons3" runat="server" />
         <ajaxToolkit:DropShadowExtender ID="DropShadowExtender3" runat="server" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
+        <asp:Button ID="cmdRefresh" runat="server" />
         <asp:DropDownList ID="cmbFilter" runat="server" AutoPostBack="true">
-            <asp:ListItem>All</asp:ListItem>
-            <asp:ListItem>Detail</asp:ListItem>
-            <asp:ListItem>Table</asp:ListItem>
-            <asp:ListItem>Row</asp:ListItem>
-            <asp:ListItem>Item</asp:ListItem>
+            <asp:ListItem Value="All" Text="" />
+            <asp:ListItem Value="Detail" Text="" />
+            <asp:ListItem Value="Table" Text="" />
+            <asp:ListItem Value="Row" Text="" />
+            <asp:ListItem Value="Item" Text="" />
         </asp:DropDownList>
         <asp:Label ID="lblDaemon" runat="server" />
         <asp:Literal ID="lblDaemonLog" runat="server" />

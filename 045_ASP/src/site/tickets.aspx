@@ -7,27 +7,27 @@
                 <asp:Label ID="lblMessageMessage" runat="server" />
             </asp:Panel>
             <asp:Image ID="imgMessage" runat="server" />
-            <asp:Button ID="ButtonOK" runat="server" Text="ButtonOK" />
+            <asp:Button ID="ButtonOK" runat="server" />
         </asp:Panel>
-        <asp:Button ID="ButtonMessage" runat="server" Text="ButtonMessage" />
+        <asp:Button ID="ButtonMessage" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="ButtonMessage_ModalPopupExtender" runat="server" TargetControlID="ButtonMessage" PopupControlID="panelMessage" />
         <asp:Panel ID="panelMessageBusy" runat="server">
             <asp:Label ID="lblMessageBusy" runat="server" />
         </asp:Panel>
         <asp:UpdatePanel ID="UpdatePanelBusy" runat="server" UpdateMode="Conditional"><ContentTemplate></ContentTemplate></asp:UpdatePanel>
-        <asp:Button ID="cmdPopupMessageLog" runat="server" Text="cmdPopupMessageLog" />
+        <asp:Button ID="cmdPopupMessageLog" runat="server" />
         <ajaxToolkit:ModalPopupExtender ID="popupMessageBusy" runat="server" />
         <asp:Timer ID="tmrRefresh" runat="server" />
         <asp:Timer ID="tmrKeepAlive" runat="server" />
         <asp:Label ID="lblJobTicketsHeader1" runat="server" />
         <asp:Label ID="lblSelectTicket" runat="server" />
         <asp:DropDownList ID="cmbTickets" runat="server" />
-        <asp:Button ID="cmdShowTicket" runat="server" Text="cmdShowTicket" />
+        <asp:Button ID="cmdShowTicket" runat="server" />
         <asp:Panel ID="panelMain" runat="server" />
         <ajaxToolkit:DropShadowExtender ID="DropShadowExtender5" runat="server" />
         <asp:Panel ID="panelForm" runat="server" />
-        <asp:Button ID="cmdSubmit" runat="server" Text="cmdSubmit" />
-        <asp:Button ID="cmdClear" runat="server" Text="cmdClear" />
+        <asp:Button ID="cmdSubmit" runat="server" />
+        <asp:Button ID="cmdClear" runat="server" />
         <asp:PlaceHolder ID="phControls" runat="server" />
         <asp:Panel ID="panelTicket" runat="server" />
         <ajaxToolkit:DropShadowExtender ID="DropShadowExtender1" runat="server" />
@@ -35,9 +35,9 @@
         <asp:Label ID="lblFeedbackHeader" runat="server" />
         <asp:Label ID="lblFeedbackHeaderID" runat="server" />
         <asp:Literal ID="lblFeedback" runat="server" />
-        <asp:Button ID="cmdAbort" runat="server" Text="cmdAbort" />
-        <asp:Button ID="cmdRefresh" runat="server" Text="cmdRefresh" />
-        <asp:CheckBox ID="chkRefresh" runat="server" Text="chkRefresh" />
+        <asp:Button ID="cmdAbort" runat="server" />
+        <asp:Button ID="cmdRefresh" runat="server" />
+        <asp:CheckBox ID="chkRefresh" runat="server" />
         <asp:Panel ID="panelFeedbackButtons" runat="server" />
         <asp:Panel ID="panelFeedback" runat="server" />
         <ajaxToolkit:DropShadowExtender ID="DropShadowExtender2" runat="server" />
@@ -46,15 +46,15 @@
             <ServerTemplates>
                 <ComponentArt:GridServerTemplate ID="downloadTemplate" runat="server">
                     <Template>
-                        <asp:Button ID="cmdDownloadFile" runat="server" Text="Download" />
+                        <asp:Button ID="cmdDownloadFile" runat="server" />
                     </Template>
                 </ComponentArt:GridServerTemplate>
             </ServerTemplates>
             <Levels>
                 <ComponentArt:GridLevel>
                     <Columns>
-                        <ComponentArt:GridColumn DataField="" HeadingText="Filename" />
-                        <ComponentArt:GridColumn DataField="" HeadingText="Description" />
+                        <ComponentArt:GridColumn DataField="" />
+                        <ComponentArt:GridColumn DataField="" />
                         <ComponentArt:GridColumn DataCellServerTemplateId="downloadTemplate" />
                     </Columns>
                 </ComponentArt:GridLevel>
