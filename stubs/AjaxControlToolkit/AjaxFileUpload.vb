@@ -67,6 +67,11 @@ Public Class AjaxFileUpload
         End Set
     End Property
 
+    ''' <summary>Browser-side only: the queue's size, starting without the button, the script run when all are done.</summary>
+    Public Property MaximumNumberOfFiles As Integer
+    Public Property AutoStartUpload As Boolean
+    Public Property OnClientUploadCompleteAll As String
+
     Protected Overrides Sub CreateChildControls()
         Controls.Clear()
         mFile = New FileUpload With {.ID = "file"}

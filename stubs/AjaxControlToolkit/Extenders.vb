@@ -1,18 +1,25 @@
 ' Stand-in for the AjaxControlToolkit extenders (served by no registry): server-side controls over the standard WebForms controls.
+Imports System.Collections.Generic
 Imports System.Web.UI
 
-''' <summary>Base of the extenders: names the control it extends and renders nothing of its own.</summary>
+''' <summary>Base of the extenders: an ExtenderControl naming the control it extends (TargetControlID); it renders
+''' nothing of its own and registers no browser-side behaviour.</summary>
 Public MustInherit Class ExtenderControlBase
-    Inherits Control
+    Inherits ExtenderControl
 
-    Public Property TargetControlID As String
-        Get
-            Return CStr(ViewState("TargetControlID"))
-        End Get
-        Set(ByVal value As String)
-            ViewState("TargetControlID") = value
-        End Set
-    End Property
+    Protected Overrides Function GetScriptDescriptors(ByVal targetControl As Control) As IEnumerable(Of ScriptDescriptor)
+        Return New ScriptDescriptor() {}
+    End Function
+
+    Protected Overrides Function GetScriptReferences() As IEnumerable(Of ScriptReference)
+        Return New ScriptReference() {}
+    End Function
+
+    Protected Overrides Sub OnPreRender(ByVal e As EventArgs)
+    End Sub
+
+    Protected Overrides Sub Render(ByVal writer As HtmlTextWriter)
+    End Sub
 
     Public Property BehaviorID As String
         Get
@@ -60,6 +67,10 @@ Public Class ModalPopupExtender
             ViewState("BackgroundCssClass") = value
         End Set
     End Property
+
+    ''' <summary>Buttons that close the popup and the part it is dragged by: browser-side only.</summary>
+    Public Property CancelControlID As String
+    Public Property PopupDragHandleControlID As String
 
     Private mShown As Boolean
 

@@ -6,24 +6,73 @@ Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 
+Public Enum TextAlign
+    Left
+    Center
+    Right
+End Enum
+
 Public Class GridColumn
     Public Property DataField As String
     Public Property HeadingText As String
     Public Property Visible As Boolean = True
     ''' <summary>ID of a GridServerTemplate whose content fills the cells of this column.</summary>
     Public Property DataCellServerTemplateId As String
+    ''' <summary>Look of the cells: class, alignment and width (pixels).</summary>
+    Public Property DataCellCssClass As String
+    Public Property Align As TextAlign = TextAlign.Left
+    Public Property Width As Integer
+    ''' <summary>Browser-side only: sorted-column class, fixed width, wrapping, ClientTemplate of the cells and
+    ''' the client format expression.</summary>
+    Public Property SortedDataCellCssClass As String
+    Public Property FixedWidth As Boolean
+    Public Property TextWrap As Boolean
+    Public Property DataCellClientTemplateId As String
+    Public Property FormatString As String
+End Class
+
+Public Class GridColumnCollection
+    Inherits List(Of GridColumn)
+End Class
+
+''' <summary>Rows matching ClientFilter (a browser-side expression) get RowCssClass: kept, not evaluated here.</summary>
+Public Class GridConditionalFormat
+    Public Property ClientFilter As String
+    Public Property RowCssClass As String
+    Public Property SelectedRowCssClass As String
+    Public Property HoverRowCssClass As String
+End Class
+
+Public Class GridConditionalFormatCollection
+    Inherits List(Of GridConditionalFormat)
 End Class
 
 <ParseChildren(True)>
 Public Class GridLevel
-    Private ReadOnly mColumns As New List(Of GridColumn)
+    ''' <summary>Key column and row classes: used by the browser-side grid.</summary>
+    Public Property DataKeyField As String
+    Public Property SelectedRowCssClass As String
+    Public Property HoverRowCssClass As String
+    Private ReadOnly mColumns As New GridColumnCollection
+    Private ReadOnly mConditionalFormats As New GridConditionalFormatCollection
 
     <PersistenceMode(PersistenceMode.InnerProperty)>
-    Public ReadOnly Property Columns As List(Of GridColumn)
+    Public ReadOnly Property Columns As GridColumnCollection
         Get
             Return mColumns
         End Get
     End Property
+
+    <PersistenceMode(PersistenceMode.InnerProperty)>
+    Public ReadOnly Property ConditionalFormats As GridConditionalFormatCollection
+        Get
+            Return mConditionalFormats
+        End Get
+    End Property
+End Class
+
+Public Class GridLevelCollection
+    Inherits List(Of GridLevel)
 End Class
 
 ''' <summary>One row: its values can be read by column name or position.</summary>
@@ -104,6 +153,10 @@ Public Class GridServerTemplateContainer
     Implements INamingContainer
 End Class
 
+Public Class GridServerTemplateCollection
+    Inherits List(Of GridServerTemplate)
+End Class
+
 ''' <summary>A browser-side cell template: the cells show their plain value instead.</summary>
 Public Class ClientTemplate
     Inherits Control
@@ -111,6 +164,31 @@ Public Class ClientTemplate
     Protected Overrides Sub Render(ByVal writer As HtmlTextWriter)
     End Sub
 End Class
+
+Public Class ClientTemplateCollection
+    Inherits List(Of ClientTemplate)
+End Class
+
+''' <summary>Name of a browser-side handler; there is no browser-side grid here to call it.</summary>
+Public Class ClientEvent
+    Public Property EventHandler As String
+End Class
+
+Public Class GridClientEvents
+    Public Property ItemSelect As ClientEvent
+    Public Property ItemBeforeSelect As ClientEvent
+End Class
+
+Public Enum GridRunningMode
+    Client
+    Server
+    Callback
+End Enum
+
+Public Enum GridRenderingMode
+    [Default]
+    Table
+End Enum
 
 <ParseChildren(True), PersistChildren(False)>
 Public Class Grid
@@ -123,8 +201,10 @@ Public Class Grid
     Public Event NeedDataSource(ByVal sender As Object, ByVal e As EventArgs)
     Public Event FilterCommand(ByVal sender As Object, ByVal e As GridFilterCommandEventArgs)
 
-    Private ReadOnly mLevels As New List(Of GridLevel)
-    Private ReadOnly mServerTemplates As New List(Of GridServerTemplate)
+    Private ReadOnly mLevels As New GridLevelCollection
+    Private ReadOnly mServerTemplates As New GridServerTemplateCollection
+    Private ReadOnly mClientTemplates As New ClientTemplateCollection
+    Private ReadOnly mClientEvents As New GridClientEvents
     Private ReadOnly mItems As New GridItemCollection
     Private mNames As String() = New String() {}
 
@@ -132,17 +212,45 @@ Public Class Grid
         MyBase.New(HtmlTextWriterTag.Table)
     End Sub
 
+    ''' <summary>Server: paging, selection and filter post back (as here); Client: the browser-side grid does them.</summary>
+    Public Property RunningMode As GridRunningMode = GridRunningMode.Server
+    ''' <summary>Browser-side only: theming, rendering, selection, resizing, search box and text selection.</summary>
+    Public Property AutoTheming As Boolean
+    Public Property AutoThemingCssClassPrefix As String
+    Public Property RenderingMode As GridRenderingMode
+    Public Property AllowMultipleSelect As Boolean
+    Public Property AllowColumnResizing As Boolean
+    Public Property AllowTextSelection As Boolean
+    Public Property EditOnClickSelectedItem As Boolean
+    Public Property ShowSearchBox As Boolean
+    Public Property SearchOnKeyPress As Boolean
+    Public Property CellSpacing As Integer
+
     <PersistenceMode(PersistenceMode.InnerProperty)>
-    Public ReadOnly Property Levels As List(Of GridLevel)
+    Public ReadOnly Property Levels As GridLevelCollection
         Get
             Return mLevels
         End Get
     End Property
 
     <PersistenceMode(PersistenceMode.InnerProperty)>
-    Public ReadOnly Property ServerTemplates As List(Of GridServerTemplate)
+    Public ReadOnly Property ServerTemplates As GridServerTemplateCollection
         Get
             Return mServerTemplates
+        End Get
+    End Property
+
+    <PersistenceMode(PersistenceMode.InnerProperty)>
+    Public ReadOnly Property ClientTemplates As ClientTemplateCollection
+        Get
+            Return mClientTemplates
+        End Get
+    End Property
+
+    <PersistenceMode(PersistenceMode.InnerProperty)>
+    Public ReadOnly Property ClientEvents As GridClientEvents
+        Get
+            Return mClientEvents
         End Get
     End Property
 
@@ -343,6 +451,9 @@ Public Class Grid
                 Else
                     Dim value As Object = If(column.DataField <> "", item(column.DataField), Nothing)
                     cell.Text = HttpUtility.HtmlEncode(Convert.ToString(value))
+                    cell.CssClass = column.DataCellCssClass
+                    cell.HorizontalAlign = CType(column.Align + 1, HorizontalAlign)
+                    If column.Width > 0 Then cell.Width = Unit.Pixel(column.Width)
                     row.Cells.Add(cell)
                 End If
             Next

@@ -3,13 +3,96 @@ Imports System.Collections.Generic
 Imports System.Web.UI
 Imports System.Web.UI.WebControls
 
-''' <summary>Splitter: its panes are shown one after the other.</summary>
+''' <summary>Splitter: its pane contents are shown one after the other (no movable bars).</summary>
 Public Class Splitter
     Inherits Panel
+
+    Private ReadOnly mLayouts As New SplitterLayoutCollection
+    Private ReadOnly mContent As New SplitterPaneContentCollection
+
+    <PersistenceMode(PersistenceMode.InnerProperty)>
+    Public ReadOnly Property Layouts As SplitterLayoutCollection
+        Get
+            Return mLayouts
+        End Get
+    End Property
+
+    <PersistenceMode(PersistenceMode.InnerProperty)>
+    Public ReadOnly Property Content As SplitterPaneContentCollection
+        Get
+            Return mContent
+        End Get
+    End Property
+
+    ''' <summary>Browser-side sizing and the bar images' folder.</summary>
+    Public Property FillHeight As Boolean
+    Public Property FillWidth As Boolean
+    Public Property WidthAdjustment As Integer
+    Public Property ImagesBaseUrl As String
+
+    Protected Overrides Sub CreateChildControls()
+        For Each pane As Control In mContent
+            If pane.Parent Is Nothing Then Controls.Add(pane)
+        Next
+    End Sub
 End Class
 
 Public Class SplitterPaneContent
     Inherits Panel
+End Class
+
+Public Class SplitterPaneContentCollection
+    Inherits List(Of Control)
+End Class
+
+Public Enum SplitterOrientation
+    Horizontal
+    Vertical
+End Enum
+
+''' <summary>A pane shows the SplitterPaneContent whose ID is PaneContentId.</summary>
+Public Class SplitterPane
+    Inherits WebControl
+
+    Public Property PaneContentId As String
+    Public Property AllowScrolling As Boolean
+End Class
+
+Public Class SplitterPaneCollection
+    Inherits List(Of SplitterPane)
+End Class
+
+''' <summary>Panes side by side (Horizontal) or stacked, with the bar's look between them.</summary>
+Public Class SplitterPaneGroup
+    Inherits Control
+
+    Public ReadOnly Property Panes As New SplitterPaneCollection
+    Public Property Orientation As SplitterOrientation
+    Public Property SplitterBarWidth As Integer
+    Public Property SplitterBarCssClass As String
+    Public Property SplitterBarCollapsedCssClass As String
+    Public Property SplitterBarActiveCssClass As String
+    Public Property SplitterBarCollapseImageUrl As String
+    Public Property SplitterBarCollapseHoverImageUrl As String
+    Public Property SplitterBarExpandImageUrl As String
+    Public Property SplitterBarExpandHoverImageUrl As String
+    Public Property SplitterBarCollapseImageWidth As Integer
+    Public Property SplitterBarCollapseImageHeight As Integer
+End Class
+
+Public Class SplitterLayout
+    Inherits Control
+
+    Public Property Panes As SplitterPaneGroup
+End Class
+
+Public Class SplitterLayoutCollection
+    Inherits List(Of SplitterLayout)
+
+    Public Shadows Function Add(ByVal layout As SplitterLayout) As Integer
+        MyBase.Add(layout)
+        Return Count - 1
+    End Function
 End Class
 
 ''' <summary>One page of a MultiPage.</summary>
@@ -17,9 +100,22 @@ Public Class PageView
     Inherits Panel
 End Class
 
+Public Class PageViewCollection
+    Inherits List(Of PageView)
+End Class
+
 ''' <summary>Shows only its PageView at SelectedIndex.</summary>
 Public Class MultiPage
     Inherits Panel
+
+    ''' <summary>Pages added in code; they join the child controls.</summary>
+    Public ReadOnly Property PageViews As New PageViewCollection
+
+    Protected Overrides Sub CreateChildControls()
+        For Each view As PageView In PageViews
+            If view.Parent Is Nothing Then Controls.Add(view)
+        Next
+    End Sub
 
     Public Property SelectedIndex As Integer
         Get
@@ -65,6 +161,9 @@ Public Class TabStrip
     End Property
 
     Public Property MultiPageId As String
+    ''' <summary>Browser-side only: theming and validation before a tab changes.</summary>
+    Public Property AutoTheming As Boolean
+    Public Property CausesValidation As Boolean
 
     Public Property SelectedIndex As Integer
         Get

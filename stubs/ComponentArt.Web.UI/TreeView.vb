@@ -35,6 +35,18 @@ Public Class TreeView
         EnableClientScript = False
     End Sub
 
+    ''' <summary>Every select and expand posts back here; editing, drag and drop, keys, sizing and theming are
+    ''' browser-side only.</summary>
+    Public Property AutoPostBackOnSelect As Boolean
+    Public Property AutoPostBackOnNodeExpand As Boolean
+    Public Property NodeEditingEnabled As Boolean
+    Public Property DragAndDropEnabled As Boolean
+    Public Property KeyboardEnabled As Boolean
+    Public Property FillContainer As Boolean
+    Public Property AutoTheming As Boolean
+    Public Property DefaultImageWidth As Integer
+    Public Property DefaultImageHeight As Integer
+
     ''' <summary>The selected node; Nothing clears the selection.</summary>
     Public Shadows Property SelectedNode As TreeViewNode
         Get
