@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 Public Class AppTests
@@ -12,6 +13,44 @@ Public Class AppTests
             Assert.EndsWith("/Error.aspx", finalUrl)
             Assert.Contains("id=""panelMessage""", html)
             Assert.Contains("The service does not appear to be licensed. Please contact technical support.", html)
+        End Using
+    End Sub
+
+    ' Job: Application_Start creates the roles and the admin user through the membership and role providers
+    ' on WEBDB; with no SQL Server there it logs the connection error, not a missing provider.
+    <Fact>
+    Public Sub ApplicationStartGoesOnToTheDatabase()
+        Using site As New AppSite()
+            site.GetPage("services.aspx", "")
+            Assert.Contains("[Application_Start]: ", site.ErrorLog)
+            Assert.DoesNotContain("not enabled", site.ErrorLog)
+        End Using
+    End Sub
+
+    ' Job: behind its licence check the daemons page shows its service grids with the columns of its markup
+    ' (the command column too, for a user who may control services).
+    <Fact>
+    Public Sub ServicesBehindTheLicenceCheckShowsItsGrids()
+        Using site As New AppSite(behindLicence:=True)
+            Dim finalUrl As String = ""
+            Dim html As String = site.GetPage("behind.aspx?to=services.aspx", finalUrl)
+            Assert.EndsWith("/services.aspx", finalUrl)
+            Dim grid As Match = Regex.Match(html, "<table id=""ctl00_ContentPlaceHolder1_gridServices"">(.*?)</table>", RegexOptions.Singleline)
+            Assert.True(grid.Success)
+            Assert.Equal(4, Regex.Matches(grid.Groups(1).Value, "<th").Count)
+        End Using
+    End Sub
+
+    ' Job: the setup page takes the database servers and names; Save with a server that is not there reports
+    ' the connection error.
+    <Fact>
+    Public Sub InstallReportsTheDatabaseConnectionError()
+        Using site As New AppSite()
+            Dim html As String = site.Submit("install.aspx", New Dictionary(Of String, String) From {
+                {"txtDatabaseServer", "127.0.0.9"}, {"txtDatabaseName", "TRACKING"}, {"txtMembershipDatabase", "WEB"},
+                {"txLogDatabaseServer", "127.0.0.9"}, {"txtLogDatabaseName", "LOGGING"}, {"chkUseLogonIdentity", "on"},
+                {"chkLogUseLogonIdentity", "on"}, {"chkTrustedASP", "on"}, {"optType", ""}, {"cmdSave", ""}})
+            Assert.Matches("<span id=""lblMessage""[^>]*>Error - \S", html)
         End Using
     End Sub
 
