@@ -614,7 +614,7 @@ Partial Public Class frmMain
             If e.ColumnIndex = 0 Then
                 ' The name held when entering the name cell is kept in rowVariableSave. Other code
                 ' can compare an edited name against it.
-                rowVariableSave = CStr(gridVariables.Rows(e.RowIndex).Cells(0).Value).ToString
+                rowVariableSave = (CStr(gridVariables.Rows(e.RowIndex).Cells(0).Value) & "").ToString
             End If
         End If
         If e.ColumnIndex = 2 Then

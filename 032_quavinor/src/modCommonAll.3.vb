@@ -439,7 +439,7 @@ Partial Module modCommonAll
                                                 ' The mail password is encrypted a second time
                                                 ' inside the decrypted file and is decrypted with
                                                 ' psDecrypt before it is stored.
-                                                Case "MAILSERVER1PASSWORD" : gConfiguration.MailServer1Password = psDecrypt(strLine, "_EnCryptConfig_")
+                                                Case "MAILSERVER1PASSWORD" : gConfiguration.MailServer1Password = psDecrypt(strLine, "CONFIG_KEY_PLACEHOLDER")
                                                 Case "MAILSERVER1TIMEOUT" : gConfiguration.MailServer1Timeout = strLine
                                                 Case "MAILSERVER1SSL" : gConfiguration.MailServer1SSL = strLine
 

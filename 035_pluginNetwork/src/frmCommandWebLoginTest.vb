@@ -203,4 +203,11 @@ Friend Class frmCommandWebLoginTest
 
     End Sub
 
+    Private Sub txtPasswordField_MouseDown(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles txtPasswordField.MouseDown
+
+        Me.txtPasswordField.Focus()
+        ContextPopupMenu(Me).Show(sender, e.Location)
+
+    End Sub
+
 End Class

@@ -19,7 +19,7 @@ Namespace TheArtOfDev.HtmlRenderer.WinForms
         ''' <summary>The HTML; the panel shows its text, one line per block or break.</summary>
         Public Overrides Property Text As String
             Get
-                Return html
+                Return If(html, "")
             End Get
             Set(value As String)
                 html = value

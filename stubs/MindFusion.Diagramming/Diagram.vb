@@ -381,8 +381,11 @@ Namespace MindFusion.Diagramming
         End Function
 
         Public Function MeasureString(text As String, font As Font, maxWidth As Integer, format As StringFormat) As SizeF
-            Using g = CreateMeasureGraphics()
-                Return g.Graphics.MeasureString(text, font, maxWidth, format)
+            ' Measured in pixels (libgdiplus measures in pixels whatever the page unit), given in document units.
+            Using g As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+                Dim k As Single = Utilities.PixelsPerUnit(MeasureUnit, g.DpiX)
+                Dim s As SizeF = g.MeasureString(text, font, CInt(Math.Min(Integer.MaxValue, maxWidth * CDbl(k))), format)
+                Return New SizeF(s.Width / k, s.Height / k)
             End Using
         End Function
 
@@ -492,11 +495,12 @@ Namespace MindFusion.Diagramming
             If Not origin.AllowOutgoingLinks OrElse Not destination.AllowIncomingLinks Then Return Nothing
             If origin Is destination AndAlso Not AllowSelfLoops Then Return Nothing
             If Not AllowLinksRepeat AndAlso origin.OutgoingLinks.Any(Function(x) x.Destination Is destination) Then Return Nothing
-            Dim v As New LinkValidationEventArgs(Nothing, origin, destination)
+            Dim l As New DiagramLink(Me, origin, destination)
+            Dim v As New LinkValidationEventArgs(l, origin, destination)
             RaiseEvent LinkCreating(Me, v)
             If v.Cancel Then Return Nothing
             UndoManager.Record()
-            Dim l As DiagramLink = Factory.CreateDiagramLink(origin, destination)
+            Links.Add(l)
             RaiseEvent LinkCreated(Me, New LinkEventArgs(l))
             Return l
         End Function

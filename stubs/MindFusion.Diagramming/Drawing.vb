@@ -121,7 +121,15 @@ Namespace MindFusion.Drawing
         End Sub
 
         Public Sub DrawString(s As String, font As Font, brush As System.Drawing.Brush, layoutRectangle As RectangleF, format As StringFormat) Implements IGraphics.DrawString
-            Graphics.DrawString(s, font, brush, layoutRectangle, format)
+            ' libgdiplus lays text out in pixels whatever the page unit: the text is laid out in a bitmap of
+            ' the rectangle's size in pixels, which is drawn in the rectangle (as images are).
+            Dim k As Single = Utilities.PixelsPerUnit(Graphics.PageUnit, Graphics.DpiX)
+            Using b As New Bitmap(Math.Max(1, CInt(Math.Ceiling(layoutRectangle.Width * k))), Math.Max(1, CInt(Math.Ceiling(layoutRectangle.Height * k))))
+                Using g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(b)
+                    g.DrawString(s, font, brush, New RectangleF(0, 0, layoutRectangle.Width * k, layoutRectangle.Height * k), format)
+                End Using
+                Graphics.DrawImage(b, layoutRectangle)
+            End Using
         End Sub
 
         Public Sub FillRectangle(brush As System.Drawing.Brush, rect As RectangleF) Implements IGraphics.FillRectangle

@@ -41,6 +41,23 @@ Public Class MainMenuTests
                         Assert.Equal(1, count())
                         Manager.Click(Main.mnuWorkflowPaste)
                         Assert.Equal(2, count())
+
+                        ' Links drawn with the mouse from command to command: a command takes one outgoing
+                        ' link, a second one out of it is refused (frmMain's LinkCreating).
+                        Dim pasted As IconNode = Main.diaWorkflow.Selection.Items.OfType(Of IconNode).Single()
+                        Dim third As IconNode = ManagerTests.DropCommand("LogMessage")
+                        placed.Move(10, 10) : pasted.Move(10, 60) : third.Move(60, 60)
+                        Dim drawLink As Action(Of IconNode, IconNode) = Sub(origin, destination)
+                                                                            Main.diaWorkflow.Selection.Clear()
+                                                                            For Each e In {Tuple.Create("OnMouseDown", origin), Tuple.Create("OnMouseUp", destination)}
+                                                                                Dim p As Drawing.Point = Main.dvWorkflow.DocToClient(e.Item2.Center)
+                                                                                GetType(Control).GetMethod(e.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+                                                                            Next
+                                                                        End Sub
+                        drawLink(placed, pasted)
+                        drawLink(placed, third)
+                        Assert.Same(pasted, placed.OutgoingLinks.Single().Destination)
+                        Assert.DoesNotContain(Manager.MessageCaptions, Function(m) m.StartsWith("diaWorkflow_LinkCreating"))
                     End Sub)
     End Sub
 

@@ -69,6 +69,23 @@ Public Class ManagerTests
                         Assert.Same(flow, gSelectedWorkflow)
                         Dim placed As IconNode = DropCommand("LogMessage")
 
+                        ' The view draws it with its name below its icon, the node as wide as the name:
+                        ' the view painted with and without it differs across the node's lowest quarter.
+                        Main.diaWorkflow.Selection.Clear()
+                        Dim paint As Func(Of Boolean, Drawing.Bitmap) = Function(visible)
+                                                                          placed.Visible = visible
+                                                                          Dim b As New Drawing.Bitmap(2000, 1000)
+                                                                          Using g As Drawing.Graphics = Drawing.Graphics.FromImage(b)
+                                                                              GetType(Control).GetMethod("OnPaint", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New PaintEventArgs(g, New Drawing.Rectangle(0, 0, 2000, 1000))})
+                                                                          End Using
+                                                                          Return b
+                                                                      End Function
+                        Dim without As Drawing.Bitmap = paint(False), drawn As Drawing.Bitmap = paint(True)
+                        Dim tl As Drawing.Point = Main.dvWorkflow.DocToClient(placed.Bounds.Location), br As Drawing.Point = Main.dvWorkflow.DocToClient(New Drawing.PointF(placed.Bounds.Right, placed.Bounds.Bottom))
+                        Dim textColumns As List(Of Integer) = Enumerable.Range(tl.X, br.X - tl.X).Where(Function(x) Enumerable.Range(br.Y - (br.Y - tl.Y) \ 4, (br.Y - tl.Y) \ 4).Any(Function(y) drawn.GetPixel(x, y) <> without.GetPixel(x, y))).ToList()
+                        Assert.NotEmpty(textColumns)
+                        Assert.True(textColumns.Last - textColumns.First > (br.X - tl.X) / 2, $"name across {textColumns.Last - textColumns.First} of {br.X - tl.X} pixels")
+
                         ' Its Properties dialog is the plugin's own form.
                         Manager.Expect("frmCommandLogMessage", Sub(f) Manager.Fill(f, "txtMessage", "Nightly run started"))
                         Manager.Raise("diaWorkflow_NodeDoubleClicked", New MindFusion.Diagramming.NodeEventArgs(placed))

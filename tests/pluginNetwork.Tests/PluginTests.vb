@@ -47,6 +47,12 @@ Public Class PluginTests
             RunSetup(plugin, "WebLoginTest", "http://host/login|-5-|user|-5-|bob|-5-|pass|-5-|old|-5-|Denied|-5-||-5-|0|-5-||-5-|0|-5-|",
                      Sub(f As pluginNetwork.frmCommandWebLoginTest)
                          shown.Add(f.txtUsernameField.Text & "," & f.txtPasswordField.Text & "," & f.txtPassword.Text)
+                         ' A right click in the password field's box shows the variables popup there.
+                         GetType(Control).GetMethod("OnMouseDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.txtPasswordField, New Object() {New MouseEventArgs(MouseButtons.Right, 1, 5, 5, 0)})
+                         Dim strips = CType(GetType(ToolStripManager).GetField("toolstrips", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing), List(Of WeakReference))
+                         Dim popup As ContextMenuStrip = strips.Select(Function(w) TryCast(w.Target, ContextMenuStrip)).FirstOrDefault(Function(m) m IsNot Nothing AndAlso m.Visible)
+                         shown.Add("popup " & (popup IsNot Nothing AndAlso popup.Items.Cast(Of ToolStripItem).Any(Function(i) i.Text = "File")).ToString)
+                         If popup IsNot Nothing Then popup.Close()
                          f.txtPassword.Text = "new"
                          f.chkSaveResult.Checked = True
                          f.cmdOk.PerformClick()
@@ -70,7 +76,7 @@ Public Class PluginTests
                      End Sub)
             Assert.Equal("Y:|-5-|\\srv\data|-5-|DRIVE", SetupData(plugin))
         End Using
-        Assert.Equal({"user,pass,old", "Y:,False,False", "True,True"}, shown.ToArray())
+        Assert.Equal({"user,pass,old", "popup True", "Y:,False,False", "True,True"}, shown.ToArray())
     End Sub
 
     Private Shared Sub RunSetup(Of T As Form)(plugin As pluginNetwork.comClass, command As String, data As String, fill As Action(Of T))

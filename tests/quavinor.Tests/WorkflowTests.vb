@@ -96,7 +96,10 @@ Public Class WorkflowTests
         Assert.Equal({"error handled", "n=5 sum=42"}, lines.Skip(7).ToArray())
     End Sub
 
-    ''' <summary>SendMail takes the mail server of the shared configuration and goes to the SMTP sink (.ci/services.d/pluginMail.sh).</summary>
+    ''' <summary>
+    ''' SendMail takes the mail server of the shared configuration and goes to the SMTP sink (.ci/services.d/pluginMail.sh),
+    ''' logged on with the account the manager saved there (its password encrypted as the manager writes it).
+    ''' </summary>
     <Fact>
     Public Sub SendMailGoesThroughTheConfiguredServer()
         Dim box As String = If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPBOX"), "/tmp/pluginMail/smtp")
@@ -105,7 +108,8 @@ Public Class WorkflowTests
                       Cmd("SendMail", "ignored", "Daemon", "daemon@example.test", "Ops", "ops@example.test", "", "", "", subject & " <WORKFLOWNAME>",
                           "line one}:{line two", "", "1", "", "", "", "", "0", "Normal", "", "0")),
              "MAILSERVER1NAME=" & If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTP"), "127.0.0.1") & vbCrLf &
-             "MAILSERVER1PORT=" & If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPPORT"), "18025") & vbCrLf & "MAILSERVER1TIMEOUT=10" & vbCrLf,
+             "MAILSERVER1PORT=" & If(Environment.GetEnvironmentVariable("PLUGINMAIL_SMTPPORT"), "18025") & vbCrLf & "MAILSERVER1TIMEOUT=10" & vbCrLf &
+             "MAILSERVER1USERNAME=mail054" & vbCrLf & "MAILSERVER1PASSWORD=" & psEncrypt("smtp054pw", "CONFIG_KEY_PLACEHOLDER") & vbCrLf,
              registered:={"pluginMail"})
         Assert.True(Run("Mailer"))
         Dim message As String = Directory.GetFiles(box).Select(Function(f) File.ReadAllText(f)).FirstOrDefault(Function(m) m.Contains("Subject: " & subject & " Mailer" & vbCrLf))
