@@ -151,6 +151,18 @@ Public Class MainMenuTests
                         Assert.True(Main.tsMainServiceStart.Enabled)
                         Assert.Equal("Start Daemon", Main.tsMainServiceStart.ToolTipText)
                         Assert.False(Main.tsMainServiceStop.Enabled)
+
+                        ' Options > Manage Services opens its window without an unhandled error.
+                        IGNORE_UNHANDLED_EXCEPTION = False
+                        Dim before As Integer = Manager.MessageCaptions.Count
+                        Manager.Click(Main.mnuOptionsManageServices)
+                        Try
+                            For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
+                            Assert.True(Global.TalleTro.My.MyProject.Forms.frmManageServices.Visible)
+                            Assert.DoesNotContain(Manager.MessageCaptions.Skip(before), Function(m) m.StartsWith("System Unhandled Exception"))
+                        Finally
+                            Global.TalleTro.My.MyProject.Forms.frmManageServices.Close()
+                        End Try
                     End Sub)
     End Sub
 

@@ -108,6 +108,8 @@ Public Class ManagerTests
         Manager.Run(Sub()
                         OpenNewConfiguration()
 
+                        ' Mono's grid enters its new row (no name in it yet) as it takes the rows.
+                        Manager.Raise("gridVariables_CellEnter", New DataGridViewCellEventArgs(0, Main.gridVariables.Rows.Count - 1))
                         Manager.Expect("frmAddVariable", Sub(f) Manager.Fill(f, "txtName", "Customer", "txtValue", "Acme", "cmbGroup", "DEFAULT"))
                         AddVariable_Click(Nothing, EventArgs.Empty)
                         Assert.Equal("Acme", CType(gVariables("Customer"), clsVariable).varValue)
