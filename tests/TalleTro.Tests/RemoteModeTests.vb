@@ -107,7 +107,7 @@ Public Class AccessControlledService
     Private Shared ReadOnly savedAccessControl As Object
 
     Shared Sub New()
-        Dim machineKey As String = SystemInformation.ComputerName
+        Dim machineKey As String = SystemInformation.ComputerName.ToUpper
         For Each board As Management.ManagementObject In New Management.ManagementObjectSearcher("Select SerialNumber FROM Win32_BaseBoard").Get
             machineKey = board("SerialNumber").ToString & machineKey
             Exit For
