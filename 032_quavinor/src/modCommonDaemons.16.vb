@@ -248,6 +248,7 @@ Partial Module modCommonDaemons
                             Case "SCRIPT"
                                 DoRunScript(orgData(15))
                         End Select
+                        rsMoveNext(Data(9), True)
                         If DaemonStopping() Then Exit Do
                         CheckFlushBuffer()
                     Loop

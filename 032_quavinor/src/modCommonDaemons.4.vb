@@ -254,6 +254,9 @@ L2:
                     ' without rescheduling the current workflow.
                     If SupervisorState = enumSupervisorStatus.Stopping Then Exit For
 
+                    If gActiveWorkflow.Trigger = enumTrigger.eSyslog AndAlso gSyslogEnabled Then
+                        If mQueueEntry.hasdata Then gActiveWorkflow.canRun = True
+                    End If
                     ' In the catch-up pass only eStartup workflows qualify. Later passes take
                     ' every enabled workflow whose Runnable and canRun are both True.
                     If gActiveWorkflow.Enabled = enumEnabled.eEnabled And
@@ -265,10 +268,6 @@ L2:
                         gActiveWorkflow.OnError = False
 
                         Dim bHasEnteredRunLoop As Boolean = False
-
-                        If gActiveWorkflow.Trigger = enumTrigger.eSyslog AndAlso gSyslogEnabled Then
-                            If mQueueEntry.hasdata Then gActiveWorkflow.canRun = True
-                        End If
 
                         ' lTimerDiff <= 0 means the workflow is due. Startup workflows are always
                         ' due. A clock-time interval ("HH:mm:ss") that already ran today is held

@@ -140,10 +140,11 @@ Partial Module modCommonDaemons
                 Return False
             End If
             If Not OpenDatabaseCsystem(gDatabasePresets.Item("LOGGING"), False) Then Return False
+            If Right(gConfiguration.LogTable, dInstance.Length) <> dInstance Then gConfiguration.LogTable = (gConfiguration.LogTable & dInstance).ToUpper
             Dim tables As DataTable = gDatabase.Item("LOGGING").SchemaTables
             Dim exists = Function(name As String) tables.Rows.Cast(Of DataRow).Any(Function(r) r("TABLE_TYPE").ToString.Contains("TABLE") AndAlso r("TABLE_NAME").ToString.ToUpper = name.ToUpper)
             If gConfiguration.LogTable <> "" AndAlso Not exists(gConfiguration.LogTable) Then
-                If Not gDatabase.Item("LOGGING").Query("CREATE TABLE " & gConfiguration.LogTable & " ([fldTimestamp] varchar(25),[fldStatus] varchar(20),[fldWorkflow] varchar(255),[fldMessage] varchar(4096))") Then GoTo ShowError
+                If Not gDatabase.Item("LOGGING").Query("CREATE TABLE " & gConfiguration.LogTable & " ([LogEntry] int,[fldTimestamp] varchar(25),[fldStatus] varchar(20),[fldWorkflow] varchar(255),[fldMessage] varchar(4096))") Then GoTo ShowError
             End If
             If Not exists("WEB_MONITOR") Then
                 If Not gDatabase.Item("LOGGING").Query("CREATE TABLE WEB_MONITOR ([colID] int identity(1,1),[colServer] varchar(20),[colDaemonID] int,[colDaemon] varchar(128),[colWorkflow] varchar(128),[colWorkflowID] varchar(10),[colTimestamp] datetime,[colMessage] varchar(max),[colStatus] int)") Then GoTo ShowError
@@ -387,9 +388,9 @@ QueryError:
     End Sub
 
     ''' <summary>
-    ''' ForEach over a record set: True while a record is current; each pass stores the record's
-    ''' columns as variables (prefix (2), e.g. "rs_"), or in the single variable named by strPrefix
-    ''' when strColumn names a column, then moves on.
+    ''' ForEach over a record set: True while a record is current; when strColumn names a column,
+    ''' its value goes to gForEachValue ("&lt;ForEachValue&gt;") or the variable strPrefix names.
+    ''' The caller moves on after the action.
     ''' </summary>
     Private Function ForEachRecord(strHandle As String, strColumn As String, strPrefix As String) As Boolean
         Dim db As clsDatabase = RecordHandle(strHandle, "ForEachRecord")
@@ -397,13 +398,8 @@ QueryError:
         Dim row As DataRow = db.rsTable1.Rows(CInt(db.intCurrentRecord))
         If strColumn <> "" AndAlso db.rsTable1.Columns.Contains(strColumn) Then
             gForEachValue = row(strColumn).ToString
-            If strPrefix <> "" Then SetUserVar(strPrefix, gForEachValue)
-        Else
-            For Each col As DataColumn In db.rsTable1.Columns
-                SetUserVar(strPrefix & col.ColumnName, row(col).ToString)
-            Next
+            If strPrefix <> "<ForEachValue>" Then SetUserVar(strPrefix, gForEachValue)
         End If
-        db.MoveNext()
         Return True
     End Function
 

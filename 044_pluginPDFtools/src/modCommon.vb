@@ -318,6 +318,10 @@ Module modCommon
                     strLog = "[2][WF" & gSettingsRuntime.Rows(0)("WorkflowID").ToString.PadLeft(3, "0"c) & "]"
                     strLogFile = "WF" & gSettingsRuntime.Rows(0)("WorkflowID").ToString & "_" & gSettingsRuntime.Rows(0)("WorkflowName").ToString & ".log"
                     bDoLog = True
+                Case LogMessageEnum.eSystemNormal, LogMessageEnum.eSystemWarning, LogMessageEnum.eSystemError
+                    ' The engine's system log: System.log, or SystemNN.log in a pool.
+                    strLog = "[" & (mStatus - LogMessageEnum.eSystemNormal).ToString & "][SYS]"
+                    strLogFile = If(gSettings.Rows(0)("Pool").ToString = "", "System.log", "System" & gSettings.Rows(0)("Instance").ToString.PadLeft(2, "0"c) & ".log")
             End Select
 
 

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text
 Imports Xunit
 Imports quavinor
 
@@ -19,7 +20,7 @@ Public Class DatabaseTests
     End Function
 
     ''' <summary>
-    ''' Open a preset, query into a record set, move through it, write it to a file, export it, import an
+    ''' Open a preset, query into a record set, move and ForEach through it, write it to a file, export it, import an
     ''' Excel sheet into a table, roll back a transaction and close the handle.
     ''' </summary>
     <Fact>
@@ -46,6 +47,7 @@ Public Class DatabaseTests
                       Cmd("Write2File", trace, "next <RS:READ:TESTDB:name>}={", "1", "0", "1", "UTF8 NoBOM"),
                       Cmd("rsMoveTo", "TESTDB", "city", "Oslo"),
                       Cmd("Write2File", trace, "found <RS:READ:TESTDB:name> of <RS:COUNT:TESTDB>}={", "1", "0", "1", "UTF8 NoBOM"),
+                      Cmd("ForEach", "PLUGIN", "", "", "Write2File", AppendLine(trace, "each <RS:READ:TESTDB:name> <ForEachValue>"), "rs", "", "", "TESTDB", "city", "", "", "<ForEachValue>", "", "", "", "0", "", "", "0"),
                       Cmd("rsOutput2File", output2File),
                       Cmd("rsExport2File", "TESTDB", "CSV", export, "0"),
                       Cmd("Excel2DB", sheet, "Prices", "EXPORT", "SHEET", "0", "1", "0", "", "1", "", "0", ""),
@@ -56,7 +58,7 @@ Public Class DatabaseTests
                       Cmd("CloseHandle", "TESTDB")),
              "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
         Assert.True(Run("Database"))
-        Assert.Equal({"next Bob", "found Ann of 3"}, File.ReadAllLines(trace))
+        Assert.Equal({"next Bob", "found Ann of 3", "each Ann Oslo", "each Bob Rome", "each Cid Oslo"}, File.ReadAllLines(trace))
         Assert.Equal({"id;name;city", "1;Ann;Oslo", "2;Bob;Rome", "3;Cid;Oslo"}, File.ReadAllLines(output))
         Assert.Contains("Cid", File.ReadAllText(export))
         Assert.Equal("X1=10,Y2=25", MySqlScalar("SELECT GROUP_CONCAT(CONCAT(code, '=', price) ORDER BY code) FROM q032_import").ToString())
@@ -97,6 +99,31 @@ Public Class DatabaseTests
         Assert.True(Run("Tracked"))
         Assert.Equal("1 BUSY 50 2", MySqlScalar("SELECT CONCAT_WS(' ', colEnabled, colStatus, colQueueProgress, colSteps) FROM WEB_FLOWS WHERE colGroup='Orders' AND colName='Intake'").ToString())
         Assert.Equal("1:Receive:STOPPED, 2:Book:BUSY:4", MySqlScalar("SELECT GROUP_CONCAT(CONCAT_WS(':', colStep, colDescription, colStatus, colQueue) ORDER BY colStep SEPARATOR ', ') FROM WEB_STEPS WHERE colFlow='Intake'").ToString())
+    End Sub
+
+    ''' <summary>
+    ''' Logging to the LOGGING preset (MariaDB, its driver in SQL Server mode for the bracketed names): the
+    ''' engine makes the log table of its instance, and its lines and a plugin's reach it. With the table
+    ''' gone, the plugin's Log2Database logs its error to the system log and the workflow ends.
+    ''' </summary>
+    <Fact>
+    Public Sub LogLinesReachTheLogTableOfTheInstance()
+        Dim dir As String = NewDir("logdb")
+        MySqlRun("DROP TABLE IF EXISTS Q032LOG", "DROP TABLE IF EXISTS Q032LOG1", "CREATE TABLE IF NOT EXISTS WEB_MONITOR (colID int)")
+        Load(Workflow("Logged", 14, "TIME", "60", "", Cmd("Write2File", Path.Combine(dir, "x.txt"), "x", "0", "0", "1", "")) &
+             "[CONFIGURATION]" & vbCrLf & "LOG2DATABASE=True" & vbCrLf & "LOGTABLE=Q032LOG" & vbCrLf & "[DATABASES]" & vbCrLf &
+             Preset("LOGGING", "MYSQL", "", MySqlUser, MySqlPassword, MySqlDatabase & "; sqlservermode=true", MySqlServer),
+             registered:={"pluginCore"})
+        Dim ends = Function() Threading.Tasks.Task.Run(Function() Run("Logged")).Wait(60000)
+        Assert.True(ends())
+        Assert.Equal("Q032LOG1", gConfiguration.LogTable)
+        Assert.NotEqual(0L, Convert.ToInt64(MySqlScalar("SELECT COUNT(*) FROM Q032LOG1 WHERE fldStatus = 'SYSTEM_NORMAL'")))
+        Assert.NotEqual(0L, Convert.ToInt64(MySqlScalar("SELECT COUNT(*) FROM Q032LOG1 WHERE fldMessage LIKE '%Saving data to%'")))
+        MySqlRun("DROP TABLE Q032LOG1")
+        Assert.True(ends())
+        Assert.False(CBool(gSettingsRuntime.Rows(0)("Log2Database")))
+        Dim systemLog As String = Path.Combine(LogDir, "Daemon01", Now.ToString("yyyy"), Now.ToString("MM"), Now.ToString("dd"), "System.log")
+        Assert.Contains("[2][SYS] >>> Log2Database is now disabled!", File.ReadAllText(systemLog, Encoding.Default))
     End Sub
 
     ''' <summary>A query the database refuses is an error of the workflow; the workflow goes on.</summary>

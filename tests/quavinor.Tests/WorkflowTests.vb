@@ -63,6 +63,41 @@ Public Class WorkflowTests
     End Sub
 
     ''' <summary>
+    ''' A Syslog-triggered workflow in the main loop: the entry the syslog receiver (017) puts on its queue
+    ''' fires it, and it sees the entry's source, host and message.
+    ''' </summary>
+    <Fact>
+    Public Sub SyslogTriggerFiresOnAQueuedEntry()
+        Dim dir As String = NewDir("syslog")
+        Dim seen As String = Path.Combine(dir, "seen.txt"), text As String = "disk full " & Guid.NewGuid().ToString("N")
+        ' the receiver's queue (017 OpenMessageQueue), of the MessageQueue type the engine reads
+        Dim queueType As Type = GetType(modCommonDaemons).GetField("syslogQueue", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).FieldType
+        Dim queuePath As String = ".\Private$\" & gInfo.ProductNameShort & ".syslog"
+        Dim queue As Object = If(CBool(queueType.GetMethod("Exists").Invoke(Nothing, {queuePath})), Activator.CreateInstance(queueType, queuePath), queueType.GetMethod("Create", {GetType(String)}).Invoke(Nothing, {queuePath}))
+        Dim data As String = String.Join(MASTER_SEP_5, {"1", "", "", "", text, "<SYSLOGSOURCE>", "<SYSLOGHOST>", "<SYSLOGMESSAGE>", "", "", "", "", "", "", "", ""})
+        Load(Workflow("OnSyslog", 9, "EXTERNAL", "1", "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "Syslog" & MASTER_SEP_1 & "Syslog", "1", "0", "0", data),
+                      Cmd("Write2File", seen, "<SYSLOGSOURCE> <SYSLOGHOST> <SYSLOGMESSAGE>}={", "1", "0", "1", "UTF8 NoBOM")) &
+             "[CONFIGURATION]" & vbCrLf & Variable("SYSLOGSOURCE", "") & Variable("SYSLOGHOST", "") & Variable("SYSLOGMESSAGE", ""),
+             registered:={"pluginCore"})
+        queue.Send(New SyslogEntry With {.source = "127.0.0.1", .hostname = "web01", .message = text, .facility = "local0", .facilitycode = "16",
+                                         .severity = "info", .severitycode = "6", .timestamp = "Dec 14 10:00:00"}, "web01")
+        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
+        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
+        mainLoop.Start()
+        Try
+            Dim until As Date = Now.AddSeconds(30)
+            Do Until File.Exists(seen) OrElse Now > until
+                Threading.Thread.Sleep(200)
+            Loop
+        Finally
+            gRunning = False
+            mainLoop.Join(30000)
+            TaskCheckTimer.Stop()
+        End Try
+        Assert.Equal({"127.0.0.1 web01 " & text}, File.ReadAllLines(seen))
+    End Sub
+
+    ''' <summary>
     ''' SetVariable, IfThenElse, SelectCase, ForNext, ForEach over files, DoWhile and an ErrorAction, each
     ''' running Write2File (or SetVariable) as its action; the trace file shows what ran, in order.
     ''' </summary>
