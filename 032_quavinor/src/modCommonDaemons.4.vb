@@ -246,7 +246,7 @@ L2:
             Do While gRunning
             If Not _CATCHUP_ Then
 
-                ReadSyslogMessageQueue()
+                If Not bCatchupMode Then ReadSyslogMessageQueue()
 
                 For Each gActiveWorkflow In gWorkflows
 

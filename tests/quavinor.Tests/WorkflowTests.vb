@@ -64,7 +64,7 @@ Public Class WorkflowTests
 
     ''' <summary>
     ''' A Syslog-triggered workflow in the main loop: the entry the syslog receiver (017) puts on its queue
-    ''' fires it, and it sees the entry's source, host and message.
+    ''' fires it once per entry, and each run sees its entry's source, host and message.
     ''' </summary>
     <Fact>
     Public Sub SyslogTriggerFiresOnAQueuedEntry()
@@ -79,14 +79,16 @@ Public Class WorkflowTests
                       Cmd("Write2File", seen, "<SYSLOGSOURCE> <SYSLOGHOST> <SYSLOGMESSAGE>}={", "1", "0", "1", "UTF8 NoBOM")) &
              "[CONFIGURATION]" & vbCrLf & Variable("SYSLOGSOURCE", "") & Variable("SYSLOGHOST", "") & Variable("SYSLOGMESSAGE", ""),
              registered:={"pluginCore"})
-        queue.Send(New SyslogEntry With {.source = "127.0.0.1", .hostname = "web01", .message = text, .facility = "local0", .facilitycode = "16",
-                                         .severity = "info", .severitycode = "6", .timestamp = "Dec 14 10:00:00"}, "web01")
+        For Each host As String In {"web01", "web02"}
+            queue.Send(New SyslogEntry With {.source = "127.0.0.1", .hostname = host, .message = text, .facility = "local0", .facilitycode = "16",
+                                             .severity = "info", .severitycode = "6", .timestamp = "Dec 14 10:00:00"}, host)
+        Next
         Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
         mainLoop.SetApartmentState(Threading.ApartmentState.STA)
         mainLoop.Start()
         Try
             Dim until As Date = Now.AddSeconds(30)
-            Do Until File.Exists(seen) OrElse Now > until
+            Do Until (File.Exists(seen) AndAlso File.ReadAllLines(seen).Length >= 2) OrElse Now > until
                 Threading.Thread.Sleep(200)
             Loop
         Finally
@@ -94,7 +96,7 @@ Public Class WorkflowTests
             mainLoop.Join(30000)
             TaskCheckTimer.Stop()
         End Try
-        Assert.Equal({"127.0.0.1 web01 " & text}, File.ReadAllLines(seen))
+        Assert.Equal({"127.0.0.1 web01 " & text, "127.0.0.1 web02 " & text}, File.ReadAllLines(seen))
     End Sub
 
     ''' <summary>
