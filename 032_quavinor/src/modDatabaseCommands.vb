@@ -167,6 +167,17 @@ ShowError:
     ''' with a connection get real parameters; the file-based ones (text, XML) get quoted literals.
     ''' </summary>
     Friend Function dbExecute(db As clsDatabase, sql As String, ParamArray values() As Object) As Boolean
+        Return dbRun(db, sql, values, Nothing)
+    End Function
+
+    ''' <summary>The rows of a SELECT whose values are given apart from the text, as dbExecute takes them; no rows when it fails.</summary>
+    Friend Function dbSelect(db As clsDatabase, sql As String, ParamArray values() As Object) As DataTable
+        Dim rows As New DataTable
+        dbRun(db, sql, values, rows)
+        Return rows
+    End Function
+
+    Private Function dbRun(db As clsDatabase, sql As String, values() As Object, rows As DataTable) As Boolean
         Dim con As DbConnection = Nothing
         Dim positional As Boolean = False
         Select Case db.dbDriver
@@ -178,7 +189,9 @@ ShowError:
             Case DatabaseDriver.dbOracleOLEDB : con = db.dbCONoracleOLEDB.Connection : positional = True
         End Select
         If con Is Nothing Then
-            Return db.Query(String.Format(sql, values.Select(Function(v) CObj("'" & DR(Convert.ToString(v)) & "'")).ToArray()))
+            If Not db.Query(String.Format(sql, values.Select(Function(v) CObj("'" & DR(Convert.ToString(v)) & "'")).ToArray())) Then Return False
+            If rows IsNot Nothing AndAlso db.ReadDataset.Tables.Count > 0 Then rows.Merge(db.ReadDataset.Tables(0))
+            Return True
         End If
         Try
             Using cmd As DbCommand = con.CreateCommand()
@@ -192,7 +205,7 @@ ShowError:
                 Next
                 cmd.CommandText = String.Format(sql, marks)
                 cmd.CommandTimeout = db.intQueryTimeout
-                cmd.ExecuteNonQuery()
+                If rows Is Nothing Then cmd.ExecuteNonQuery() Else rows.Load(cmd.ExecuteReader())
             End Using
             Return True
         Catch ex As Exception

@@ -74,40 +74,6 @@ Partial Module modCommonDaemons
         WriteTrackingLog(gActiveWorkflow.TrackingGroup, gActiveWorkflow.TrackingFlow, CInt(Val(gActiveWorkflow.TrackingStep)), strStatus, strMessage, IO.Path.Combine(strJobPath, strJobName))
     End Sub
 
-    ''' <summary>
-    ''' The rows of a SELECT whose values are given apart from the text, as dbExecute takes them: parameters
-    ''' where the driver has a connection, quoted literals on the file-based ones; no rows when it fails.
-    ''' </summary>
-    Private Function dbSelect(db As clsDatabase, sql As String, ParamArray values() As Object) As DataTable
-        Dim con As Common.DbConnection = Nothing
-        Dim positional As Boolean = False
-        Select Case db.dbDriver
-            Case DatabaseDriver.dbSQLserver : con = db.dbCONsqlserver.Connection
-            Case DatabaseDriver.dbMYSQL : con = db.dbCONmysql.Connection
-            Case DatabaseDriver.dbOdbc : con = db.dbCONodbc.Connection : positional = True
-            Case DatabaseDriver.dbOLEDB : con = db.dbCONoledb.Connection : positional = True
-            Case DatabaseDriver.dbOracleMS : con = db.dbCONoracleMS.Connection : positional = True
-            Case DatabaseDriver.dbOracleOLEDB : con = db.dbCONoracleOLEDB.Connection : positional = True
-        End Select
-        If con Is Nothing Then
-            Return If(db.Query(String.Format(sql, values.Select(Function(v) CObj("'" & DR(Convert.ToString(v)) & "'")).ToArray())), db.ReadDataset.Tables(0), New DataTable)
-        End If
-        Using cmd As Common.DbCommand = con.CreateCommand()
-            Dim marks(values.Length - 1) As Object
-            For i As Integer = 0 To values.Length - 1
-                Dim p As Common.DbParameter = cmd.CreateParameter()
-                p.ParameterName = "@p" & i.ToString
-                p.Value = If(values(i), DBNull.Value)
-                cmd.Parameters.Add(p)
-                marks(i) = If(positional, "?", p.ParameterName)
-            Next
-            cmd.CommandText = String.Format(sql, marks)
-            Dim rows As New DataTable
-            rows.Load(cmd.ExecuteReader())
-            Return rows
-        End Using
-    End Function
-
     Private Sub WriteTrackingLog(strGroup As String, strFlow As String, iStep As Integer, strStatus As String, strMessage As String, strJobName As String)
         Try
             Dim db As clsDatabase = gDatabase("WEB")
