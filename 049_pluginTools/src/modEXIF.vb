@@ -10,9 +10,13 @@ Friend Class modEXIF
     Implements IDisposable
 
     Private ReadOnly lImage As Bitmap
+    Private ReadOnly lMotorola As Boolean
 
     Public Sub New(ByVal fileName As String)
         lImage = New Bitmap(fileName)
+        ' The TIFF header, first in a TIFF file and after "Exif\0\0" in a JPEG, names the byte order: "MM" big-endian.
+        Dim head As String = Encoding.ASCII.GetString(IO.File.ReadAllBytes(fileName).Take(65536).ToArray())
+        lMotorola = head.StartsWith("MM") OrElse head.Contains("Exif" & ChrW(0) & ChrW(0) & "MM")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -265,6 +269,13 @@ Friend Class modEXIF
     Private Function GetNumber(ByVal id As Integer) As Double
         Dim item As PropertyItem = GetItem(id)
         If item Is Nothing OrElse item.Value Is Nothing Then Return 0
+        ' libgdiplus hands the value bytes in the file's order; BitConverter reads little-endian.
+        Dim size As Integer = If(item.Type = 3, 2, 4)
+        If lMotorola Then
+            For i As Integer = 0 To item.Value.Length - size Step size
+                Array.Reverse(item.Value, i, size)
+            Next
+        End If
         Select Case item.Type
             Case 3 : Return BitConverter.ToUInt16(item.Value, 0)
             Case 4 : Return BitConverter.ToUInt32(item.Value, 0)

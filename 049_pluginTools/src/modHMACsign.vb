@@ -61,7 +61,7 @@ Module modHMACsign
 			If strTPR <> "" Then LogMessage(" • " & strTPR, LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
 			If Data(7) = "1" Then
-				Dim dataCC() As String = System.IO.File.ReadAllLines(Data(1), System.Text.Encoding.Default)
+				Dim dataCC() As String = System.IO.File.ReadAllLines(Data(1), System.Text.Encoding.GetEncoding(28591))
 				Dim dataTP As String = ""
 
 				' Lines are rejoined with CRLF and a blank last line is dropped. The Substring
@@ -77,7 +77,7 @@ Module modHMACsign
 				' logs it.
 				dataTP = dataTP.Substring(0, dataTP.Length - 2)
 
-				System.IO.File.WriteAllText(TMPfile, dataTP, System.Text.Encoding.Default)
+				System.IO.File.WriteAllText(TMPfile, dataTP, System.Text.Encoding.GetEncoding(28591))
 			Else
 				_FileCopy(Data(1), TMPfile, True)
 			End If
@@ -162,16 +162,16 @@ Module modHMACsign
 				LogMessage(" • creating signed file [" & Data(3) & "] ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 				' Deleted first because every write below appends.
 				If FileExists(Data(3)) Then System.IO.File.Delete(Data(3))
-				If strTK00 <> "" Then System.IO.File.WriteAllText(Data(3), strTK00 & vbCrLf, System.Text.Encoding.Default)
+				If strTK00 <> "" Then System.IO.File.WriteAllText(Data(3), strTK00 & vbCrLf, System.Text.Encoding.GetEncoding(28591))
 
 				' TK99 goes after the data, with no final line break, when Data(6) is "1".
 				' Otherwise it goes between the header and the data.
 				If Data(6) = "1" Then
-					System.IO.File.AppendAllText(Data(3), System.IO.File.ReadAllText(TMPfile, System.Text.Encoding.Default) & vbCrLf, System.Text.Encoding.Default)
-					If Data(8) <> "NORDEA" Then System.IO.File.AppendAllText(Data(3), strTK99, System.Text.Encoding.Default)
+					System.IO.File.AppendAllText(Data(3), System.IO.File.ReadAllText(TMPfile, System.Text.Encoding.GetEncoding(28591)) & vbCrLf, System.Text.Encoding.GetEncoding(28591))
+					If Data(8) <> "NORDEA" Then System.IO.File.AppendAllText(Data(3), strTK99, System.Text.Encoding.GetEncoding(28591))
 				Else
-					If Data(8) <> "NORDEA" Then System.IO.File.AppendAllText(Data(3), strTK99 & vbCrLf, System.Text.Encoding.Default)
-					System.IO.File.AppendAllText(Data(3), System.IO.File.ReadAllText(TMPfile, System.Text.Encoding.Default), System.Text.Encoding.Default)
+					If Data(8) <> "NORDEA" Then System.IO.File.AppendAllText(Data(3), strTK99 & vbCrLf, System.Text.Encoding.GetEncoding(28591))
+					System.IO.File.AppendAllText(Data(3), System.IO.File.ReadAllText(TMPfile, System.Text.Encoding.GetEncoding(28591)), System.Text.Encoding.GetEncoding(28591))
 				End If
 			End If
 

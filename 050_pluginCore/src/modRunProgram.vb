@@ -105,6 +105,7 @@ Module modRunProgram
 						myProcess.Kill()
 					End If
 				Else
+					myProcess.WaitForExit()
 					'Save output if set
 					If Data(7) = "1" Then
 						' Output is saved only when the process finished within the timeout.

@@ -101,6 +101,7 @@ Module modShell
 						myProcess.Kill()
 					End If
 				Else
+					myProcess.WaitForExit()
 					'Save output if set
 					If Data(7) = "1" Then
 						' There is no arguments field here, so the save flag and name sit one

@@ -9,9 +9,9 @@ Module modExportXLS2HTML
 
         Try
             'delete existing file if the case
-            If Data(3) = "1" And FileExists(Data(2)) And Data(9) = "0" Then
+            If Data(3) = "1" And FileExists(Data(2)) Then
                 System.IO.File.Delete(Data(2))
-            ElseIf Data(3) = "0" And FileExists(Data(2)) And Data(9) = "0" Then
+            ElseIf Data(3) = "0" And FileExists(Data(2)) Then
                 LogMessage("File [" & Data(2) & "] exists and OVERWRITE=off, aborting...", LogMessageEnum.eError, True)
                 Exit Sub
             End If

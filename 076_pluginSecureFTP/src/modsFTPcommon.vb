@@ -409,7 +409,7 @@ Module modsFTPcommon
                 Case "SFTPdownload"
                     If Data.ElementAt(15) <> "" Then sFTPclient.IncomingSpeedLimit = Integer.Parse(Data.ElementAt(15)) * 1024 'incoming speedlimit
                 Case "SFTPupload"
-                    If Data.ElementAt(15) <> "" Then sFTPclient.OutgoingSpeedLimit = Integer.Parse(Data.ElementAt(11)) * 1024 'outgoing speedlimit
+                    If Data.ElementAt(11) <> "" Then sFTPclient.OutgoingSpeedLimit = Integer.Parse(Data.ElementAt(11)) * 1024 'outgoing speedlimit
                     If Data.ElementAt(30) = "1" Then modCommon.LogMessage(" • secure mode is ON", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
             End Select
             If Data.ElementAt(19) = "Ascii" Then

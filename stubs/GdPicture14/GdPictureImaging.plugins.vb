@@ -32,7 +32,7 @@ Namespace GdPicture14
         ''' <summary>Puts a new picture under an existing ID, keeping its metadata and resolution.</summary>
         Private Sub Replace(ByVal imageId As Integer, ByVal newImage As Bitmap, Optional ByVal keepResolution As Boolean = True)
             Dim old As Image = Img(imageId)
-            If keepResolution Then newImage.SetResolution(old.HorizontalResolution, old.VerticalResolution)
+            If keepResolution AndAlso old.HorizontalResolution > 0 Then newImage.SetResolution(old.HorizontalResolution, old.VerticalResolution)
             For Each p As PropertyItem In old.PropertyItems
                 Try
                     newImage.SetPropertyItem(p)

@@ -47,7 +47,9 @@ Namespace GdPicture14
                 Dim img As Image = Image.FromStream(New IO.MemoryStream(bytes))
                 img.Tag = filePath
                 _stat = GdPictureStatus.OK
-                Return GdPictureDocumentUtilities.Add(img)
+                Dim id As Integer = GdPictureDocumentUtilities.Add(img)
+                Replace(id, New Bitmap(img))
+                Return id
             Catch ex As Exception
                 _stat = If(IO.File.Exists(filePath), GdPictureStatus.GenericError, GdPictureStatus.FileNotFound)
                 Return 0

@@ -194,12 +194,12 @@ Public Class CommandTests
     <Fact>
     Public Sub RunProgramSavesItsOutputToAVariable()
         Using plugin As pluginCore.comClass = NewPlugin("RunProgram")
-            Dim args As String() = Data("/bin/sh", "Hidden", "10", "0", "1", "1", "1", "1", "-c ""echo program output; sleep 0.3""", "1", "<Out>")
+            Dim args As String() = Data("/usr/bin/seq", "Hidden", "10", "0", "1", "1", "1", "1", "1 40", "1", "<Out>")
             pluginCore.modRunProgram.RunRunProgram(args, args)
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             Dim row As DataRow = plugin.UpdatedVariables.Rows.Cast(Of DataRow)().Single()
             Assert.Equal("<Out>", row("varName"))
-            Assert.Equal("program output", row("varValue").ToString().Trim())
+            Assert.Equal(String.Join(vbNewLine, Enumerable.Range(1, 40)), row("varValue").ToString().Trim())
         End Using
     End Sub
 
@@ -238,9 +238,10 @@ Public Class CommandTests
             pluginCore.modShell.RunShell(Data("echo shell output > " & Path.Combine(dir, "out.txt"), "Hidden", "10", "0", "1", "1", "0", "0", "0", ""), Nothing)
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             Assert.Equal("shell output", File.ReadAllText(Path.Combine(dir, "out.txt")).Trim())
-            Dim args As String() = Data("echo captured; sleep 0.3", "Hidden", "10", "0", "1", "1", "1", "0", "1", "<ShellOut>")
+            ' the shell exits at once; its output comes later from a child still writing to it
+            Dim args As String() = Data("(sleep 0.3; seq 1 40) &", "Hidden", "10", "0", "1", "1", "1", "0", "1", "<ShellOut>")
             pluginCore.modShell.RunShell(args, args)
-            Assert.Equal("captured", plugin.UpdatedVariables.Rows(0)("varValue").ToString().Trim())
+            Assert.Equal(String.Join(vbNewLine, Enumerable.Range(1, 40)), plugin.UpdatedVariables.Rows(0)("varValue").ToString().Trim())
         End Using
     End Sub
 

@@ -79,6 +79,10 @@ Public Class OfficeTests
             Assert.Contains("<td>Bob</td>", text)
             Assert.DoesNotContain("Alice", text)
             Assert.DoesNotContain("remember", text)
+            ' overwrite off with columns skipped: refused, the existing file stays
+            pluginFile.modExportXLS2HTML.RunExportXLS2HTML(Data(NewWorkbook(dir), html, "0", "0", "Data", "", "0", "", "1", "1"), Nothing)
+            Assert.True(plugin.RunError)
+            Assert.Equal(text, File.ReadAllText(html))
         End Using
     End Sub
 

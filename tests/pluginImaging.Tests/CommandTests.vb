@@ -75,6 +75,15 @@ Public Class CommandTests
             Using result As New Bitmap(Path.Combine(dir, "c.bmp"))
                 Assert.Equal(New Size(50, 100), result.Size)
             End Using
+            ' the same from a JPEG that states no resolution (JFIF density units 0)
+            Dim jpeg As Byte() = File.ReadAllBytes(Picture(Path.Combine(dir, "a.jpg"), 400, 200, Color.Blue))
+            jpeg(13) = 0
+            File.WriteAllBytes(Path.Combine(dir, "a.jpg"), jpeg)
+            args(1) = Path.Combine(dir, "a.jpg") : args(2) = Path.Combine(dir, "e.bmp")
+            modSimpleImageConvert.RunSimpleImageConvert(args, Nothing)
+            Using result As New Bitmap(Path.Combine(dir, "e.bmp"))
+                Assert.Equal(New Size(50, 100), result.Size)
+            End Using
             ' an output type it cannot write is an error
             modSimpleImageConvert.RunSimpleImageConvert(ConvertArgs(source, Path.Combine(dir, "d.xyz")), Nothing)
             Assert.Contains("Unsupported output file format [.XYZ]", ErrorMessage(plugin))

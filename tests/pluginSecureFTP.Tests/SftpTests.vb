@@ -17,9 +17,13 @@ Public Class SftpTests
             ' Data(7) file, Data(8) remote folder, Data(9) create it, Data(10) final name, Data(12) overwrite, Data(21) rename after upload
             pluginSecureFTP.modsFTPcommon.RetrySFTPupload(SftpData(7, Path.Combine(local, "order.txt"), 8, "sftpup/a/b", 9, "1", 10, "order.done", 12, "OVERWRITE", 21, "1"), SftpData())
             Assert.False(plugin.RunError, ErrorMessage(plugin))
+            ' Data(14) "1" uploads the folder's files by the mask in Data(15); Data(11), the speed limit, left empty
+            pluginSecureFTP.modsFTPcommon.RetrySFTPupload(SftpData(7, local, 8, "sftpup", 12, "OVERWRITE", 13, "0", 14, "1", 15, "*.txt"), SftpData())
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
         End Using
         Assert.Equal({"order.done"}, Directory.GetFiles(Path.Combine(remote, "a", "b")).Select(Function(f) Path.GetFileName(f)).ToArray())
         Assert.Equal("42", File.ReadAllText(Path.Combine(remote, "a", "b", "order.done")))
+        Assert.Equal("42", File.ReadAllText(Path.Combine(remote, "order.txt")))
     End Sub
 
     <Fact>

@@ -64,7 +64,7 @@ Public Class CryptoTests
     Public Sub HMACsignAddsTamperProtectionRecords()
         Dim dir As String = NewDir("hmac")
         Dim source As String = Path.Combine(dir, "pay.txt"), signed As String = Path.Combine(dir, "pay.signed")
-        File.WriteAllText(source, "0512345678" & vbCrLf & "2000000001 REF 12345" & vbCrLf)
+        File.WriteAllBytes(source, Encoding.ASCII.GetBytes("0512345678" & vbCrLf & "2000000001 REF 12345 ").Concat(New Byte() {&HE4, 13, 10}).ToArray())
         Dim key As String = "1234567890ABCDEF1234567890ABCDEF"
         Using plugin As pluginTools.comClass = NewPlugin("HMACsign")
             Dim args As String() = Data(source, key, signed, "1", "<mac>", "1", "0", "DEFAULT", "0", "0", "", "", "", "", "", "", "", "", "", "")
@@ -76,7 +76,7 @@ Public Class CryptoTests
             Dim keyBytes As Byte() = Enumerable.Range(0, key.Length \ 2).Select(Function(i) Convert.ToByte(key.Substring(i * 2, 2), 16)).ToArray()
             Dim mac As String
             Using h As New HMACSHA256(keyBytes)
-                mac = BitConverter.ToString(h.ComputeHash(Encoding.ASCII.GetBytes(tk00 & "05123456782000000001 REF 12345")), 0, 16).Replace("-", "")
+                mac = BitConverter.ToString(h.ComputeHash(Encoding.ASCII.GetBytes(tk00 & "05123456782000000001 REF 12345 ").Concat(New Byte() {195}).ToArray()), 0, 16).Replace("-", "")
             End Using
             Assert.Equal(mac, Variable(plugin, "<mac>"))
             Dim lines As String() = File.ReadAllText(signed).Split({vbCrLf}, StringSplitOptions.None)
@@ -84,6 +84,11 @@ Public Class CryptoTests
             Assert.Equal("0512345678", lines(1))
             Assert.StartsWith("99" & rec, lines.Last())
             Assert.EndsWith(mac & "        ", lines.Last())
+            Assert.Equal(Encoding.ASCII.GetBytes(tk00 & vbCrLf & "0512345678"), File.ReadAllBytes(signed).Take(tk00.Length + 12).ToArray())
+            ' "skip last line" (Data(7)): the same bytes, so the same MAC
+            args(7) = "1"
+            pluginTools.modHMACsign.RunHMACsign(args, args)
+            Assert.Equal(mac, Variable(plugin, "<mac>"))
 
             ' an unknown method is refused and writes nothing
             File.Delete(signed)

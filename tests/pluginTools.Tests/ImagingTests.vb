@@ -5,17 +5,18 @@ Imports Xunit
 ''' <summary>ReadEXIF, PhotoshopAutomation and InDesignAutomation on images and documents the tests make.</summary>
 Public Class ImagingTests
 
-    ''' <summary>One TIFF directory (little endian) at offset start; values longer than 4 bytes follow it.</summary>
-    Private Shared Function Ifd(start As Integer, entries As (Tag As UShort, Type As UShort, Count As Integer, Value As Byte())()) As Byte()
+    ''' <summary>One TIFF directory (little endian, or big endian with mm) at offset start; values longer than 4 bytes follow it.</summary>
+    Private Shared Function Ifd(start As Integer, entries As (Tag As UShort, Type As UShort, Count As Integer, Value As Byte())(), Optional mm As Boolean = False) As Byte()
+        Dim n = Function(b As Byte()) If(mm, b.Reverse().ToArray(), b)
         Dim dataAt As Integer = start + 2 + entries.Length * 12 + 4
         Using ms As New MemoryStream, w As New BinaryWriter(ms), extra As New MemoryStream
-            w.Write(CUShort(entries.Length))
+            w.Write(n(BitConverter.GetBytes(CUShort(entries.Length))))
             For Each e In entries
-                w.Write(e.Tag) : w.Write(e.Type) : w.Write(e.Count)
+                w.Write(n(BitConverter.GetBytes(e.Tag))) : w.Write(n(BitConverter.GetBytes(e.Type))) : w.Write(n(BitConverter.GetBytes(e.Count)))
                 If e.Value.Length <= 4 Then
                     w.Write(e.Value.Concat(New Byte(3 - e.Value.Length) {}).ToArray())
                 Else
-                    w.Write(dataAt + CInt(extra.Length)) : extra.Write(e.Value, 0, e.Value.Length)
+                    w.Write(n(BitConverter.GetBytes(dataAt + CInt(extra.Length)))) : extra.Write(e.Value, 0, e.Value.Length)
                 End If
             Next
             w.Write(0)
@@ -29,7 +30,8 @@ Public Class ImagingTests
     End Function
 
     ''' <summary>A small JPEG with an EXIF block: artist, maker, orientation, and in the EXIF directory ISO, F-number, date taken, flash.</summary>
-    Private Shared Sub MakePhoto(photo As String)
+    Private Shared Sub MakePhoto(photo As String, Optional mm As Boolean = False)
+        Dim n = Function(b As Byte()) If(mm, b.Reverse().ToArray(), b)
         Dim jpeg As Byte()
         Using bmp As New Bitmap(40, 30), ms As New MemoryStream
             Using g As Graphics = Graphics.FromImage(bmp)
@@ -39,14 +41,14 @@ Public Class ImagingTests
         End Using
         Dim artist = Ascii("Ann Photographer"), make = Ascii("TestCam"), taken = Ascii("2026:03:01 10:20:30")
         Dim exifIfd As Byte()
-        Dim ifd0Entries = {(&H10FUS, 2US, make.Item3, make.Item4), (&H112US, 3US, 1, BitConverter.GetBytes(6US)), (&H13BUS, 2US, artist.Item3, artist.Item4), (&H8769US, 4US, 1, BitConverter.GetBytes(0))}
-        Dim ifd0 As Byte() = Ifd(8, ifd0Entries)
+        Dim ifd0Entries = {(&H10FUS, 2US, make.Item3, make.Item4), (&H112US, 3US, 1, n(BitConverter.GetBytes(6US))), (&H13BUS, 2US, artist.Item3, artist.Item4), (&H8769US, 4US, 1, BitConverter.GetBytes(0))}
+        Dim ifd0 As Byte() = Ifd(8, ifd0Entries, mm)
         Dim exifAt As Integer = 8 + ifd0.Length
-        ifd0Entries(3) = (&H8769US, 4US, 1, BitConverter.GetBytes(exifAt))
-        ifd0 = Ifd(8, ifd0Entries)
-        exifIfd = Ifd(exifAt, {(&H829DUS, 5US, 1, BitConverter.GetBytes(28).Concat(BitConverter.GetBytes(10)).ToArray()), (&H8827US, 3US, 1, BitConverter.GetBytes(200US)),
-                               (&H9003US, 2US, taken.Item3, taken.Item4), (&H9209US, 3US, 1, BitConverter.GetBytes(1US))})
-        Dim tiff As Byte() = {&H49, &H49, &H2A, 0, 8, 0, 0, 0}
+        ifd0Entries(3) = (&H8769US, 4US, 1, n(BitConverter.GetBytes(exifAt)))
+        ifd0 = Ifd(8, ifd0Entries, mm)
+        exifIfd = Ifd(exifAt, {(&H829DUS, 5US, 1, n(BitConverter.GetBytes(28)).Concat(n(BitConverter.GetBytes(10))).ToArray()), (&H8827US, 3US, 1, n(BitConverter.GetBytes(200US))),
+                               (&H9003US, 2US, taken.Item3, taken.Item4), (&H9209US, 3US, 1, n(BitConverter.GetBytes(1US)))}, mm)
+        Dim tiff As Byte() = If(mm, New Byte() {&H4D, &H4D, 0, &H2A, 0, 0, 0, 8}, New Byte() {&H49, &H49, &H2A, 0, 8, 0, 0, 0})
         Dim app1 As Byte() = System.Text.Encoding.ASCII.GetBytes("Exif" & ChrW(0) & ChrW(0)).Concat(tiff).Concat(ifd0).Concat(exifIfd).ToArray()
         Dim length As Integer = app1.Length + 2
         File.WriteAllBytes(photo, jpeg.Take(2).Concat({&HFF, &HE1, CByte(length >> 8), CByte(length And &HFF)}).Concat(app1).Concat(jpeg.Skip(2)).ToArray())
@@ -80,6 +82,15 @@ Public Class ImagingTests
             pluginTools.modReadEXIF.RunReadEXIF(args, args)
             Assert.True(plugin.RunError)
             Assert.Null(Variable(plugin, "<none>"))
+            ' the same tags in a big-endian ("MM") file
+            MakePhoto(photo, True)
+            args = Data(photo, "", "<mm>", "1")
+            pluginTools.modReadEXIF.RunReadEXIF(args, args)
+            all = Variable(plugin, "<mm>").Split({vbNewLine}, StringSplitOptions.None)
+            Assert.Contains("Orientation=RightTop", all)
+            Assert.Contains("ISO=200", all)
+            Assert.Contains("Aperture=F/2.8", all)
+            Assert.Contains("FlashMode=FlashFired", all)
         End Using
     End Sub
 
