@@ -84,6 +84,12 @@ Public Class CommandTests
             Using result As New Bitmap(Path.Combine(dir, "e.bmp"))
                 Assert.Equal(New Size(50, 100), result.Size)
             End Using
+            ' a crop past the image's edge is skipped; the image is still rotated
+            args(15) = "300" : args(17) = "200" : args(2) = Path.Combine(dir, "f.bmp")
+            modSimpleImageConvert.RunSimpleImageConvert(args, Nothing)
+            Using result As New Bitmap(Path.Combine(dir, "f.bmp"))
+                Assert.Equal(New Size(200, 400), result.Size)
+            End Using
             ' an output type it cannot write is an error
             modSimpleImageConvert.RunSimpleImageConvert(ConvertArgs(source, Path.Combine(dir, "d.xyz")), Nothing)
             Assert.Contains("Unsupported output file format [.XYZ]", ErrorMessage(plugin))
