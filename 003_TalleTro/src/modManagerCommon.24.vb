@@ -170,6 +170,9 @@ Partial Module modManagerCommon
             Next
             comboGroups = Nothing
 
+            ' Filled without the grid's new row, as AddVariable_Click adds a row.
+            Dim bAddRows As Boolean = frmMain.gridVariables.AllowUserToAddRows
+            frmMain.gridVariables.AllowUserToAddRows = False
             For Each var As clsVariable In gVariables
 
                 Dim row As DataRow = frmMain.dtVariables.NewRow()
@@ -187,6 +190,7 @@ Partial Module modManagerCommon
                 frmMain.dtVariables.Rows.Add(row)
 
             Next
+            frmMain.gridVariables.AllowUserToAddRows = bAddRows
             frmMain.gridVariables.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
 
             frmMain.dtSharedVariables.Clear()

@@ -274,7 +274,13 @@ Partial Module modManagerCommon
                     newRow("varDescription") = va.newVar.varDescription
                     newRow("varLastUpdate") = Now
 
+                    ' Mono's grid, holding only its new row, enters that row when the first row
+                    ' arrives (its position moves before the row is added) and starts a blank row
+                    ' of its own in place of the added one. Without its new row it takes the row.
+                    Dim bAddRows As Boolean = frmMain.gridVariables.AllowUserToAddRows
+                    frmMain.gridVariables.AllowUserToAddRows = False
                     frmMain.dtVariables.Rows.Add(newRow)
+                    frmMain.gridVariables.AllowUserToAddRows = bAddRows
                     ' Runs the full local save and name check after the row is added.
                     CheckSaveUserDefinedVariables(UserDefType.optLocal)
                 End If

@@ -106,6 +106,9 @@ Public Class ManagerTests
     <Fact>
     Public Sub AVariableAddedIsSavedAndFoundAgain()
         Manager.Run(Sub()
+                        ' As in the window shown: the grid has its handle, so Mono's grid moves its
+                        ' current cell as the rows come.
+                        Assert.NotEqual(IntPtr.Zero, Main.gridVariables.Handle)
                         OpenNewConfiguration()
 
                         ' Mono's grid enters its new row (no name in it yet) as it takes the rows.
@@ -121,6 +124,8 @@ Public Class ManagerTests
                         Assert.True(again IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
                         Assert.Equal("Acme", again.varValue)
                         Assert.Equal("DEFAULT", again.varGroup)
+                        ' The grid shows it once, with no row without a name besides its new row.
+                        Assert.Equal({"Customer"}, Main.gridVariables.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(0).Value)))
                     End Sub)
     End Sub
 
