@@ -196,7 +196,8 @@ ShowError:
         Try
             Using cmd As DbCommand = con.CreateCommand()
                 Dim marks(values.Length - 1) As Object
-                For i As Integer = 0 To values.Length - 1
+                ' a ? takes the values in the order the markers stand: one parameter for each {n} in the text
+                For Each i As Integer In If(positional, Regex.Matches(sql, "\{(\d+)\}").Cast(Of Match).Select(Function(m) CInt(m.Groups(1).Value)), Enumerable.Range(0, values.Length))
                     Dim p As DbParameter = cmd.CreateParameter()
                     p.ParameterName = "@p" & i.ToString
                     p.Value = If(values(i), DBNull.Value)

@@ -11,8 +11,8 @@ Imports quavinor
 Public Class DatabaseTests
 
     ''' <summary>A [DATABASES] preset line: name, driver, mdb, dsn, uid, pwd, db, timeouts, description, server, flags.</summary>
-    Private Shared Function Preset(name As String, driver As String, mdb As String, uid As String, pwd As String, db As String, server As String) As String
-        Return "DATABASE=" & String.Join(MASTER_SEP_6, name, driver, mdb, "", uid, pwd, db, "30", "60", name, server, "False", "False", "False") & vbCrLf
+    Private Shared Function Preset(name As String, driver As String, mdb As String, uid As String, pwd As String, db As String, server As String, Optional dsn As String = "") As String
+        Return "DATABASE=" & String.Join(MASTER_SEP_6, name, driver, mdb, dsn, uid, pwd, db, "30", "60", name, server, "False", "False", "False") & vbCrLf
     End Function
 
     Private Shared Function MariaDb(name As String) As String
@@ -104,6 +104,45 @@ Public Class DatabaseTests
         Assert.Equal("1:Receive:STOPPED, 2:Book:BUSY:4", MySqlScalar("SELECT GROUP_CONCAT(CONCAT_WS(':', colStep, colDescription, colStatus, colQueue) ORDER BY colStep SEPARATOR ', ') FROM WEB_STEPS WHERE colFlow='Intake'").ToString())
         ' one WEB_LOG line per job: the second step finds the job's line by its name (a backslash and a quote in it)
         Assert.Equal("1 in\order 7's.pdf received booked 1", MySqlScalar("SELECT CONCAT_WS(' ', COUNT(*), MAX(colJobName), MAX(colStep1Info), MAX(colStep2Info), MAX(colJobDone)) FROM WEB_LOG").ToString())
+    End Sub
+
+    ''' <summary>
+    ''' The WEB preset on ODBC (.ci/services.d/pluginDatabase.sh's DSN on MariaDB; the session not strict, as SQL Server
+    ''' takes the engine's CAST of a yyyyMMdd date that MariaDB refuses in strict mode).
+    ''' </summary>
+    Private Shared Function OdbcWeb() As String
+        Return Preset("WEB", "ODBC", "", MySqlUser, MySqlPassword, MySqlDatabase & ";INITSTMT=SET sql_mode=NO_ENGINE_SUBSTITUTION", "", If(Environment.GetEnvironmentVariable("PLUGINDATABASE_DSN"), "PLUGINDB058"))
+    End Function
+
+    ''' <summary>
+    ''' Auto-tracking on an ODBC WEB preset, whose "?" markers take the values in the order they stand: the daemon's
+    ''' steps get the status, busy flag and queue the main loop's start gives them, each in its own column.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoTrackedStepsTakeTheirValuesOnOdbc()
+        MySqlRun("DROP TABLE IF EXISTS WEB_STEPS",
+                 "CREATE TABLE WEB_STEPS (colGroup varchar(50), colFlow varchar(200), colStep int, colDescription varchar(1024), colServer varchar(50), colDaemon int, colWorkflow varchar(200), colQueueProgress int, colQueue int, colBusy int, colStatus varchar(50), colDaemonStatus int, colLastFinished varchar(20))",
+                 "INSERT INTO WEB_STEPS (colGroup, colFlow, colStep, colServer, colDaemon, colWorkflow, colQueueProgress, colQueue, colBusy, colStatus, colDaemonStatus) VALUES ('@System Tracking', 'Daemon01', 1, '" & Environment.MachineName & "', 1, 'Odbc', 0, 0, 0, 'IDLE', 1)")
+        Load("[CONFIGURATION]" & vbCrLf & "AUTOTRACKING=True" & vbCrLf & "[DATABASES]" & vbCrLf & OdbcWeb())
+        Engine("TrackingUpdateStatusSteps", "1", 1, "DONE", Nothing, False, False)
+        Assert.Equal("DONE 1 1", MySqlScalar("SELECT CONCAT_WS(' ', colStatus, colBusy, colQueue) FROM WEB_STEPS WHERE colWorkflow='Odbc'").ToString())
+    End Sub
+
+    ''' <summary>
+    ''' An auto-tracked run ends with its WEB_STEPS row DONE. The engine makes the table and the row at its start
+    ''' (CheckUpdateWebDatabase, on the MySQL driver in SQL Server mode for the bracketed names: its other tables'
+    ''' varchar(MAX) fail on MariaDB); the run goes through the ODBC preset.
+    ''' </summary>
+    <Fact>
+    Public Sub AutoTrackedRunEndsDone()
+        MySqlRun("DROP TABLE IF EXISTS WEB_STEPS", "DROP TABLE IF EXISTS WEB_FLOWS")
+        Dim ini As String = Workflow("AutoTracked", 16, "TIME", "60", "", Cmd("Write2File", Path.Combine(NewDir("autotracked"), "x.txt"), "x", "0", "0", "1", "")) &
+                            "[CONFIGURATION]" & vbCrLf & "AUTOTRACKING=True" & vbCrLf & "[DATABASES]" & vbCrLf
+        Load(ini & Preset("WEB", "MYSQL", "", MySqlUser, MySqlPassword, MySqlDatabase & "; sqlservermode=true", MySqlServer))
+        Engine("CheckUpdateWebDatabase")
+        Load(ini & OdbcWeb(), registered:={"pluginCore"})
+        Assert.True(Run("AutoTracked"))
+        Assert.Equal("DONE", MySqlScalar("SELECT colStatus FROM WEB_STEPS WHERE colGroup='@System Tracking' AND colWorkflow='AutoTracked'").ToString())
     End Sub
 
     ''' <summary>
