@@ -59,9 +59,12 @@ Namespace Global.System.ServiceProcess
             Dim program As String = {ServiceName, Regex.Replace(ServiceName, "\d+$", "")}.Select(Function(n) IO.Path.Combine(folder, n & ".exe")).FirstOrDefault(Function(f) IO.File.Exists(f))
             If program Is Nothing Then Throw New InvalidOperationException("Cannot start service " & ServiceName & " on computer '" & MachineName & "': no program for it in " & folder & ".")
             Dim start As New Diagnostics.ProcessStartInfo("mono-service", "-m:" & ServiceName & " -l:" & IO.Path.Combine(IO.Path.GetTempPath(), ServiceName & ".lock") & " -d:" & folder & " """ & program & """")
+            ' Through a mono-service.exe linked into the folder, the program's Application.StartupPath is that folder; run directly, it stays in the foreground.
+            Dim linked As String = IO.Path.Combine(folder, "mono-service.exe")
+            If IO.File.Exists(linked) Then start = New Diagnostics.ProcessStartInfo("mono", """" & linked & """ " & start.Arguments)
             start.UseShellExecute = False
             Using p As Diagnostics.Process = Diagnostics.Process.Start(start)
-                p.WaitForExit()
+                If start.FileName = "mono-service" Then p.WaitForExit()
             End Using
         End Sub
 
