@@ -1,4 +1,4 @@
-' Stand-in for the MindFusion diagram library's Windows Forms views: DiagramView (draws a Diagram, selects, moves, links, deletes, edits text, clipboard) and Overview.
+' Stand-in for the MindFusion diagram library's Windows Forms views: DiagramView (draws a Diagram, selects, moves, links, draws shapes, deletes, edits text, clipboard) and Overview.
 Imports System.Drawing
 Imports System.Drawing.Drawing2D
 Imports System.Drawing.Text
@@ -26,6 +26,7 @@ Namespace MindFusion.Diagramming.WinForms
         Private dragNode As DiagramNode
         Private dragOffsets As Dictionary(Of DiagramNode, PointF)
         Private linkTo As PointF?
+        Private drawTo As PointF?
         Private panFrom As Point?
         Private editBox As TextBox
         Private editItem As ShapeNode
@@ -123,6 +124,7 @@ Namespace MindFusion.Diagramming.WinForms
                     g.DrawRectangle(p, r.X, r.Y, r.Width, r.Height)
                 Next
                 If linkTo.HasValue AndAlso dragNode IsNot Nothing Then g.DrawLine(p, dragNode.Center, linkTo.Value)
+                If drawTo.HasValue Then g.DrawRectangles(p, {Drawn()})
             End Using
             g.Restore(state)
         End Sub
@@ -144,6 +146,8 @@ Namespace MindFusion.Diagramming.WinForms
             If item Is Nothing Then
                 _diagram.Selection.Clear()
                 _diagram.RaiseClicked(New DiagramEventArgs(p, e.Button))
+                ' Drawing a shape: a rectangle follows the pointer from here.
+                If Behavior = Behavior.DrawShapes Then drawTo = p
                 Return
             End If
             If TypeOf item Is DiagramLink Then
@@ -156,7 +160,7 @@ Namespace MindFusion.Diagramming.WinForms
             _diagram.RaiseNodeClicked(New NodeEventArgs(node, p, e.Button))
             If Behavior = Behavior.ReadOnly Then Return
             dragNode = node
-            If node.Selected OrElse Behavior <> Behavior.LinkShapes OrElse Not node.AllowOutgoingLinks Then
+            If node.Selected OrElse (Behavior <> Behavior.LinkShapes AndAlso Behavior <> Behavior.DrawLinks) OrElse Not node.AllowOutgoingLinks Then
                 ' Moving: the selection (or this node) follows the pointer.
                 If Not node.Selected Then
                     If (ModifierKeys And Keys.Control) = 0 Then _diagram.Selection.Clear()
@@ -188,6 +192,9 @@ Namespace MindFusion.Diagramming.WinForms
             ElseIf linkTo.HasValue Then
                 linkTo = p
                 Invalidate()
+            ElseIf drawTo.HasValue Then
+                drawTo = p
+                Invalidate()
             Else
                 Dim item As DiagramItem = _diagram.GetItemAt(p)
                 If item IsNot hoverItem Then
@@ -215,13 +222,24 @@ Namespace MindFusion.Diagramming.WinForms
                     _diagram.Selection.Clear()
                     dragNode.Selected = True
                 End If
+            ElseIf drawTo.HasValue AndAlso p <> dragStart Then
+                drawTo = p
+                _diagram.UndoManager.Record()
+                Dim r As RectangleF = Drawn()
+                _diagram.RaiseNodeCreated(New NodeEventArgs(_diagram.Factory.CreateShapeNode(r.X, r.Y, r.Width, r.Height), p, e.Button))
             End If
             dragOffsets = Nothing
             dragNode = Nothing
             linkTo = Nothing
+            drawTo = Nothing
             panFrom = Nothing
             Invalidate()
         End Sub
+
+        ''' <summary>The rectangle dragged from dragStart to drawTo.</summary>
+        Private Function Drawn() As RectangleF
+            Return RectangleF.FromLTRB(Math.Min(dragStart.X, drawTo.Value.X), Math.Min(dragStart.Y, drawTo.Value.Y), Math.Max(dragStart.X, drawTo.Value.X), Math.Max(dragStart.Y, drawTo.Value.Y))
+        End Function
 
         Protected Overrides Sub OnMouseDoubleClick(e As MouseEventArgs)
             MyBase.OnMouseDoubleClick(e)

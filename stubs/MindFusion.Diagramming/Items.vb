@@ -81,7 +81,7 @@ Namespace MindFusion.Diagramming
         End Sub
 
         Protected Overridable Sub SaveTo(writer As BinaryWriter, ctx As PersistContext)
-            writer.Write(ToolTip)
+            writer.Write(If(ToolTip, ""))
             writer.Write(HyperLink)
             writer.Write(If(Tag Is Nothing, "", Tag.ToString))
         End Sub

@@ -61,6 +61,49 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' On a saved workflow opened again (its commands read from the file, one with no tooltip), a
+    ''' drag on empty canvas with the toolbar's comment toggle on draws a comment box; with it off
+    ''' again, a drag from command to command links them.
+    ''' </summary>
+    <Fact>
+    Public Sub ACommentBoxIsDrawnAndCommandsLinkedAfterIt()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Notes")
+                        ManagerTests.DropCommand("LogMessage").Move(10, 10)
+                        ManagerTests.DropCommand("AbortWorkflowTree").Move(10, 60)
+                        SaveDiagram()
+                        MainSave(False, True, False, True, False)
+                        gDocument.Reset()
+                        Reload()
+                        Dim flow As clsWorkflow = ManagerTests.FindWorkflow("Notes")
+                        SetWorkflow(flow.Index)
+                        Dim first As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).First(Function(n) n.Command = "LogMessage"), second As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).First(Function(n) n.Command = "AbortWorkflowTree")
+                        Dim drag As Action(Of Drawing.PointF, Drawing.PointF) = Sub(origin, destination)
+                                                                                    Main.diaWorkflow.Selection.Clear()
+                                                                                    For Each e In {Tuple.Create("OnMouseDown", origin), Tuple.Create("OnMouseMove", destination), Tuple.Create("OnMouseUp", destination)}
+                                                                                        Dim p As Drawing.Point = Main.dvWorkflow.DocToClient(e.Item2)
+                                                                                        GetType(Control).GetMethod(e.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+                                                                                    Next
+                                                                                End Sub
+                        Dim number As Integer = flow.UpperIndex
+                        Manager.Click(Main.tsWorkflowDrawCommentBoxes)
+                        Try
+                            drag(New Drawing.PointF(80, 10), New Drawing.PointF(130, 30))
+                        Finally
+                            Manager.Click(Main.tsWorkflowDrawCommentBoxes)
+                        End Try
+                        Dim comment As ShapeNode = Main.diaWorkflow.Nodes.OfType(Of ShapeNode).Single()
+                        Assert.Equal("Write comment here...", comment.Text)
+                        Assert.Equal(number.ToString, comment.HyperLink)
+                        Assert.True(Math.Abs(comment.Bounds.X - 80) < 1 AndAlso Math.Abs(comment.Bounds.Width - 50) < 1, comment.Bounds.ToString)
+
+                        drag(first.Center, second.Center)
+                        Assert.Same(second, first.OutgoingLinks.Single().Destination)
+                    End Sub)
+    End Sub
+
     ''' <summary>Disable and enable all workflows; hiding leaves the disabled ones out of the list.</summary>
     <Fact>
     Public Sub WorkflowsAreDisabledEnabledAndHidden()
