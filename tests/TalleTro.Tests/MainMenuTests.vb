@@ -16,6 +16,15 @@ Public Class MainMenuTests
         End Get
     End Property
 
+    ''' <summary>A left-button drag on the workflow diagram, through the view's own mouse handling.</summary>
+    Private Shared Sub Drag(origin As Drawing.PointF, destination As Drawing.PointF)
+        Main.diaWorkflow.Selection.Clear()
+        For Each e In {Tuple.Create("OnMouseDown", origin), Tuple.Create("OnMouseMove", destination), Tuple.Create("OnMouseUp", destination)}
+            Dim p As Drawing.Point = Main.dvWorkflow.DocToClient(e.Item2)
+            GetType(Control).GetMethod(e.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
+        Next
+    End Sub
+
     <Fact>
     Public Sub CommandsAreCopiedCutAndPastedOnTheDiagram()
         Manager.Run(Sub()
@@ -47,15 +56,8 @@ Public Class MainMenuTests
                         Dim pasted As IconNode = Main.diaWorkflow.Selection.Items.OfType(Of IconNode).Single()
                         Dim third As IconNode = ManagerTests.DropCommand("LogMessage")
                         placed.Move(10, 10) : pasted.Move(10, 60) : third.Move(60, 60)
-                        Dim drawLink As Action(Of IconNode, IconNode) = Sub(origin, destination)
-                                                                            Main.diaWorkflow.Selection.Clear()
-                                                                            For Each e In {Tuple.Create("OnMouseDown", origin), Tuple.Create("OnMouseUp", destination)}
-                                                                                Dim p As Drawing.Point = Main.dvWorkflow.DocToClient(e.Item2.Center)
-                                                                                GetType(Control).GetMethod(e.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
-                                                                            Next
-                                                                        End Sub
-                        drawLink(placed, pasted)
-                        drawLink(placed, third)
+                        Drag(placed.Center, pasted.Center)
+                        Drag(placed.Center, third.Center)
                         Assert.Same(pasted, placed.OutgoingLinks.Single().Destination)
                         Assert.DoesNotContain(Manager.MessageCaptions, Function(m) m.StartsWith("diaWorkflow_LinkCreating"))
                     End Sub)
@@ -80,17 +82,10 @@ Public Class MainMenuTests
                         Dim flow As clsWorkflow = ManagerTests.FindWorkflow("Notes")
                         SetWorkflow(flow.Index)
                         Dim first As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).First(Function(n) n.Command = "LogMessage"), second As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).First(Function(n) n.Command = "AbortWorkflowTree")
-                        Dim drag As Action(Of Drawing.PointF, Drawing.PointF) = Sub(origin, destination)
-                                                                                    Main.diaWorkflow.Selection.Clear()
-                                                                                    For Each e In {Tuple.Create("OnMouseDown", origin), Tuple.Create("OnMouseMove", destination), Tuple.Create("OnMouseUp", destination)}
-                                                                                        Dim p As Drawing.Point = Main.dvWorkflow.DocToClient(e.Item2)
-                                                                                        GetType(Control).GetMethod(e.Item1, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New MouseEventArgs(MouseButtons.Left, 1, p.X, p.Y, 0)})
-                                                                                    Next
-                                                                                End Sub
                         Dim number As Integer = flow.UpperIndex
                         Manager.Click(Main.tsWorkflowDrawCommentBoxes)
                         Try
-                            drag(New Drawing.PointF(80, 10), New Drawing.PointF(130, 30))
+                            Drag(New Drawing.PointF(80, 10), New Drawing.PointF(130, 30))
                         Finally
                             Manager.Click(Main.tsWorkflowDrawCommentBoxes)
                         End Try
@@ -99,7 +94,7 @@ Public Class MainMenuTests
                         Assert.Equal(number.ToString, comment.HyperLink)
                         Assert.True(Math.Abs(comment.Bounds.X - 80) < 1 AndAlso Math.Abs(comment.Bounds.Width - 50) < 1, comment.Bounds.ToString)
 
-                        drag(first.Center, second.Center)
+                        Drag(first.Center, second.Center)
                         Assert.Same(second, first.OutgoingLinks.Single().Destination)
                     End Sub)
     End Sub
