@@ -135,6 +135,9 @@ Partial Public Class frmMain
             If Not gMonoWcf Then myCfac.Credentials.ClientCertificate.SetCertificate(StoreLocation.CurrentUser, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)  'must match on both ends
 
             server = myCfac.CreateChannel()
+            ' Mono's client takes the next reply on the connection for its call's reply: the calls of the
+            ' window and of the status and log workers take turns on it.
+            If gMonoWcf Then server = CType(New OneCallAtATime(server).GetTransparentProxy(), IwcfRemoteControl)
 
             If server Is Nothing Then
                 Return False
@@ -149,5 +152,39 @@ Partial Public Class frmMain
         End Try
     End Function
 
+    ''' <summary>
+    ''' The remote-control client under Mono sends a call and then reads whatever reply comes next on
+    ''' its connection, so calls made at once (the window's, the status and log workers') could get each
+    ''' other's replies: a ping answered with a log size closed the manager. Here they go one at a time.
+    ''' </summary>
+    Private Class OneCallAtATime
+        Inherits Runtime.Remoting.Proxies.RealProxy
+        Implements Runtime.Remoting.IRemotingTypeInfo
+
+        Private ReadOnly channel As IwcfRemoteControl
+
+        Public Sub New(ByVal channel As IwcfRemoteControl)
+            MyBase.New(GetType(IwcfRemoteControl))
+            Me.channel = channel
+        End Sub
+
+        Public Overrides Function Invoke(ByVal msg As Runtime.Remoting.Messaging.IMessage) As Runtime.Remoting.Messaging.IMessage
+            Dim c As Runtime.Remoting.Messaging.IMethodCallMessage = CType(msg, Runtime.Remoting.Messaging.IMethodCallMessage)
+            SyncLock Me
+                Try
+                    Return New Runtime.Remoting.Messaging.ReturnMessage(c.MethodBase.Invoke(channel, c.Args), Nothing, 0, c.LogicalCallContext, c)
+                Catch ex As Reflection.TargetInvocationException
+                    Return New Runtime.Remoting.Messaging.ReturnMessage(ex.InnerException, c)
+                End Try
+            End SyncLock
+        End Function
+
+        ' Casts to the channel's other interfaces (ICommunicationObject for Abort) reach the channel.
+        Public Property TypeName As String Implements Runtime.Remoting.IRemotingTypeInfo.TypeName
+
+        Public Function CanCastTo(ByVal fromType As Type, ByVal o As Object) As Boolean Implements Runtime.Remoting.IRemotingTypeInfo.CanCastTo
+            Return fromType.IsInstanceOfType(channel)
+        End Function
+    End Class
 
 End Class
