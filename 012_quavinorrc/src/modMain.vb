@@ -274,8 +274,7 @@ Module modMain
                 '(doesn't start dependend services)
                 If gConfiguration.AutoStartServices Then
                     For RID = 1 To gInfo.NumDaemons
-                        ' Late bound: Mono's ServiceController has no StartType, and the listener must still start there.
-                        Dim daemon As Object = New ServiceController(gInfo.ServiceName & RID.ToString, ".")
+                        Dim daemon As New ServiceController(gInfo.ServiceName & RID.ToString, ".")
                         If (daemon.StartType = ServiceStartMode.Automatic) AndAlso (daemon.Status <> ServiceControllerStatus.Running) Then
                             daemon.Start()
                             Log("[MAIN] Auto-started service " & daemon.ServiceName & " (" & daemon.DisplayName & ")", LogMessageEnum.eNormal)

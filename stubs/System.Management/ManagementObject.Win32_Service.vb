@@ -10,9 +10,9 @@ Namespace System.Management
             Select Case methodName.ToLowerInvariant()
                 Case "stopservice"
                     Signal(pid, "TERM")
-                    ' mono-service runs OnStop and ends (its command line goes with it, also while a zombie)
+                    ' mono-service runs OnStop and ends (its command line goes with it, also while a zombie); a service that stops itself ends once this returns
                     Dim until As Date = Date.Now.AddSeconds(30)
-                    Do While Date.Now < until AndAlso IO.File.Exists("/proc/" & pid.ToString() & "/cmdline") AndAlso IO.File.ReadAllText("/proc/" & pid.ToString() & "/cmdline") <> ""
+                    Do While Date.Now < until AndAlso CInt(pid) <> Diagnostics.Process.GetCurrentProcess().Id AndAlso IO.File.Exists("/proc/" & pid.ToString() & "/cmdline") AndAlso IO.File.ReadAllText("/proc/" & pid.ToString() & "/cmdline") <> ""
                         Threading.Thread.Sleep(100)
                     Loop
                     Return 0UI

@@ -48,6 +48,20 @@ Namespace Global.System.ServiceProcess
             End Get
         End Property
 
+        ''' <summary>The start mode where Windows keeps it (here Mono's registry): the value Start under the service's key; Manual, ServiceInstaller's default, where none is kept.</summary>
+        Public ReadOnly Property StartType As ServiceStartMode
+            Get
+                Return CInt(If(Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" & ServiceName, "Start", Nothing), ServiceStartMode.Manual))
+            End Get
+        End Property
+
+        ''' <summary>No other name than the service's is kept here.</summary>
+        Public ReadOnly Property DisplayName As String
+            Get
+                Return ServiceName
+            End Get
+        End Property
+
         ''' <summary>
         ''' Runs the service's program under mono-service, named for the service: the program lies in the
         ''' folder of the calling one (as an installation keeps them), named as the service or, for a numbered

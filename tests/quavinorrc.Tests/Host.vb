@@ -30,8 +30,13 @@ Public Class ServiceFixture
     Private ReadOnly savedAdmin As Object
 
     Public Sub New()
+        Me.New("")
+    End Sub
+
+    ''' <summary>strConfiguration: lines of [CONFIGURATION] before LOGDIRECTORY, which ends the service's reading of it.</summary>
+    Friend Sub New(ByVal strConfiguration As String)
         SET_MASTER_SEPARATORS()
-        SharedIni = ";" & vbCrLf & "[CONFIGURATION]" & vbCrLf & "LOGDIRECTORY=" & Path.Combine(Bin, "Logging") & vbCrLf
+        SharedIni = ";" & vbCrLf & "[CONFIGURATION]" & vbCrLf & strConfiguration & "LOGDIRECTORY=" & Path.Combine(Bin, "Logging") & vbCrLf
         Directory.CreateDirectory(Path.Combine(Bin, "Config"))
         Directory.CreateDirectory(Path.Combine(Bin, "Logging"))
         File.WriteAllText(Path.Combine(Bin, "Config", Info.SharedIni), SharedIni, Text.Encoding.Default)
