@@ -191,16 +191,7 @@ Public Class MainMenuTests
                         Assert.False(Main.tsMainServiceStop.Enabled)
 
                         ' Options > Manage Services opens its window without an unhandled error.
-                        IGNORE_UNHANDLED_EXCEPTION = False
-                        Dim before As Integer = Manager.MessageCaptions.Count
-                        Manager.Click(Main.mnuOptionsManageServices)
-                        Try
-                            For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
-                            Assert.True(Global.TalleTro.My.MyProject.Forms.frmManageServices.Visible)
-                            Assert.DoesNotContain(Manager.MessageCaptions.Skip(before), Function(m) m.StartsWith("System Unhandled Exception"))
-                        Finally
-                            Global.TalleTro.My.MyProject.Forms.frmManageServices.Close()
-                        End Try
+                        Manager.Opens(Main.mnuOptionsManageServices, Function() Global.TalleTro.My.MyProject.Forms.frmManageServices)
                     End Sub)
     End Sub
 

@@ -104,6 +104,23 @@ Friend Module Manager
         item.GetType.GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, New Object() {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' Clicks a menu item whose window (form: the program's default instance) must then show without an
+    ''' unhandled error, and closes that window.
+    ''' </summary>
+    Friend Sub Opens(item As Object, form As Func(Of Form))
+        TalleTro.IGNORE_UNHANDLED_EXCEPTION = False
+        Dim before As Integer = MessageCaptions.Count
+        Click(item)
+        Try
+            For i As Integer = 1 To 20 : Application.DoEvents() : Thread.Sleep(50) : Next
+            Xunit.Assert.True(form().Visible)
+            Xunit.Assert.DoesNotContain(MessageCaptions.Skip(before), Function(m) m.StartsWith("System Unhandled Exception"))
+        Finally
+            form().Close()
+        End Try
+    End Sub
+
     ''' <summary>Answers a file dialog (Mono's dialog form): the file name, then its Save or Open button.</summary>
     Friend Sub ChooseFile(f As Form, fileName As String)
         f.Controls.OfType(Of ComboBox).First(Function(c) c.GetType Is GetType(ComboBox) AndAlso c.DropDownStyle <> ComboBoxStyle.DropDownList).Text = fileName

@@ -48,16 +48,7 @@ Public Class RemoteModeTests
                             Assert.Equal("admin", gActiveAccount.Username, ignoreCase:=True)
 
                             ' Options > Chat opens the chat window without an unhandled error.
-                            IGNORE_UNHANDLED_EXCEPTION = False
-                            Dim before As Integer = Manager.MessageCaptions.Count
-                            Manager.Click(Main.mnuOptionsChat)
-                            Try
-                                For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
-                                Assert.True(Global.TalleTro.My.MyProject.Forms.frmChat.Visible)
-                                Assert.DoesNotContain(Manager.MessageCaptions.Skip(before), Function(m) m.StartsWith("System Unhandled Exception"))
-                            Finally
-                                Global.TalleTro.My.MyProject.Forms.frmChat.Close()
-                            End Try
+                            Manager.Opens(Main.mnuOptionsChat, Function() Global.TalleTro.My.MyProject.Forms.frmChat)
 
                             ' Opening the server's daemon 2 downloads its configuration (the tab control,
                             ' without a window here, leaves raising its change to the test).

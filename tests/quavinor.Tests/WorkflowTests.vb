@@ -13,6 +13,24 @@ Public Class WorkflowTests
         Return "USERDEFINEDVARIABLE=" & String.Join(MASTER_SEP_2, name, value, "", "False", "") & vbCrLf
     End Function
 
+    ''' <summary>Runs the engine's main loop on its own thread until done holds (30 s at most), then stops it; returns that thread.</summary>
+    Private Shared Function RunMainLoopUntil(done As Func(Of Boolean)) As Threading.Thread
+        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
+        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
+        mainLoop.Start()
+        Try
+            Dim until As Date = Now.AddSeconds(30)
+            Do Until done() OrElse Now > until
+                Threading.Thread.Sleep(200)
+            Loop
+        Finally
+            gRunning = False
+            mainLoop.Join(30000)
+            TaskCheckTimer.Stop()
+        End Try
+        Return mainLoop
+    End Function
+
     <Fact>
     Public Sub ConfigWithTwoWorkflowsLoadsAndAPluginCommandRuns()
         Dim dir As String = NewDir("write")
@@ -43,19 +61,7 @@ Public Class WorkflowTests
                       Cmd("Write2File", seen, "<FILENAME> <FILESIZE>}={", "1", "0", "1", "UTF8 NoBOM"),
                       Cmd("DeleteFile", "<SCANPATHFILENAME>", "0", "0")),
              registered:={"pluginCore"})
-        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
-        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
-        mainLoop.Start()
-        Try
-            Dim until As Date = Now.AddSeconds(30)
-            Do Until (File.Exists(seen) AndAlso File.Exists(ticks) AndAlso File.ReadAllLines(ticks).Length >= 2) OrElse Now > until
-                Threading.Thread.Sleep(200)
-            Loop
-        Finally
-            gRunning = False
-            mainLoop.Join(30000)
-            TaskCheckTimer.Stop()
-        End Try
+        Dim mainLoop As Threading.Thread = RunMainLoopUntil(Function() File.Exists(seen) AndAlso File.Exists(ticks) AndAlso File.ReadAllLines(ticks).Length >= 2)
         Assert.Equal({"job1.txt 1"}, File.ReadAllLines(seen))
         Assert.Empty(Directory.GetFiles(hot))
         Assert.True(File.ReadAllLines(ticks).Length >= 2)
@@ -83,19 +89,7 @@ Public Class WorkflowTests
             queue.Send(New SyslogEntry With {.source = "127.0.0.1", .hostname = host, .message = text, .facility = "local0", .facilitycode = "16",
                                              .severity = "info", .severitycode = "6", .timestamp = "Dec 14 10:00:00"}, host)
         Next
-        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True))
-        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
-        mainLoop.Start()
-        Try
-            Dim until As Date = Now.AddSeconds(30)
-            Do Until (File.Exists(seen) AndAlso File.ReadAllLines(seen).Length >= 2) OrElse Now > until
-                Threading.Thread.Sleep(200)
-            Loop
-        Finally
-            gRunning = False
-            mainLoop.Join(30000)
-            TaskCheckTimer.Stop()
-        End Try
+        RunMainLoopUntil(Function() File.Exists(seen) AndAlso File.ReadAllLines(seen).Length >= 2)
         Assert.Equal({"127.0.0.1 web01 " & text, "127.0.0.1 web02 " & text}, File.ReadAllLines(seen))
     End Sub
 
