@@ -133,12 +133,12 @@ public partial class Install : System.Web.UI.Page
                     // that follow.
                     dbConn.Open();
 
-                    // The loop repeats only while a database other than master was altered; when
-                    // the server reports master, or no row, nothing is altered and the loop ends.
+                    // The loop runs a single pass; when the server reports master, or no row,
+                    // nothing is altered and the loop ends.
                     while (true)
                     {
                         bool altered = false;
-                        cmd = new SqlCommand("SELECT SERVERPROPERTY('databasename') AS databasename", dbConn);
+                        cmd = new SqlCommand("SELECT DB_NAME() AS databasename", dbConn);
 
                         dr = cmd.ExecuteReader();
                         while (dr.Read())
@@ -168,6 +168,7 @@ public partial class Install : System.Web.UI.Page
                         {
                             break;
                         }
+                        break;
                     }
 
                     // Update web.config file and continue
