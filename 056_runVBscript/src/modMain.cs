@@ -80,7 +80,7 @@ namespace runVBscript
 													// Level 2 marks an error entry for the daemon log
 													// and level 0 a normal one; any other non-null
 													// return value is logged as a normal message.
-													if (My.MyProject.Application.CommandLineArgs[0] == "1" & Conversions.ToString(@return).ToUpper().Contains("ERROR"))
+													if (My.MyProject.Application.CommandLineArgs[1] == "1" & Conversions.ToString(@return).ToUpper().Contains("ERROR"))
 													{
 														NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { Conversions.ToString(@return), 2 }, null, null, null, true);
 													}
@@ -107,7 +107,7 @@ namespace runVBscript
 												var @return = RunScript();
 												if (@return != null)
 												{
-													if (My.MyProject.Application.CommandLineArgs[0] == "1" & Conversions.ToString(@return).ToUpper().Contains("ERROR"))
+													if (My.MyProject.Application.CommandLineArgs[1] == "1" & Conversions.ToString(@return).ToUpper().Contains("ERROR"))
 													{
 														NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { Conversions.ToString(@return), 2 }, null, null, null, true);
 													}
