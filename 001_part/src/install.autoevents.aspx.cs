@@ -18,8 +18,7 @@ public partial class Install : Page
     {
         get
         {
-            bool Return = false;
-            return Return;
+            return false;
         }
     }
 }
