@@ -186,7 +186,7 @@ namespace runVBscript
 					myCompilerParameters.WarningLevel = 4;
 
 					// Get referenced assemblies from file run-script.ref stesm från exe-fil
-					CompilerResults results_loc;
+					CompilerResults results;
 
 					// Standard referenced assemblies
 					string[] myRefArray = new[] { "System.dll", "Microsoft.VisualBasic.dll" };
@@ -206,18 +206,18 @@ namespace runVBscript
 
 					myCompilerParameters.ReferencedAssemblies.AddRange(myRefArray);
 
-					results_loc = myTempProvider.CompileAssemblyFromSource(myCompilerParameters, myCode);
+					results = myTempProvider.CompileAssemblyFromSource(myCompilerParameters, myCode);
 
-					if (!(results_loc.Errors.HasErrors))
+					if (!(results.Errors.HasErrors))
 					{
-						myAssembly = results_loc.CompiledAssembly;
+						myAssembly = results.CompiledAssembly;
 						CompileVB = true;
 					}
 					else
 					{
 						// Every diagnostic is sent as an error entry, including warnings, as long
 						// as at least one real error exists.
-						foreach (CompilerError CompErr in results_loc.Errors)
+						foreach (CompilerError CompErr in results.Errors)
 						{
 							NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { ">>> ERROR in " + pluginName + "_CompileVB: " + string.Format("Line {0}, Col {1}: Error {2} - {3}", CompErr.Line, CompErr.Column, CompErr.ErrorNumber, CompErr.ErrorText), 2 }, null, null, null, true);
 						}
@@ -250,7 +250,7 @@ namespace runVBscript
 					myCompilerParameters.WarningLevel = 4;
 
 					// Get referenced assemblies from file run-script.ref stesm från exe-fil
-					CompilerResults results_loc;
+					CompilerResults results;
 
 					// Standard referenced assemblies
 					string[] myRefArray = new[] { "System.dll", "Microsoft.VisualBasic.dll" };
@@ -268,16 +268,16 @@ namespace runVBscript
 
 					myCompilerParameters.ReferencedAssemblies.AddRange(myRefArray);
 
-					results_loc = myTempProvider.CompileAssemblyFromSource(myCompilerParameters, myCode);
+					results = myTempProvider.CompileAssemblyFromSource(myCompilerParameters, myCode);
 
-					if (!results_loc.Errors.HasErrors)
+					if (!results.Errors.HasErrors)
 					{
-						myAssembly = results_loc.CompiledAssembly;
+						myAssembly = results.CompiledAssembly;
 						CompileCSharp = true;
 					}
 					else
 					{
-						foreach (CompilerError CompErr in results_loc.Errors)
+						foreach (CompilerError CompErr in results.Errors)
 						{
 							NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { ">>> ERROR in " + pluginName + "_CompileCSharp: " + string.Format("Line {0}, Col {1}: Error {2} - {3}", CompErr.Line, CompErr.Column, CompErr.ErrorNumber, CompErr.ErrorText), 2 }, null, null, null, true);
 						}
