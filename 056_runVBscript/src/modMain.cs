@@ -137,7 +137,7 @@ namespace runVBscript
 							// thing that failed; an exception here would otherwise escape Main.
 							NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { ">>> ERROR in " + pluginName + ": " + ex.Message, 2 }, null, null, null, true);
 						}
-						catch (Exception ex2)
+						catch
 						{
 						}
 
@@ -162,7 +162,7 @@ namespace runVBscript
 				{
 					NewLateBinding.LateCall(myDaemon, null, "LogMessage", new object[] { ">>> ERROR in " + pluginName + ": " + ex.Message, 2 }, null, null, null, true);
 				}
-				catch (Exception ex2)
+				catch
 				{
 				}
 
