@@ -134,10 +134,9 @@ public partial class Install : System.Web.UI.Page
                     dbConn.Open();
 
                     // The loop runs a single pass; when the server reports master, or no row,
-                    // nothing is altered and the loop ends.
+                    // nothing is altered.
                     while (true)
                     {
-                        bool altered = false;
                         cmd = new SqlCommand("SELECT DB_NAME() AS databasename", dbConn);
 
                         dr = cmd.ExecuteReader();
@@ -158,15 +157,8 @@ public partial class Install : System.Web.UI.Page
                                 // a name such as a]b becomes [a]]b].
                                 updateCmd = new SqlCommand("USE [" + quotedName + "]; ALTER DATABASE [" + quotedName + "] SET RECOVERY SIMPLE", dbConn);
                                 var exeCmd3 = updateCmd.ExecuteNonQuery();
-
-                                altered = true;
                                 break;
                             }
-                        }
-
-                        if (!altered)
-                        {
-                            break;
                         }
                         break;
                     }
