@@ -89,7 +89,9 @@ Imports MindFusion.Drawing
         tbRect.Inflate(5, 5)
         ' The colour is parsed from its HTML string on every draw, so TextColor must hold a value
         ' ColorTranslator.FromHtml accepts.
-        graphics.DrawString(title, Me.Font, New System.Drawing.SolidBrush(ColorTranslator.FromHtml(tcolor)), tbRect, format)
+        Using textBrush As New System.Drawing.SolidBrush(ColorTranslator.FromHtml(tcolor))
+            graphics.DrawString(title, Me.Font, textBrush, tbRect, format)
+        End Using
 
 	End Sub
 
