@@ -27,7 +27,7 @@ Namespace My
                 ' the rest of the session.
                 If IGNORE_UNHANDLED_EXCEPTION = False Then
                     ' Uptime is truncated to whole minutes, so 59.9 minutes shows as 59.
-                    MessageBox.Show("VERSION:" & My.Application.Info.Version.ToString & vbCrLf & vbCrLf & "UPTIME: " & Int(Now.Subtract(gStartTime).TotalMinutes).ToString & " minutes" & vbCrLf & vbCrLf & "FROM: " & e.Exception.TargetSite.ToString & " (" & e.Exception.Source & ")" & vbCrLf & vbCrLf & "MESSAGE:" & vbCrLf & e.Exception.Message & vbCrLf & vbCrLf & "STACKTRACE:" & vbCrLf & e.Exception.StackTrace, "System Unhandled Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    MessageBox.Show("VERSION:" & My.Application.Info.Version.ToString & vbCrLf & vbCrLf & "UPTIME: " & Int(Now.Subtract(gStartTime).TotalMinutes).ToString & " minutes" & vbCrLf & vbCrLf & "FROM: " & Convert.ToString(e.Exception.TargetSite) & " (" & e.Exception.Source & ")" & vbCrLf & vbCrLf & "MESSAGE:" & vbCrLf & e.Exception.Message & vbCrLf & vbCrLf & "STACKTRACE:" & vbCrLf & e.Exception.StackTrace, "System Unhandled Exception", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     If MessageBox.Show("Do you want to ignore future unhandled-exceptions in this session?", "Ignore Exceptions", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         IGNORE_UNHANDLED_EXCEPTION = True
                         MessageBox.Show("ATTENTION: Save your work as soon as possible and restart the Configuration Manager!", "Warning", MessageBoxButtons.OK, MessageBoxIcon.Warning)
