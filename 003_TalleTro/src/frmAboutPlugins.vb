@@ -122,7 +122,7 @@ Public Class frmAboutPlugins
                 If strInfo.Contains(":native") Or trig.isInternal = True Then
                     strLocation = "native"
                     ' Strips the 7 characters of ":native".
-                    strInfo = strInfo.Substring(0, strInfo.Length - 7)
+                    If strInfo.Contains(":native") Then strInfo = strInfo.Substring(0, strInfo.Length - 7)
                 End If
                 lvItem = New BetterListView.BetterListViewItem
                 lvItem.UseItemStyleForSubItems = False
@@ -159,7 +159,7 @@ Public Class frmAboutPlugins
 
             LV.EndUpdate()
             LV = Nothing
-            lTriggerCount = gTriggers.Count + 1
+            lTriggerCount = gTriggers.Count
         Catch ex As Exception
 
         End Try
