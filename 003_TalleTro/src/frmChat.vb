@@ -91,7 +91,9 @@ Public Class frmChat
                 Try
                     ' When the key is missing, OpenSubKey returns Nothing and GetValue throws. The
                     ' empty Catch leaves x unchanged.
-                    x = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfoLocal")
+                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False)
+                        x = regKey.GetValue("RemoteStatusInfoLocal")
+                    End Using
                 Catch ex As Exception
                 End Try
 
@@ -102,7 +104,9 @@ Public Class frmChat
                 End If
 
                 Try
-                    x = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfo")
+                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False)
+                        x = regKey.GetValue("RemoteStatusInfo")
+                    End Using
                 Catch ex As Exception
                 End Try
 
@@ -160,8 +164,13 @@ Public Class frmChat
             Try
                 System.Media.SystemSounds.Asterisk.Play()
 
-                ' A sender not present since the last refresh throws here. The inner Catch then
-                ' writes a red SYSTEM line in place of the message.
+                ' A sender not present since the last refresh is added here with the next colour.
+                If Not cUsers.Contains(strSender) Then
+                    Dim newUser As New clsChatUser
+                    newUser.userName = strSender
+                    newUser.userColor = colorList(cUsers.Count Mod colorList.Length)
+                    cUsers.Add(newUser, strSender)
+                End If
                 Dim cUser As clsChatUser = cUsers(strSender)
                 ' Sender and text are HTML-encoded because the log is rendered as markup.
                 htmlBody &= "<tr><td style='text-align:left; font-family:consolas; font-size:10pt; color: " & System.Drawing.ColorTranslator.ToHtml(cUser.userColor) & ";'>" & "[" & Format(Now, "dd-MM-yyyy HH:mm:ss") & "][<b>" & System.Net.WebUtility.HtmlEncode(strSender) & "</b>] " & System.Net.WebUtility.HtmlEncode(strMessage) & "</td></tr>"
@@ -248,7 +257,11 @@ Public Class frmChat
                         If strMessage <> "" Then
                             ' An incoming record holds the sender in field 0 and the text in field
                             ' 1.
-                            LogMessage(Split(strMessage, MASTER_SEP_7, -1, CompareMethod.Text)(1), gActiveAccount.Username, Split(strMessage, MASTER_SEP_7, -1, CompareMethod.Text)(0))
+                            Try
+                                LogMessage(Split(strMessage, MASTER_SEP_7, -1, CompareMethod.Text)(1), gActiveAccount.Username, Split(strMessage, MASTER_SEP_7, -1, CompareMethod.Text)(0))
+                            Catch ex As Exception
+                                LogMessage(ex.Message, gActiveAccount.Username, "SYSTEM")
+                            End Try
                         End If
                     Next
                 End If
