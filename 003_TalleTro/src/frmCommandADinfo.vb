@@ -264,6 +264,7 @@ Public Class frmCommandADinfo
     End Sub
 
     Private Sub optOU_CheckedChanged(sender As Object, e As EventArgs) Handles optOU.CheckedChanged
+        lblOU.Text = "Organizational unit (optional) :"
         chkIncludeSubtree.Visible = False
         chkIncludeGroups.Visible = False
     End Sub
