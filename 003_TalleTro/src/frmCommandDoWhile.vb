@@ -106,7 +106,8 @@ Public Class frmCommandDoWhile
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
+            SetForm()
         End Try
     End Sub
 
@@ -268,8 +269,7 @@ Public Class frmCommandDoWhile
             Case "ADgroupContainsUser"
                 ToolTip1.SetToolTip(txtData1.TextBox, "path{¦username¦password}")
                 If txtData1.Text = "" Then txtData1.Text = "path{¦username¦password}"
-                ToolTip1.SetToolTip(txtData1.TextBox, "path")
-                If txtData1.Text = "" Then txtData1.Text = "path"
+                chkCase.Checked = False
                 chkCase.Visible = False
 
             Case "ContainsString", "FileContainsString"
