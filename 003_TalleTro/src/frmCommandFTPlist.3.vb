@@ -114,8 +114,8 @@ Partial Public Class frmCommandFTPlist
     End Sub
 
     ''' <summary>
-    ''' Any exception here is swallowed by the empty Catch, so every field after the failing step
-    ''' keeps its default with no message. A short or non-numeric flag string in garrData is enough
+    ''' Any exception here is shown in a message, and every field after the failing step keeps
+    ''' its default. A short or non-numeric flag string in garrData is enough
     ''' to stop the load.
     ''' </summary>
     Private Sub frmCommandFTPlist_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -432,6 +432,7 @@ Partial Public Class frmCommandFTPlist
 
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "frmCommandFTPlist_Load", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
