@@ -195,7 +195,7 @@ Public Class frmCommandIfThenElse
             ErrorProvider1.SetError(pluginCombo2, "Plugin not configured!")
             Exit Sub
         Else
-            ErrorProvider1.SetError(pluginCombo1, "")
+            ErrorProvider1.SetError(pluginCombo2, "")
         End If
         ' ok
         gData = txtData1.Text & MASTER_SEP_5          ' data 1
@@ -303,8 +303,7 @@ Public Class frmCommandIfThenElse
             Case "ADgroupContainsUser"
                 ToolTip1.SetToolTip(txtData1.TextBox, "path{¦username¦password}")
                 If txtData1.Text = "" Then txtData1.Text = "path{¦username¦password}"
-                ToolTip1.SetToolTip(txtData1.TextBox, "path")
-                If txtData1.Text = "" Then txtData1.Text = "path"
+                chkCase.Checked = False
                 chkCase.Visible = False
             Case "ContainsString", "FileContainsString"
                 chkCase.Visible = True
