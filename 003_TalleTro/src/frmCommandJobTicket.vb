@@ -225,14 +225,14 @@ Partial Public Class frmCommandJobTicket
                 Using sr As New StreamReader(JobticketFile, System.Text.Encoding.Default)
                     Do While sr.EndOfStream = False
                         sLine = sr.ReadLine()
-                        ' VarName is used as a regular expression anchored at the line start, not
-                        ' as literal text. The first line that matches wins.
-                        If Regex.IsMatch(sLine, "^" & VarName & ":") Then
+                        ' VarName is matched as literal text anchored at the line start. The
+                        ' first line that matches wins.
+                        If Regex.IsMatch(sLine, "^" & Regex.Escape(VarName) & ":") Then
                             sr.Close()
                             ' Everything after the name and its colon is returned, including
                             ' further colons. For example, "Speed:10:20" with VarName "Speed"
                             ' gives "10:20".
-                            Return Regex.Replace(sLine, "(^" & VarName & ":)(.*)", "$2")
+                            Return Regex.Replace(sLine, "(^" & Regex.Escape(VarName) & ":)(.*)", "$2")
                         End If
                     Loop
                 End Using
@@ -264,7 +264,7 @@ Partial Public Class frmCommandJobTicket
                             If sLine.Trim <> "" Then
                                 ' Every matching line is replaced, not just the first, so
                                 ' duplicate entries all receive the new value.
-                                If Regex.IsMatch(sLine, "^" & VarName & ":") Then
+                                If Regex.IsMatch(sLine, "^" & Regex.Escape(VarName) & ":") Then
                                     sw.WriteLine(VarName & ":" & VarValue)
                                     If Not bInteractive Then LogMessage("WRITE -> " & VarName & " = " & VarValue, LogMessageEnum.eNormal, gAutoLog)
                                 Else
@@ -299,7 +299,7 @@ Partial Public Class frmCommandJobTicket
                     Dim sLine As String
                     Do While sr.EndOfStream = False
                         sLine = sr.ReadLine()
-                        If Regex.IsMatch(sLine, "^" & VarName & ":") Then
+                        If Regex.IsMatch(sLine, "^" & Regex.Escape(VarName) & ":") Then
                             If Not bInteractive Then LogMessage(">>> WARNING: Jobticket already contains variable [" & VarName & "]", LogMessageEnum.eWarning, gAutoLog)
                             sr.Close()
                             Exit Sub
@@ -338,7 +338,7 @@ Partial Public Class frmCommandJobTicket
                         Do While sr.EndOfStream = False
                             sLine = sr.ReadLine()
                             If sLine.Trim <> "" Then
-                                If Regex.IsMatch(sLine, "^" & VarName & ":") Then
+                                If Regex.IsMatch(sLine, "^" & Regex.Escape(VarName) & ":") Then
                                     ' The matching line is skipped, which deletes the variable
                                     If Not bInteractive Then LogMessage("REMOVE -> " & VarName, LogMessageEnum.eNormal, gAutoLog)
                                 Else
