@@ -34,7 +34,7 @@ Public Class frmCommandList
     Friend SetupData As String = ""
 
     ''' <summary>
-    ''' Position of the last Find hit among the command leaves; 0 means search from the start.
+    ''' One past the position of the last Find hit among the command leaves; 0 means search from the start.
     ''' </summary>
     Dim myPosPlugin As Integer = 0
 
@@ -102,6 +102,20 @@ Public Class frmCommandList
             ' are commands. Commands use slots 1..n and slot 0 stays unused.
             ReDim lSelectedWorkflow.Commands(Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(3), MASTER_SEP_H, -1, CompareMethod.Text).Count)
             ReDim lSelectedWorkflow.Comments(Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(4), MASTER_SEP_I, -1, CompareMethod.Text).Count)
+            ' Comments use slots 1..n; fields are text, colour, width, height, top, left, horizontal, vertical.
+            For I = 0 To Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(4), MASTER_SEP_I, -1, CompareMethod.Text).Count - 2
+                Dim cFields() As String = Split(Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(4), MASTER_SEP_I, -1, CompareMethod.Text)(I), MASTER_SEP_K, -1, CompareMethod.Text)
+                If cFields(0) <> "" Or cFields.Length > 1 Then
+                    lSelectedWorkflow.Comments(I + 1).CommentText = cFields(0)
+                    lSelectedWorkflow.Comments(I + 1).lColor = cFields(1)
+                    lSelectedWorkflow.Comments(I + 1).lWidth = cFields(2)
+                    lSelectedWorkflow.Comments(I + 1).lHeight = cFields(3)
+                    lSelectedWorkflow.Comments(I + 1).lTop = cFields(4)
+                    lSelectedWorkflow.Comments(I + 1).lLeft = cFields(5)
+                    lSelectedWorkflow.Comments(I + 1).lHorizontal = cFields(6)
+                    lSelectedWorkflow.Comments(I + 1).lVertical = cFields(7)
+                End If
+            Next
             ' Stops at Count - 2 to skip the empty piece after the last MASTER_SEP_H.
             For I = 0 To Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(3), MASTER_SEP_H, -1, CompareMethod.Text).Count - 2
                 If Split(Split(SetupData, MASTER_SEP_L, -1, CompareMethod.Text)(3), MASTER_SEP_H, -1, CompareMethod.Text)(I) <> "" Then
@@ -1376,18 +1390,18 @@ Public Class frmCommandList
             lTeller = 0
             If tsPluginFind.Text <> "" Then
                 ' Walks the command leaves in display order, counting them in lTeller. A hit must
-                ' lie after myPosPlugin, so repeated Find Next moves on. A command listed under
+                ' lie at or after myPosPlugin, so repeated Find Next moves on. A command listed under
                 ' several categories is found once per category.
                 For I As Integer = 0 To tvCommandList.Nodes(0).Nodes.Count - 1
                     For Each tn As TreeNode In tvCommandList.Nodes(0).Nodes(I).Nodes
-                        If lTeller > myPosPlugin Or myPosPlugin = 0 Then
+                        If lTeller >= myPosPlugin Then
                             ' Matches a whole colon-delimited token of the Tag built in
                             ' InitCommandlist, e.g. "mail" matches ":mail:" but not ":sendmail:".
                             ' The search text is lower-cased, but MetaData is compared as stored.
                             If tn.Tag.ToString.Contains(":" & tsPluginFind.Text.ToLower & ":") Then
                                 tvCommandList.SelectedNode = tn
                                 tn.EnsureVisible()
-                                myPosPlugin = lTeller
+                                myPosPlugin = lTeller + 1
                                 Exit Sub
                             End If
                         End If
