@@ -109,8 +109,7 @@ Public Class frmCommandOnCondition
             Case "ADgroupContainsUser"
                 ToolTip1.SetToolTip(Me.txtData1.TextBox, "path{¦username¦password}")
                 If Me.txtData1.Text = "" Then Me.txtData1.Text = "path{¦username¦password}"
-                ToolTip1.SetToolTip(Me.txtData1.TextBox, "path")
-                If Me.txtData1.Text = "" Then Me.txtData1.Text = "path"
+                Me.chkCase.Checked = False
                 Me.chkCase.Visible = False
             'two field conditions
             Case "ContainsString", "FileContainsString"
