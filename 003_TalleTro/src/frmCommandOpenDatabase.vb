@@ -22,9 +22,13 @@ Partial Public Class frmCommandOpenDatabase
             cmbDSN.Items.Clear()
             Dim p As RegistryKey = Registry.LocalMachine.OpenSubKey("Software")
             If Not p Is Nothing Then
-                p = p.OpenSubKey("ODBC")
+                Dim q As RegistryKey = p.OpenSubKey("ODBC")
+                p.Close()
+                p = q
                 If Not p Is Nothing Then
-                    p = p.OpenSubKey("ODBC.INI")
+                    q = p.OpenSubKey("ODBC.INI")
+                    p.Close()
+                    p = q
                     If Not p Is Nothing Then
                         Dim subkeys2() As String = p.GetSubKeyNames
                         For Each subkey2 As String In subkeys2
@@ -279,7 +283,7 @@ Partial Public Class frmCommandOpenDatabase
         gData = gData & Me.txtMysqlServer.Text & MASTER_SEP_5
         gData = gData & Me.txtMysqlDatabase.Text & MASTER_SEP_5
         gData = gData & Me.txtMysqlUsername.Text & MASTER_SEP_5
-        gData = gData & Me.txtMysqlPassword.Text & MASTER_SEP_5
+        gData = gData & Me.txtMysqlPassword.Text & "_$PW$_" & MASTER_SEP_5
         ' Each CRLF becomes "}={", so "A=1" CRLF "B=2" is stored as "A=1}={B=2". Any literal "}={"
         ' typed by the user will come back as a line break.
         gData = gData & Replace(txtOLEDBconnectstring.Text, Chr(13) + Chr(10), "}={") & MASTER_SEP_5
