@@ -170,6 +170,9 @@ Partial Public Class frmCommandQueryDatabase
                     If chkQueryRecordSet.Checked Then
                         lOK = True
                     Else
+                        If localDatabase IsNot Nothing AndAlso localDatabase.isOpen = True Then
+                            localDatabase.Close()
+                        End If
                         lOK = lOpenDatabase(strHandle)
                     End If
                     If lOK Then
@@ -259,10 +262,11 @@ Partial Public Class frmCommandQueryDatabase
                         Else
                             ' The marker is added after the semicolon removal, so it is always the
                             ' last text of the query handed to Query.
+                            Dim strXMLMarker As String = ""
                             If chkXML.Checked And localDatabase.dbDriver = DatabaseDriver.dbSQLserver Then
-                                strQuery = strQuery & ":::XMLDATA:::"
+                                strXMLMarker = ":::XMLDATA:::"
                             End If
-                            If localDatabase.Query(strQuery) Then
+                            If localDatabase.Query(strQuery & strXMLMarker) Then
                                 If localDatabase.DatabaseIsNonQuery = True Then
                                     'A non-query statement was executed.
                                     If navMain.SelectedIndex = 1 Then
@@ -355,6 +359,8 @@ Partial Public Class frmCommandQueryDatabase
                 sbInfo.Text = ""
             End If
         Catch ex As Exception
+            MainCursorDefault()
+            sbInfo.Text = ""
             MessageBox.Show(ex.Message, "ExecutePreview", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Function
