@@ -29,7 +29,7 @@ Partial Public Class frmCommandQueryDatabase
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Export2MsExcel", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -44,7 +44,7 @@ Partial Public Class frmCommandQueryDatabase
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Export2XML", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -57,7 +57,7 @@ Partial Public Class frmCommandQueryDatabase
                 End If
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Export2Word", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
@@ -81,6 +81,7 @@ Partial Public Class frmCommandQueryDatabase
     ''' </summary>
     Private Sub tsSingleStep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsSingleStep.Click
         If listQueries.SelectedItem Is Nothing Then
+            If listQueries.Items.Count = 0 Then Exit Sub
             listQueries.SelectedIndex = 0
             'find next checked query
             Do Until listQueries.GetItemChecked(listQueries.SelectedIndex)
