@@ -266,7 +266,7 @@ Public Class frmCommandReadRSS
 
                     xmldoc = New XmlDocument()
                     ' Load takes the address as a URL or file path and fetches the feed now. Any
-                    ' failure, including a bad address, ends in the Catch without a message.
+                    ' failure, including a bad address, ends in the Catch, which shows the error.
                     xmldoc.Load(txtFeedAddress.Text)
                     xmldoc.Save(.FileName)
 
@@ -274,7 +274,7 @@ Public Class frmCommandReadRSS
                 End If
             End With
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Feed Not Saved", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
