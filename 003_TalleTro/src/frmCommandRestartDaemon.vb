@@ -28,7 +28,7 @@ Public Class frmCommandRestartDaemon
                   optThisDaemon.Checked = True
             End Select
             ' Set after SelectedIndex so a stored number replaces the first-item default.
-            cmbDaemons.Text = garrData(1)
+            If Not String.IsNullOrEmpty(garrData(1)) Then cmbDaemons.Text = garrData(1)
 
          Else
             ' only one daemon for this manager! just execute here
