@@ -108,7 +108,7 @@ Public Class frmCommandRunStoredProcedure
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
