@@ -377,6 +377,7 @@ Partial Public Class frmCommandSelectCase
             SetVarSCRIPT(8) = garrData(40)
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
