@@ -51,8 +51,8 @@ Public Class frmCommandTrackingAddFlow
                         Dim gridRow As DataGridViewRow = New DataGridViewRow()
                         gridRow.CreateCells(Me.gridTrackingGroupSteps)
 
-                        ' A step without MASTER_SEP_A throws here, and the empty Catch stops
-                        ' loading with only the rows added so far.
+                        ' A step without MASTER_SEP_A throws here, and the Catch stops
+                        ' loading with only the rows added so far and reports the error.
                         gridRow.Cells(0).Value = Split(stp, MASTER_SEP_A, -1, CompareMethod.Text)(0)
                         gridRow.Cells(1).Value = Split(stp, MASTER_SEP_A, -1, CompareMethod.Text)(1)
 
@@ -65,7 +65,7 @@ Public Class frmCommandTrackingAddFlow
 
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -102,9 +102,9 @@ Public Class frmCommandTrackingAddFlow
 
             For Each Rw As DataGridViewRow In Me.gridTrackingGroupSteps.Rows
 
-                ' Output stops at the first row with an empty description, so later filled rows
-                ' are dropped. The step count written above can then exceed the number of steps.
-                If Rw.Cells(1).Value Is Nothing OrElse Rw.Cells(1).Value.ToString = "" Then Exit For
+                ' Rows with an empty description are skipped. The step count written above can
+                ' then exceed the number of steps.
+                If Rw.Cells(1).Value Is Nothing OrElse Rw.Cells(1).Value.ToString = "" Then Continue For
                 If Rw.Index < Me.gridTrackingGroupSteps.Rows.Count Then gData = gData & Rw.Cells(0).Value.ToString & MASTER_SEP_A & Rw.Cells(1).Value.ToString & "]#["
 
             Next
