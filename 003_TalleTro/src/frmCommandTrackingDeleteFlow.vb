@@ -12,9 +12,12 @@ Public Class frmCommandTrackingDeleteFlow
 
 	Private Sub frmCommandTrackingDeleteFlow_Load(sender As Object, e As EventArgs) Handles Me.Load
 
+		Dim bOpen As Boolean = False
+
 		Try
 
 			If OpenWEBDatabase(gDatabasePresets("WEB"), True, False) Then
+				bOpen = True
 
 				' The '@System Tracking' group is never offered.
 				If CType(gDatabase("WEB"), clsDatabase).Query("SELECT * FROM WEB_GROUPS WHERE colName<>'@System Tracking' ORDER BY colName") Then
@@ -26,6 +29,7 @@ Public Class frmCommandTrackingDeleteFlow
 				End If
 
 				dbCloseHandle("WEB")
+				bOpen = False
 
 			End If
 
@@ -35,6 +39,9 @@ Public Class frmCommandTrackingDeleteFlow
 			If garrData(1) <> "" Then cmbFlowName.Text = garrData(1)
 
 		Catch ex As Exception
+
+			If bOpen Then dbCloseHandle("WEB")
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 		End Try
 
