@@ -17,7 +17,7 @@ Public Class frmCommandTrackingDeleteGroup
                 cmbFlowGroup.Text = garrData(0)
             End If
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
