@@ -1,7 +1,7 @@
 Public Class frmCommandTrackingUpdateFlow
 
     Private Sub frmCommandTrackingUpdateFlow_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Any exception is swallowed, so a database failure still opens the dialog with empty
+        ' Any exception is reported to the user; the dialog still opens, possibly with empty
         ' lists.
         Try
             'OPEN WEB DB
@@ -29,6 +29,7 @@ Public Class frmCommandTrackingUpdateFlow
             Me.txtFlowDescription.Text = garrData(4)
 
         Catch ex As Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message, Me.Text, System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
     End Sub
 
