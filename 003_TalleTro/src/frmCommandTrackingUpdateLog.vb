@@ -34,9 +34,11 @@ Public Class frmCommandTrackingUpdateLog
                     InitSteps()
                 End If
                 ' The saved step is 1-based, so "3" selects index 2. A value that doesn't parse or
-                ' is out of range throws, and the empty Catch then skips the status, message and
-                ' job name below.
-                listSteps.SelectedIndex = Integer.Parse(modManagerCommon.garrData(2)) - 1
+                ' is out of range is ignored, so the status, message and job name below still load.
+                Dim savedStep As Integer
+                If Integer.TryParse(modManagerCommon.garrData(2), savedStep) AndAlso savedStep >= 1 AndAlso savedStep <= listSteps.Items.Count Then
+                    listSteps.SelectedIndex = savedStep - 1
+                End If
             End If
             If modManagerCommon.garrData(3) <> "" Then
                 cmbStepStatus.Text = modManagerCommon.garrData(3)
@@ -44,6 +46,7 @@ Public Class frmCommandTrackingUpdateLog
             txtStepMessage.Text = modManagerCommon.garrData(4)
             txtJobName.Text = modManagerCommon.garrData(5)
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
