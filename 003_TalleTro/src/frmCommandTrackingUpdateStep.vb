@@ -39,9 +39,11 @@ Public Class frmCommandTrackingUpdateStep
                     InitSteps()
                 End If
                 ' The step number is stored 1-based, so 1 selects the first list item. If it does
-                ' not parse or is out of range, the empty Catch skips the description and queue
-                ' below.
-                listSteps.SelectedIndex = Integer.Parse(garrData(4)) - 1
+                ' not parse or is out of range, no step is selected.
+                Dim iStep As Integer
+                If Integer.TryParse(garrData(4), iStep) AndAlso iStep >= 0 AndAlso iStep <= listSteps.Items.Count Then
+                    listSteps.SelectedIndex = iStep - 1
+                End If
             End If
             txtStepDescription.Text = garrData(5)
             txtQueue.Text = garrData(6)
