@@ -154,7 +154,7 @@ Public Class frmCommandrsExport2File
         If Me.txtOutputfile.Text <> "" Then
             ' The greedy first group means only the last extension is swapped. "C:\out\a.b.csv"
             ' with "pdf" becomes "C:\out\a.b.pdf". A name with no dot is left unchanged.
-            txtOutputfile.Text = System.Text.RegularExpressions.Regex.Replace(txtOutputfile.Text, "(.+)\.(.+)$", "$1." & strExt)
+            txtOutputfile.Text = System.Text.RegularExpressions.Regex.Replace(txtOutputfile.Text, "(.+)\.([^\\/]+)$", "$1." & strExt)
         End If
     End Sub
 
