@@ -15,6 +15,7 @@ Public Class frmCommandrsMoveNext
                 Me.cmbHandle.Text = garrData(0)
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
