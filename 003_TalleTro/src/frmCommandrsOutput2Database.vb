@@ -227,10 +227,12 @@ Public Class frmCommandrsOutput2Database
     ''' always reset. localDatabase is cleared whether or not the open succeeded.
     ''' </summary>
     Private Sub cmdRetrieveTables_Click(sender As Object, e As EventArgs) Handles cmdRetrieveTables.Click
+        Dim blnOpened As Boolean = False
         Try
             MainCursorBusy()
             Me.cmbDestinationTable.Items.Clear()
             If Me.lOpenDatabase(Me.cmbOutputHandle.Text) Then
+                blnOpened = True
                 Dim dataTable As DataTable = Me.localDatabase.SchemaTables()
                 For i As Integer = 0 To dataTable.Rows.Count - 1
                     ' Substring match, case-sensitive: types such as "TABLE" and "BASE TABLE" are
@@ -242,12 +244,18 @@ Public Class frmCommandrsOutput2Database
                 ' The connection is closed before the first item is selected, so selection
                 ' handlers do not run against an open connection.
                 Me.localDatabase.Close(True)
+                blnOpened = False
                 If Me.cmbDestinationTable.Items.Count > 0 Then
                     Me.cmbDestinationTable.SelectedIndex = 0
                 End If
             End If
             Me.localDatabase = Nothing
         Catch ex As Exception
+            Try
+                If blnOpened Then Me.localDatabase.Close(True)
+            Catch
+            End Try
+            Me.localDatabase = Nothing
         Finally
             MainCursorDefault()
         End Try
@@ -258,10 +266,12 @@ Public Class frmCommandrsOutput2Database
     ''' the destination connection.
     ''' </summary>
     Private Sub cmdRetrieveColumns_Click(sender As Object, e As EventArgs) Handles cmdRetrieveColumns.Click
+        Dim blnOpened As Boolean = False
         Try
             MainCursorBusy()
             Me.cmbRecnum.Items.Clear()
             If Me.lOpenDatabase(Me.cmbOutputHandle.Text) Then
+                blnOpened = True
                 Dim dataTable As DataTable = Me.localDatabase.SchemaColumns()
                 For Each row As DataRow In dataTable.Rows
                     ' Exact, case-sensitive match on the table name. A table typed in a different
@@ -271,12 +281,18 @@ Public Class frmCommandrsOutput2Database
                     End If
                 Next
                 Me.localDatabase.Close(True)
+                blnOpened = False
                 If Me.cmbRecnum.Items.Count > 0 Then
                     Me.cmbRecnum.SelectedIndex = 0
                 End If
             End If
             Me.localDatabase = Nothing
         Catch ex As Exception
+            Try
+                If blnOpened Then Me.localDatabase.Close(True)
+            Catch
+            End Try
+            Me.localDatabase = Nothing
         Finally
             MainCursorDefault()
         End Try
