@@ -105,8 +105,8 @@ Partial Public Class frmCommandrsOutput2File
                 ' ends with MASTER_SEP_6. For example, values a, b, c give "a" SEP_7 "b" SEP_7 "c"
                 ' SEP_7 SEP_6.
                 gData &= R.Cells(0).Value.ToString & MASTER_SEP_7
-                gData &= R.Cells(1).Value.ToString & MASTER_SEP_7
-                gData &= R.Cells(2).Value.ToString & MASTER_SEP_7
+                gData &= Convert.ToString(R.Cells(1).Value) & MASTER_SEP_7
+                gData &= Convert.ToString(R.Cells(2).Value) & MASTER_SEP_7
                 gData &= MASTER_SEP_6
             End If
         Next
