@@ -179,9 +179,8 @@ Public Class frmConnect
             ' Collection indexes start at 1. Exit For is needed because Remove shifts the later
             ' entries down.
             For i As Integer = 1 To lServers.Count
-                ' The match is on name alone, so the first entry with this name is the one
-                ' removed.
-                If lServers(i).serverName = listServers.SelectedItem.ShortText.ToString.Split(":"c)(0) Then
+                ' The match is on name and port, so the entry shown is the one removed.
+                If (lServers(i).serverName & If(lServers(i).serverPort = "", "", ":" & lServers(i).serverPort)) = listServers.SelectedItem.ShortText.ToString Then
                     lServers.Remove(i)
                     txtServer.Text = ""
                     txtPort.Text = ""
@@ -197,7 +196,7 @@ Public Class frmConnect
         If listServers.SelectedItem Is Nothing Then Exit Sub
         Using f As New frmEditServer
             For i As Integer = 1 To lServers.Count
-                If lServers(i).serverName = listServers.SelectedItem.ShortText.ToString.Split(":"c)(0) Then
+                If (lServers(i).serverName & If(lServers(i).serverPort = "", "", ":" & lServers(i).serverPort)) = listServers.SelectedItem.ShortText.ToString Then
                     f.txtServer.Text = lServers(i).serverName
                     f.txtDescription.Text = lServers(i).serverDescription
                     f.txtPort.Text = lServers(i).serverPort
