@@ -105,7 +105,7 @@ Public Class frmCredentialsEdit
 
 			Next
 		Catch ex As Exception
-
+			MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
 		Finally
 			' Runs even when filling the list throws partway, so the cursor is always restored.
 			MainCursorDefault()
