@@ -209,6 +209,8 @@ Partial Public Class frmDatabaseProperties
                     ' On Oracle presets dbPersistSecurityInfo holds the ODP checkbox state.
                     ' SaveSettings writes it back the same way.
                     Me.chkOracleODP.Checked = lDatabase.dbPersistSecurityInfo
+
+                    Me.chkOracleTrusted.Checked = lDatabase.dbTrustedConnection
                 Case DatabaseDriver.dbOracleMS
                     Me.navDatabase.SelectedPage = Me.pageDatabaseOracle
                     Me.txtOracleDatasource.Text = lDatabase.dbDB
@@ -222,6 +224,8 @@ Partial Public Class frmDatabaseProperties
 
                     Me.chkMicrosoftOracleODBC.Checked = True
                     Me.chkOracleODP.Checked = False
+
+                    Me.chkOracleTrusted.Checked = lDatabase.dbTrustedConnection
                 Case DatabaseDriver.dbOLEDB
                     Me.navDatabase.SelectedPage = Me.pageDatabaseOLEDB
                     ' The OLE DB string is kept on one line, with "}={" standing for each line
@@ -270,10 +274,21 @@ Partial Public Class frmDatabaseProperties
     End Sub
 
     ''' <summary>
-    ''' SaveSettings throws if either timeout box does not parse as an Integer. Nothing here catches
-    ''' that.
+    ''' SaveSettings throws if either timeout box does not parse as an Integer, so each caller
+    ''' checks both boxes here first.
     ''' </summary>
+    Private Function TimeoutsValid() As Boolean
+        Dim iTimeout As Integer
+        If Not Integer.TryParse(Me.txtConnectionTimeout.Text, iTimeout) OrElse Not Integer.TryParse(Me.txtQueryTimeout.Text, iTimeout) Then
+            MessageBox.Show("The timeouts must be whole numbers.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return False
+        End If
+        Return True
+    End Function
+
     Private Sub cmdOk_Click(sender As System.Object, e As System.EventArgs) Handles cmdOk.Click
+        If Not TimeoutsValid() Then Exit Sub
+
         SaveSettings(True)
 
         ' We re-connecting here, to avoid that another user sees us idle / paused!
@@ -423,6 +438,8 @@ Partial Public Class frmDatabaseProperties
 
     Private Sub cmdTest_Click(sender As System.Object, e As System.EventArgs) Handles cmdTest.Click
 
+        If Not TimeoutsValid() Then Exit Sub
+
         MainCursorBusy()
 
         Me.sbInfo.Text = "Testing connection, please wait..."
@@ -507,6 +524,7 @@ Partial Public Class frmDatabaseProperties
         ' attempted.
         If MessageBox.Show("Are you sure you want to re-create the WEB tables?" & vbCrLf & vbCrLf & "The tables will be dropped first and all tracking configuration will be lost!", "Re-create WEB Tables", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
             ' Temporarily set the new connection properties
+            If Not TimeoutsValid() Then Exit Sub
             SaveSettings()
 
             If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
