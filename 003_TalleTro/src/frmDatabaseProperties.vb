@@ -24,9 +24,14 @@ Partial Public Class frmDatabaseProperties
             If rksw IsNot Nothing Then
                 rkey = rksw.OpenSubKey("ODBC")
                 If rkey IsNot Nothing Then
-                    ' rkey is reused for the deeper key, so only the last key opened is closed
-                    ' further down.
-                    rkey = rkey.OpenSubKey("ODBC.INI")
+                    ' rkey is reused for the deeper key; the ODBC key is closed here and the
+                    ' last key opened is closed further down.
+                    Dim rkodbc As RegistryKey = rkey
+                    Try
+                        rkey = rkey.OpenSubKey("ODBC.INI")
+                    Finally
+                        rkodbc.Close()
+                    End Try
 
                     If rkey IsNot Nothing Then
                         Dim subkeyname As String
@@ -47,6 +52,8 @@ Partial Public Class frmDatabaseProperties
 
                 Catch
                 End Try
+
+                rksw.Close()
 
             End If
 
