@@ -107,7 +107,7 @@ Public Class frmDatabaseTest
                     lTest.DataSource = lDatabase.dbDB
                 Case modDatabaseObjects.DatabaseDriver.dbText
                     lblDriver.Text = "Text"
-                    lblInfo.Text = "Schemafolder=" & lDatabase.dbDB & ", Table=" & lDatabase.dbMDB
+                    lblInfo.Text = "Schemafolder=" & lDatabase.dbMDB & ", Table=" & lDatabase.dbDB
                     dbInfo = "TEXT" & MASTER_SEP_7 & lDatabase.dbDB & MASTER_SEP_7 & lDatabase.dbMDB
                     lTest = New DatabaseTEXT()
                     lTest.Table = lDatabase.dbDB
@@ -159,7 +159,7 @@ Public Class frmDatabaseTest
                     If NoExtraTests Then lNoExtraTests = "1"
                     Dim result As String = My.Forms.frmMain.server.Task(My.Forms.frmMain.serverSessionID, "testdatabase",
                                                                New String() {dbInfo, lNoExtraTests})
-                    ' An empty reply leaves every step hidden, and the panel still turns green
+                    ' An empty reply leaves every step hidden and is reported as an error
                     ' below.
                     If result <> "" Then
                         ' The reply holds up to four step records separated by MASTER_SEP_4
@@ -251,10 +251,15 @@ Public Class frmDatabaseTest
                         End If
                         ' Same pause for the remote path, which also reveals a connect error.
                         Sleep()
+                    Else
+                        lblError.Text = "The remote server returned no test result."
+                        Sleep()
                     End If
                 Else
                     ' A remote that no longer answers is torn down, and no step is shown.
                     RemoteDie()
+                    lblError.Text = "The remote server is not answering."
+                    Sleep()
                 End If
             Else
                 lbl1.Text = "Connecting database ..."
