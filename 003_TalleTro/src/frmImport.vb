@@ -202,6 +202,7 @@ Public Class frmImport
         End If
 
         bAbort = False
+        Dim bImportOk As Boolean = False
         MainCursorBusy()
 
         ' Cancel stays disabled until the done label, so the dialog cannot be closed while files
@@ -233,7 +234,12 @@ Public Class frmImport
                     End If
 
                     ' perform import
-                    Call ImportV6(txtSelectedFile.Text)
+                    If Not ImportV6(txtSelectedFile.Text) Then
+                        MessageBox.Show("Error during import. Import aborted!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        Call gDocument.Reset()
+                        Call Reload(False)
+                        GoTo done
+                    End If
 
                     If bAbort = True Then GoTo abort
 
@@ -286,6 +292,8 @@ Public Class frmImport
                     End If
 
                     Dim bSaved As Boolean = False
+                    Dim sPrevInstance As String = dInstance
+                    Dim sPrevInifile As String = gInifile
 
                     ' all configuration files
                     For n = 1 To gInfo.NumDaemons
@@ -311,6 +319,13 @@ Public Class frmImport
                                 ' perform import
                                 If Not ImportV6(sPath & "\scad" & n.ToString() & ".ini") Then
                                     MessageBox.Show("Error during import. Import aborted!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                                    If Not bSaved Then
+                                        dInstance = sPrevInstance
+                                        gInifile = sPrevInifile
+                                        Call gDocument.Reset()
+                                        Call Reload(False)
+                                        GoTo done
+                                    End If
                                     ' Leaves the loop but keeps bSaved, so instance 1 is still
                                     ' reloaded if an earlier file was saved.
                                     Exit For
@@ -386,6 +401,7 @@ Public Class frmImport
 
         End Select
 
+        bImportOk = True
         GoTo done
 
 ' Reached only by GoTo from the checks after an import call; it falls through to done.
@@ -407,7 +423,7 @@ done:
 
         Call MainCursorDefault()
 
-        Me.DialogResult = DialogResult.OK
+        If bImportOk Then Me.DialogResult = DialogResult.OK
 
     End Sub
 
