@@ -10,7 +10,9 @@ Public Class frmLockDaemons
             Dim daemonList As Object = Nothing
             Try
                 ' A missing key or value, or no write access, leaves daemonList Nothing.
-                daemonList = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", True).GetValue("LogInfo")
+                Using daemonKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", True)
+                    daemonList = daemonKey.GetValue("LogInfo")
+                End Using
             Catch ex2 As Exception : End Try
 
             gConfiguration.DaemonList = ""
@@ -22,15 +24,16 @@ Public Class frmLockDaemons
                     gConfiguration.DaemonList += "1"
                 Next
             End If
+            ' Daemons beyond a shorter saved pattern also start enabled.
+            gConfiguration.DaemonList = gConfiguration.DaemonList.PadRight(gInfo.NumDaemons, "1"c)
 
             For j As Integer = 1 To gInfo.NumDaemons
                 Dim lwi As New ComponentFactory.Krypton.Toolkit.KryptonListItem
                 lwi.ShortText = "Daemon #" & j.ToString.PadLeft(2, "0")
                 lwi.Image = picService.Image
                 listDaemons.Items.Add(lwi)
-                ' VB converts the "1" or "0" character to True or False. A saved pattern shorter
-                ' than NumDaemons makes Substring throw; the catch below then shows it and later
-                ' daemons stay unlisted.
+                ' VB converts the "1" or "0" character to True or False. The pattern was padded
+                ' above, so every daemon has a character.
                 listDaemons.SetItemChecked(j - 1, gConfiguration.DaemonList.Substring(j - 1, 1))
             Next
 
