@@ -108,9 +108,9 @@ Public Class frmLogin
 
                 Dim r As Object = Nothing
                 Try
-                    ' A missing key, a missing value or denied write access is caught here and
+                    ' A missing key, a missing value or denied access is caught here and
                     ' leaves r as Nothing, so the login fails.
-                    r = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AdminPassword")
+                    r = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False).GetValue("AdminPassword")
                 Catch ex As Exception
 
                 End Try
@@ -266,8 +266,9 @@ DoingTasks:
             End If
 
         Catch ex As Exception
-            ' An exception only restores the cursor; the dialog stays open.
+            ' An exception restores the cursor and is shown; the dialog stays open.
             MainCursorDefault()
+            MessageBox.Show(Me, ex.Message, "Login Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
     End Sub
 
