@@ -328,15 +328,18 @@ SeekAgain:
                                         gLogFile = gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, CChar("0")) & "\" & Date.Now.Year.ToString & "\" & Date.Now.Month.ToString.PadLeft(2, CChar("0")) & "\" & Date.Now.Day.ToString.PadLeft(2, CChar("0")) & "\WF" & gSelectedWorkflow.ID.ToString.PadLeft(3, CChar("0")) & "_" & gSelectedWorkflow.Name & ".log"
                                         ' Use an existing log file of this workflow in today's directory, if any
                                         Try
-                                            ' The first existing file matching WF*name.log in
+                                            ' The first existing file named WF, digits, "_" and
+                                            ' exactly this workflow's name with .log in
                                             ' today's folder replaces the built name, so a file
                                             ' whose ID part differs is still found. With no
                                             ' matches the built path stays. A missing folder
                                             ' throws, and that exception is ignored.
                                             Dim lFiles() As String = Directory.GetFiles(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, CChar("0")) & "\" & Date.Now.Year.ToString & "\" & Date.Now.Month.ToString.PadLeft(2, CChar("0")) & "\" & Date.Now.Day.ToString.PadLeft(2, CChar("0")), "WF*" & gSelectedWorkflow.Name & ".log")
                                             For lCounter As Integer = 0 To lFiles.Length - 1
-                                                gLogFile = lFiles(lCounter)
-                                                Exit For
+                                                If Regex.IsMatch(Path.GetFileName(lFiles(lCounter)), "^WF\d+_" & Regex.Escape(gSelectedWorkflow.Name) & "\.log$", RegexOptions.IgnoreCase) Then
+                                                    gLogFile = lFiles(lCounter)
+                                                    Exit For
+                                                End If
                                             Next
                                         Catch
                                         End Try
