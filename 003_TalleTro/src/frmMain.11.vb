@@ -22,9 +22,9 @@ Partial Public Class frmMain
                     ' update
                     myNode.CommandData = gData
                     myNode.TextColor = System.Drawing.ColorTranslator.ToHtml(Color.Black)
-                    ' An empty label makes Substring throw, and the Catch below then shows the
-                    ' message. A label starting with "!" is drawn red, any other label black.
-                    If myNode.Label.Substring(0, 1) = "!" Then
+                    ' An empty label is drawn black. A label starting with "!" is drawn red, any
+                    ' other label black.
+                    If myNode.Label.StartsWith("!") Then
                         myNode.TextColor = System.Drawing.ColorTranslator.ToHtml(Color.Red)
                     End If
                     myNode.Italic = False
@@ -355,9 +355,9 @@ Partial Public Class frmMain
             MessageBox.Show(ex.Message, "navDaemons_SelectedPageChanged", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
             ' Finally also runs after the Exit Sub calls in the Try block. It first turns every
-            ' save and open item back on, then sets them again from the account's rights. So the
-            ' RO state set above only survives for admin accounts, whose save items follow the
-            ' RW/RO label.
+            ' save and open item back on, then sets them again from the account's rights. The
+            ' save items of every account also follow the RW/RO label, so the RO state set above
+            ' survives.
             mnuFileSave2Daemon.Enabled = True
             mnuFileSave.Enabled = True
             mnuFileSaveAs.Enabled = True
@@ -382,13 +382,12 @@ Partial Public Class frmMain
                     cmWorkflowsCopyTo.Enabled = True
                     cmWorkflowsMoveTo.Enabled = True
                 Else
-                    ' For non-admin accounts the save items follow SaveConfiguration alone,
-                    ' whatever the RW/RO label says. "R" then marks an account that may not save
-                    ' at all.
-                    mnuFileSave.Enabled = gActiveAccount.SaveConfiguration
-                    tsMainSave.Enabled = gActiveAccount.SaveConfiguration
-                    mnuFileSaveAs.Enabled = gActiveAccount.SaveConfiguration
-                    mnuFileSaveShared.Enabled = gActiveAccount.SaveConfiguration
+                    ' For non-admin accounts the save items follow SaveConfiguration and the
+                    ' RW/RO label. "R" then marks an account that may not save at all.
+                    mnuFileSave.Enabled = gActiveAccount.SaveConfiguration And (tsMainRW.Text = "RW")
+                    tsMainSave.Enabled = gActiveAccount.SaveConfiguration And (tsMainRW.Text = "RW")
+                    mnuFileSaveAs.Enabled = gActiveAccount.SaveConfiguration And (tsMainRW.Text = "RW")
+                    mnuFileSaveShared.Enabled = gActiveAccount.SaveConfiguration And (tsMainRW.Text = "RW")
                     cmWorkflowsCopyTo.Enabled = gActiveAccount.CreateWorkflows
                     cmWorkflowsMoveTo.Enabled = gActiveAccount.CreateWorkflows
                     If gActiveAccount.SaveConfiguration = False Then
@@ -442,18 +441,18 @@ Partial Public Class frmMain
                             ' The value name is the service name with the instance number
                             ' appended.
                             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" & gInfo.ServiceName & dInstance, "Description", txtDaemonDescription.Text)
-
-                            For Each myPage As KryptonPage In navDaemons.Pages
-                                ' The page and status label tags are padded to two digits:
-                                ' instance "3" is found as "#03", "12" as "#12", and "123" stays
-                                ' "#123". A page matches when its text contains the tag, while a
-                                ' status label must equal it exactly.
-                                If myPage.Text.Contains("#" & dInstance.PadLeft(2, "0")) Then
-                                    myPage.ToolTipBody = txtDaemonDescription.Text
-                                    Exit For
-                                End If
-                            Next
                         End If
+
+                        For Each myPage As KryptonPage In navDaemons.Pages
+                            ' The page and status label tags are padded to two digits:
+                            ' instance "3" is found as "#03", "12" as "#12", and "123" stays
+                            ' "#123". A page matches when its text contains the tag, while a
+                            ' status label must equal it exactly.
+                            If myPage.Text.Contains("#" & dInstance.PadLeft(2, "0")) Then
+                                myPage.ToolTipBody = txtDaemonDescription.Text
+                                Exit For
+                            End If
+                        Next
 
                         For Each myItem As ToolStripStatusLabel In statusDaemons.Items
                             If myItem.Text = "#" & dInstance.PadLeft(2, "0") Then
