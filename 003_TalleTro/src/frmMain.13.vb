@@ -45,9 +45,11 @@ Partial Public Class frmMain
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "startpool")
                 Dim lResult As Object = ""
                 ' Blocks until the pool side sets the task value to startcomplete. Only that exact
-                ' string ends the loop. Each pass sleeps 50 ms and then lets the UI process
-                ' messages.
-                Do While lResult.ToString <> "startcomplete"
+                ' string, or iTimeout reaching 60, ends the loop. Each pass sleeps 50 ms and then
+                ' lets the UI process messages.
+                iTimeout = 0
+                tmrTimeout.Enabled = True
+                Do While lResult.ToString <> "startcomplete" And iTimeout < 60
                     lResult = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "")
                     ' GetValue returns Nothing when the key does not exist. Treating that as empty
                     ' keeps ToString from throwing and keeps the loop polling.
@@ -57,12 +59,18 @@ Partial Public Class frmMain
                     Thread.Sleep(50)
                     MainDoEvents()
                 Loop
+                tmrTimeout.Enabled = False
+                If iTimeout >= 60 Then
+                    MessageBox.Show("Timeout starting pool!", "Start Pool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
                 ' Clears the task value so the next request does not start from the old completion
                 ' marker.
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "")
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Start Pool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         Finally
+            tmrTimeout.Enabled = False
             MainCursorDefault()
         End Try
     End Sub
@@ -82,7 +90,9 @@ Partial Public Class frmMain
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "stoppool")
                 Dim lResult As Object = ""
                 ' Same registry handshake as StartPool, but only stopcomplete ends the wait.
-                Do While lResult.ToString <> "stopcomplete"
+                iTimeout = 0
+                tmrTimeout.Enabled = True
+                Do While lResult.ToString <> "stopcomplete" And iTimeout < 60
                     lResult = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "")
                     If lResult Is Nothing Then
                         lResult = ""
@@ -90,25 +100,32 @@ Partial Public Class frmMain
                     Thread.Sleep(50)
                     MainDoEvents()
                 Loop
+                tmrTimeout.Enabled = False
+                If iTimeout >= 60 Then
+                    MessageBox.Show("Timeout stopping pool!", "Stop Pool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                End If
                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & gActivePool.varName, "task", "")
             End If
         Catch ex As Exception
         Finally
+            tmrTimeout.Enabled = False
             MainCursorDefault()
         End Try
     End Sub
 
     Private Sub RestartPool()
         Try
-            ' StopPool catches its own errors, so StartPool always runs after it.
+            ' StopPool catches its own errors. As with a service restart, StartPool runs only when
+            ' the stop wait ended without reaching the timeout.
+            iTimeout = 0
             StopPool()
-            StartPool()
+            If iTimeout < 60 Then StartPool()
         Catch ex As Exception
         End Try
     End Sub
 
     Private Sub StartStopService(strOption As String, myInstance As String)
-        Dim lService As ServiceController
+        Dim lService As ServiceController = Nothing
 
         ' Instance "0" returns before the cursor changes, so no service is touched.
         If myInstance = "0" Then Exit Sub
@@ -172,6 +189,7 @@ Partial Public Class frmMain
                                 ' iTimeout is reset just before, and the timer runs only for the
                                 ' length of the wait.
                                 While lService.Status <> ServiceControllerStatus.Stopped And iTimeout < 60
+                                    lService.Dispose()
                                     lService = New ServiceController
                                     ' reconfigure service connection to refesh status value
                                     With lService
@@ -193,6 +211,7 @@ Partial Public Class frmMain
                                     iTimeout = 0
                                     tmrTimeout.Enabled = True
                                     While lService.Status <> ServiceControllerStatus.Running And iTimeout < 60
+                                        lService.Dispose()
                                         lService = New ServiceController
                                         ' reconfigure service connection to refesh status value
                                         With lService
@@ -222,6 +241,7 @@ Partial Public Class frmMain
             ' not leave it running.
             tmrTimeout.Enabled = False
         Finally
+            If lService IsNot Nothing Then lService.Dispose()
             MainCursorDefault()
         End Try
 
@@ -230,7 +250,7 @@ Partial Public Class frmMain
     Private Sub gridSharedVariables_CellEnter(sender As Object, e As DataGridViewCellEventArgs) Handles gridSharedVariables.CellEnter
         If e.ColumnIndex = 0 Then
             ' CellValidated compares the edited name against this value to detect a rename.
-            rowVariableSave = CStr(gridSharedVariables.Rows(e.RowIndex).Cells(0).Value).ToString
+            rowVariableSave = Convert.ToString(gridSharedVariables.Rows(e.RowIndex).Cells(0).Value)
         End If
         If e.ColumnIndex = 2 Then
             gridSharedVariables.BeginEdit(True)
