@@ -310,7 +310,7 @@ Partial Public Class frmMain
 
                             Me.gridTrackingGroupSteps.Rows.Clear()
 
-                            If gDatabase("WEB").Query("SELECT * FROM WEB_STEPS WHERE colFlow='" & DR(Me.cmbTrackingGroupFlows.Text) & "' ORDER BY colStep") Then
+                            If gDatabase("WEB").Query("SELECT * FROM WEB_STEPS WHERE colGroup='" & DR(Me.cmbTrackingGroups.Text) & "' AND colFlow='" & DR(Me.cmbTrackingGroupFlows.Text) & "' ORDER BY colStep") Then
                                 If gDatabase("WEB").ReadDataset.Tables(0).Rows.Count > 0 Then
                                     For Each sRow As DataRow In gDatabase("WEB").ReadDataset.Tables(0).Rows
                                         Dim lRow As New DataGridViewRow
@@ -376,6 +376,7 @@ Partial Public Class frmMain
                 End If
             Else
                 If OpenWEBDatabase(gDatabasePresets("WEB"), True, False) Then
+                    Try
                     For Each row As DataGridViewRow In Me.gridTrackingGroupSteps.Rows
                         Dim sDescription As String
 
@@ -395,7 +396,9 @@ Partial Public Class frmMain
 
                     gDocument.SharedChanged()
 
+                    Finally
                     dbCloseHandle("WEB")
+                    End Try
                 End If
             End If
 
@@ -403,6 +406,7 @@ Partial Public Class frmMain
             MainCursorDefault()
         Catch ex As Exception
             MessageHide(True)
+            MainCursorDefault()
             MessageBox.Show(ex.Message, "Save Tracking Steps", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
