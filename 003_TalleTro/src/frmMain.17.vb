@@ -73,6 +73,7 @@ Partial Public Class frmMain
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
     Private Sub cmdTrackingGroupEdit_Click(sender As Object, e As EventArgs) Handles cmdTrackingGroupEdit.Click
@@ -104,6 +105,7 @@ Partial Public Class frmMain
                 End If
             Else
                 If OpenWEBDatabase(gDatabasePresets.Item("WEB"), True, False) Then
+                    Try
                     If gDatabase.Item("WEB").Query("SELECT * FROM WEB_GROUPS WHERE colName='" & DR(cmbTrackingGroups.Text) & "'") Then
                         If gDatabase.Item("WEB").ReadDataset.Tables(0).Rows.Count > 0 Then
                             Using frmTrackingGroupEdit As New frmTrackingGroupEdit
@@ -130,10 +132,13 @@ Partial Public Class frmMain
                             End Using
                         End If
                     End If
-                    dbCloseHandle("WEB")
+                    Finally
+                        dbCloseHandle("WEB")
+                    End Try
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
     Private Sub cmdTrackingFlowEdit_Click(sender As Object, e As EventArgs) Handles cmdTrackingFlowEdit.Click
@@ -187,6 +192,7 @@ Partial Public Class frmMain
                 End If
             Else
                 If OpenWEBDatabase(gDatabasePresets.Item("WEB"), True, False) Then
+                    Try
                     If gDatabase.Item("WEB").Query("SELECT * FROM WEB_FLOWS WHERE colGroup='" & DR(cmbTrackingGroups.Text) & "' AND colName='" & DR(cmbTrackingGroupFlows.Text) & "'") Then
                         If gDatabase.Item("WEB").ReadDataset.Tables(0).Rows.Count > 0 Then
                             Using frmTrackingFlowEdit As New frmTrackingFlowEdit
@@ -229,11 +235,14 @@ Partial Public Class frmMain
                         End If
                     End If
                     gDocument.SharedChanged()
-                    dbCloseHandle("WEB")
+                    Finally
+                        dbCloseHandle("WEB")
+                    End Try
 
                 End If
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
     Private Sub gridTrackingGroupSteps_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles gridTrackingGroupSteps.CellValueChanged
@@ -368,8 +377,9 @@ Partial Public Class frmMain
                     Dim registryKey As RegistryKey
                     Dim tempPassword As Object = Nothing
                     Try
-                        registryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True)
+                        registryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
                         tempPassword = registryKey.GetValue("AdminPassword")
+                        registryKey.Close()
                     Catch ex As Exception
                     End Try
                     If tempPassword IsNot Nothing Then
@@ -400,8 +410,9 @@ Partial Public Class frmMain
                         If gRemoteConnected And lRemoteServer <> "localhost" Then
                             If Not server.SetAdminPassword(serverSessionID, frmChangePassword.Password) Then
                                 MessageBox.Show("Could not change Admin password on " & lRemoteServer & "!", "Error", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                            Else
+                                MessageBox.Show("Admin password has been changed on " & lRemoteServer & "!", "Admin Password", MessageBoxButtons.OK, MessageBoxIcon.Information)
                             End If
-                            MessageBox.Show("Admin password has been changed on " & lRemoteServer & "!", "Admin Password", MessageBoxButtons.OK, MessageBoxIcon.Information)
                         Else
                             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", "AdminPassword", EncryptString128Bit(frmChangePassword.Password, "AdminPassword" & GetMachineID))
                             MessageBox.Show("Admin password has been changed!", "Admin Password", MessageBoxButtons.OK, MessageBoxIcon.Information)
