@@ -155,7 +155,7 @@ Partial Public Class frmMain
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "ERROR in tsSelectLog_SelectedIndexChanged", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
     End Sub
