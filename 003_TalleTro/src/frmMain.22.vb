@@ -13,7 +13,7 @@ Partial Public Class frmMain
 
     ''' <summary>
     ''' Collects the selected workflows, skipping subgroup headers, and validates them together.
-    ''' Only success is reported here; the cursor is always restored.
+    ''' Success and errors are reported here; the cursor is always restored.
     ''' </summary>
     Private Sub _ValidateWorkflows()
         Dim validWorkflows As Boolean = True
@@ -78,6 +78,8 @@ Partial Public Class frmMain
             End If
 
         Catch myException As Exception
+            frmMessage.Hide()
+            MessageBox.Show(myException.Message, caption, MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             myCollection = Nothing
             ' Runs even when validation throws, so the busy cursor never stays on.
@@ -382,7 +384,7 @@ Partial Public Class frmMain
                         End If
                     ElseIf Not myHitTestInfo.ItemDisplay Is Nothing Then
                         ' Workflow is selected
-                        If SelectWorkflow(myHitTestInfo.ItemDisplay.Tag.ToString).isShared Then
+                        If SelectWorkflow(myHitTestInfo.ItemDisplay.Tag.ToString).isShared And Not SelectWorkflow(myHitTestInfo.ItemDisplay.Tag.ToString).Enabled = enumEnabled.eSubgroup Then
                             ' Shared tasks cannot be moved
                             indexDrag = -3
                         ElseIf SelectWorkflow(myHitTestInfo.ItemDisplay.Tag.ToString).Enabled = enumEnabled.eSubgroup And Not SelectWorkflow(myHitTestInfo.ItemDisplay.Tag.ToString).isShared Then
@@ -444,7 +446,7 @@ Partial Public Class frmMain
                 If Not myView.GetDropInfo(e.X, e.Y, True).IsEmpty Then
                     ' The Shared group is expected to be the last group, so Groups.Count - 1 is
                     ' its index in every rule below.
-                    If indexDrag = -1 Then
+                    If indexDrag >= 0 Then
                         ' Group is dragged
                         ' Cannot put group after the last group
                         If myView.GetDropInfo(e.X, e.Y, True).Address.IndexGroup = myView.Groups.Count - 1 Then
