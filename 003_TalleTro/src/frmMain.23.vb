@@ -313,11 +313,12 @@ Partial Public Class frmMain
                     End Select
                 Next
             Next
-            myView.EndUpdate()
             ' Colours are shared settings, so SharedChanged is used here rather than Changed.
             gDocument.SharedChanged()
         Catch ex As Exception
 
+        Finally
+            myView.EndUpdate()
         End Try
     End Sub
 
