@@ -322,7 +322,8 @@ Partial Public Class frmMain
             If Not _QueueUpdating Then
                 _QueueUpdating = True
 
-                For Each lvItem As BetterListViewItem In myView.Items
+                Dim topItems As BetterListViewItem() = CType(Me.Invoke(New Func(Of BetterListViewItem())(Function() myView.Items.Cast(Of BetterListViewItem)().ToArray())), BetterListViewItem())
+                For Each lvItem As BetterListViewItem In topItems
                     _GetQueueInfo(lvItem)
 
                     If bwQueueInfo.CancellationPending Then
@@ -342,16 +343,18 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub _GetQueueInfo(ByRef myItem As BetterListViewItem)
         Try
-            If myItem.ChildItems.Count > 0 Then
+            Dim item As BetterListViewItem = myItem
+            Dim children As BetterListViewItem() = CType(Me.Invoke(New Func(Of BetterListViewItem())(Function() item.ChildItems.Cast(Of BetterListViewItem)().ToArray())), BetterListViewItem())
+            If children.Length > 0 Then
                 'recurse
-                For Each lvItem2 As BetterListViewItem In myItem.ChildItems
+                For Each lvItem2 As BetterListViewItem In children
                     _GetQueueInfo(lvItem2)
                 Next
 
             Else
                 'single here
                 'only trigger on normal workflows
-                Dim tmpInfo1 As clsWorkflow = SelectWorkflow(myItem.Tag.ToString)
+                Dim tmpInfo1 As clsWorkflow = SelectWorkflow(CStr(Me.Invoke(New Func(Of String)(Function() item.Tag.ToString))))
                 If tmpInfo1 Is Nothing Then Exit Sub
 
                 ' Only enabled or standby workflows with a hotfolder trigger are counted; groups,
@@ -360,10 +363,11 @@ Partial Public Class frmMain
                     'run queue query only if not put on de-activation list
                     If Not tmpInfo1.DisableQueueInfoUpdate And tmpInfo1.Trigger = enumTrigger.eHotfolder Then
                         ' Column 4 holds the waiting-file count.
-                        myItem.SubItems(4).Text = modManagerCommon.GetNumFiles(tmpInfo1.ScanDirectory, tmpInfo1.IncludeSubdir, tmpInfo1.DirectoryTrigger, tmpInfo1.DOSfilter)
+                        Dim numFiles As String = modManagerCommon.GetNumFiles(tmpInfo1.ScanDirectory, tmpInfo1.IncludeSubdir, tmpInfo1.DirectoryTrigger, tmpInfo1.DOSfilter)
+                        Me.Invoke(New Action(Sub() item.SubItems(4).Text = numFiles))
                         ' An empty or "???" result marks the workflow so its folder is not queried
                         ' again; nothing here clears that mark.
-                        If myItem.SubItems(4).Text = "" Or myItem.SubItems(4).Text = "???" Then
+                        If numFiles = "" Or numFiles = "???" Then
                             'disable queue info updating
                             tmpInfo1.DisableQueueInfoUpdate = True
                         End If
