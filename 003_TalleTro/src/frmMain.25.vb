@@ -42,7 +42,9 @@ Partial Public Class frmMain
                                 Try
                                     ' A missing key makes GetValue throw, so varInfo stays
                                     ' Nothing.
-                                    varInfo = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & sDaemon, True).GetValue("StatInfo")
+                                    Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & sDaemon, False)
+                                        varInfo = key.GetValue("StatInfo")
+                                    End Using
                                 Catch ex As Exception
                                 End Try
 
