@@ -220,9 +220,9 @@ FinishAllDone:
                      varSTAT = New System.Text.StringBuilder("")
                      varSTAT.Append(EmptyStat)
                   Finally
-                     If (varSTAT.GetHashCode <> gLastLogHash) Then
+                     If (varSTAT.ToString.GetHashCode <> gLastLogHash) Then
                         myHTML.Text = varSTAT.ToString
-                        gLastLogHash = varSTAT.GetHashCode
+                        gLastLogHash = varSTAT.ToString.GetHashCode
                      End If
                   End Try
 
@@ -502,9 +502,9 @@ SkipLocalReader:
                   varHTML.Append("</table><div id='findend'>&nbsp;</div>")
                   varHTML.Append("</body></html>")
 
-                  If varHTML.GetHashCode <> gLastLogHash Then
+                  If varHTML.ToString.GetHashCode <> gLastLogHash Then
                      myHTML.Text = varHTML.ToString
-                     gLastLogHash = varHTML.GetHashCode
+                     gLastLogHash = varHTML.ToString.GetHashCode
 
                      ' Scroll to end
                      myHTML.ScrollToElement("findend")
