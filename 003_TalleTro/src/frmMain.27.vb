@@ -220,12 +220,12 @@ Partial Public Class frmMain
                 e.Cancel = True
             ElseIf piOrigin.Command = "pool" And piDestination.Command = "daemon" Then
                 ' A daemon accepts at most one incoming pool link.
-                If piDestination.IncomingLinks.Count > 0 Then
+                If piDestination.IncomingLinks.Count > If(piDestination.IncomingLinks.Contains(e.Link), 1, 0) Then
                     e.Cancel = True
                 End If
             ElseIf piOrigin.Command = "daemon" And piDestination.Command = "pool" Then
                 ' A daemon may have at most one outgoing link to a pool.
-                If piOrigin.OutgoingLinks.Count > 0 Then
+                If piOrigin.OutgoingLinks.Count > If(piOrigin.OutgoingLinks.Contains(e.Link), 1, 0) Then
                     e.Cancel = True
                 End If
             Else
