@@ -179,7 +179,7 @@ Partial Public Class frmMain
             tvCommandList.SelectedNode = Nothing
             tvCommandList.Focus()
 
-            Dim teller As Integer = 0
+            Dim teller As Integer = 1
             If tsPluginFind.Text <> "" Then
 
                 'search through list
@@ -244,12 +244,13 @@ Partial Public Class frmMain
         Handles gridSharedVariables.CellFormatting
         If e.ColumnIndex = 1 Then
             ' Column 3 is the hide flag for the value in column 1. While it is set, the real value
-            ' is copied to the Tag and "{hidden}" is shown. Once it is cleared, the Tag value is
-            ' shown again.
+            ' is copied to the Tag and "{hidden}" is shown. Once it is cleared, the Tag is
+            ' refreshed from the current value, which is shown again.
             If CBool(gridSharedVariables.Rows(e.RowIndex).Cells(3).Value) Then
                 gridSharedVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = e.Value
                 e.Value = "{hidden}"
             Else
+                gridSharedVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = e.Value
                 If gridSharedVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag IsNot Nothing Then
                     e.Value = gridSharedVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag.ToString
                 End If
@@ -457,7 +458,7 @@ Partial Public Class frmMain
             Dim actionText As String = "stop"
             ' dInstance is padded to two digits for the message, e.g. "3" gives "03". In pool
             ' mode, the plain pool value replaces it.
-            Dim infoText As String = "stop daemon #" + dInstance.PadLeft(2, CChar("0"))
+            Dim infoText As String = "daemon #" + dInstance.PadLeft(2, CChar("0"))
             If tsMainServiceStop.ToolTipText = "Stop Pool" Then infoText = "pool " & dInstance
             ' The stored template can hold <action>, <info> and [CrLf], which become the action,
             ' the target and a line break. Only Yes goes on.
@@ -543,7 +544,7 @@ Partial Public Class frmMain
             If gRemoteConnected And lRemoteServer <> "localhost" Then
                 gDocument.Reset()
                 'make first tab of daemon control visible after remote connect
-                For j As Integer = 1 To navDaemons.Pages.Count
+                For j As Integer = 1 To navDaemons.Pages.Count - 1
                     If navDaemons.Pages(j).Visible And navDaemons.Pages(j).Enabled Then
                         navDaemons.SelectedIndex = j
                         Exit For
