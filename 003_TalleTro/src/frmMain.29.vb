@@ -82,12 +82,12 @@ Partial Public Class frmMain
                 sIn = ""
 
                 ' Rebuilds the history from the grid. A row with an empty first cell is skipped,
-                ' while the second and third cells must hold a value.
+                ' while empty second and third cells are stored as empty text.
                 For Each dvr As DataGridViewRow In ifrm.gridChangelog.Rows
 
                     If Not dvr Is Nothing Then
                         If Not dvr.Cells(0).Value Is Nothing Then
-                            sIn += dvr.Cells(0).Value.ToString & MASTER_SEP_A & dvr.Cells(1).Value.ToString & MASTER_SEP_A & dvr.Cells(2).Value.ToString & MASTER_SEP_B
+                            sIn += dvr.Cells(0).Value.ToString & MASTER_SEP_A & Convert.ToString(dvr.Cells(1).Value) & MASTER_SEP_A & Convert.ToString(dvr.Cells(2).Value) & MASTER_SEP_B
                         End If
                     End If
                 Next
