@@ -60,7 +60,9 @@ Partial Public Class frmMain
             Dim saltValue As Object = Nothing   'expect a String
 
             Try
-                saltValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", True).GetValue("Port")
+                Using rcKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                    saltValue = rcKey.GetValue("Port")
+                End Using
             Catch ex As Exception
 
             Finally
