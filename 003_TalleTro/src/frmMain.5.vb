@@ -486,6 +486,7 @@ localStartup:
             ' restart; tmrQueueInfo and the workers stay stopped.
             tmrLogRefresh.Enabled = True
             tmrStatusRefresh.Enabled = True
+            MainCursorDefault()
         End Try
     End Function
 
