@@ -58,10 +58,11 @@ Partial Public Class frmMain
                 Dim AccessControlEnabled
                 Try
                     ' OpenSubKey returns Nothing when the key is absent, so GetValue throws. The
-                    ' empty Catch leaves the value as Nothing. Opening for write under
-                    ' LocalMachine can also fail without elevated rights, and that is swallowed
-                    ' too.
-                    AccessControlEnabled = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AccessControl")
+                    ' empty Catch leaves the value as Nothing. The key is opened read-only, so
+                    ' no elevated rights are needed.
+                    Using managerKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
+                        AccessControlEnabled = managerKey.GetValue("AccessControl")
+                    End Using
                 Catch ex As Exception
 
                 End Try
@@ -320,7 +321,9 @@ Partial Public Class frmMain
             Try
                 ' The key is opened read-only. If the key or value is missing, INACTIVITY_LOGOUT
                 ' stays 0 and the auto-logout timer is not enabled.
-                oInactivity = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False).GetValue("InactivityLogout")
+                Using managerKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
+                    oInactivity = managerKey.GetValue("InactivityLogout")
+                End Using
 
             Catch ex As Exception
 
