@@ -24,7 +24,9 @@ Partial Public Class frmMain
         Try
             ' A missing key makes GetValue throw on Nothing; any failure here leaves the value
             ' Nothing, treated as no stored setting.
-            StoredAccessControl = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AccessControl") 'read value
+            Using managerKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
+                StoredAccessControl = managerKey.GetValue("AccessControl") 'read value
+            End Using
         Catch ex As System.Exception
 
         End Try
@@ -288,8 +290,9 @@ Partial Public Class frmMain
         Try
             ' On any error, End terminates the process at once without further closing events.
             While My.Application.OpenForms.Count > 0
-                My.Application.OpenForms(0).Close()
-                My.Application.OpenForms(0).Dispose()
+                Dim openForm As System.Windows.Forms.Form = My.Application.OpenForms(0)
+                openForm.Close()
+                openForm.Dispose()
             End While
         Catch ex As Exception
             End
