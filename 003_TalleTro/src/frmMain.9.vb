@@ -27,13 +27,13 @@ Partial Public Class frmMain
             ' A link's origin may only take another outgoing link below the limit: two for
             ' OnCondition, one for any other command.
             If e.ChangingOrigin Then
-               Dim cmd As String = DirectCast(nodeOrigin, IconNode).Command
+               Dim cmd As String = nodeOrigin.Command
 
                Select Case cmd
                   Case "OnCondition"
-                     If DirectCast(nodeOrigin, IconNode).OutgoingLinks.Count = 2 Then e.Cancel = True
+                     If nodeOrigin.OutgoingLinks.Count = 2 Then e.Cancel = True
                   Case Else
-                     If DirectCast(nodeOrigin, IconNode).OutgoingLinks.Count = 1 Then e.Cancel = True
+                     If nodeOrigin.OutgoingLinks.Count = 1 Then e.Cancel = True
                End Select
 
             End If
@@ -327,7 +327,7 @@ Partial Public Class frmMain
 
       Try
 
-         ' Every exception from here on ends in the empty Catch without a message.
+         ' Every exception from here on ends in the Catch, which shows its message.
          If TypeOf diaWorkflow.Selection.Items(0) Is IconNode Then
 
             Dim cmdNode As IconNode = diaWorkflow.Selection.Items(0)
@@ -338,7 +338,7 @@ Partial Public Class frmMain
                cmdNode.CommandData = gData
                cmdNode.TextColor = ColorTranslator.ToHtml(Color.Black)
                ' Labels beginning with "!" are shown in red instead of black.
-               If cmdNode.Label.Substring(0, 1) = "!" Then cmdNode.TextColor = ColorTranslator.ToHtml(Color.Red)
+               If cmdNode.Label.StartsWith("!") Then cmdNode.TextColor = ColorTranslator.ToHtml(Color.Red)
                cmdNode.Italic = False
                ' Only the placeholder tooltip is cleared; any other tooltip stays.
                If cmdNode.ToolTip = "!! Command Not Configured !!" Then cmdNode.ToolTip = ""
@@ -515,7 +515,7 @@ Partial Public Class frmMain
          End If
 
       Catch ex As Exception
-
+         MessageBox.Show(ex.Message, "mnuWorkflowProperties_Click", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
 
    End Sub
@@ -616,7 +616,7 @@ Partial Public Class frmMain
          tsSelectLog.Text = "@All.log"
 
       Catch ex As Exception
-
+         MessageBox.Show(ex.Message, "tsMainReload_Click", MessageBoxButtons.OK, MessageBoxIcon.Error)
       End Try
 
    End Sub
