@@ -515,6 +515,7 @@ Public Class frmManageDatabases
                                 CreateContent(lItem, lFrmDBproperties.lDatabase)
 
                                 If lDatabase.isShared = True Then
+                                    lSharedChanged = True
                                     listShared.Items.Add(lItem)
                                     listShared.SelectedItems.Clear()
                                     listShared.SelectedItems.Add(lItem)
@@ -523,6 +524,7 @@ Public Class frmManageDatabases
                                     navDatabases.SelectedPage = pageShared
 
                                 Else
+                                    lChanged = True
                                     listDatabases.Items.Add(lItem)
                                     listDatabases.SelectedItems.Clear()
                                     listDatabases.SelectedItems.Add(lItem)
@@ -638,6 +640,8 @@ Public Class frmManageDatabases
                             tmpDBpreset.dbType = lFrm.lDatabase.dbType
                             tmpDBpreset.dbUID = lFrm.lDatabase.dbUID
                             tmpDBpreset.dbUseLogonIdentity = lFrm.lDatabase.dbUseLogonIdentity
+                            lChanged = True
+                            lSharedChanged = True
 
                             ' The list is rebuilt so colours, driver label and tab follow the
                             ' edited values, and the preset stays selected.
@@ -966,6 +970,8 @@ Search:
             Next
 
             cmdRemove.Enabled = False
+            lChanged = True
+            lSharedChanged = True
             RefreshList()
         End If
     End Sub
@@ -1183,6 +1189,12 @@ Search:
 
             listDatabases.EndUpdate()
 
+            ' Switching tabs clears the selection, so the unused local names are kept here.
+            Dim lUnusedLocal As New System.Collections.Generic.List(Of String)
+            For Each lItem As ComponentOwl.BetterListView.BetterListViewItem In listDatabases.SelectedItems
+                lUnusedLocal.Add(CStr(lItem.Tag))
+            Next
+
             navDatabases.SelectedPage = pageShared
 
             listShared.BeginUpdate()
@@ -1219,10 +1231,18 @@ Search:
 
             listShared.EndUpdate()
 
-            If listDatabases.SelectedItems.Count = 0 And listShared.SelectedItems.Count = 0 Then
+            If lUnusedLocal.Count = 0 And listShared.SelectedItems.Count = 0 Then
                 MessageBox.Show("There are no unused databases!", "Cleanup Databases", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                If MessageBox.Show("There are " & (listDatabases.SelectedItems.Count + listShared.SelectedItems.Count).ToString & " unused databases." & vbCrLf & vbCrLf & "Do you want to remove them?", "Cleanup Databases", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                If MessageBox.Show("There are " & (lUnusedLocal.Count + listShared.SelectedItems.Count).ToString & " unused databases." & vbCrLf & vbCrLf & "Do you want to remove them?", "Cleanup Databases", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
+                    RemoveSelection(True)
+
+                    navDatabases.SelectedPage = pageDatabases
+                    For Each lItem As ComponentOwl.BetterListView.BetterListViewItem In listDatabases.Items
+                        If lUnusedLocal.Contains(CStr(lItem.Tag)) Then
+                            lItem.Selected = True
+                        End If
+                    Next
                     RemoveSelection(True)
                 End If
             End If
@@ -1292,11 +1312,12 @@ Redo:
                                     End If
                                 Next
 
-                                ' The files are updated while the preset still carries its old
-                                ' name. The name changes only after UpdateInifiles returns.
-                                UpdateInifiles(lPreset.dbName, gUserInput)
-
+                                ' The name changes before the files are updated, so the working
+                                ' list committed inside UpdateInifiles already carries it.
+                                Dim lOldName As String = lPreset.dbName
                                 lPreset.dbName = gUserInput
+                                UpdateInifiles(lOldName, gUserInput)
+
                                 RefreshList()
 
                                 Select Case navDatabases.SelectedPage.Text
@@ -1316,11 +1337,15 @@ Redo:
         End Try
     End Sub
 
+    Private Function ReplaceHandle(ByVal strText As String, ByVal oldName As String, ByVal newName As String) As String
+        If strText Is Nothing Then Return strText
+        Return Regex.Replace(strText, "(?<![\w-])" & Regex.Escape(oldName) & "(?![\w-])", newName.Replace("$", "$$"), RegexOptions.IgnoreCase)
+    End Function
+
     ''' <summary>
-    ''' Rewrites every occurrence of oldName, ignoring case, in each workflow's command data, scan
-    ''' and reject paths, filters and trigger data, and in every other instance's ini file. The
-    ''' match is on plain text, not whole names: renaming inst_a to inst_b also turns inst_ab into
-    ''' inst_bb.
+    ''' Rewrites every whole-name occurrence of oldName, ignoring case, in each workflow's command data, scan
+    ''' and reject paths, filters and trigger data, and in every other instance's ini file. Only
+    ''' whole names match: renaming inst_a to inst_b leaves inst_ab as it is.
     ''' </summary>
     Private Sub UpdateInifiles(ByVal oldName As String, ByVal newName As String)
         Try
@@ -1344,19 +1369,19 @@ Redo:
                 frmMessage.Refresh()
 
                 For lIndex As Integer = 1 To lWorkflow.CommandsCounter
-                    lWorkflow.Commands(lIndex).Data = Replace(lWorkflow.Commands(lIndex).Data, oldName, newName, , , CompareMethod.Text)
+                    lWorkflow.Commands(lIndex).Data = ReplaceHandle(lWorkflow.Commands(lIndex).Data, oldName, newName)
                 Next
 
-                lWorkflow.ScanDirectory = Replace(lWorkflow.ScanDirectory, oldName, newName, , , CompareMethod.Text)
-                lWorkflow.DOSfilter = Replace(lWorkflow.DOSfilter, oldName, newName, , , CompareMethod.Text)
-                lWorkflow.InputFilter = Replace(lWorkflow.InputFilter, oldName, newName, , , CompareMethod.Text)
-                lWorkflow.RejectFilter = Replace(lWorkflow.RejectFilter, oldName, newName, , , CompareMethod.Text)
-                lWorkflow.RejectedDirectory = Replace(lWorkflow.RejectedDirectory, oldName, newName, , , CompareMethod.Text)
+                lWorkflow.ScanDirectory = ReplaceHandle(lWorkflow.ScanDirectory, oldName, newName)
+                lWorkflow.DOSfilter = ReplaceHandle(lWorkflow.DOSfilter, oldName, newName)
+                lWorkflow.InputFilter = ReplaceHandle(lWorkflow.InputFilter, oldName, newName)
+                lWorkflow.RejectFilter = ReplaceHandle(lWorkflow.RejectFilter, oldName, newName)
+                lWorkflow.RejectedDirectory = ReplaceHandle(lWorkflow.RejectedDirectory, oldName, newName)
 
                 If Not (lWorkflow.Triggers Is Nothing) Then
                     For i As Integer = 0 To lWorkflow.Triggers.Count - 1
                         If lWorkflow.Triggers(i).Trigger <> "" Then
-                            lWorkflow.Triggers(i).Data = Replace(lWorkflow.Triggers(i).Data, oldName, newName, , , CompareMethod.Text)
+                            lWorkflow.Triggers(i).Data = ReplaceHandle(lWorkflow.Triggers(i).Data, oldName, newName)
                         End If
                     Next
                 End If
@@ -1379,7 +1404,7 @@ Redo:
 
                     Dim lDecrypted As String = GetDecrypted(lIni)
 
-                    lDecrypted = Replace(lDecrypted, oldName, newName, , , CompareMethod.Text)
+                    lDecrypted = ReplaceHandle(lDecrypted, oldName, newName)
 
                     ' The decrypted text is written back first and encrypted afterwards, so if
                     ' EncryptFile throws, the file is left in plain text.
@@ -1623,7 +1648,11 @@ Redo:
                 For i As Integer = 1 To tmpList.Count
                     If CType(tmpList(i), clsDBpreset).dbName = lItem.Tag Then
                         CType(tmpList(i), clsDBpreset).dbDriver = DatabaseDriver.dbNotConfigured
-                        lSharedChanged = True
+                        If lItem.Tag = "LOGGING" Or lItem.Tag = "WEB" Then
+                            lChanged = True
+                        Else
+                            lSharedChanged = True
+                        End If
                         Exit For
                     End If
                 Next
