@@ -287,6 +287,7 @@ Partial Public Class frmManageServices
             Call _Resize()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "LoadServices", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
 
         Finally
