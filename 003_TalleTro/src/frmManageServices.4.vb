@@ -125,7 +125,9 @@ Partial Public Class frmManageServices
                                         ' the invariant culture and compared to local time. If the
                                         ' value is missing, empty or unparsable, the exception is
                                         ' swallowed and the status stays "healthy".
-                                        sTest = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True).GetValue("LastAction")
+                                        Using rkAction As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True)
+                                            sTest = rkAction.GetValue("LastAction")
+                                        End Using
                                         If sTest.ToString <> "" Then
                                             dt = DateTime.ParseExact(sTest, "dd-MM-yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture)
                                             Dim ts As TimeSpan = DateTime.Now.Subtract(dt)
@@ -138,7 +140,9 @@ Partial Public Class frmManageServices
                                     Catch ex As Exception
                                     End Try
                                     Try
-                                        sTest = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True).GetValue("StatInfo")
+                                        Using rkStat As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True)
+                                            sTest = rkStat.GetValue("StatInfo")
+                                        End Using
                                     Catch ex As Exception
                                     End Try
                                     If sTest Is Nothing Then
@@ -260,6 +264,7 @@ Partial Public Class frmManageServices
             oSC.ServiceName = strServiceName
             Try
                 oSC.ServiceName = strServiceName
+                Dim stCheck As ServiceControllerStatus = oSC.Status
                 oSC.Dispose()
                 ServiceInstalled = True
             Catch ex As Exception
