@@ -66,6 +66,7 @@ Partial Public Class frmManageServices
             Loop
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "ServiceRestart", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             _refresh = True
             stLabel.Text = ""
@@ -206,14 +207,16 @@ Partial Public Class frmManageServices
                     modManagerCommon.MainDoEvents()
 
                     Try
-                        ' A failed Start is swallowed and falls through, so the function returns
-                        ' False.
+                        ' A failed Start is reported unless quiet and falls through, so the
+                        ' function returns False.
                         daemon.Start()
                         ' True means the start was requested. It does not wait for the Running
                         ' state.
                         Return True
                     Catch ex As Exception
-                        'do nothing
+                        If bQuiet = False Then
+                            MessageBox.Show(ex.Message, "DaemonStart", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        End If
                     End Try
                 Else
                     Return True
@@ -290,6 +293,7 @@ Partial Public Class frmManageServices
                     ' Enabling the timer starts the stop timeout. It is a Windows Forms timer, so
                     ' its Tick reaches this thread only through the message queue, which is pumped
                     ' between polls.
+                    tmrTimeout.Enabled = False
                     tmrTimeout.Enabled = True
                     daemon.Stop()
 
@@ -304,11 +308,13 @@ Partial Public Class frmManageServices
                         System.Threading.Thread.Sleep(100)
                         modManagerCommon.MainDoEvents()
 
+                        daemon.Dispose()
                         daemon = New ServiceController()
                         daemon.MachineName = "."
                         daemon.ServiceName = strServiceName
                     Loop
 
+                    daemon.Dispose()
                     daemon = New ServiceController()
                     daemon.MachineName = "."
                     daemon.ServiceName = strServiceName
@@ -432,9 +438,9 @@ Partial Public Class frmManageServices
                     'update the navDaemon
                     For Each kNavigatorPage As KryptonPage In frmMain.navDaemons.Pages
                         If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
-                            ' In the remote branch the whole name is padded. Name "3" matches a
-                            ' page text containing "#03".
-                            If kNavigatorPage.Text.Contains("#" & strServiceName.PadLeft(2, "0")) Then
+                            ' In the remote branch the name also carries the gInfo.ServiceName
+                            ' prefix, so only the instance part is padded.
+                            If kNavigatorPage.Text.Contains("#" & strServiceName.Substring(gInfo.ServiceName.Length, strServiceName.Length - gInfo.ServiceName.Length).PadLeft(2, "0")) Then
                                 kNavigatorPage.ToolTipBody = gUserInput
                                 Exit For
                             End If
@@ -451,7 +457,7 @@ Partial Public Class frmManageServices
                     'update statusDeamons toolstrip
                     For Each kStatus In frmMain.statusDaemons.Items
                         If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
-                            If kStatus.Text.Contains("#" & strServiceName.PadLeft(2, "0")) Then
+                            If kStatus.Text.Contains("#" & strServiceName.Substring(gInfo.ServiceName.Length, strServiceName.Length - gInfo.ServiceName.Length).PadLeft(2, "0")) Then
                                 kStatus.ToolTipText = gUserInput
                                 Exit For
                             End If
