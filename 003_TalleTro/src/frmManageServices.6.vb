@@ -30,9 +30,10 @@ Partial Public Class frmManageServices
 				list3.SelectedItems.Clear()
 				bQuiet = True
 				bResume = True
+				Dim dtRetry As Date = Now.AddMilliseconds(tmrTimeout.Interval)
 				' Each pass stops whatever is still not disabled, not installed or stopped, and
-				' passes repeat until one pass where every attempted stop returned True, so a
-				' daemon that never stops keeps this loop running.
+				' passes repeat until one pass where every attempted stop returned True, or until
+				' the user declines to retry once the stop timeout has passed.
 				Do While bResume
 
 					statusChecksum = ""
@@ -59,6 +60,10 @@ Partial Public Class frmManageServices
 					Next
 					RefreshServices()
 
+					If bResume AndAlso Now > dtRetry Then
+						If MessageBox.Show("Some daemons could not be stopped. Retry?", "Stop Daemons", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) <> Windows.Forms.DialogResult.Retry Then bResume = False
+						dtRetry = Now.AddMilliseconds(tmrTimeout.Interval)
+					End If
 				Loop
 			End If
 		Catch ex As Exception
@@ -112,6 +117,7 @@ Partial Public Class frmManageServices
 					Next
 					RefreshServices()
 
+					If bResume AndAlso MessageBox.Show("Some daemons could not be restarted. Retry?", "Restart Daemons", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) <> Windows.Forms.DialogResult.Retry Then bResume = False
 				Loop
 			End If
 		Catch ex As Exception
@@ -352,7 +358,7 @@ Partial Public Class frmManageServices
 					End If ' list3.SelectedItems.Count = 1
 			End Select
 		Catch ex As Exception
-			myHTML.Text = ""
+			myHTML.Text = "" : lastLogHash = 0
 		Finally
 			myHeader.Text = lTitle
 			' The header description shows the file last read, and is empty when there is no file
@@ -382,7 +388,7 @@ Partial Public Class frmManageServices
 						Case "2" : readClass = "logerror"
 						Case "3" : readClass = "logdebug"
 					End Select
-					myHTML.Append("<tr><td class='" & readClass & "'>" & myLine & "</td></tr>")
+					myHTML.Append("<tr><td class='" & readClass & "'>" & System.Net.WebUtility.HtmlEncode(myLine) & "</td></tr>")
 					MainDoEvents()
 				Next
 				' logHeader must open the table closed here; the "findend" anchor lets the panel
