@@ -247,7 +247,7 @@ Partial Public Class frmManageServices
                 Select Case mouseIndex
                     Case 1
                         For Each lvwItem As BetterListViewItem In list1.SelectedItems
-                            If lvwItem.ImageKey = "busy" Then
+                            If lvwItem.ImageKey = "busy" Or lvwItem.ImageKey = "pending" Then
                                 keepOnGoing = True
                             ElseIf lvwItem.ImageKey <> "disabled" And lvwItem.ImageKey <> "not_installed" And lvwItem.ImageKey <> "stopped" Then
                                 Dim rVal As Boolean = ServiceStop(Split(lvwItem.Tag.ToString, "::", , CompareMethod.Text)(0), False, lvwItem)
@@ -288,8 +288,9 @@ Partial Public Class frmManageServices
                 MainDoEvents()
             Loop
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "StopWhenIdle", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            ' Exceptions reach here without any message. Auto-refresh, the status text and the
+            ' Exceptions are reported above. Auto-refresh, the status text and the
             ' cursor are still restored.
             _refresh = True
             stLabel.Text = ""
@@ -354,6 +355,7 @@ Partial Public Class frmManageServices
                 End Select
             Loop
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "RestartWhenIdle", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             _refresh = True
             stLabel.Text = ""
