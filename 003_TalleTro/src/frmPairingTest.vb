@@ -209,8 +209,8 @@ Public Class frmPairingTest
 
                 ' If the table exists and has no primary key, it is dropped and recreated, which
                 ' discards its rows. Then strServer and strInstance are altered to varchar(50) if
-                ' they aren't varchar. These upgrade results are never checked, so this step
-                ' always reports passed.
+                ' they aren't varchar. If any upgrade statement fails, the error is shown and the
+                ' test stops.
                 If Not bCreateHashTable Then
 
                     ' Create the hashing table to track file hash
@@ -238,10 +238,20 @@ Public Class frmPairingTest
 
                     ' Fix old tables
 
-                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS WHERE CONSTRAINT_TYPE = 'PRIMARY KEY' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN DROP TABLE " & gConfiguration.PairedHashingTable & " CREATE TABLE " & gConfiguration.PairedHashingTable & " ([strHash] varchar(50) not null,[strServer] varchar(50),[strInstance] varchar(50),[strWorkflowInfo] varchar(1024), [strStage] int, [strTimestamp] datetime, primary key (strHash)) END")
+                    If Not (db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS WHERE CONSTRAINT_TYPE = 'PRIMARY KEY' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN DROP TABLE " & gConfiguration.PairedHashingTable & " CREATE TABLE " & gConfiguration.PairedHashingTable & " ([strHash] varchar(50) not null,[strServer] varchar(50),[strInstance] varchar(50),[strWorkflowInfo] varchar(1024), [strStage] int, [strTimestamp] datetime, primary key (strHash)) END") AndAlso
+                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strServer' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedHashingTable & " ALTER COLUMN [strServer] varchar(50) END") AndAlso
+                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strInstance' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedHashingTable & " ALTER COLUMN [strInstance] varchar(50) END")) Then
+                        MessageBox.Show(db.ErrorMessage, "Pairing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        lbl2.Text = "Error upgrading hashing table"
+                        pic2.Image = ilIcons.Images.Item("error")
 
-                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strServer' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedHashingTable & " ALTER COLUMN [strServer] varchar(50) END")
-                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strInstance' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedHashingTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedHashingTable & " ALTER COLUMN [strInstance] varchar(50) END")
+                        lbl3.Text = "Test failed"
+                        pic3.Image = ilIcons.Images.Item("error")
+                        lbl3.Visible = True
+                        pic3.Visible = True
+
+                        GoTo endTest
+                    End If
                 End If
 
                 lbl2.Text = "Hashing table passed"
@@ -274,7 +284,7 @@ Public Class frmPairingTest
 
                 ' If the table exists, strConfig and intRestart are added when missing, and
                 ' strServer and strInstance are altered to varchar(50) if they aren't varchar. As
-                ' with the hashing table, the results are ignored.
+                ' with the hashing table, a failed statement shows the error and stops the test.
                 If Not bCreatePartnerTable Then
 
                     lbl3.Text = "Creating partner table ..."
@@ -298,11 +308,21 @@ Public Class frmPairingTest
 
                     ' Fix old tables
 
-                    db.Query("IF NOT EXISTS(SELECT 1 FROM sys.columns WHERE Name = N'strConfig' AND Object_ID = Object_ID(N'" & SqlText(gConfiguration.PairedPartnerTable) & "')) BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ADD [strConfig] varchar(max) END")
-                    db.Query("IF NOT EXISTS(SELECT 1 FROM sys.columns WHERE Name = N'intRestart' AND Object_ID = Object_ID(N'" & SqlText(gConfiguration.PairedPartnerTable) & "')) BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ADD [intRestart] int END")
+                    If Not (db.Query("IF NOT EXISTS(SELECT 1 FROM sys.columns WHERE Name = N'strConfig' AND Object_ID = Object_ID(N'" & SqlText(gConfiguration.PairedPartnerTable) & "')) BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ADD [strConfig] varchar(max) END") AndAlso
+                    db.Query("IF NOT EXISTS(SELECT 1 FROM sys.columns WHERE Name = N'intRestart' AND Object_ID = Object_ID(N'" & SqlText(gConfiguration.PairedPartnerTable) & "')) BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ADD [intRestart] int END") AndAlso
+                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strServer' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedPartnerTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ALTER COLUMN [strServer] varchar(50) END") AndAlso
+                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strInstance' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedPartnerTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ALTER COLUMN [strInstance] varchar(50) END")) Then
+                        MessageBox.Show(db.ErrorMessage, "Pairing Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        lbl3.Text = "Error upgrading partner table"
+                        pic3.Image = ilIcons.Images.Item("error")
 
-                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strServer' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedPartnerTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ALTER COLUMN [strServer] varchar(50) END")
-                    db.Query("IF NOT EXISTS (SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE COLUMN_NAME = 'strInstance' AND DATA_TYPE='varchar' AND TABLE_NAME = '" & SqlText(gConfiguration.PairedPartnerTable) & "') BEGIN ALTER TABLE " & gConfiguration.PairedPartnerTable & " ALTER COLUMN [strInstance] varchar(50) END")
+                        lbl4.Text = "Test Failed"
+                        pic4.Image = ilIcons.Images.Item("error")
+                        lbl4.Visible = True
+                        pic4.Visible = True
+
+                        GoTo endTest
+                    End If
 
                 End If
 
@@ -336,6 +356,10 @@ endTest:
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         Finally
+
+            cmdClose.Enabled = True
+
+            If db IsNot Nothing Then db.Close()
 
             MainCursorDefault()
 
