@@ -108,7 +108,7 @@ Partial Public Class frmProperties
                         ' Integer.
                         lStepCount = Split(lResult, MASTER_SEP_7, -1, CompareMethod.Text)(0)
                         For i As Integer = 1 To lStepCount
-                            listSteps.Items.Add("Step-1" & i.ToString)
+                            listSteps.Items.Add("Step-" & i.ToString)
                         Next
                     End If
                     ' TrackingStep is 1-based and 0 means no step. Step 3 selects index 2. A
