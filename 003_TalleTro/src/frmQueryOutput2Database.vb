@@ -70,8 +70,8 @@ Public Class frmQueryOutput2Database
                         Dim remoteDBpreset As String = GetDBinfo(GetPresetDatabase(cmbOutputHandle.Text, True))
 
                         Dim strResult As String = frmMain.server.Output2Database(frmMain.serverSessionID, remoteDBpreset, localDataset.Tables(0), Integer.Parse(txtRecnumStart.Text), optCreate.Checked, cmbDestinationTable.Text, cmbRecnum.Text, chkBrackets.Checked, chkReplaceChars.Checked, txtReplaceChars.Text, cmbDatatype.Text, chkTruncate.Checked)
-                        Dim strStatus As String = Regex.Replace(strResult, "^([^\:]+)\:(.+)", "$1")
-                        Dim strOutput As String = Regex.Replace(strResult, "^([^\:]+)\:(.+)", "$2")
+                        Dim strStatus As String = Regex.Replace(strResult, "^([^\:]+)\:(.+)", "$1", RegexOptions.Singleline)
+                        Dim strOutput As String = Regex.Replace(strResult, "^([^\:]+)\:(.+)", "$2", RegexOptions.Singleline)
 
                         If strStatus = "ERROR" Then
                             MessageBox.Show(strOutput, "Output2Database - ERROR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -207,7 +207,7 @@ Public Class frmQueryOutput2Database
                         If Not IsDBNull(dataRow(dataColumn.ColumnName)) Then
                             strQuery = strQuery & "'" & Replace(DataTranslate(dataRow(dataColumn.ColumnName).ToString), "'", "''") & "',"
                         Else
-                            strQuery = strQuery & "'',"
+                            strQuery = strQuery & "NULL,"
                         End If
                     Next
 
@@ -325,8 +325,8 @@ Public Class frmQueryOutput2Database
         Try
             Dim strError As String = ""
             Dim lPreset As clsDBpreset = GetPresetDatabase(strHandle, True)
-            localDatabaseDriver = lPreset.dbDriver
             If Not lPreset Is Nothing Then
+                localDatabaseDriver = lPreset.dbDriver
                 Select Case lPreset.dbDriver
                     Case DatabaseDriver.dbOdbc
                         refDatabase = New DatabaseODBC
@@ -454,7 +454,7 @@ Public Class frmQueryOutput2Database
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error retrieving tables!" & ControlChars.CrLf & ControlChars.CrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             MainCursorDefault()
         End Try
@@ -513,7 +513,7 @@ Public Class frmQueryOutput2Database
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Error retrieving columns!" & ControlChars.CrLf & ControlChars.CrLf & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
             MainCursorDefault()
         End Try
