@@ -27,7 +27,7 @@ Public Class frmQueryOutput2Word
             Else
                 .FileName = ""
             End If
-            .Filter = "Word files (*.doc)|*.doc|All files (*.*)|*.*"
+            .Filter = "Word files (*.docx)|*.docx|All files (*.*)|*.*"
             If .ShowDialog() = DialogResult.OK Then
                 Me.txtWordFile.Text = .FileName
             End If
@@ -78,7 +78,7 @@ Public Class frmQueryOutput2Word
             ' Starts at 1 because it is both the record number shown and the counter for the
             ' 1000-row blocks.
             Dim processCount As Integer = 1
-            Dim strRowData As String
+            Dim strRowData As String = ""
             Dim strColumnValue As String
 
             'export the column names
