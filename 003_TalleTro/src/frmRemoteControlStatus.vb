@@ -131,16 +131,17 @@ Public Class frmRemoteControlStatus
                 Else
                     ' Post the request as the same three fields joined by MASTER_SEP_7, which the
                     ' wait loop below compares against.
-                    My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusUnlock", (CType(gridStatus.SelectedRows(0).Cells(0).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(1).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(2).Value, String) & "").ToString)
+                    Dim sRequest As String = (CType(gridStatus.SelectedRows(0).Cells(0).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(1).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(2).Value, String) & "").ToString
+                    My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusUnlock", sRequest)
 
-                    Dim regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusUnlock")
+                    Dim regvalue = ReadUnlockValue()
                     ' Wait for the other process to answer. It replaces the request it was given,
                     ' so the loop polls every 100 ms until the value no longer matches.
                     ' MainDoEvents keeps the form responsive while waiting.
-                    Do While regvalue.ToString = (CType(gridStatus.SelectedRows(0).Cells(0).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(1).Value, String) & "").ToString & MASTER_SEP_7 & (CType(gridStatus.SelectedRows(0).Cells(2).Value, String) & "").ToString
+                    Do While regvalue.ToString = sRequest
                         Threading.Thread.Sleep(100)
                         MainDoEvents()
-                        regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusUnlock")
+                        regvalue = ReadUnlockValue()
                     Loop
 
                     Select Case regvalue.ToString
@@ -163,6 +164,12 @@ Public Class frmRemoteControlStatus
             MainCursorDefault()
         End Try
     End Sub
+
+    Private Function ReadUnlockValue() As Object
+        Using key = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True)
+            Return key.GetValue("RemoteStatusUnlock")
+        End Using
+    End Function
 
     Private Sub gridStatus_SelectionChanged(sender As Object, e As EventArgs) Handles gridStatus.SelectionChanged
         ' The unlock handler reads SelectedRows(0), so the menu is enabled only while a row is
