@@ -70,7 +70,7 @@ Public Class frmRenameCommand
                     cLabel = ""
                     If lNode.Label <> "" Then
                         'Determine if this is a trigger
-                        If TypeOf (lNode) Is IconNodeTrigger Then
+                        If TypeOf (lNode) Is IconNodeTrigger OrElse lNode.CommandIndex = -1 Then
                             cLabel = lNode.Label
                         Else
                             ' Rejoins every colon-separated piece except the last, which removes
