@@ -174,7 +174,7 @@ Public Class frmReportViewer
                             Next
                         End If
                         ' Only the local path opened a WEB handle, so only that path closes it.
-                        If gRemoteConnected = False Then Call dbCloseHandle("WEB")
+                        If Not (gRemoteConnected And frmMain.lRemoteServer <> "localhost") Then Call dbCloseHandle("WEB")
                     End If
             End Select
         Catch ex As Exception
