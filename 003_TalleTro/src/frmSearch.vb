@@ -259,9 +259,10 @@ Public Class frmSearch
 
             End If
         Catch ex As Exception
+            MessageBox.Show(ex.Message, "DoFind", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Finally
             ' Runs on every exit, including the Exit Sub paths. Exceptions that reach the Catch
-            ' above end the search without a message.
+            ' above end the search after their message is shown.
             MainCursorDefault()
             stLabel.Text = ""
         End Try
@@ -342,6 +343,7 @@ Public Class frmSearch
                         added = False
                         For l As Integer = 0 To iLine.Length - 1
                             If System.Text.RegularExpressions.Regex.IsMatch(iLine(l), strRE, rOpt) Then
+                                foundStartEnd = False
                                 ' Walks back from the hit to find the block it belongs to. If
                                 ' "[End." comes first, the hit lies outside any block, so only the
                                 ' hit line and a blank row are written. If "Rejected:" or
@@ -457,7 +459,7 @@ Public Class frmSearch
             ' The next search starts past the span just inserted and the text it wraps, so a hit
             ' is never wrapped twice. Changing the span markup changes how far this skip has to
             ' reach.
-            findSearch = myHTML.Text.IndexOf(strFind, findSearch + strFind.Length + 69 + findSearch.ToString.Length,
+            findSearch = myHTML.Text.IndexOf(strFind, findSearch + strFind.Length + "<span style=""background-color:black;color:white;"">".Length + "</span>".Length,
                                              StringComparison.InvariantCultureIgnoreCase)
         Loop
 
