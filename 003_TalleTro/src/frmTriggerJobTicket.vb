@@ -89,7 +89,7 @@ Public Class frmTriggerJobTicket
         End If
 
         'disable test, remote section for trigger not implemented yet
-        cmdTest.Enabled = Not (gRemoteConnected And frmMain.lRemoteServer <> "localhost")
+        cmdTest.Enabled = optFILE.Checked And Not (gRemoteConnected And frmMain.lRemoteServer <> "localhost")
 
     End Sub
 
