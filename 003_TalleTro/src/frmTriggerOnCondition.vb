@@ -124,9 +124,10 @@ Public Class frmTriggerOnCondition
                     If txtData1.Text = "" Then txtData1.Text = "path{¦username¦password}"
 
                     'AD path to group
-                    ToolTip1.SetToolTip(txtData1.TextBox, "path")
-                    If txtData1.Text = "" Then txtData1.Text = "path"
+                    ToolTip1.SetToolTip(txtData2.TextBox, "path")
+                    If txtData2.Text = "" Then txtData2.Text = "path"
 
+                    chkCase.Checked = False
                     chkCase.Visible = False
                 Case "ContainsString", "FileContainsString"
                     chkCase.Visible = True
