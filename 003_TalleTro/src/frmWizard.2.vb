@@ -56,7 +56,8 @@ Partial Public Class frmWizard
         End If
 
         ' The stable time is required only when a hotfolder is the trigger.
-        If optHotfolderYes.Checked And txtStabletime.Text = "" Then
+        Dim _stable As Integer
+        If optHotfolderYes.Checked And Not Integer.TryParse(txtStabletime.Text, _stable) Then
             ErrorProvider1.SetError(txtStabletime, "Stabletime not configured!")
             Exit Sub
         Else
@@ -443,7 +444,7 @@ Partial Public Class frmWizard
             End If
 
             ' txtStabletime must hold an integer here. Integer.Parse throws on other text,
-            ' cmdContinue3 only rejects empty text, and this handler has no Try.
+            ' so cmdContinue3 rejects any text that is not an integer.
             _workflow.StableTimer = Integer.Parse(txtStabletime.Text)
 
             ' ReDim without Preserve leaves a single fresh slot at index 0.
