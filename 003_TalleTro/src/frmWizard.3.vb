@@ -719,7 +719,7 @@ Partial Public Class frmWizard
             With FolderBrowserDialog1
                 ' Token-bearing text is not used as a starting folder.
                 If txtSourcePurge.Text <> "" And txtSourcePurge.Text.Contains("<") = False Then
-                    .SelectedPath = Path.GetDirectoryName(txtSourcePurge.Text)
+                    .SelectedPath = txtSourcePurge.Text
                 Else
                     .SelectedPath = ""
                 End If
