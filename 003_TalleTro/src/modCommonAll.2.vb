@@ -59,7 +59,7 @@ Partial Module modCommonAll
 
                     Dim myFiles As Generic.List(Of String)
                     ' If the Config folder is missing, this throws, the Catch below ends the whole
-                    ' check, and the function still returns True.
+                    ' check, and the function returns False.
                     myFiles = Directory.GetFiles(gInfo.StartupDir & "\Config", "*.ini").ToList
 
                     For Each myFile As String In myFiles
@@ -104,8 +104,8 @@ Partial Module modCommonAll
                             If oldVersion = "1" Then
                                 If bSilent = False Then
                                     ' Yes upgrades the opened file in place. No copies it first
-                                    ' and upgrades the copy. Cancel aborts loading and is the only
-                                    ' path that returns False.
+                                    ' and upgrades the copy. Cancel aborts loading and returns
+                                    ' False, as does a failed update.
                                     Dim dlgAns As DialogResult = MessageBox.Show("You are opening an older format configuration file!" & vbCrLf & vbCrLf & "Do you want to overwrite the file and update it to the new format?" & vbCrLf & vbCrLf & "Select ""No"" to create a copy of the configuration file.", "Update Inifile", MessageBoxButtons.YesNoCancel)
                                     If dlgAns = DialogResult.No Then
                                         ' The loop repeats only when the chosen name is the opened
@@ -200,10 +200,11 @@ Partial Module modCommonAll
             End If
 
         Catch ex As Exception
+            Return False
         End Try
 
-        ' Exceptions from any step are swallowed, so True also comes back after a failed or
-        ' partial update.
+        ' A failed or partial update returns False from the Catch above, so True means every
+        ' check completed.
         Return True
 
     End Function
@@ -246,10 +247,11 @@ Partial Module modCommonAll
                          ";" & vbCrLf & _
                          strContent
 
-            ' Write errors are swallowed, so the file may stay in the old format without any
-            ' notice.
+            ' Write errors are passed on to the caller, so a file left in the old format is
+            ' reported.
             File.WriteAllText(strFilename, strContent, Encoding.Default)
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
