@@ -534,11 +534,11 @@ Partial Module modCommonAll
 												gConfiguration.MailServer1SSL = strData
 
 											Case "CREDENTIAL"
-												' This copy is not padded to eight, so m(7) exists
-												' only when the entry has at least six fields. With
-												' fewer, the index throws and the load stops in the
-												' outer handler.
+												' This copy is also padded to eight, so entries
+												' missing trailing fields leave m(5) to m(7) empty
+												' and those properties keep their values.
 												Dim m() As String = Split(strData & MASTER_SEP_2 & MASTER_SEP_2, MASTER_SEP_2, -1, CompareMethod.Text)
+												ReDim Preserve m(7)
 												Dim credential As New clsCredential
 												credential.colUNCpath = m(0)
 												credential.colDriveLetter = m(1)
@@ -689,7 +689,7 @@ Partial Module modCommonAll
 															If dbPreset.dbName <> "INTERNAL" Then
 																Dim x As Integer = 1
 																Dim y As String = dbPreset.dbName
-																Do Until isValidDBpreset(y & x.ToString) = True
+																Do Until isValidDBpreset(y & x.ToString) = False
 																	x = x + 1
 																Loop
 																dbPreset.dbName = y & x.ToString
@@ -1252,24 +1252,32 @@ Partial Module modCommonAll
 				Dim Value As Object = Nothing
 
 				Try
-					Value = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("ValidationServerOption")
+					Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+						Value = regKey.GetValue("ValidationServerOption")
+					End Using
 					If Value IsNot Nothing Then gConfiguration.ValidationOption = Value.ToString
 				Catch ex As Exception
 
 				End Try
 
 				Try
-					Value = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("RemoteLoginServerName")
+					Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+						Value = regKey.GetValue("RemoteLoginServerName")
+					End Using
 					If Value IsNot Nothing Then gConfiguration.RemoteLoginServerName = Value.ToString
 				Catch ex As Exception
 				End Try
 				Try
-					Value = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("RemoteLoginServerPort")
+					Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+						Value = regKey.GetValue("RemoteLoginServerPort")
+					End Using
 					If Value IsNot Nothing Then gConfiguration.RemoteLoginServerPort = Value.ToString
 				Catch ex As Exception
 				End Try
 				Try
-					Value = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("FileTransferPassword")
+					Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+						Value = regKey.GetValue("FileTransferPassword")
+					End Using
 					If Value IsNot Nothing Then gConfiguration.RemoteControlFileTransferPassword = UnZip(Value.ToString, True)
 				Catch ex As Exception
 				End Try
