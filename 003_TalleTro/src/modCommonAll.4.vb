@@ -69,25 +69,25 @@ Partial Module modCommonAll
             Else
                 Dim Result As Object = Nothing
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingEnabled")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingEnabled", Nothing)
                     If Result.ToString <> "" Then gConfiguration.Pairing = CBool(Result.ToString)
                 Catch ex As Exception
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingHashingTable")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingHashingTable", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairedHashingTable = Result.ToString
                 Catch ex As Exception
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingPartnerTable")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingPartnerTable", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairedPartnerTable = Result.ToString
                 Catch ex As Exception
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingFailOption")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingFailOption", Nothing)
                     If Result.ToString <> "" Then
                         Select Case Result.ToString
                             Case "optionDisable" : gConfiguration.PairedFailOption = enumPairedFailOption.optionDisable
@@ -99,29 +99,29 @@ Partial Module modCommonAll
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingRestartDelay")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingRestartDelay", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairedRestartDelay = Short.Parse(Result.ToString)
                 Catch ex As Exception
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingType")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingType", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairingType = Result.ToString
                 Catch ex As Exception
                 End Try
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairedDaemons")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairedDaemons", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairedDaemons = Result.ToString
                 Catch ex As Exception
                 End Try
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingPoolConfig")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingPoolConfig", Nothing)
                     If Result.ToString <> "" Then gConfiguration.PairingPoolConfig = Result.ToString
                 Catch ex As Exception
                 End Try
 
                 Try
-                    Result = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", False).GetValue("PairingDatabaseServer")
+                    Result = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pairing", "PairingDatabaseServer", Nothing)
                     If Result.ToString <> "" Then
                         Dim newPresetDB = modDatabaseObjects.GetPresetDatabaseDBINFO(Result.ToString)
                         If newPresetDB IsNot Nothing Then
