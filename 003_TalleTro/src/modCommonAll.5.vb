@@ -253,7 +253,13 @@ Partial Module modCommonAll
                     Dim buffer((msgLength) - 1) As Byte
                     ms.Position = 0
                     Using sr As GZipStream = New GZipStream(ms, CompressionMode.Decompress)
-                        sr.Read(buffer, 0, buffer.Length)
+                        Dim nTotal As Integer = 0
+                        Dim nRead As Integer
+                        Do While nTotal < buffer.Length
+                            nRead = sr.Read(buffer, nTotal, buffer.Length - nTotal)
+                            If nRead = 0 Then Exit Do
+                            nTotal += nRead
+                        Loop
                     End Using
                     If bDecrypt Then
                         Return DecryptString128Bit(System.Text.Encoding.Default.GetString(buffer, 0, buffer.Length), "YOUR_ENCRYPTION_KEY")
