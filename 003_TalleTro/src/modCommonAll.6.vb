@@ -227,7 +227,7 @@ Partial Module modCommonAll
 
     ''' <summary>
     ''' Splits a script into single queries. A query ends at a line whose last character is ";"
-    ''' or whose last two characters are "GO" in any case, and the terminator is dropped.
+    ''' or whose last word is "GO" in any case, and the terminator is dropped.
     ''' Returns Nothing for empty input or on error, otherwise a collection that may be empty.
     ''' </summary>
     Function GetQueries(ByVal strQuery As String, ByVal bInteractive As Boolean, ByVal bXML As Boolean) As Collection
@@ -270,7 +270,7 @@ Partial Module modCommonAll
                         ' joined with a space, so "SELECT *" and "FROM t;" become "SELECT *
                         ' FROM t[_QT_]".
                         allQueries = allQueries & line.Substring(0, line.Length - 1) & "[_QT_]"
-                    ElseIf Right(line, 2).ToUpper = "GO" Then
+                    ElseIf Right(line, 2).ToUpper = "GO" AndAlso (line.Length = 2 OrElse Char.IsWhiteSpace(line(line.Length - 3))) Then
                         allQueries = allQueries & line.Substring(0, line.Length - 2) & "[_QT_]"
                     Else
                         allQueries = allQueries & line & " "
