@@ -25,6 +25,11 @@ Partial Module modImport
             Dim strTriggers As String
             Dim bIsTriggered As Boolean
             Dim strTriggerType As String
+            Dim strPairedDSN As String = Nothing
+            Dim strPairedUID As String = Nothing
+            Dim strPairedPWD As String = Nothing
+            Dim strPairedDB As String = Nothing
+            Dim strPairedTimeout As String = Nothing
 
             intCommandsCounter = 0
 
@@ -85,44 +90,18 @@ Partial Module modImport
                                     Case "PAIREDDAEMONS"
                                         gConfiguration.PairedDaemons = strData
                                     Case "PAIREDDSN"
-                                        For Each objDBpreset As clsDBpreset In gDatabasePresets
-                                            If objDBpreset.dbName = "PAIRING" Then
-                                                objDBpreset.dbDriver = DatabaseDriver.dbOdbc
-                                                objDBpreset.dbDSN = strData
-                                                Exit For
-                                            End If
-                                        Next
+                                        strPairedDSN = strData
                                     Case "PAIREDUID"
-                                        For Each objDBpreset As clsDBpreset In gDatabasePresets
-                                            If objDBpreset.dbName = "PAIRING" Then
-                                                objDBpreset.dbUID = strData
-                                                Exit For
-                                            End If
-                                        Next
+                                        strPairedUID = strData
                                     Case "PAIREDPWD"
-                                        For Each objDBpreset As clsDBpreset In gDatabasePresets
-                                            If objDBpreset.dbName = "PAIRING" Then
-                                                objDBpreset.dbPWD = strData
-                                                Exit For
-                                            End If
-                                        Next
+                                        strPairedPWD = strData
                                     Case "PAIREDDB"
-                                        For Each objDBpreset As clsDBpreset In gDatabasePresets
-                                            If objDBpreset.dbName = "PAIRING" Then
-                                                objDBpreset.dbDB = strData
-                                                Exit For
-                                            End If
-                                        Next
+                                        strPairedDB = strData
                                     ' An empty timeout is skipped. Non-numeric text makes
                                     ' Integer.Parse throw.
                                     Case "PAIREDTIMEOUT"
                                         If strData <> "" Then
-                                            For Each objDBpreset As clsDBpreset In gDatabasePresets
-                                                If objDBpreset.dbName = "PAIRING" Then
-                                                    objDBpreset.dbConnectionTimeout = Integer.Parse(strData)
-                                                    Exit For
-                                                End If
-                                            Next
+                                            strPairedTimeout = strData
                                         End If
                                     Case "PAIREDHASHINGTABLE"
                                         gConfiguration.PairedHashingTable = strData
@@ -219,6 +198,20 @@ Partial Module modImport
                             Exit Sub
                         End If
                     Loop
+
+                    For Each objDBpreset As clsDBpreset In gDatabasePresets
+                        If objDBpreset.dbName = "PAIRING" Then
+                            If strPairedDSN IsNot Nothing Then
+                                objDBpreset.dbDriver = DatabaseDriver.dbOdbc
+                                objDBpreset.dbDSN = strPairedDSN
+                            End If
+                            If strPairedUID IsNot Nothing Then objDBpreset.dbUID = strPairedUID
+                            If strPairedPWD IsNot Nothing Then objDBpreset.dbPWD = strPairedPWD
+                            If strPairedDB IsNot Nothing Then objDBpreset.dbDB = strPairedDB
+                            If strPairedTimeout IsNot Nothing Then objDBpreset.dbConnectionTimeout = Integer.Parse(strPairedTimeout)
+                            Exit For
+                        End If
+                    Next
 
                     ' Workflow blocks are read only when [CONFIGURATION] was found. Otherwise the
                     ' first pass has already run to the end of the file.
