@@ -992,27 +992,27 @@ Partial Module modImport
                         ' reference or copies it literally. Too few groups or parts raise an
                         ' exception that the Catch reports.
                         For i = 0 To 4
-                            strOutput(i + 2) = Split(Split(strCommandData(4), ")|(")(i), ")-(")(0)
+                            strOutput(2 * i + 2) = Split(Split(strCommandData(4), ")|(")(i), ")-(")(0)
                             Select Case Split(Split(strCommandData(4), ")|(")(i), ")-(")(1)
                                 Case "LOCAL"
-                                    strOutput(i + 3) = "LV" & Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
+                                    strOutput(2 * i + 3) = "LV" & Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
                                 Case "GLOBAL"
-                                    strOutput(i + 3) = "GV" & Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
+                                    strOutput(2 * i + 3) = "GV" & Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
                                 Case "USER"
-                                    strOutput(i + 3) = Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
+                                    strOutput(2 * i + 3) = Split(Split(strCommandData(4), ")|(")(i), ")-(")(2)
                             End Select
                         Next i
                     End If
                     If strCommandData(5) <> "" Then
                         For i = 0 To 4
-                            strOutput(i + 12) = Split(Split(strCommandData(5), ")|(")(i), ")-(")(0)
-                            strOutput(i + 13) = Split(Split(strCommandData(5), ")|(")(i), ")-(")(1)
+                            strOutput(2 * i + 12) = Split(Split(strCommandData(5), ")|(")(i), ")-(")(0)
+                            strOutput(2 * i + 13) = Split(Split(strCommandData(5), ")|(")(i), ")-(")(1)
                         Next i
                     End If
                     If strCommandData(6) <> "" Then
                         For i = 0 To 4
-                            strOutput(i + 22) = Split(Split(strCommandData(6), ")|(")(i), ")-(")(0)
-                            strOutput(i + 23) = Split(Split(strCommandData(6), ")|(")(i), ")-(")(1)
+                            strOutput(2 * i + 22) = Split(Split(strCommandData(6), ")|(")(i), ")-(")(0)
+                            strOutput(2 * i + 23) = Split(Split(strCommandData(6), ")|(")(i), ")-(")(1)
                         Next i
                     End If
                     If strCommandData(7) <> "" Then
