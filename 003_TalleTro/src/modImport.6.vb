@@ -8,6 +8,8 @@ Partial Module modImport
 #Region "Import Obterel LITE v1.xx configuration"
 
 	Friend Sub ImportLiteV1(ByVal strInifile As String)
+		Dim colOldWorkflows As Collection = gWorkflows, colOldVariables As Collection = gVariables,
+			colOldShared As Collection = gVariablesShared, colOldGroups As Collection = gVarGroups
 		Try
 			If FileExists(strInifile) Then
 				LogImport("Importing configuration...")
@@ -18,7 +20,7 @@ Partial Module modImport
 				' Encoding.Default reads the file in the system ANSI code page.
 				Using objReader As StreamReader = New StreamReader(strInifile, System.Text.Encoding.Default)
 					' gStartup stays False while the globals are rebuilt. It is set back to True
-					' only when the import completes.
+					' when the import completes or the previous globals are restored.
 					gStartup = False
 					' The four collections are replaced rather than cleared, so nothing from the
 					' current document survives the import.
@@ -193,6 +195,7 @@ coLoop:
 												Select Case objPars(0).ToUpper
 													Case "ERRORACTION"
 														objWfl.Commands(objWfl.CommandsCounter).Command = "ErrorAction"
+														SetVarOptionsTHEN = ""
 														' Only the first true flag is used, checked in the
 														' order of fields 6, 9, 3, 4. A false flag skips to
 														' the next, and if none is true only the common tail
@@ -342,6 +345,7 @@ coLoop:
 					Else
 						LogImport("")
 						MessageBox.Show("Configuration does not appear to be valid!", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+						RestoreAfterFailedImport(colOldWorkflows, colOldVariables, colOldShared, colOldGroups)
 						Exit Sub
 					End If
 				End Using
@@ -366,7 +370,20 @@ coLoop:
 		Catch ex As Exception
 			MessageBox.Show(ex.Message, "ImportLiteV1", MessageBoxButtons.OK, MessageBoxIcon.Error)
 			LogImport("")
+			RestoreAfterFailedImport(colOldWorkflows, colOldVariables, colOldShared, colOldGroups)
 		End Try
+	End Sub
+
+	Private Sub RestoreAfterFailedImport(ByVal colWorkflows As Collection, ByVal colVariables As Collection,
+										 ByVal colShared As Collection, ByVal colGroups As Collection)
+		gWorkflows = colWorkflows : gVariables = colVariables : gVariablesShared = colShared : gVarGroups = colGroups
+		LoadFormConfig()
+		LoadVariableGroups()
+		LoadWorkflows("_!_!_")
+		LoadUserVariables()
+		LoadACRtriggers()
+		SetButtonState()
+		gStartup = True
 	End Sub
 
 #End Region
