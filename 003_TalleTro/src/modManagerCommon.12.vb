@@ -1783,13 +1783,21 @@ Partial Module modManagerCommon
                                 End If
                             Next
                         End If
-                        ' The object is only disposed on this path. The pack entry does not keep
-                        ' it, because only classPath is stored.
+                        ' The object is disposed here, or in the Catch below if loading fails. The
+                        ' pack entry does not keep it, because only classPath is stored.
                         If obj IsNot Nothing Then
                             obj.Dispose()
+                            obj = Nothing
                         End If
 
                     Catch ex As Exception
+                        If obj IsNot Nothing Then
+                            Try
+                                obj.Dispose()
+                            Catch
+                            End Try
+                            obj = Nothing
+                        End If
                         ' A failing DLL produces a message box on the splash form for each
                         ' failure. Loading then continues with the next file.
                         MessageBox.Show(frmSplash, "ERROR in LoadExternalPlugins: " & vbCrLf & vbCrLf & ex.Message & vbCrLf & CurrentPlugin, "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
