@@ -380,12 +380,17 @@ Partial Module modManagerCommon
         Try
             ' The image is copied into a new Bitmap before it is handed to GdPicture. It is saved
             ' back as PNG, which keeps the alpha channel.
-            id = myImaging.CreateGdPictureImageFromBitmap(New Bitmap(img))
+            Using bmp As New Bitmap(img)
+                id = myImaging.CreateGdPictureImageFromBitmap(bmp)
+            End Using
             myImaging.FxGrayscale(id)
 
             Using ms As New System.IO.MemoryStream()
                 myImaging.SaveAsStream(id, ms, GdPicture14.DocumentFormat.DocumentFormatPNG, 0)
-                Return Image.FromStream(ms)
+                ms.Position = 0
+                Using tmp As Image = Image.FromStream(ms)
+                    Return New Bitmap(tmp)
+                End Using
             End Using
         Catch ex As Exception
             Return img
@@ -403,12 +408,17 @@ Partial Module modManagerCommon
 
             ' Same copy and PNG round trip as icon_grayscale; on failure the input image is
             ' returned.
-            id = myImaging.CreateGdPictureImageFromBitmap(New Bitmap(img))
+            Using bmp As New Bitmap(img)
+                id = myImaging.CreateGdPictureImageFromBitmap(bmp)
+            End Using
             myImaging.AdjustRGB(id, R, G, B)
 
             Using ms As New System.IO.MemoryStream()
                 myImaging.SaveAsStream(id, ms, GdPicture14.DocumentFormat.DocumentFormatPNG, 0)
-                Return Image.FromStream(ms)
+                ms.Position = 0
+                Using tmp As Image = Image.FromStream(ms)
+                    Return New Bitmap(tmp)
+                End Using
             End Using
         Catch ex As Exception
             Return img
