@@ -380,6 +380,8 @@ Partial Module modManagerCommon
 
                     For ii = 0 To parts.Length - 2
                         connectParts = (parts(ii)).Split(CChar("#"))
+                        fromNode = Nothing
+                        toNode = Nothing
 
                         For ii1 = 0 To .Nodes.Count - 1
                             ' Notes are skipped. They carry no CommandIndex and are matched only
@@ -415,6 +417,8 @@ Partial Module modManagerCommon
                                 End If
                             End If
                         Next
+
+                        If (fromNode Is Nothing OrElse toNode Is Nothing) Then Continue For
 
                         ' A plain link is drawn only from a node with no outgoing links yet. A
                         ' True or False link may join one existing link of the other kind.
@@ -486,6 +490,8 @@ Partial Module modManagerCommon
 
                     For ii = 0 To parts.Length - 2
                         connectParts = (parts(ii)).Split(CChar("#"))
+                        fromNode = Nothing
+                        toNode = Nothing
 
                         For ii1 = 0 To .Nodes.Count - 1
                             If (TypeOf (.Nodes(ii1)) Is IconNode) = True Then
@@ -531,6 +537,8 @@ Partial Module modManagerCommon
                                 End If
                             End If
                         Next
+
+                        If (fromNode Is Nothing OrElse toNode Is Nothing) Then Continue For
 
                         ' Any outgoing link blocks a note link from this node, including a flow
                         ' link drawn in the previous step.
