@@ -391,19 +391,30 @@ Partial Module modManagerCommon
                     ' The hidden ComboBox does the sorting. Padding to two digits makes text order
                     ' match numeric order for numbers up to 99, so "10:2:" becomes "2:10:".
                     ' Integer.Parse then removes the padding.
+                    ' Each item also carries the link-order index so that positions and labels
+                    ' follow their daemon.
                     Dim combo As New ComboBox
                     Dim sDaemons As String = lPool.varDaemons
                     Dim sDaemon As String()
                     sDaemon = sDaemons.Split(":")
+                    Dim sPositions As String() = Split(lPool.varDaemonPositions, "#")
+                    Dim sLabels As String() = Split(lPool.varDaemonLabels, "]#[", -1, CompareMethod.Text)
+                    Dim i As Integer = 0
                     For Each d As String In sDaemon
                         If d <> "" Then
-                            combo.Items.Add(d.PadLeft(2, "0"))
+                            combo.Items.Add(d.PadLeft(2, "0") & ":" & i.ToString)
+                            i += 1
                         End If
                     Next
                     combo.Sorted = True
                     lPool.varDaemons = ""
+                    lPool.varDaemonPositions = ""
+                    lPool.varDaemonLabels = ""
                     For s = 0 To combo.Items.Count - 1
-                        lPool.varDaemons &= Integer.Parse(combo.Items.Item(s).ToString).ToString & ":"
+                        Dim sItem As String() = combo.Items.Item(s).ToString.Split(":")
+                        lPool.varDaemons &= Integer.Parse(sItem(0)).ToString & ":"
+                        lPool.varDaemonPositions &= sPositions(Integer.Parse(sItem(1))) & "#"
+                        lPool.varDaemonLabels &= sLabels(Integer.Parse(sItem(1))) & "]#["
                     Next
                     ' Only black text marks a pool as initialized; LoadDiagramPools writes black
                     ' or red to match.
@@ -437,11 +448,17 @@ Partial Module modManagerCommon
 
             If certificatecollection.Count = 0 Then
                 Dim x509Store = New X509Store(StoreName.My, StoreLocation.CurrentUser)
-                x509Store.Open(OpenFlags.ReadWrite)
-                ' PersistKeySet keeps the private key in the user profile after this object is
-                ' released.
-                x509Store.Add(New X509Certificate2(Application.StartupPath & "\Tools\webservice.key", gInfo.CertificatePW, X509KeyStorageFlags.PersistKeySet))
-                x509Store.Close()
+                Dim cert As X509Certificate2 = Nothing
+                Try
+                    x509Store.Open(OpenFlags.ReadWrite)
+                    ' PersistKeySet keeps the private key in the user profile after this object is
+                    ' released.
+                    cert = New X509Certificate2(Application.StartupPath & "\Tools\webservice.key", gInfo.CertificatePW, X509KeyStorageFlags.PersistKeySet)
+                    x509Store.Add(cert)
+                Finally
+                    If cert IsNot Nothing Then cert.Reset()
+                    x509Store.Close()
+                End Try
             End If
 
             Return True
