@@ -126,7 +126,7 @@ Partial Module modManagerCommon
                                     End If
                                     ' A label starting with "!" disables the trigger after the
                                     ' workflow mode above has already been set from it.
-                                    If _IconNodeTrigger.Label.Substring(0, 1) = "!" Then gSelectedWorkflow.Triggers(iTriggerIndex).Enabled = 0
+                                    If _IconNodeTrigger.Label.StartsWith("!", StringComparison.Ordinal) Then gSelectedWorkflow.Triggers(iTriggerIndex).Enabled = 0
                                     iTriggerIndex += 1
                                 End If
 
