@@ -91,8 +91,8 @@ Partial Module modManagerCommon
                                 ' $1 is taken as the group name and $2 as its index, following the
                                 ' field order used when a group is written below: name, colours,
                                 ' index, flag, description, split by MASTER_SEP_7.
-                                group.groupName = Regex.Replace(line, "^(?i:group=(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & "(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & ")", "$1")
-                                group.groupIndex = Regex.Replace(line, "^(?i:group=(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & "(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & ")", "$2")
+                                group.groupName = Regex.Replace(line, "^(?i:group=(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & "(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & ".*)", "$1")
+                                group.groupIndex = Regex.Replace(line, "^(?i:group=(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & "(.*)" & Regex.Escape(MASTER_SEP_7) & ".*" & Regex.Escape(MASTER_SEP_7) & ".*)", "$2")
                                 colGroups.Add(group)
                             End If
                         Next
@@ -178,7 +178,7 @@ Partial Module modManagerCommon
                                                     System.IO.File.AppendAllText(newINI, "Group=" & wfw.Name & MASTER_SEP_7 & "White::DarkBlue" & MASTER_SEP_7 & cGroup.ToString & MASTER_SEP_7 & "1" & MASTER_SEP_7 & wfw.Description & vbCrLf, System.Text.Encoding.Default)
                                                 Else
                                                     '*** add groups and add it
-                                                    Dim oldLines As String() = System.IO.File.ReadAllLines(newINI, System.Text.Encoding.Default)
+                                                    Dim oldLines As String() = GetDecrypted(newINI).TrimEnd(ControlChars.Cr, ControlChars.Lf).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                                                     System.IO.File.Delete(newINI)
                                                     For Each line In oldLines
                                                         System.IO.File.AppendAllText(newINI, line & vbCrLf, System.Text.Encoding.Default)
@@ -322,6 +322,8 @@ Partial Module modManagerCommon
             Return False
         Finally
             If FileExists(newINI) Then System.IO.File.Delete(newINI)
+            gStartup = True
+            gBootup = False
             MainCursorDefault()
             frmMessage.Hide()
         End Try
