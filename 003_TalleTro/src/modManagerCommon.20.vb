@@ -66,7 +66,12 @@ Partial Module modManagerCommon
             ' gPlugins is looked up twice, first by command name to get ControlName and then by
             ' that control name, so it must hold an entry under both keys. If either is missing,
             ' the failure lands in the outer Catch and the function returns "".
+            Dim lPlugin As clsPlugin = Nothing
+            Dim lPrevControl As Object = Nothing
             lPluginName = CType(gPlugins(strCommand), clsPlugin).ControlName
+            Try
+                lPlugin = CType(gPlugins(lPluginName), clsPlugin)
+                lPrevControl = lPlugin.Control
             Select Case lPluginName
                 Case "PluginCore"
                     'now create the plugin and call it!
@@ -244,6 +249,11 @@ Partial Module modManagerCommon
                     ' form.
                     pValues = CType(gPlugins(lPluginName), clsPlugin).Control.Properties(strCommand, pData, frmMain)
             End Select
+            Catch
+                ' An instance created above is released before the error reaches the outer Catch.
+                If lPlugin IsNot Nothing AndAlso lPlugin.Control IsNot Nothing AndAlso lPlugin.Control IsNot lPrevControl Then lPlugin.Control.Dispose()
+                Throw
+            End Try
 
             ' The plugin returns the new variables it defines as records joined by "]::[". Inside
             ' a record, MASTER_SEP_7 separates six fields: scope, name, value, group, description
