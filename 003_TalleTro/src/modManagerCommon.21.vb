@@ -277,18 +277,26 @@ Partial Module modManagerCommon
                     ' in between shift right by one and keep their order. With the strict
                     ' comparison above, equal values never move past each other, which makes this
                     ' sort stable.
-                    col.Remove(lPos)
+                    Dim oKey As Object
                     If bHasKey Then
                         'Use specified key property if supplied
                         sKey = CallByName(vTemp1, psKeyPropertyName, CallType.Get).ToString
                         ' A Collection only keeps a key if it is supplied again when the item is
                         ' re-added. Keys must stay unique, or Add throws and the outer catch ends
                         ' the sort with the collection half sorted.
-                        col.Add(vTemp1, sKey, lOuterPos)
+                        oKey = sKey
                     Else
                         'Use existing property
-                        col.Add(vTemp1, vTemp1.MyKey, lOuterPos)
+                        oKey = vTemp1.MyKey
                     End If
+                    col.Remove(lPos)
+                    Try
+                        col.Add(vTemp1, oKey, lOuterPos)
+                    Catch
+                        ' Put the item back at its old position, without a key, so it is not lost.
+                        col.Add(vTemp1, After:=lPos - 1)
+                        Throw
+                    End Try
 
                     'Release object memory
                     vTemp1 = Nothing
@@ -298,6 +306,7 @@ Partial Module modManagerCommon
 
             Next lOuterPos
         Catch exc As Exception
+            MessageBox.Show(exc.Message, "SortCollection", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
     End Sub
 
