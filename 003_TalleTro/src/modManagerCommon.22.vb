@@ -47,10 +47,11 @@ Partial Module modManagerCommon
             End If
         Catch ex As Exception
             ' Any failure reading the status, such as a missing service, disables all three
-            ' buttons. The last-seen status is not updated here.
+            ' buttons. The last-seen status is set to 2, matching the disabled buttons.
             frmMain.tsSupervisorStart.Enabled = False
             frmMain.tsSupervisorStop.Enabled = False
             frmMain.tsSupervisorRestart.Enabled = False
+            gLastSupervisorStatus = 2
         End Try
     End Sub
 
@@ -179,6 +180,7 @@ Partial Module modManagerCommon
             frmMain.tsRemoteControlStart.Enabled = False
             frmMain.tsRemoteControlStop.Enabled = False
             frmMain.tsRemoteControlRestart.Enabled = False
+            gLastRemoteControlStatus = 2
         End Try
     End Sub
 
@@ -289,6 +291,7 @@ Partial Module modManagerCommon
             frmMain.tsSyslogStart.Enabled = False
             frmMain.tsSyslogStop.Enabled = False
             frmMain.tsSyslogRestart.Enabled = False
+            gLastSyslogStatus = 2
         End Try
     End Sub
 
