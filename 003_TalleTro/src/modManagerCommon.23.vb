@@ -511,6 +511,7 @@ Partial Module modManagerCommon
 
                         If gActiveAccount IsNot Nothing Then
                             ' Check if user is administrator
+                            bPairingDB = False
                             If gActiveAccount.Username.ToUpper = "ADMIN" Or gActiveAccount.Administrator Then
                                 bPairingDB = True
                             End If
