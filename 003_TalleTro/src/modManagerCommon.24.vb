@@ -406,14 +406,14 @@ Partial Module modManagerCommon
                         ' Cells are read by position: 0 enabled, 1 UNC path, 2 drive letter, 3
                         ' user, 4 password, 5 shared, 6 daemons, 7 description. Reordering the
                         ' grid columns changes what is saved.
-                        objCredential.colEnabled = row.Cells(0).Value
+                        objCredential.colEnabled = If(IsDBNull(row.Cells(0).Value), False, row.Cells(0).Value)
                         objCredential.colUNCpath = (CStr(row.Cells(1).Value) & "").ToString
-                        objCredential.colDriveLetter = (CStr(row.Cells(2).Value) & "").ToString
-                        objCredential.colUsername = (CStr(row.Cells(3).Value) & "").ToString
-                        objCredential.colPassword = (CStr(row.Cells(4).Value) & "").ToString
-                        objCredential.colRemoteControl = row.Cells(5).Value
-                        objCredential.colDaemons = (CStr(row.Cells(6).Value) & "").ToString
-                        objCredential.colDescription = (CStr(row.Cells(7).Value) & "").ToString
+                        objCredential.colDriveLetter = Convert.ToString(row.Cells(2).Value)
+                        objCredential.colUsername = Convert.ToString(row.Cells(3).Value)
+                        objCredential.colPassword = Convert.ToString(row.Cells(4).Value)
+                        objCredential.colRemoteControl = If(IsDBNull(row.Cells(5).Value), False, row.Cells(5).Value)
+                        objCredential.colDaemons = Convert.ToString(row.Cells(6).Value)
+                        objCredential.colDescription = Convert.ToString(row.Cells(7).Value)
                         gCredentials.Add(objCredential)
                     End If
                 End If
