@@ -182,7 +182,7 @@ Partial Module modManagerCommon
                         If isACRtrigger(xrow.Cells.Item("colACRtrigger").Value.ToString) Then
                             Dim myACR As New clsACRlist
                             myACR.varTrigger = xrow.Cells.Item("colACRtrigger").Value.ToString & ""
-                            myACR.varDescription = xrow.Cells.Item("colACRdescription").Value.ToString & ""
+                            myACR.varDescription = Convert.ToString(xrow.Cells.Item("colACRdescription").Value) & ""
                             gACRlist.Add(myACR)
                         Else
                             MessageBox.Show("Trigger [" & xrow.Cells.Item("colACRtrigger").Value.ToString & "] is already in the list!", "Attention", MessageBoxButtons.OK, MessageBoxIcon.Warning)
