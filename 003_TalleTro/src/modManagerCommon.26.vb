@@ -251,10 +251,10 @@ Partial Module modManagerCommon
                         'End Main Sequence Commands
                         If lWorkflow.Comments IsNot Nothing Then
                             For Each Comment In lWorkflow.Comments
-                                ' A comment is dropped if it is marked "*deleted*" or if any of
-                                ' left, top, width or height is exactly 0. That includes one
-                                ' placed at x=0 or y=0.
-                                If (Comment.CommentText <> "*deleted*") And (Comment.lLeft <> 0) And (Comment.lTop <> 0) And (Comment.lWidth <> 0) And (Comment.lHeight <> 0) Then
+                                ' A comment is dropped if it is marked "*deleted*" or if its
+                                ' width or height is exactly 0. A comment placed at x=0 or y=0
+                                ' is kept.
+                                If (Comment.CommentText <> "*deleted*") And (Comment.lWidth <> 0) And (Comment.lHeight <> 0) Then
                                     ' Int rounds down, so 12.7 is saved as 12 and -2.3 as -3.
                                     ' Field order: left, top, width, height, text, colour,
                                     ' horizontal, vertical, index.
@@ -296,9 +296,9 @@ Partial Module modManagerCommon
 
                 Dim bufferGroup As String = fileBuffer.ToString
                 ' Group line: name, colour, index, expanded flag and description, separated by
-                ' MASTER_SEP_7. colorInfo is written as it is here, without the line-break swap
-                ' used in workflow sections.
-                Dim groupLine As String = "Group=" & lWorkflow.Name & MASTER_SEP_7 & lWorkflow.colorInfo & MASTER_SEP_7 & lWorkflow.GroupIndex & MASTER_SEP_7
+                ' MASTER_SEP_7. colorInfo gets the same line-break swap to MASTER_SEP_6 used in
+                ' workflow sections.
+                Dim groupLine As String = "Group=" & lWorkflow.Name & MASTER_SEP_7 & Replace(lWorkflow.colorInfo, vbCrLf, MASTER_SEP_6) & MASTER_SEP_7 & lWorkflow.GroupIndex & MASTER_SEP_7
 
                 ' GroupIndex is a string. A non-numeric value makes Integer.Parse throw, and the
                 ' Catch below reports it with nothing added. A negative index has no view group
