@@ -56,8 +56,8 @@ Partial Module modManagerCommon
                         frmMessage.Refresh()
                     End If
                     iTag = lWorkflow.Commands(i).iTag
-                    ' Only commands that carry Data are checked. The variable and trigger scans
-                    ' below run only inside this block.
+                    ' Only commands that carry Data are checked. The variable scan below runs
+                    ' only inside this block.
                     If lWorkflow.Commands(i).Data IsNot Nothing Then
                         ' CompareMethod.Text matches the separator without regard to case.
                         sCommandData = Split(lWorkflow.Commands(i).Data, MASTER_SEP_5, , CompareMethod.Text)
@@ -374,61 +374,6 @@ Partial Module modManagerCommon
                                 End If
                             End If
                         Next
-                        ' search triggers (local and shared variables) and validate inline variable exists;  assign to object 't'
-                        frmMessage.lbData.Text = "...validating triggers..."
-                        frmMessage.Refresh()
-                        ' Triggers can be Nothing, and a trigger with an empty Trigger or Data is
-                        ' skipped.
-                        If lWorkflow.Triggers IsNot Nothing Then
-                            For Each t As TriggerType In lWorkflow.Triggers
-                                If t.Trigger <> "" And t.Data <> "" Then
-                                    sData = t.Data
-                                    For Each m As Match In Regex.Matches(sData, "<[^<>]+>")
-                                        If Not Regex.IsMatch(m.Value.Substring(1, m.Value.Length - 2), "[^0-9,a-z,A-Z,\-,_,:]") Then
-                                            If sIgnoreList.Contains("*" & m.Value & "*") = False Then
-                                                If Not isSystemVariable(m.Value) Then
-                                                    If Not LocalUserVarTest(m.Value.Substring(1, m.Value.Length - 2)) And Not SharedUserVarTest(m.Value.Substring(1, m.Value.Length - 2)) Then
-                                                        ' This is the trigger version of the jump: the
-                                                        ' trigger is located instead of a command.
-                                                        SelectCommandTrigger(lWorkflow, t)
-                                                        Using frmVal As New frmValidate
-                                                            frmVal.lblWorkflow.Text = lWorkflow.Name
-                                                            frmVal.lblOption1.Visible = False
-                                                            frmVal.lblOption2.Visible = False
-                                                            frmVal.lblOption3.Visible = True
-                                                            frmVal.lblCommand.Text = t.Label
-                                                            frmVal.lblProblem.Text = "Undefined Variable: " & m.Value
-                                                            frmMessage.Hide()
-                                                            Select Case frmVal.ShowDialog
-                                                                Case Windows.Forms.DialogResult.Cancel
-                                                                    sIgnoreList &= m.Value & "*"
-                                                                    If frmVal.chkGlobalIgnore.Checked Then
-                                                                        gConfiguration.ValidationIgnoreList = sIgnoreList
-                                                                        LoadValidationExceptions()
-                                                                    End If
-                                                                    If bIgnoreValidation = True Then
-                                                                        Return True
-                                                                    Else
-                                                                        If Not bSilent Then
-                                                                            frmMessage.lbMessage.Text = "Validating, workflow: " & sName
-                                                                            frmMessage.lbData.Text = "Trigger: " & sCommand
-                                                                            frmMessage.Show()
-                                                                            frmMessage.Refresh()
-                                                                        End If
-                                                                    End If
-                                                                Case Windows.Forms.DialogResult.No
-                                                                    Exit Function
-                                                            End Select
-                                                            frmMessage.Show()
-                                                        End Using
-                                                    End If
-                                                End If
-                                            End If
-                                        End If
-                                    Next
-                                End If
-                            Next
-                        End If
 
                     End If
                     ' Checked after every command as well as after every workflow, so an
@@ -436,7 +381,63 @@ Partial Module modManagerCommon
                     If bIgnoreValidation = True Then Return True
                 Next
 
-                frmMessage.lbData.Text = """"
+                ' search triggers (local and shared variables) and validate inline variable exists;  assign to object 't'
+                frmMessage.lbData.Text = "...validating triggers..."
+                frmMessage.Refresh()
+                ' Triggers can be Nothing, and a trigger with an empty Trigger or Data is
+                ' skipped.
+                If lWorkflow.Triggers IsNot Nothing Then
+                    For Each t As TriggerType In lWorkflow.Triggers
+                        If t.Trigger <> "" And t.Data <> "" Then
+                            sData = t.Data
+                            For Each m As Match In Regex.Matches(sData, "<[^<>]+>")
+                                If Not Regex.IsMatch(m.Value.Substring(1, m.Value.Length - 2), "[^0-9,a-z,A-Z,\-,_,:]") Then
+                                    If sIgnoreList.Contains("*" & m.Value & "*") = False Then
+                                        If Not isSystemVariable(m.Value) Then
+                                            If Not LocalUserVarTest(m.Value.Substring(1, m.Value.Length - 2)) And Not SharedUserVarTest(m.Value.Substring(1, m.Value.Length - 2)) Then
+                                                ' This is the trigger version of the jump: the
+                                                ' trigger is located instead of a command.
+                                                SelectCommandTrigger(lWorkflow, t)
+                                                Using frmVal As New frmValidate
+                                                    frmVal.lblWorkflow.Text = lWorkflow.Name
+                                                    frmVal.lblOption1.Visible = False
+                                                    frmVal.lblOption2.Visible = False
+                                                    frmVal.lblOption3.Visible = True
+                                                    frmVal.lblCommand.Text = t.Label
+                                                    frmVal.lblProblem.Text = "Undefined Variable: " & m.Value
+                                                    frmMessage.Hide()
+                                                    Select Case frmVal.ShowDialog
+                                                        Case Windows.Forms.DialogResult.Cancel
+                                                            sIgnoreList &= m.Value & "*"
+                                                            If frmVal.chkGlobalIgnore.Checked Then
+                                                                gConfiguration.ValidationIgnoreList = sIgnoreList
+                                                                LoadValidationExceptions()
+                                                            End If
+                                                            If bIgnoreValidation = True Then
+                                                                Return True
+                                                            Else
+                                                                If Not bSilent Then
+                                                                    frmMessage.lbMessage.Text = "Validating, workflow: " & sName
+                                                                    frmMessage.lbData.Text = "Trigger: " & t.Label
+                                                                    frmMessage.Show()
+                                                                    frmMessage.Refresh()
+                                                                End If
+                                                            End If
+                                                        Case Windows.Forms.DialogResult.No
+                                                            Exit Function
+                                                    End Select
+                                                    frmMessage.Show()
+                                                End Using
+                                            End If
+                                        End If
+                                    End If
+                                End If
+                            Next
+                        End If
+                    Next
+                End If
+
+                frmMessage.lbData.Text = ""
                 frmMessage.lbData.Refresh()
                 If bIgnoreValidation = True Then Return True
             Next
