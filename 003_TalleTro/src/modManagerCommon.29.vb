@@ -210,9 +210,8 @@ Partial Module modManagerCommon
                 Return False
             End If
 
-            ' The commas inside the class are literal. The accepted characters are digits,
-            ' letters, "-", "_", ":" and ",".
-            If Regex.IsMatch(varName, "[^0-9,a-z,A-Z,\-,_,:]") Then
+            ' The accepted characters are digits, letters, "-", "_" and ":".
+            If Regex.IsMatch(varName, "[^0-9a-zA-Z\-_:]") Then
                 MessageBox.Show("Variable contains illegal characters!" + vbCrLf + vbCrLf + "Allowed are: 0-9 a-Z -_:", "Invalid Variable", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 Return False
             End If
@@ -367,14 +366,15 @@ Partial Module modManagerCommon
     Friend Sub SetWorkflow(ByVal iIndex As String)
         Dim w As clsWorkflow
         Dim strTmp As String
+        Dim repaint As Boolean? = Nothing
 
-        ' Any exception in this method ends it without a message.
+        ' Any exception in this method shows a message after the button state and changed flag are restored.
         Try
             'save before selecting new workflow
             If frmMain.myView.SelectedItems.Count > 1 Then Exit Sub
             ' Read before SaveDiagram. The method ends with Changed or Reset, so the document
             ' keeps the changed state it had on entry.
-            Dim repaint As Boolean = gDocument.isChanged
+            repaint = gDocument.isChanged
             SaveDiagram()
             frmMain.tsSelectLog.Text = " "
             frmMain.navPoolMembers.Visible = False
@@ -444,7 +444,15 @@ Partial Module modManagerCommon
             Else
                 gDocument.Reset()
             End If
-        Catch
+        Catch ex As Exception
+            Try
+                SetButtonState()
+                If repaint.HasValue Then
+                    If repaint.Value Then gDocument.Changed() Else gDocument.Reset()
+                End If
+            Catch
+            End Try
+            MessageBox.Show(ex.Message, "SetWorkflow", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
