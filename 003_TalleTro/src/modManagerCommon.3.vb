@@ -80,7 +80,7 @@ Partial Module modManagerCommon
                             ' Unlike the first rights check, the Administrator flag is not
                             ' consulted here. Only the ADMIN username sees every pool without it
                             ' being listed in AuthorizedDaemons.
-                            If gActiveAccount.Username.ToUpper <> "ADMIN" Then
+                            If Not gActiveAccount Is Nothing AndAlso gActiveAccount.Username.ToUpper <> "ADMIN" Then
                                 bActiveUser = False
                                 Dim sarray() As String
                                 Dim svar As String
@@ -267,7 +267,15 @@ Partial Module modManagerCommon
                         Try
                             ' The same unpadded key form as in InitDaemonPages, so "3" reads
                             ' ServiceName3. Failures leave the tooltip empty.
-                            tmppage.ToolTipBody = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" & gInfo.ServiceName & svar, "Description", gInfo.ServiceName & " Daemon #" + svar.PadLeft(2, "0")).ToString
+                            If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
+                                If RemoteAlive() Then
+                                    tmppage.ToolTipBody = .server.Task(.serverSessionID, "daemoninfo", {svar})
+                                Else
+                                    RemoteDie()
+                                End If
+                            Else
+                                tmppage.ToolTipBody = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" & gInfo.ServiceName & svar, "Description", gInfo.ServiceName & " Daemon #" + svar.PadLeft(2, "0")).ToString
+                            End If
                         Catch ex As Exception
                         End Try
                         tmppage.ToolTipStyle = ComponentFactory.Krypton.Toolkit.LabelStyle.SuperTip
@@ -315,10 +323,10 @@ Partial Module modManagerCommon
                         '--------------------------------------------------------------------------------------------------------------------
                         If IsLocalUserVar(strName) Then
                             ' It is a local variable that exists
-                            strCommand = Regex.Replace(strCommand, strVar, CType(gVariables(strName), clsVariable).varValue)
+                            strCommand = Regex.Replace(strCommand, strVar, CType(gVariables(strName), clsVariable).varValue.Replace("$", "$$"))
                         ElseIf IsSharedUserVar(strName) Then
                             ' It is a global variable that exists
-                            strCommand = Regex.Replace(strCommand, strVar, CType(gVariablesShared(strName), clsVariable).varValue)
+                            strCommand = Regex.Replace(strCommand, strVar, CType(gVariablesShared(strName), clsVariable).varValue.Replace("$", "$$"))
                         Else
                             ' When it si nor a variable, then it should be a defined function, so convert that function to it's result                        
                             Select Case strName.ToUpper
