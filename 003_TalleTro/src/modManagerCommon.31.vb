@@ -103,6 +103,7 @@ Partial Module modManagerCommon
                     ' any group and header.
                     SelectWorkflow(workflow.Tag.ToString).GroupIndex = "-1"
                     SelectWorkflow(workflow.Tag.ToString).HeaderIndex = ""
+                    SelectWorkflow(workflow.Tag.ToString).isShared = False
                     vCollection.Add(gWorkflows(workflow.Tag.ToString),
                     workflow.Tag.ToString)
                 End If
@@ -111,6 +112,7 @@ Partial Module modManagerCommon
             For Each workflow As BetterListViewItem In frmMain.myView.Items
                 If workflow.Group Is Nothing And SelectWorkflow(workflow.Tag.ToString).Enabled = enumEnabled.eSubgroup Then
                     gWorkflows(workflow.Tag.ToString).GroupIndex = "-1"
+                    gWorkflows(workflow.Tag.ToString).isShared = False
                     ' Headers store their own Key, which their children later reference through
                     ' HeaderIndex.
                     gWorkflows(workflow.Tag.ToString).HeaderIndex = workflow.Key
@@ -130,6 +132,7 @@ Partial Module modManagerCommon
                         ' A child takes GroupIndex "-1" and belongs to a group only through its
                         ' header's Key.
                         gWorkflows(subworkflow.Tag.ToString).GroupIndex = "-1"
+                        gWorkflows(subworkflow.Tag.ToString).isShared = False
                         gWorkflows(subworkflow.Tag.ToString).HeaderIndex =
                         workflow.Key
                         vCollection.Add(gWorkflows(subworkflow.Tag),
@@ -160,6 +163,7 @@ Partial Module modManagerCommon
                         ' This uses the view's group index rather than the renumbered value from
                         ' step 2. The two agree only while the shared group is last.
                         SelectWorkflow(workflow.Tag.ToString).GroupIndex = workflow.Group.Index.ToString
+                        SelectWorkflow(workflow.Tag.ToString).isShared = False
                         SelectWorkflow(workflow.Tag.ToString).HeaderIndex = ""
                         vCollection.Add(gWorkflows(workflow.Tag.ToString),
                         workflow.Tag.ToString)
@@ -176,6 +180,7 @@ Partial Module modManagerCommon
                             ' Headers are collected per group and added after all plain grouped
                             ' workflows. Their children follow in step 8.
                             gWorkflows(subWorkflow.Tag.ToString).GroupIndex = vGroup.Index.ToString
+                            gWorkflows(subWorkflow.Tag.ToString).isShared = False
                             gWorkflows(subWorkflow.Tag.ToString).HeaderIndex = subWorkflow.Key
                             gWorkflows(subWorkflow.Tag.ToString).isExpanded = subWorkflow.IsExpanded
                             HeadWorkflowsNotExpanded.Add(subWorkflow.Index)
@@ -201,6 +206,7 @@ Partial Module modManagerCommon
                         If SelectWorkflow(headWorkflow.Tag.ToString).Enabled = enumEnabled.eSubgroup Then
                             For Each workflow As BetterListViewItem In headWorkflow.ChildItems
                                 gWorkflows(workflow.Tag).GroupIndex = "-1"
+                                gWorkflows(workflow.Tag).isShared = False
                                 gWorkflows(workflow.Tag).HeaderIndex = headWorkflow.Key
                                 vCollection.Add(gWorkflows(workflow.Tag),
                                 workflow.Tag.ToString)
