@@ -9,7 +9,7 @@ Partial Module modManagerCommon
     ''' <summary>
     ''' Renames the selected group, or else the single selected list item (workflow, subgroup or
     ''' separator). strNewName pre-fills the prompt and defaults to the current name. Only the
-    ''' single-item branch rewrites references and marks the document changed.
+    ''' single-item branch rewrites references. Both branches mark the document changed.
     ''' </summary>
     Friend Sub WorkflowRename(Optional ByVal strNewName As String = "")
         Dim tStr As String = ""
@@ -52,6 +52,7 @@ Partial Module modManagerCommon
                             frmMain.myView.Groups(frmMain.myView.SelectedGroupIndex).Header &= vbNewLine & Replace(gSelectedWorkflow.Description, "{CRLF}", vbNewLine)
                         End If
                         gSelectedWorkflow.Name = gUserInput
+                        gDocument.Changed()
 
                         frmMain.UpdateCMgroups()
                         Exit For
@@ -153,42 +154,42 @@ Partial Module modManagerCommon
                                     ' action type and fields 3, 7, 11 … 31 its value. A value is
                                     ' renamed only when its type starts with WORKFLOW.
                                     If tSplit.Length >= 32 Then
-                                        If tSplit(2) <> "" AndAlso tSplit(2).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(3) = tmpWorkflowName Then
+                                        If tSplit(2) <> "" AndAlso tSplit(2).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(3) = tmpWorkflowName Then
                                             tSplit(3) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(6) <> "" AndAlso tSplit(6).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(7) = tmpWorkflowName Then
+                                        If tSplit(6) <> "" AndAlso tSplit(6).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(7) = tmpWorkflowName Then
                                             tSplit(7) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(10) <> "" AndAlso tSplit(10).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(11) = tmpWorkflowName Then
+                                        If tSplit(10) <> "" AndAlso tSplit(10).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(11) = tmpWorkflowName Then
                                             tSplit(11) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(14) <> "" AndAlso tSplit(14).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(15) = tmpWorkflowName Then
+                                        If tSplit(14) <> "" AndAlso tSplit(14).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(15) = tmpWorkflowName Then
                                             tSplit(15) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(18) <> "" AndAlso tSplit(18).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(19) = tmpWorkflowName Then
+                                        If tSplit(18) <> "" AndAlso tSplit(18).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(19) = tmpWorkflowName Then
                                             tSplit(19) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(22) <> "" AndAlso tSplit(22).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(23) = tmpWorkflowName Then
+                                        If tSplit(22) <> "" AndAlso tSplit(22).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(23) = tmpWorkflowName Then
                                             tSplit(23) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(26) <> "" AndAlso tSplit(26).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(27) = tmpWorkflowName Then
+                                        If tSplit(26) <> "" AndAlso tSplit(26).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(27) = tmpWorkflowName Then
                                             tSplit(27) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
 
-                                        If tSplit(30) <> "" AndAlso tSplit(30).Substring(0, 8) = "WORKFLOW" AndAlso tSplit(31) = tmpWorkflowName Then
+                                        If tSplit(30) <> "" AndAlso tSplit(30).StartsWith("WORKFLOW", StringComparison.Ordinal) AndAlso tSplit(31) = tmpWorkflowName Then
                                             tSplit(31) = gUserInput
                                             UpdateIconNode(CType(tmpNode, IconNode), tSplit)
                                         End If
@@ -309,7 +310,7 @@ Partial Module modManagerCommon
                     Next
 
                 End If
-                ' Only reached by the single-item branch. The group rename does not call Changed.
+                ' Only reached by the single-item branch. The group rename calls Changed itself.
                 gDocument.Changed()
             End If
 
