@@ -262,6 +262,7 @@ Partial Module modManagerCommon
                             ElseIf item.ParentItem IsNot Nothing Then
                                 If SelectWorkflow(item.ParentItem.Tag.ToString()).Enabled = enumEnabled.eSubgroup Then
                                     item = item.ParentItem
+                                    objWorkflow.HeaderIndex = item.Key.ToString()
                                 End If
                             ElseIf item.Group IsNot Nothing Then
                                 objWorkflow.GroupIndex = item.Group.Index.ToString()
@@ -337,7 +338,7 @@ Partial Module modManagerCommon
                         End Using
                     Else
                         'invalid worfklow name
-                        WorkflowNew(gUserInput)
+                        WorkflowNew("")
                     End If
                 End If
             End If
