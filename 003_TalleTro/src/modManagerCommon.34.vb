@@ -196,17 +196,13 @@ VERSION_OK:
       If frmMain.tsMainFileQueues.Checked Then
         'update queue info for current selection:
         frmMain.tmrQueueInfo.Enabled = False
-        ' RunWorkerAsync throws while the worker is still busy, so this waits for the previous run
-        ' to finish. The wait blocks the UI thread.
-        Do While frmMain.bwQueueInfo.IsBusy
-          Thread.Sleep(50)
-        Loop
-        frmMain.bwQueueInfo.RunWorkerAsync()
+        ' RunWorkerAsync throws while the worker is still busy, so a run is started only when the
+        ' previous one has finished. Otherwise the restarted timer refreshes later.
+        If Not frmMain.bwQueueInfo.IsBusy Then
+          frmMain.bwQueueInfo.RunWorkerAsync()
+        End If
         frmMain.tmrQueueInfo.Enabled = True
       End If
-      ' Queue display is switched off after every selection, whether or not it was refreshed
-      ' above.
-      frmMain.tsMainFileQueues.Checked = False
     Catch ex As Exception
       MessageBox.Show(ex.Message, "SelectDaemonPage", MessageBoxButtons.OK, MessageBoxIcon.Error)
     Finally
