@@ -35,6 +35,7 @@ Partial Module modManagerCommon
         Dim sGroupOptions As String
         Dim iGroupNewIndex As Integer
         Dim sLine As String
+        Dim bLocked As Boolean = False
 
         ' mode names the current phase and appears in the error caption, showing where a failure
         ' happened.
@@ -105,6 +106,7 @@ Partial Module modManagerCommon
                                 ' Every later successful path sends "unlockdaemon" for sDaemon.
                                 usedaemonresult = frmMain.server.Task(frmMain.serverSessionID, "usedaemon", {myPool.varName})
                                 If usedaemonresult = "[OK]" Then
+                                    bLocked = True
                                     ' A pool is stored in the configuration of its first daemon.
                                     ' varDaemons is colon-separated, so "2:5" gives "2".
                                     sDaemon = myPool.varDaemons.Split(":"c)(0)
@@ -127,6 +129,7 @@ Partial Module modManagerCommon
                                 usedaemonresult = frmMain.server.Task(frmMain.serverSessionID, "usedaemon", {sPool})
                                 sDaemon = sPool
                                 If usedaemonresult = "[OK]" Then
+                                    bLocked = True
                                     sPoolExisting = gInfo.StartupDir & "\" & GetConfigRemote(False) & "\" & gInfo.ConfigIni & sDaemon & ".ini"
                                 ElseIf usedaemonresult = "[LOCKED]" Then
                                     MessageBox.Show("Can't " & wfaction & " the selected workflows!" & vbNewLine & vbNewLine & "Daemon is already in use by another user!", "Daemon In Use", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -338,6 +341,7 @@ Partial Module modManagerCommon
                                 If gActiveAccount IsNot Nothing Then
                                     If gActiveAccount.SaveConfiguration = True Or gActiveAccount.Administrator Then
                                         frmMain.server.Task(frmMain.serverSessionID, "unlockdaemon", {sDaemon})
+                                        bLocked = False
                                     End If
                                 End If
 
@@ -484,6 +488,7 @@ GetName:
                                         If gActiveAccount IsNot Nothing Then
                                             If gActiveAccount.SaveConfiguration = True Or gActiveAccount.Administrator Then
                                                 frmMain.server.Task(frmMain.serverSessionID, "unlockdaemon", {sDaemon})
+                                                bLocked = False
                                             End If
                                         End If
                                     End If
@@ -662,9 +667,9 @@ GetName:
                 SaveVar2Ini(sPoolExisting, vars)
             End If
 
-            If bMove Then
-                ' WorkflowDelete runs only after every copy and the variables have been written to
-                ' the target.
+            If bMove And iCopied = 0 Then
+                ' With no workflow written there is no upload below, so WorkflowDelete runs here,
+                ' after every copy and the variables have been written to the target.
                 WorkflowDelete(True)
             End If
 
@@ -675,7 +680,7 @@ GetName:
             frmMessage.lbData.Text = "Done!"
             frmMessage.lbData.Refresh()
 
-            ' The remote upload and unlock happen only when at least one workflow was written.
+            ' The remote upload happens only when at least one workflow was written.
             If iCopied > 0 Then
                 ' ========== UPDATE REMOTE SERVER CONFIGURATION ==============
 
@@ -693,9 +698,16 @@ GetName:
                     If gActiveAccount IsNot Nothing Then
                         If gActiveAccount.SaveConfiguration = True Or gActiveAccount.Administrator Then
                             frmMain.server.Task(frmMain.serverSessionID, "unlockdaemon", {sDaemon})
+                            bLocked = False
                         End If
                     End If
 
+                End If
+
+                If bMove Then
+                    ' WorkflowDelete runs only after every copy and the variables have been written to
+                    ' the target and the configuration has been uploaded.
+                    WorkflowDelete(True)
                 End If
 
                 MessageHide(True)
@@ -725,6 +737,7 @@ GetName:
             ' Runs on every exit, including early Exit Sub, so the temp file and progress display
             ' are always reset.
             If FileExists(tmpFile) = True Then File.Delete(tmpFile)
+            If bLocked Then frmMain.server.Task(frmMain.serverSessionID, "unlockdaemon", {sDaemon})
 
             frmMessage.lbData.Text = ""
             frmMessage.pbMain.Value = 0
