@@ -882,7 +882,7 @@ ErrorHandler:
     Friend Function CheckUserVar(varName As String, bOnlyCheckName As Boolean, bSilent As Boolean, Optional extraCheck As Integer = 0) As Boolean
         Try
             ' The illegal-character message is shown regardless of bSilent.
-            If Regex.IsMatch(varName, "[^0-9,a-z,A-Z,\-,_,:]") Then
+            If Regex.IsMatch(varName, "[^0-9a-zA-Z\-_:]") Then
                 MessageBox.Show("Variable contains illegal characters!" & vbCrLf & vbCrLf & "Allowed are: 0-9 a-Z -_:", "Invalid Variable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 Return False
             End If
