@@ -162,6 +162,49 @@ Public Class ManagerTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The triggers of a workflow are checked also when it has no commands: an undefined variable in
+    ''' one stops the validation at that trigger with its problem shown (Fix returns False).
+    ''' </summary>
+    <Fact>
+    Public Sub ValidationStopsAtAnUndefinedVariableInATrigger()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        Dim watched As New clsWorkflow With {.Name = "Watched", .Enabled = enumEnabled.eEnabled}
+                        ReDim watched.Triggers(0)
+                        watched.Triggers(0).Trigger = "FTP"
+                        watched.Triggers(0).Label = "Inbox"
+                        watched.Triggers(0).Data = "<Ghost>" & MASTER_SEP_5
+                        gWorkflows.Add(watched, watched.Index)
+
+                        Dim problem As String = "", trigger As String = ""
+                        Manager.Expect("frmValidate", Sub(f)
+                                                          problem = f.Controls.Find("lblProblem", True)(0).Text
+                                                          trigger = f.Controls.Find("lblCommand", True)(0).Text
+                                                          CType(f.Controls.Find("cmdFix", True)(0), Button).PerformClick()
+                                                      End Sub)
+                        Assert.False(ValidateWorkflows(True, New Collection From {watched}))
+                        Assert.Equal("Inbox", trigger)
+                        Assert.Contains("<Ghost>", problem)
+                    End Sub)
+    End Sub
+
+    ''' <summary>A new workflow given the name of one that exists is refused and its name asked for again.</summary>
+    <Fact>
+    Public Sub ANewWorkflowNamedAsAnExistingOneIsAskedForAgain()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        NewWorkflow("Nightly")
+
+                        Manager.Expect("frmInput", Sub(f) Manager.Fill(f, "txtData", "Nightly"))
+                        Manager.Expect("frmInput", Sub(f) Manager.Fill(f, "txtData", "Weekly"))
+                        Manager.Expect("frmProperties", Sub(f) Manager.Fill(f))
+                        WorkflowNew("")
+                        Assert.True(FindWorkflow("Weekly") IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).Count(Function(w) w.Name = "Nightly"))
+                    End Sub)
+    End Sub
+
     ''' <summary>An Agent v3 configuration, imported as the import dialog does (ImportV6).</summary>
     <Fact>
     Public Sub AnOlderConfigurationIsImported()
