@@ -47,6 +47,33 @@ Public Class CommandFormTests
     End Sub
 
     ''' <summary>
+    ''' "Replace Variables" from a field's menu puts a local variable's value in the field as it is,
+    ''' also when it holds "$" characters (a password such as Pa$$w0rd).
+    ''' </summary>
+    <Fact>
+    Public Sub ReplaceVariablesPutsTheValueAsItIs()
+        Manager.Run(Sub()
+                        Assert.NotEqual(IntPtr.Zero, Manager.MainForm.gridVariables.Handle)
+                        ManagerTests.OpenNewConfiguration()
+                        Manager.Raise("gridVariables_CellEnter", New DataGridViewCellEventArgs(0, Manager.MainForm.gridVariables.Rows.Count - 1))
+                        Manager.Expect("frmAddVariable", Sub(f) Manager.Fill(f, "txtName", "FtpPassword", "txtValue", "Pa$$w0rd", "cmbGroup", "DEFAULT"))
+                        AddVariable_Click(Nothing, EventArgs.Empty)
+
+                        Dim shown As String = ""
+                        Manager.Expect("frmCommandFTPlist", Sub(f)
+                                                                Dim form As frmCommandFTPlist = CType(f, frmCommandFTPlist)
+                                                                form.txtPassword.Text = "<FtpPassword>"
+                                                                form.txtPassword.Focus()
+                                                                Manager.Click(ContextPopupMenu(form).Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "Replace Variables"))
+                                                                shown = form.txtPassword.Text
+                                                                Manager.Click(form.cmdCancel)
+                                                            End Sub)
+                        Assert.Equal("", EditCommand("SFTPlist", ""))
+                        Assert.Equal("Pa$$w0rd", shown)
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' The SFTP list dialog: algorithms toggled and set back to their defaults, the data returned on
     ''' OK in the slots its load reads, and read back by it; Cancel returns nothing.
     ''' </summary>
