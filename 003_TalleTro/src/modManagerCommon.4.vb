@@ -55,9 +55,9 @@ Partial Module modManagerCommon
                     If IsLocalUserVar(varName) Then
                         ' Regex.Replace swaps every occurrence of this placeholder. Later
                         ' duplicates in the same match list then find nothing to replace.
-                        strCommand = Regex.Replace(strCommand, varOldName, DirectCast(gVariables.Item(varName), clsVariable).varValue)
+                        strCommand = Regex.Replace(strCommand, varOldName, DirectCast(gVariables.Item(varName), clsVariable).varValue.Replace("$", "$$"))
                     ElseIf IsSharedUserVar(varName) Then
-                        strCommand = Regex.Replace(strCommand, varOldName, DirectCast(gVariablesShared.Item(varName), clsVariable).varValue)
+                        strCommand = Regex.Replace(strCommand, varOldName, DirectCast(gVariablesShared.Item(varName), clsVariable).varValue.Replace("$", "$$"))
                     Else
                         ' Built-in names are case-insensitive. MM means minutes and DATE_MM means
                         ' the month. Each placeholder reads the clock separately, so <HH> and <MM>
