@@ -238,6 +238,60 @@ Public Class ManagerTests
                     End Sub)
     End Sub
 
+    ''' <summary>A JobTicket command of an Agent v3 configuration keeps each of its names next to its value.</summary>
+    <Fact>
+    Public Sub AnImportedJobTicketKeepsItsNamesAndValues()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        Dim oldFile As String = Path.Combine(Manager.InstallDir, "Config", "agent3ticket.ini")
+                        File.WriteAllText(oldFile, String.Join(vbCrLf,
+                            "[CONFIGURATION]",
+                            "FILESCANTITLE=Old Agent",
+                            "",
+                            "[Tickets]",
+                            "TRIGGER=TIME",
+                            "INTERVAL=60",
+                            "COMMAND=JobTicket]~[1]~[]~[C:\In\job.jdf]~[Customer)-(USER)-(Acme)|(Copies)-(USER)-(2)|(Paper)-(USER)-(A4)|(Color)-(USER)-(CMYK)|(Finish)-(USER)-(Matt]~[]~[]~[",
+                            "",
+                            ""), Text.Encoding.Default)
+
+                        ImportV6(oldFile)
+
+                        Dim tickets As clsWorkflow = FindWorkflow("Tickets")
+                        Assert.True(tickets IsNot Nothing, String.Join(" | ", Manager.MessageCaptions))
+                        Assert.Equal("JobTicket", tickets.Commands(1).Command)
+                        Dim fields As String() = Split(tickets.Commands(1).Data, "]|[")
+                        Assert.Equal({"Customer", "Acme", "Copies", "2", "Paper", "A4", "Color", "CMYK", "Finish", "Matt"}, fields.Skip(1).Take(10))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A credential in the shared configuration written without its optional last fields (daemons,
+    ''' remote control, enabled) is loaded, and so is what follows it.
+    ''' </summary>
+    <Fact>
+    Public Sub ASharedCredentialWithoutItsOptionalFieldsIsLoaded()
+        Manager.Run(Sub()
+                        Dim sharedIni As String = Path.Combine(Manager.InstallDir, "Config", gInfo.SharedIni)
+                        File.WriteAllText(sharedIni, String.Join(vbCrLf,
+                            "; CFGV2 " & Now.ToString("dd-MMM-yyyy HH:mm:ss"),
+                            "[CONFIGURATION]",
+                            "CREDENTIAL=" & String.Join(MASTER_SEP_2, "\\files\scans", "S:", "scanner", "secret", "Scan share"),
+                            "USERDEFINEDVARIABLE=" & String.Join(MASTER_SEP_2, "Site", "Berlin", "", "False", "Shared site"),
+                            ""), Text.Encoding.Default)
+                        Try
+                            OpenNewConfiguration()
+                            Dim shown As String = String.Join(" | ", Manager.MessageCaptions)
+                            Dim credential As clsCredential = gCredentials.Cast(Of clsCredential).FirstOrDefault(Function(c) c.colUNCpath = "\\files\scans")
+                            Assert.True(credential IsNot Nothing, shown)
+                            Assert.Equal("Scan share", credential.colDescription)
+                            Assert.True(gVariablesShared.Contains("Site"), shown)
+                        Finally
+                            File.Delete(sharedIni)
+                        End Try
+                    End Sub)
+    End Sub
+
     ''' <summary>
     ''' Activation asks the licence server (here its stand-in on this machine, where the URL setting
     ''' points) for a licence; the refusal is shown and nothing is installed.
