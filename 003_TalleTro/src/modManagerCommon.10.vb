@@ -35,7 +35,7 @@ Partial Module modManagerCommon
                     oWorkflow.TriggerType = enumTriggerType.eStartup
                 ElseIf oWorkflow.Interval = "*ON-SHUTDOWN*" Then
                     oWorkflow.TriggerType = enumTriggerType.eShutdown
-                ElseIf oWorkflow.Interval.Contains(":FIXED") Then
+                ElseIf oWorkflow.Interval = "*FIXED*" OrElse oWorkflow.Interval.Contains(":FIXED") Then
                     oWorkflow.TriggerType = enumTriggerType.eFixed
                 ElseIf oWorkflow.Interval.Contains(":") Or oWorkflow.Interval.Contains("-") Then
                     If oWorkflow.Interval.Contains(":") And oWorkflow.Interval.Contains("-") Then
