@@ -448,11 +448,9 @@ Partial Module modCommonAll
                                                     ' fields: UNCpath, driveletter, username, password, description, daemons, remotecontrol, enabled (separated by MASTER_SEP_2)
                                                     Dim strTmp() As String = Split(strLine & MASTER_SEP_2 & MASTER_SEP_2, MASTER_SEP_2)
 
-                                                    ' This path does not resize the array. Split returns
-                                                    ' the field count plus two elements, and strTmp(7)
-                                                    ' needs eight, so a shared CREDENTIAL line needs at
-                                                    ' least six fields. Shorter lines make the outer
-                                                    ' handler end the load.
+                                                    ' Padded to eight as on the non-shared path, so a line
+                                                    ' missing trailing fields leaves them empty.
+                                                    ReDim Preserve strTmp(7)
                                                     Dim oCredential As clsCredential = New clsCredential
                                                     oCredential.colUNCpath = strTmp(0)
                                                     oCredential.colDriveLetter = strTmp(1)
