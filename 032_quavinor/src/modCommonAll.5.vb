@@ -193,7 +193,13 @@ Partial Module modCommonAll
                 '' decompress
                 ms.Position = 0
                 Using compStream As New GZipStream(ms, CompressionMode.Decompress)
-                    compStream.Read(buffer, 0, buffer.Length)
+                    Dim nTotal As Integer = 0
+                    Dim nRead As Integer
+                    Do While nTotal < buffer.Length
+                        nRead = compStream.Read(buffer, nTotal, buffer.Length - nTotal)
+                        If nRead = 0 Then Exit Do
+                        nTotal += nRead
+                    Loop
                 End Using
 
                 '' decrypt result following encoding

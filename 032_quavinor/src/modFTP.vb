@@ -278,7 +278,13 @@ SubEnd:
 
                 ms.Position = 0
                 Using zip As New GZipStream(ms, CompressionMode.Decompress)
-                    zip.Read(buffer, 0, buffer.Length)
+                    Dim nTotal As Integer = 0
+                    Dim nRead As Integer
+                    Do While nTotal < buffer.Length
+                        nRead = zip.Read(buffer, nTotal, buffer.Length - nTotal)
+                        If nRead = 0 Then Exit Do
+                        nTotal += nRead
+                    Loop
                 End Using
 
                 decompressedText = Encoding.Default.GetString(buffer, 0, buffer.Length)

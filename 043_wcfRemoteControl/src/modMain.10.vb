@@ -163,7 +163,13 @@ Partial Module modMain
                 Dim buffer = New Byte(msgLength - 1) {}
                 ms.Position = 0
                 Using compStream As New GZipStream(ms, CompressionMode.Decompress)
-                    compStream.Read(buffer, 0, buffer.Length)
+                    Dim nTotal As Integer = 0
+                    Dim nRead As Integer
+                    Do While nTotal < buffer.Length
+                        nRead = compStream.Read(buffer, nTotal, buffer.Length - nTotal)
+                        If nRead = 0 Then Exit Do
+                        nTotal += nRead
+                    Loop
                 End Using
                 If bDecrypt Then
                     Return DecryptString128Bit(System.Text.Encoding.Default.GetString(buffer, 0, buffer.Length), "ENCRYPTION_KEY_PLACEHOLDER")
