@@ -36,7 +36,7 @@ Partial Module modCommonAll
                 ' "SELECT 1[_QT_]".
                 If Right(strQueryItem, 1) = ";" Then
                     sQuery &= strQueryItem.Substring(0, strQueryItem.Length - 1) & "[_QT_]"
-                ElseIf Right(strQueryItem, 2).ToUpper = "GO" Then
+                ElseIf Right(strQueryItem, 2).ToUpper = "GO" AndAlso (strQueryItem.Length = 2 OrElse Char.IsWhiteSpace(strQueryItem(strQueryItem.Length - 3))) Then
                     sQuery &= strQueryItem.Substring(0, strQueryItem.Length - 2) & "[_QT_]"
                 Else
                     ' An unterminated line is joined to the next with a space, so "SELECT *" and

@@ -137,13 +137,13 @@ Module modQuery
 
                 If sQuery = "" Then
                 Else
-                    ' A line ending in ";" or whose last two characters are "GO" (any case) closes
+                    ' A line ending in ";" or whose last word is "GO" (any case) closes
                     ' a query and gets the [_QT_] marker. Other lines are joined with a space, so
                     ' "SELECT a" then "FROM t;" gives "SELECT a FROM t[_QT_]". A ";" in the middle
                     ' of a line does not split anything.
                     If Right(sQuery, 1) = ";" Then
                         strQueryRaw = strQueryRaw & sQuery.Substring(0, sQuery.Length - 1) & "[_QT_]"
-                    ElseIf Right(sQuery, 2).ToUpper = "GO" Then
+                    ElseIf Right(sQuery, 2).ToUpper = "GO" AndAlso (sQuery.Length = 2 OrElse Char.IsWhiteSpace(sQuery(sQuery.Length - 3))) Then
                         strQueryRaw = strQueryRaw & sQuery.Substring(0, sQuery.Length - 2) & "[_QT_]"
                     Else
                         ' When at least one marker exists, text after the last marker still
