@@ -36,6 +36,38 @@ Public Class CommandFormTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Grid rows the user leaves partly empty: a tracking flow step left without a description keeps
+    ''' the later steps, and a cell row with no type or value still returns on OK.
+    ''' </summary>
+    <Fact>
+    Public Sub GridRowsLeftPartlyEmptyKeepTheRestOfTheData()
+        Manager.Run(Sub()
+                        Manager.Expect("frmCommandTrackingAddFlow", Sub(f)
+                                                                        Dim form As frmCommandTrackingAddFlow = CType(f, frmCommandTrackingAddFlow)
+                                                                        form.cmbFlowGroup.Text = "Orders"
+                                                                        form.txtFlowName.Text = "Intake"
+                                                                        form.cmbSteps.Text = "3"
+                                                                        form.gridTrackingGroupSteps.Rows(0).Cells(1).Value = "Received"
+                                                                        form.gridTrackingGroupSteps.Rows(2).Cells(1).Value = "Shipped"
+                                                                        Manager.Click(form.cmdOk)
+                                                                    End Sub)
+                        Dim flow() As String = Split(EditCommand("TrackingAddFlow", ""), MASTER_SEP_5)
+                        Assert.Equal({"Orders", "Intake", "", "3"}, flow.Take(4))
+                        Assert.Equal("1" & MASTER_SEP_A & "Received]#[3" & MASTER_SEP_A & "Shipped]#[", flow(5))
+
+                        Manager.Expect("frmCommandrsOutput2File", Sub(f)
+                                                                      Dim form As frmCommandrsOutput2File = CType(f, frmCommandrsOutput2File)
+                                                                      form.cmbInputHandle.Text = "CUSTOMERS"
+                                                                      form.gridCells.Rows.Add("B2")
+                                                                      Manager.Click(form.cmdOk)
+                                                                  End Sub)
+                        Dim output() As String = Split(EditCommand("rsOutput2File", ""), MASTER_SEP_5)
+                        Assert.Equal("CUSTOMERS", output(0))
+                        Assert.Contains("B2" & MASTER_SEP_7 & MASTER_SEP_7 & MASTER_SEP_7 & MASTER_SEP_6, output)
+                    End Sub)
+    End Sub
+
     <Fact>
     Public Sub AbortWorkflowTreeOpensNoDialog()
         Manager.Run(Sub()
