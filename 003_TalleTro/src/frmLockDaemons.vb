@@ -9,8 +9,8 @@ Public Class frmLockDaemons
             'Get list of daemons thta are running
             Dim daemonList As Object = Nothing
             Try
-                ' A missing key or value, or no write access, leaves daemonList Nothing.
-                Using daemonKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", True)
+                ' A missing key or value leaves daemonList Nothing.
+                Using daemonKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", False)
                     daemonList = daemonKey.GetValue("LogInfo")
                 End Using
             Catch ex2 As Exception : End Try

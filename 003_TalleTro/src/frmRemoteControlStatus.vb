@@ -44,7 +44,7 @@ Public Class frmRemoteControlStatus
                 ' A missing key makes OpenSubKey return Nothing. The exception is swallowed and
                 ' that part of the list is skipped.
                 Try
-                    regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfoLocal")
+                    regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False).GetValue("RemoteStatusInfoLocal")
                 Catch ex As Exception
 
                 End Try
@@ -54,7 +54,7 @@ Public Class frmRemoteControlStatus
                     sServerContent = regvalue.ToString & "]#["
                 End If
                 Try
-                    regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfo")
+                    regvalue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False).GetValue("RemoteStatusInfo")
                 Catch ex As Exception
 
                 End Try
@@ -166,7 +166,7 @@ Public Class frmRemoteControlStatus
     End Sub
 
     Private Function ReadUnlockValue() As Object
-        Using key = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True)
+        Using key = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False)
             Return key.GetValue("RemoteStatusUnlock")
         End Using
     End Function

@@ -45,9 +45,9 @@ Partial Module modManagerCommon
 				Dim tempDaemonInfo As Object = Nothing
 				Try
 					' OpenSubKey returns Nothing when the key is missing, and the chained GetValue
-					' then throws. The empty Catch absorbs that, and any failure to open the key
-					' for writing, so the default list from above stays in place.
-					tempDaemonInfo = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & modCommonAll.gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", True).GetValue("LogInfo")
+					' then throws. The empty Catch absorbs that, so the default list from above
+					' stays in place.
+					tempDaemonInfo = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & modCommonAll.gInfo.Company & "\" & gInfo.ProductNameShort & "\WebDaemon", False).GetValue("LogInfo")
 				Catch ex As Exception
 				End Try
 

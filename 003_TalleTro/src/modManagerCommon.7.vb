@@ -23,9 +23,9 @@ Partial Module modManagerCommon
             Else
                 Dim test As Object = Nothing
                 Try
-                    ' The key is opened for writing; any failure to open or read is swallowed and
+                    ' The key is opened for reading; any failure to open or read is swallowed and
                     ' test stays as it was.
-                    test = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfoLocal")
+                    test = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False).GetValue("RemoteStatusInfoLocal")
                 Catch ex As Exception
                 End Try
                 If test IsNot Nothing Then
@@ -34,7 +34,7 @@ Partial Module modManagerCommon
                     sInstance = test.ToString & "]#["
                 End If
                 Try
-                    test = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfo")
+                    test = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False).GetValue("RemoteStatusInfo")
                 Catch ex As Exception
                 End Try
                 If test IsNot Nothing Then

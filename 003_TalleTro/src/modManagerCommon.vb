@@ -154,11 +154,10 @@ Partial Module modManagerCommon
 
         Dim tmp
         tmp = Nothing
-        ' If the key is missing, OpenSubKey returns Nothing and GetValue throws. The same happens
-        ' if the key can't be opened for writing. The empty Catch then leaves tmp as Nothing, so
-        ' the default list is kept.
+        ' If the key is missing, OpenSubKey returns Nothing and GetValue throws. The empty Catch then
+        ' leaves tmp as Nothing, so the default list is kept.
         Try
-            tmp = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\" & "WebDaemon", True).GetValue("LogInfo")
+            tmp = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\" & "WebDaemon", False).GetValue("LogInfo")
         Catch ex As Exception
         End Try
 
