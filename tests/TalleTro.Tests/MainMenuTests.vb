@@ -218,4 +218,36 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Options > Manage Databases, Rename: the handle is rewritten where another daemon's
+    ''' configuration names it, and nowhere in the names that merely start with it.
+    ''' </summary>
+    <Fact>
+    Public Sub RenamingADatabaseLeavesTheNamesThatStartWithIt()
+        Manager.Run(Sub()
+                        Dim preset As Func(Of String, String) = Function(name) "Database=" & String.Join(MASTER_SEP_6, {name, "MYSQL", "", "", "test", "test", "testdb", "30", "300", "", "127.0.0.1", "0", "0", "0"}) & vbCrLf
+                        ManagerTests.OpenNewConfiguration(preset("sales") & preset("sales_eu") & preset("sales-eu"))
+                        Dim other As String = Path.Combine(Manager.InstallDir, "Config", gInfo.ServiceName & "2.ini")
+                        File.WriteAllText(other, "; CFGV2" & vbCrLf & "[Orders]" & vbCrLf & "command=QueryDatabase|sales|" & vbCrLf & "command=QueryDatabase|sales_eu|" & vbCrLf & "command=QueryDatabase|sales-eu|" & vbCrLf, Text.Encoding.Default)
+                        Try
+                            Manager.Expect("frmManageDatabases", Sub(f)
+                                                                     Dim manage As frmManageDatabases = CType(f, frmManageDatabases)
+                                                                     manage.listDatabases.Items.Cast(Of ComponentOwl.BetterListView.BetterListViewItem).First(Function(i) CStr(i.Tag) = "sales").Selected = True
+                                                                     Manager.Expect("frmInput", Sub(i) Manager.Fill(i, "txtData", "revenue"))
+                                                                     Manager.Click(manage.cmRename)
+                                                                     Manager.Click(manage.cmdOk)
+                                                                 End Sub)
+                            Manager.Click(Main.mnuOptionsManageDatabases)
+
+                            Dim written As String = File.ReadAllText(other, Text.Encoding.Default)
+                            Assert.Contains("command=QueryDatabase|revenue|", written)
+                            Assert.Contains("command=QueryDatabase|sales_eu|", written)
+                            Assert.Contains("command=QueryDatabase|sales-eu|", written)
+                            Assert.True(gDatabasePresets.Contains("revenue"), String.Join(" | ", Manager.MessageCaptions))
+                        Finally
+                            File.Delete(other)
+                        End Try
+                    End Sub)
+    End Sub
+
 End Class

@@ -17,10 +17,10 @@ Public Class ManagerTests
         End Get
     End Property
 
-    ''' <summary>Writes a configuration for daemon 1 (a header and empty sections) and opens it.</summary>
-    Friend Shared Sub OpenNewConfiguration()
+    ''' <summary>Writes a configuration for daemon 1 (a header, the given DATABASES lines, otherwise empty sections) and opens it.</summary>
+    Friend Shared Sub OpenNewConfiguration(Optional databases As String = "")
         gInifile = Path.Combine(Manager.InstallDir, "Config", gInfo.ServiceName & "1.ini")
-        File.WriteAllText(gInifile, "; CFGV2 " & Now.ToString("dd-MMM-yyyy HH:mm:ss") & vbCrLf & "[CONFIGURATION]" & vbCrLf & "FileScanTitle=Test" & vbCrLf & vbCrLf & "[DATABASES]" & vbCrLf & vbCrLf & "[GROUPS]" & vbCrLf, Text.Encoding.Default)
+        File.WriteAllText(gInifile, "; CFGV2 " & Now.ToString("dd-MMM-yyyy HH:mm:ss") & vbCrLf & "[CONFIGURATION]" & vbCrLf & "FileScanTitle=Test" & vbCrLf & vbCrLf & "[DATABASES]" & vbCrLf & databases & vbCrLf & "[GROUPS]" & vbCrLf, Text.Encoding.Default)
         dInstance = "1"
         gDocument.Reset()
         Reload()
