@@ -311,9 +311,9 @@ Partial Module modManagerCommon
                 If (lWorkflow.Comments IsNot Nothing) Then
 
                     For Each comment As CommentType In lWorkflow.Comments
-                        ' A note is drawn only when both lLeft and lTop are non-zero, so a note at
-                        ' x = 0 or y = 0 is not shown.
-                        If (Not (comment.lLeft = 0) And Not (comment.lTop = 0)) Then
+                        ' A note is drawn when its width and height are non-zero, as it is saved, so a
+                        ' note at x = 0 or y = 0 is shown too.
+                        If (Not (comment.lWidth = 0) And Not (comment.lHeight = 0)) Then
 
                             Dim SN As New ShapeNode()
 
