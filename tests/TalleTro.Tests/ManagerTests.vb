@@ -129,6 +129,18 @@ Public Class ManagerTests
                     End Sub)
     End Sub
 
+    <Fact>
+    Public Sub TheSharedVariablesNewRowIsEntered()
+        Manager.Run(Sub()
+                        Assert.NotEqual(IntPtr.Zero, Main.gridSharedVariables.Handle)
+                        OpenNewConfiguration()
+
+                        ' The user enters the name cell of the grid's new row (no name in it yet):
+                        ' no unhandled error.
+                        Manager.Raise("gridSharedVariables_CellEnter", New DataGridViewCellEventArgs(0, Main.gridSharedVariables.NewRowIndex))
+                    End Sub)
+    End Sub
+
     ''' <summary>
     ''' A ForkWorkflow that names a workflow that exists passes; one that names none stops the
     ''' validation at that command with its problem shown (Fix returns False).
