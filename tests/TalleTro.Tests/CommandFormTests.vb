@@ -151,4 +151,47 @@ Public Class CommandFormTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A loop's script, opened in the script editor from the Do While dialog and saved with OK,
+    ''' keeps its comment box.
+    ''' </summary>
+    <Fact>
+    Public Sub TheScriptEditorKeepsTheScriptsComments()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Loop")
+                        Dim comment As String = String.Join(MASTER_SEP_K, {"Check the input", "0", "120", "40", "60", "80", "0", "0"}) & MASTER_SEP_I
+                        Dim script As String = String.Join(MASTER_SEP_L, {"", "", "", "", comment})
+                        Manager.Expect("frmCommandDoWhile", Sub(f)
+                                                                Manager.Expect("frmCommandList", Sub(l) Manager.Click(l.Controls.Find("cmdOk", True)(0)))
+                                                                Manager.Click(f.Controls.Find("cmdSetupScript", True)(0))
+                                                                Manager.Click(f.Controls.Find("cmdOk", True)(0))
+                                                            End Sub)
+                        Dim saved As String = EditCommand("DoWhile", String.Join(MASTER_SEP_5, {"5", "Equals", "0", "5", "", "0", "0", "SCRIPT", "", "0", "", script}))
+                        Assert.Contains("Check the input" & MASTER_SEP_K, Split(saved, MASTER_SEP_5)(11))
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Removing a job ticket variable whose name holds a dot, in the dialog's interactive page,
+    ''' removes that variable and leaves a look-alike one.
+    ''' </summary>
+    <Fact>
+    Public Sub TheJobTicketDialogRemovesOnlyTheNamedVariable()
+        Manager.Run(Sub()
+                        Dim ticket As String = IO.Path.GetTempFileName()
+                        IO.File.WriteAllText(ticket, "OrderXNo:1" & vbCrLf & "Order.No:2" & vbCrLf)
+                        Manager.Expect("frmCommandJobTicket", Sub(f)
+                                                                  f.Controls.Find("txtJobTicket", True)(0).Text = ticket
+                                                                  Manager.Click(f.Controls.Find("cmdImportJobticket", True)(0))
+                                                                  f.Controls.Find("cmbInteractiveVariable", True)(0).Text = "Order.No"
+                                                                  Manager.Click(f.Controls.Find("cmdInteractiveRemove", True)(0))
+                                                                  Manager.Click(f.Controls.Find("cmdCancel", True)(0))
+                                                              End Sub)
+                        EditCommand("JobTicket", "")
+                        Assert.Equal({"OrderXNo:1"}, IO.File.ReadAllLines(ticket))
+                        IO.File.Delete(ticket)
+                    End Sub)
+    End Sub
+
 End Class
