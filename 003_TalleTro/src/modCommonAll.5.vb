@@ -439,12 +439,11 @@ Partial Module modCommonAll
                 Using FileReader
                     Do While Not FileReader.EndOfStream
                         line = FileReader.ReadLine()
-                        ' VarName is used as a regex pattern, so metacharacters in it are
-                        ' interpreted. The first line starting with "VarName:" wins, and the value
+                        ' VarName is matched as literal text. The first line starting with "VarName:" wins, and the value
                         ' is everything after that prefix.
-                        If Regex.IsMatch(line, "^" & VarName & ":") Then
+                        If Regex.IsMatch(line, "^" & Regex.Escape(VarName) & ":") Then
                             FileReader.Close()
-                            Return Regex.Replace(line, "(^" & VarName & ":)(.*)", "$2")
+                            Return Regex.Replace(line, "(^" & Regex.Escape(VarName) & ":)(.*)", "$2")
                         End If
                     Loop
                 End Using

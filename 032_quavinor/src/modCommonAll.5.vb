@@ -442,11 +442,10 @@ Partial Module modCommonAll
                 Using objReader As New System.IO.StreamReader(JobticketFile, System.Text.Encoding.Default)
                     Do While Not objReader.EndOfStream
                         StrTemp = objReader.ReadLine()
-                        ' VarName is used as a regex pattern without escaping. The first line that
-                        ' starts with "VarName:" wins.
-                        If Regex.IsMatch(StrTemp, "^" & VarName & ":") Then
+                        ' VarName is matched as literal text. The first line that starts with "VarName:" wins.
+                        If Regex.IsMatch(StrTemp, "^" & Regex.Escape(VarName) & ":") Then
                             objReader.Close()
-                            Return Regex.Replace(StrTemp, "(^" & VarName & ":)(.*)", "$2")
+                            Return Regex.Replace(StrTemp, "(^" & Regex.Escape(VarName) & ":)(.*)", "$2")
                         End If
                     Loop
                 End Using

@@ -85,7 +85,7 @@ Partial Module modCommonDaemons
                                 ' Every line starting with VarName and a colon is replaced, so
                                 ' duplicates all get the value. If none matches, nothing is added
                                 ' and the file is only rewritten without blank lines.
-                                If Regex.IsMatch(Line, "^" & VarName & ":") Then
+                                If Regex.IsMatch(Line, "^" & Regex.Escape(VarName) & ":") Then
                                     swOutput.WriteLine(VarName & ":" & VarValue)
                                     If Not bInteractive Then LogMessage("WRITE -> " & VarName & " = " & VarValue, LogMessageEnum.eNormal, gAutoLog)
                                 Else
@@ -133,7 +133,7 @@ Partial Module modCommonDaemons
                         Line = srInput.ReadLine()
                         ' Matching is case-sensitive and anchored at line start. Returning inside
                         ' Using still disposes the reader.
-                        If Regex.IsMatch(Line, "^" & VarName & ":") Then
+                        If Regex.IsMatch(Line, "^" & Regex.Escape(VarName) & ":") Then
                             If Not bInteractive Then LogMessage(">>> WARNING: Jobticket already contains variable [" & VarName & "]", LogMessageEnum.eWarning, gAutoLog)
                             srInput.Close()
                             Return
@@ -183,7 +183,7 @@ Partial Module modCommonDaemons
                             If Not Line.Trim = "" Then
                                 ' Every matching line is removed, and blank lines are dropped as
                                 ' well.
-                                If Regex.IsMatch(Line, "^" & VarName & ":") Then
+                                If Regex.IsMatch(Line, "^" & Regex.Escape(VarName) & ":") Then
                                     If Not bInteractive Then LogMessage("REMOVE -> " & VarName, LogMessageEnum.eNormal, gAutoLog)
                                 Else
                                     swOutput.WriteLine(Line)
