@@ -1043,7 +1043,7 @@ Public Class frmCommandList
                 newNode.CommandData = gData
                 newNode.TextColor = ColorTranslator.ToHtml(Color.Black)
                 ' A disabled command, one whose label starts with "!", stays red after editing.
-                If newNode.Label.Substring(0, 1) = "!" Then
+                If newNode.Label.StartsWith("!") Then
                     newNode.TextColor = ColorTranslator.ToHtml(Color.Red)
                 End If
                 newNode.Italic = False
@@ -1346,7 +1346,7 @@ Public Class frmCommandList
             If EditCommand(newNode.Command, newNode.CommandData) <> "" Then
                 newNode.CommandData = gData
                 newNode.TextColor = ColorTranslator.ToHtml(Color.Black)
-                If newNode.Label.Substring(0, 1) = "!" Then
+                If newNode.Label.StartsWith("!") Then
                     newNode.TextColor = ColorTranslator.ToHtml(Color.Red)
                 End If
                 newNode.Italic = False
