@@ -421,8 +421,9 @@ Public Class frmCommandList
 
                 If lWorkflow.Comments IsNot Nothing Then
                     For Each czCurr In lWorkflow.Comments
-                        ' A comment whose left or top is exactly 0 is not drawn.
-                        If czCurr.lLeft <> 0 And czCurr.lTop <> 0 Then
+                        ' A comment whose width or height is exactly 0 is not drawn; one at the left or top
+                        ' edge is.
+                        If czCurr.lWidth <> 0 And czCurr.lHeight <> 0 Then
                             Dim sCommentNode As ShapeNode
                             Dim aBrush As Brush
 
