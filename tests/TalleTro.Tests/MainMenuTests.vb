@@ -250,4 +250,17 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>Find in the command library moves on to the next command that matches.</summary>
+    <Fact>
+    Public Sub FindInTheCommandLibraryMovesOn()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Main.tsPluginFind.Text = "workflow"
+                        Manager.Click(Main.tsPluginDoFind)
+                        Assert.Equal("AbortWorkflowTree", Main.tvCommandList.SelectedNode.Text)
+                        Manager.Click(Main.tsPluginDoFind)
+                        Assert.Equal("ForkWorkflow", Main.tvCommandList.SelectedNode.Text)
+                    End Sub)
+    End Sub
+
 End Class
