@@ -47,15 +47,16 @@ Partial Public Class frmMain
                         Else
                             gLogfile = gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & DateTime.Now.Year.ToString & "\" & DateTime.Now.Month.ToString.PadLeft(2, "0"c) & "\" & DateTime.Now.Day.ToString.PadLeft(2, "0"c) & "\WF" & gSelectedWorkflow.ID.ToString.PadLeft(3, "0"c) & "_" & gSelectedWorkflow.Name & ".log"
                             Try
-                                ' If today's daemon folder holds any file matching WF*<Name>.log,
-                                ' the first one returned replaces the composed path.
-                                ' Directory.GetFiles gives no fixed order, so with several matches
-                                ' the winner is not fixed. A missing folder throws here and is
+                                ' If today's daemon folder holds a file named WF, digits, "_" and
+                                ' exactly this workflow's name with .log, the first one returned
+                                ' replaces the composed path. A missing folder throws here and is
                                 ' swallowed, which keeps the composed path.
                                 Dim s2 As String() = Directory.GetFiles(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & DateTime.Now.Year.ToString & "\" & DateTime.Now.Month.ToString.PadLeft(2, "0"c) & "\" & DateTime.Now.Day.ToString.PadLeft(2, "0"c), "WF*" & gSelectedWorkflow.Name & ".log")
                                 For Each t1 As String In s2
-                                    gLogfile = t1
-                                    Exit For
+                                    If System.Text.RegularExpressions.Regex.IsMatch(Path.GetFileName(t1), "^WF\d+_" & System.Text.RegularExpressions.Regex.Escape(gSelectedWorkflow.Name) & "\.log$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then
+                                        gLogfile = t1
+                                        Exit For
+                                    End If
                                 Next
                             Catch ex As Exception
                             End Try
