@@ -107,8 +107,8 @@ Partial Public Class frmMain
             If CBool(If(gridVariables.Rows(e.RowIndex).Cells(3).Value, False)) Then
                 gridVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = e.Value
                 e.Value = "{hidden}"
-            ElseIf gridVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag IsNot Nothing Then
-                e.Value = gridVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag.ToString
+            Else
+                gridVariables.Rows(e.RowIndex).Cells(e.ColumnIndex).Tag = e.Value
             End If
         End If
     End Sub
