@@ -403,7 +403,7 @@ Partial Module modMain
                     If frmWEB.Query("SELECT * FROM WEB_FLOWS WHERE colGroup='" & DR(strGroup) & "' AND colName='" & DR(strFlow) & "'") Then
                         If frmWEB.ReadDataset.Tables.Item(0).Rows.Count > 0 Then
                             strReturn = frmWEB.ReadDataset.Tables.Item(0).Rows(0).Item("colSteps").ToString() & MASTER_SEP_7
-                            If frmWEB.Query("SELECT * FROM WEB_STEPS WHERE colFlow='" & DR(strFlow) & "' ORDER BY colStep") Then
+                            If frmWEB.Query("SELECT * FROM WEB_STEPS WHERE colGroup='" & DR(strGroup) & "' AND colFlow='" & DR(strFlow) & "' ORDER BY colStep") Then
                                 For Each thisRow As DataRow In frmWEB.ReadDataset.Tables.Item(0).Rows
                                     strReturn &= thisRow.Item("colStep").ToString() & MASTER_SEP_B
                                     strReturn &= thisRow.Item("colDescription").ToString() & MASTER_SEP_4
