@@ -185,6 +185,21 @@ Public Class DatabaseTests
         Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).First().ErrorCounter)
     End Sub
 
+    ''' <summary>A query line ending in a name such as cargo is not cut there as if it ended in GO.</summary>
+    <Fact>
+    Public Sub AQueryLineEndingInGoLettersIsNotSplit()
+        MySqlRun("DROP TABLE IF EXISTS q032_cargo", "CREATE TABLE q032_cargo (id INT, name VARCHAR(40))", "INSERT INTO q032_cargo VALUES (1, 'Ann'), (2, 'Bob')")
+        Dim trace As String = Path.Combine(NewDir("cargo"), "trace.txt")
+        Load(Workflow("Cargo", 17, "TIME", "60", "",
+                      Cmd("OpenDatabase", "TESTDB"),
+                      Cmd("QueryDatabase", "TESTDB", "SELECT name FROM q032_cargo" & MASTER_SEP_8 & "WHERE id = 2;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("Write2File", trace, "<RS:READ:TESTDB:name>", "0", "0", "1", "UTF8 NoBOM"),
+                      Cmd("CloseHandle", "TESTDB")),
+             "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
+        Assert.True(Run("Cargo"))
+        Assert.Equal("Bob", File.ReadAllText(trace))
+    End Sub
+
     ''' <summary>
     ''' Mono has no OLE DB: an Excel workbook that needs converting and an Access open fail, are logged, and the
     ''' workflow goes on. The dropped connection's finalizer throws; the engine's config (its

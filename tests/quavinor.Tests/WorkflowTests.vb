@@ -46,6 +46,18 @@ Public Class WorkflowTests
     End Sub
 
     ''' <summary>
+    ''' A credential in the shared configuration without its optional last fields (daemons, remote control,
+    ''' enabled) is loaded, and so is what follows it.
+    ''' </summary>
+    <Fact>
+    Public Sub ASharedCredentialWithoutItsOptionalFieldsIsLoaded()
+        Load(Workflow("First", 1, "TIME", "60", "", Cmd("Write2File", Path.Combine(NewDir("credential"), "out.txt"), "x", "0", "0", "1", "")),
+             "CREDENTIAL=" & String.Join(MASTER_SEP_2, "\\files\scans", "S:", "scanner", "secret", "Scan share") & vbCrLf & "SYSLOGDAEMONPORT=5514" & vbCrLf)
+        Assert.Equal("Scan share", gCredentials.Cast(Of clsCredential).Single().colDescription)
+        Assert.Equal("5514", gConfiguration.SyslogDaemonPort)
+    End Sub
+
+    ''' <summary>
     ''' The main loop (as after a restart: the licence checks of a first start are behind us) fires a workflow
     ''' scheduled every second and a hot folder workflow for the file that lies in its folder.
     ''' </summary>
