@@ -116,6 +116,8 @@ Module modCurl
                 ' finish.
                 myProcess.WaitForExit()
             End If
+            ' Also waits for the output readers, so lines written just before the exit are kept.
+            myProcess.WaitForExit()
             If Data(3) = "1" Then
                 ' Only positive codes are logged as errors; zero and negative codes are logged as
                 ' normal.
