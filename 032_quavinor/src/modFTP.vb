@@ -6,7 +6,6 @@ Imports SBUtils
 Imports SBSSHKeyStorage
 Imports SBSSHCommon
 Imports System.IO
-Imports System.IO.Compression
 Imports System.Security.Cryptography.X509Certificates
 Imports System.Net.Security
 Imports System.Text
@@ -91,7 +90,7 @@ Module modFTP
     '=================================================================================
     Friend Function RunFTPquickDownload(ByVal Data() As String, ByVal sOption As String, Optional ByVal sFilename As String = "") As Boolean
         Dim arrResult() As String
-        arrResult = Split(UnZip(Data(1)), MASTER_SEP_M)
+        arrResult = Split(modCommonAll.UnZip(Data(1), False), MASTER_SEP_M)
         Try
             ReDim Preserve arrResult(40)
             If arrResult(12) = "ExplicitControlOnly" Then
@@ -263,36 +262,6 @@ CleanUp:
         End Try
 SubEnd:
         Return False
-    End Function
-
-    Private Function UnZip(ByVal compressedText As String) As String
-        Dim decompressedText As String = ""
-        Try
-            If compressedText = "" Then Return ""
-            Dim bytData() As Byte = Convert.FromBase64String(compressedText)
-            Using ms As New MemoryStream()
-                Dim msgLength As Integer = BitConverter.ToInt32(bytData, 0)
-                ms.Write(bytData, 4, bytData.Length - 4)
-
-                Dim buffer() As Byte = New Byte(msgLength - 1) {}
-
-                ms.Position = 0
-                Using zip As New GZipStream(ms, CompressionMode.Decompress)
-                    Dim nTotal As Integer = 0
-                    Dim nRead As Integer
-                    Do While nTotal < buffer.Length
-                        nRead = zip.Read(buffer, nTotal, buffer.Length - nTotal)
-                        If nRead = 0 Then Exit Do
-                        nTotal += nRead
-                    Loop
-                End Using
-
-                decompressedText = Encoding.Default.GetString(buffer, 0, buffer.Length)
-                Return decompressedText
-            End Using
-        Catch
-        End Try
-        Return ""
     End Function
 
     Dim lIgnoreName As Boolean = False
