@@ -138,7 +138,7 @@ Partial Module modManagerCommon
                 ' Earlier highlight spans stay in the text, so the next search starts past the
                 ' previous hit, the markup inserted around it and the digits of its id, rather
                 ' than finding the same hit again.
-                gFindLastStart = gFindLastStart + strFind.Length + 79 + gFindLastStart.ToString.Length
+                gFindLastStart = gFindLastStart + strFind.Length + 67 + gFindLastStart.ToString.Length
             End If
 
             gFindLastStart = frmMain.myHTML.Text.IndexOf(strFind, gFindLastStart)
@@ -271,8 +271,8 @@ Partial Module modManagerCommon
                     Dim arrVer = verCurrent.Split(".")
                     Dim arrVerWeb = gInfo.WebUpdateVersion.Split(".")
 
-                    Dim versionCurrent = Integer.Parse(arrVer(0)) * 100000 + Integer.Parse(arrVer(1)) * 1000 + Integer.Parse(arrVer(2)) * 10 + Integer.Parse(arrVer(3))
-                    Dim versionWeb = Integer.Parse(arrVerWeb(0)) * 100000 + Integer.Parse(arrVerWeb(1)) * 1000 + Integer.Parse(arrVerWeb(2)) * 10 + Integer.Parse(arrVerWeb(3))
+                    Dim versionCurrent = New Version(Integer.Parse(arrVer(0)), Integer.Parse(arrVer(1)), Integer.Parse(arrVer(2)), Integer.Parse(arrVer(3)))
+                    Dim versionWeb = New Version(Integer.Parse(arrVerWeb(0)), Integer.Parse(arrVerWeb(1)), Integer.Parse(arrVerWeb(2)), Integer.Parse(arrVerWeb(3)))
                     If versionWeb > versionCurrent Then
                         Using frmTmp As New frmUpdate
                             frmTmp.ShowDialog()
@@ -283,7 +283,7 @@ Partial Module modManagerCommon
                         End If
                     End If
                     ' Only reached after a full parse and compare; any failure above goes to the
-                    ' silent catch and leaves the stored date as it was.
+                    ' catch, silent unless forced, and leaves the stored date as it was.
                     My.Computer.Registry.SetValue("HKEY_CURRENT_USER\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", "LastCheck", Format(Date.Now, "dd-MM-yyyy"))
 
                 End If
@@ -291,7 +291,9 @@ Partial Module modManagerCommon
 
 
         Catch ex As System.Exception
-
+            If bForce Then
+                MessageBox.Show(ex.Message, "CheckWebUpdate", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End If
         Finally
             ' Runs on every path, so the downloaded file is removed and the cursor restored even
             ' when download or parsing failed.
@@ -335,7 +337,7 @@ Partial Module modManagerCommon
                         While Regex.IsMatch(node.CommandData & "", ".*(<" & strOldName & ">).*")
                             ' The inner replace reduces the text to the matched tag, which is then
                             ' used as the pattern to replace all its copies.
-                            node.CommandData = Regex.Replace(node.CommandData & "", Regex.Replace(node.CommandData & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                            node.CommandData = Regex.Replace(node.CommandData & "", Regex.Replace(node.CommandData & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                         End While
                     End If
 
@@ -364,26 +366,26 @@ Partial Module modManagerCommon
 
                 ' Update workflow data
                 While Regex.IsMatch(workflow.ScanDirectory & "", ".*(<" & strOldName & ">).*")
-                    workflow.ScanDirectory = Regex.Replace(workflow.ScanDirectory & "", Regex.Replace(workflow.ScanDirectory & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                    workflow.ScanDirectory = Regex.Replace(workflow.ScanDirectory & "", Regex.Replace(workflow.ScanDirectory & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                 End While
                 While Regex.IsMatch(workflow.DOSfilter & "", ".*(<" & strOldName & ">).*")
-                    workflow.DOSfilter = Regex.Replace(workflow.DOSfilter & "", Regex.Replace(workflow.DOSfilter & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                    workflow.DOSfilter = Regex.Replace(workflow.DOSfilter & "", Regex.Replace(workflow.DOSfilter & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                 End While
                 While Regex.IsMatch(workflow.InputFilter & "", ".*(<" & strOldName & ">).*")
-                    workflow.InputFilter = Regex.Replace(workflow.InputFilter & "", Regex.Replace(workflow.InputFilter & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                    workflow.InputFilter = Regex.Replace(workflow.InputFilter & "", Regex.Replace(workflow.InputFilter & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                 End While
                 While Regex.IsMatch(workflow.RejectFilter & "", ".*(<" & strOldName & ">).*")
-                    workflow.RejectFilter = Regex.Replace(workflow.RejectFilter & "", Regex.Replace(workflow.RejectFilter & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                    workflow.RejectFilter = Regex.Replace(workflow.RejectFilter & "", Regex.Replace(workflow.RejectFilter & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                 End While
                 While Regex.IsMatch(workflow.RejectedDirectory & "", ".*(<" & strOldName & ">).*")
-                    workflow.RejectedDirectory = Regex.Replace(workflow.RejectedDirectory & "", Regex.Replace(workflow.RejectedDirectory & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                    workflow.RejectedDirectory = Regex.Replace(workflow.RejectedDirectory & "", Regex.Replace(workflow.RejectedDirectory & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                 End While
                 If Not workflow.Triggers Is Nothing Then
                     For i As Integer = 0 To workflow.Triggers.Count - 1
                         ' Triggers without a type are left unchanged.
                         If (workflow.Triggers(i).Trigger & "") <> "" Then
                             While Regex.IsMatch(workflow.Triggers(i).Data & "", ".*(<" & strOldName & ">).*")
-                                workflow.Triggers(i).Data = Regex.Replace(workflow.Triggers(i).Data & "", Regex.Replace(workflow.Triggers(i).Data & "", ".*(<" & strOldName & ">).*", "$1"), "<" & strNewName & ">")
+                                workflow.Triggers(i).Data = Regex.Replace(workflow.Triggers(i).Data & "", Regex.Replace(workflow.Triggers(i).Data & "", ".*(<" & strOldName & ">).*", "$1", RegexOptions.Singleline), "<" & strNewName & ">")
                             End While
                         End If
                     Next
