@@ -158,7 +158,9 @@ Partial Module modManagerCommon
                     ' OpenSubKey returns Nothing when the key is missing. The call on it then
                     ' throws and is ignored, which leaves Upgrade as Nothing, so the upgrade is
                     ' offered.
-                    Upgrade = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False).GetValue("Upgrade")
+                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, False)
+                        Upgrade = regKey.GetValue("Upgrade")
+                    End Using
                 Catch ex As Exception
                 End Try
                 If Upgrade IsNot Nothing Then
@@ -277,14 +279,18 @@ REDO:
                                 ' Each value is written back as a string. A missing key throws and
                                 ' is ignored, and a missing value is skipped.
                                 Try
-                                    Upgrade = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False).GetValue("AccessControl")
+                                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
+                                        Upgrade = regKey.GetValue("AccessControl")
+                                    End Using
                                     If Upgrade IsNot Nothing Then
                                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", "AccessControl", Upgrade.ToString)
                                     End If
                                 Catch ex As Exception
                                 End Try
                                 Try
-                                    Upgrade = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False).GetValue("AdminPassword")
+                                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", False)
+                                        Upgrade = regKey.GetValue("AdminPassword")
+                                    End Using
                                     If Upgrade IsNot Nothing Then
                                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", "AdminPassword", Upgrade.ToString)
                                     End If
@@ -292,14 +298,18 @@ REDO:
                                 End Try
 
                                 Try
-                                    Upgrade = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("Port")
+                                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                                        Upgrade = regKey.GetValue("Port")
+                                    End Using
                                     If Upgrade IsNot Nothing Then
                                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", "Port", Upgrade.ToString)
                                     End If
                                 Catch ex As Exception
                                 End Try
                                 Try
-                                    Upgrade = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False).GetValue("SecureChannel")
+                                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                                        Upgrade = regKey.GetValue("SecureChannel")
+                                    End Using
                                     If Upgrade IsNot Nothing Then
                                         My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", "SecureChannel", Upgrade.ToString)
                                     End If
