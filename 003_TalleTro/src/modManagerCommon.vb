@@ -245,11 +245,14 @@ Partial Module modManagerCommon
 
             ' A file is deleted once its creation time is more than 24 hours ago. For example, a
             ' file created at 09:00 yesterday goes after 09:00 today, even if it was written to
-            ' since. A file that can't be deleted throws, which skips every later step through the
-            ' Catch.
+            ' since. A file that can't be deleted because it is still in use is left for a later
+            ' run.
             For Each myFile In System.IO.Directory.GetFiles(gInfo.StartupDir & "\" & "Logging.tmp")
                 If New System.IO.FileInfo(myFile).CreationTime.AddDays(1) < Date.Now Then
-                    System.IO.File.Delete(myFile)
+                    Try
+                        System.IO.File.Delete(myFile)
+                    Catch exDelete As System.IO.IOException
+                    End Try
                 End If
             Next
 
