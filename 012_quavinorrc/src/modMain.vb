@@ -43,6 +43,9 @@ Module modMain
     Private wcfRemoteControlHost2 As ServiceHost
     Private server2 As wcfRemoteControl.IwcfRemoteControl
 
+    Private serverFactory As ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)
+    Private serverFactory2 As ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)
+
     ' Mono's WCF lacks the SSL stream security (SslStreamSecurityBindingElement, SslProtocols) and the
     ' CompressionFormat setting, and opens one listener per net.tcp port: there the channels go without the
     ' SSL stream and its certificates, with the default compression, and the file-transfer endpoint ("fs")
@@ -62,6 +65,11 @@ Module modMain
             End If
         Catch ex As Exception
 
+        Finally
+            If Not serverFactory Is Nothing Then serverFactory.Abort()
+            serverFactory = Nothing
+            If Not serverFactory2 Is Nothing Then serverFactory2.Abort()
+            serverFactory2 = Nothing
         End Try
     End Sub
 
@@ -69,6 +77,7 @@ Module modMain
         Try
             Dim identity As System.ServiceModel.EndpointIdentity = If(gMonoWcf, Nothing, System.ServiceModel.EndpointIdentity.CreateX509CertificateIdentity(certCollection.Item(0)))
             Dim ch = New ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)(myCustomBinding, New EndpointAddress(New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService), identity))
+            serverFactory = ch
 
             ch.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
             ch.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
@@ -78,6 +87,8 @@ Module modMain
             server = ch.CreateChannel()
             Return True
         Catch ex As Exception
+            If Not serverFactory Is Nothing Then serverFactory.Abort()
+            serverFactory = Nothing
             Log("[CONNECTSERVER] ERROR: " & ex.Message, LogMessageEnum.eError)
         End Try
         Return False
@@ -87,6 +98,7 @@ Module modMain
         Try
             Dim identity As System.ServiceModel.EndpointIdentity = System.ServiceModel.EndpointIdentity.CreateX509CertificateIdentity(certCollection.Item(0))
             Dim ch = New ChannelFactory(Of wcfRemoteControl.IwcfRemoteControl)(myCustomBinding2, New EndpointAddress(New Uri("net.tcp://localhost:" & lPort & "/" & gInfo.RemoteControlService & "fs"), identity))
+            serverFactory2 = ch
 
             ch.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
             ch.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
@@ -96,6 +108,8 @@ Module modMain
             server2 = ch.CreateChannel()
             Return True
         Catch ex As Exception
+            If Not serverFactory2 Is Nothing Then serverFactory2.Abort()
+            serverFactory2 = Nothing
             Log("[CONNECTSERVER2] ERROR: " & ex.Message, LogMessageEnum.eError)
         End Try
         Return False
@@ -108,6 +122,16 @@ Module modMain
         Public Sub New()
             Logdir = Application.StartupPath & "\Logging"
             AutoStartServices = False
+        End Sub
+    End Class
+
+    Private Class clsClientCertificateValidator
+        Inherits System.IdentityModel.Selectors.X509CertificateValidator
+
+        Public Overrides Sub Validate(ByVal certificate As X509Certificate2)
+            If (certificate Is Nothing) OrElse (Not String.Equals(certificate.Thumbprint, gInfo.CertificateKEY.Replace(" ", ""), StringComparison.OrdinalIgnoreCase)) Then
+                Throw New System.IdentityModel.Tokens.SecurityTokenValidationException("Client certificate is not accepted.")
+            End If
         End Sub
     End Class
 
@@ -285,7 +309,7 @@ Module modMain
                 gRunning = True
                 Dim resetCounter As Integer = 0
                 Do While gRunning
-                    s = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusUnlock")
+                    s = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusUnlock", Nothing)
                     If (Not s Is Nothing) AndAlso (s.ToString <> "") AndAlso ((s.ToString <> "ok") And (s.ToString <> "error")) Then
                         If (server.Task("~IsService~", "unlockuser", Split(s.ToString, MASTER_SEP_7, -1, CompareMethod.Text)(0), Split(s.ToString, MASTER_SEP_7, -1, CompareMethod.Text)(1), Split(s.ToString, MASTER_SEP_7, -1, CompareMethod.Text)(2)) = "1") Then   '>>> User has been unlocked
                             My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, "RemoteStatusUnlock", "ok")
@@ -795,7 +819,6 @@ Module modMain
                                     gConfiguration.AutoStartServices = Regex.Replace(sLine, "(.+)=(.*)", "$2")
                                 ElseIf Regex.Replace(sLine, "(.+)=(.*)", "$1").ToUpper = "LOGDIRECTORY" Then
                                     gConfiguration.Logdir = Regex.Replace(sLine, "(.+)=(.*)", "$2")
-                                    Exit Do
                                 End If
                             End If
                         Loop
@@ -1023,7 +1046,8 @@ Module modMain
                     ' On Mono the single service instance is made here, before calls come: made by the first
                     ' calls, two at once could each make one and leave it not started.
                     wcfRemoteControlHost = If(gMonoWcf, New ServiceModel.ServiceHost(New wcfRemoteControl.wcfRemoteControl), New ServiceModel.ServiceHost(GetType(wcfRemoteControl.wcfRemoteControl)))
-                    wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
+                    wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.Custom
+                    wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.CustomCertificateValidator = New clsClientCertificateValidator()
                     wcfRemoteControlHost.Credentials.ClientCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
 
                     If Not gMonoWcf Then wcfRemoteControlHost.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
@@ -1058,7 +1082,8 @@ Module modMain
                     myCustomBinding2 = New CustomBinding(myCustomBinding2)
 
                     wcfRemoteControlHost2 = New ServiceModel.ServiceHost(GetType(wcfRemoteControl.wcfRemoteControl))
-                    wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.None
+                    wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.CertificateValidationMode = ServiceModel.Security.X509CertificateValidationMode.Custom
+                    wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.CustomCertificateValidator = New clsClientCertificateValidator()
                     wcfRemoteControlHost2.Credentials.ClientCertificate.Authentication.RevocationMode = System.Security.Cryptography.X509Certificates.X509RevocationMode.NoCheck
 
                     If Not gMonoWcf Then wcfRemoteControlHost2.Credentials.ServiceCertificate.SetCertificate(StoreLocation.LocalMachine, StoreName.My, X509FindType.FindByThumbprint, gInfo.CertificateKEY)
@@ -1090,13 +1115,13 @@ Module modMain
                 End If
             Else
                 Log("[LISTENER_START] ERROR: Could not find required certificate for SSL encryprion!", LogMessageEnum.eError)
-                wcfRemoteControlHost.Abort()
-                wcfRemoteControlHost2.Abort()
+                If Not wcfRemoteControlHost Is Nothing Then wcfRemoteControlHost.Abort()
+                If Not wcfRemoteControlHost2 Is Nothing Then wcfRemoteControlHost2.Abort()
             End If
         Catch ex As Exception
             Log("[LISTENER_START] ERROR: " & ex.Message, LogMessageEnum.eNormal)
-            wcfRemoteControlHost.Abort()
-            wcfRemoteControlHost2.Abort()
+            If Not wcfRemoteControlHost Is Nothing Then wcfRemoteControlHost.Abort()
+            If Not wcfRemoteControlHost2 Is Nothing Then wcfRemoteControlHost2.Abort()
         End Try
         Return False
     End Function
