@@ -59,9 +59,9 @@ Public Class monitor_aspx
     End Function
 
     Private Sub __Render__control3(ByVal __w As Global.System.Web.UI.HtmlTextWriter, ByVal parameterContainer As Global.System.Web.UI.Control)
-        ' Writes the configured title straight to the response while the title renders. A missing
+        ' Writes the configured title to the render writer while the title renders. A missing
         ' key yields Nothing, which writes nothing and leaves the title empty.
-        Response.Write(Global.System.Configuration.ConfigurationManager.AppSettings(StringPool.Lookup(2950)))
+        __w.Write(Global.System.Configuration.ConfigurationManager.AppSettings(StringPool.Lookup(2950)))
     End Sub
 
     <System.Diagnostics.DebuggerNonUserCodeAttribute()> _
