@@ -19,6 +19,7 @@ Partial Class frmTriggerSetup
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmTriggerSetup))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonLabel12 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
@@ -61,8 +62,8 @@ Partial Class frmTriggerSetup
         Me.KryptonLabel2 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.txtPassword = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.cmbMailbox, System.ComponentModel.ISupportInitialize).BeginInit()
