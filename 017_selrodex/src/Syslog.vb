@@ -71,6 +71,7 @@ Public Class Syslog
         ' that.
         While gStopped = False
 
+            gRunning = False
             Threading.Thread.Sleep(50)
 
         End While
