@@ -250,12 +250,14 @@ Module modMain
     ''' One backup folder per day, named with day, month and four-digit year. If the folder already
     ''' exists, nothing is copied and no dialog appears, so the several calls in one upgrade produce
     ''' a single backup, taken before the first file is rewritten. Any error, including the one
-    ''' _FileCopy throws after its retries, ends the backup silently and skips the dialog.
+    ''' _FileCopy throws after its retries, is logged, removes the partial backup folder and is
+    ''' passed on to the caller.
     ''' </summary>
     Private Sub BackupConfig()
+        Dim strDirectory As String = ""
         Try
             Dim strBackupDate As String = Date.Now.ToString("ddMMyyyy")
-            Dim strDirectory As String = gInfo.StartupDir & "\.." & "\Config\" & "Backup_upgrade_" & strBackupDate
+            strDirectory = gInfo.StartupDir & "\.." & "\Config\" & "Backup_upgrade_" & strBackupDate
             If Not Directory.Exists(strDirectory) Then
                 Directory.CreateDirectory(strDirectory)
 
@@ -276,6 +278,12 @@ Module modMain
                 frmUpgrade.ShowDialog()
             End If
         Catch ex As Exception
+            LogMessage(">>> Error in BackupConfig:" & ex.Message, True)
+            Try
+                If strDirectory <> "" AndAlso Directory.Exists(strDirectory) Then Directory.Delete(strDirectory, True)
+            Catch exx As Exception
+            End Try
+            Throw
         End Try
     End Sub
 
@@ -363,7 +371,8 @@ Module modMain
             Dim arrCmdLine() As String = System.Environment.GetCommandLineArgs
             For Each strCmdLineElem As String In arrCmdLine
                 ' Arguments have the form -key=value; Split("=")(1) keeps only the text up to a
-                ' second "=". "server:port" is split into server and port.
+                ' second "=", except for the password, which keeps all text after the first "=".
+                ' "server:port" is split into server and port.
                 Dim strKey As String = strCmdLineElem.Split("=")(0)
 
                 Select Case strKey
@@ -376,7 +385,7 @@ Module modMain
                     Case "-username"
                         myForm.username = strCmdLineElem.Split("=")(1)
                     Case "-password"
-                        myForm.password = strCmdLineElem.Split("=")(1)
+                        myForm.password = strCmdLineElem.Split(New Char() {"="c}, 2)(1)
                     Case "-servertype"
                         myForm.serverType = strCmdLineElem.Split("=")(1)
                 End Select
@@ -857,7 +866,7 @@ Module modMain
                 mProces.StartInfo.FileName = Application.StartupPath & "\InstallUtil.exe"
                 mProces.StartInfo.Arguments = "/u " & """" & strServicePath & """"
                 mProces.StartInfo.WindowStyle = ProcessWindowStyle.Hidden
-                File.WriteAllText("c:\u.txt", mProces.StartInfo.FileName & " " & mProces.StartInfo.Arguments)
+                LogMessage(mProces.StartInfo.FileName & " " & mProces.StartInfo.Arguments)
                 mProces.Start()
                 mProces.WaitForExit(30000)
                 If Not mProces.HasExited Then
@@ -891,7 +900,7 @@ Module modMain
                 ' match, e.g. ":RPC:" is not found in ":RPCSS:LANMANWORKSTATION:". A service with
                 ' no dependencies is left as it is, because Any is False on an empty list.
                 If srvList.Any(Function(myService As ServiceController) Not ":RPCSS:LANMANWORKSTATION:".Contains(":" & myService.ServiceName.ToUpper & ":")) Then
-                    RunProces("sc", "config " & strServiceName & " depend=rpcss/lanmanworkstation")
+                    RunProces("sc", "config " & strServiceName & " depend= rpcss/lanmanworkstation")
                 End If
             End With
 
@@ -906,7 +915,7 @@ Module modMain
 
                     Dim srvList As ServiceController() = .ServicesDependedOn
                     If srvList.Any(Function(myService As ServiceController) Not ":RPCSS:LANMANWORKSTATION:".Contains(":" & myService.ServiceName.ToUpper & ":")) Then
-                        RunProces("sc", "config " & strServiceName & " depend=rpcss/lanmanworkstation")
+                        RunProces("sc", "config " & strServiceName & " depend= rpcss/lanmanworkstation")
                     End If
                 End With
 
@@ -1205,8 +1214,8 @@ Module modMain
         Try
             ' Each value must be double-quoted on the raw command line, as -LoginURL="...";
             ' LogoutURL may be given as empty quotes.
-            Dim mURL As String = Regex.Replace(Command(), ".*-LoginURL=""([^""]+).*", "$1", RegexOptions.IgnoreCase)
-            Dim mLogoutURL As String = Regex.Replace(Command(), ".*-LogoutURL=""([^""]*).*", "$1", RegexOptions.IgnoreCase)
+            Dim mURL As String = Regex.Match(Command(), ".*-LoginURL=""([^""]+).*", RegexOptions.IgnoreCase).Groups(1).Value
+            Dim mLogoutURL As String = Regex.Match(Command(), ".*-LogoutURL=""([^""]*).*", RegexOptions.IgnoreCase).Groups(1).Value
 
             ErrorText = Regex.Replace(Command(), ".*-ErrorText=""([^""]+).*", "$1", RegexOptions.IgnoreCase)
 
@@ -1236,6 +1245,7 @@ Module modMain
                     Thread.Sleep(1000)
 
                     If mLogoutURL <> "" Then
+                        Dim nLoginCode As Integer = retCode
                         bDone = False
                         myBrowser.Navigate(mLogoutURL)
 
@@ -1244,6 +1254,7 @@ Module modMain
 
                             Threading.Thread.Sleep(50)
                         Loop
+                        retCode = nLoginCode
                     End If
                 End If
             End If
@@ -1252,7 +1263,7 @@ Module modMain
 
             retCode = -1
         Finally
-            myBrowser.Dispose()
+            If myBrowser IsNot Nothing Then myBrowser.Dispose()
 
             WebLoginTest = retCode
         End Try
