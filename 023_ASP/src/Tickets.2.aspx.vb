@@ -127,7 +127,7 @@ Partial Public Class Tickets
                             cmbTickets.Text = item.Text
                             LoadTicket(item.Text)
                         Else
-                            ShowMessage(A.R.B(1579) & Request.QueryString(A.R.B(1566)) & A.R.B(1596), A.R.B(1659), True)
+                            ShowMessage(A.R.B(1579) & Server.HtmlEncode(Request.QueryString(A.R.B(1566))) & A.R.B(1596), A.R.B(1659), True)
                         End If
                     End If
                 End If
@@ -215,14 +215,17 @@ Partial Public Class Tickets
                 ' user's own list.
                 If ConfigurationManager.AppSettings("TicketMode") = "Dynamic" Then
                     LogDebug("Tickets search by CompaniesIn: " & Session("CompaniesIn") & "|")
-                    Dim dirEntry As New System.DirectoryServices.DirectoryEntry("LDAP://" & ConfigurationManager.AppSettings("LDAP_Domain"))
+                    Using dirEntry As New System.DirectoryServices.DirectoryEntry("LDAP://" & ConfigurationManager.AppSettings("LDAP_Domain"))
 
                     Dim strLookup As String = "(&(objectCategory=User)(samaccountname=" & Session("CompaniesIn") & "))"
-                    Dim dirSearch As New System.DirectoryServices.DirectorySearcher(dirEntry, strLookup)
+                    Using dirSearch As New System.DirectoryServices.DirectorySearcher(dirEntry, strLookup)
                     If dirSearch IsNot Nothing Then
                         ' Each value of the multi-valued adminDescription attribute is looked up
                         ' as a further EntityIDsUser key, and its tickets are added to the list.
-                        For Each strLine As String In dirSearch.FindOne().GetDirectoryEntry().Properties.Item("adminDescription")
+                        Dim dirResult As System.DirectoryServices.SearchResult = dirSearch.FindOne()
+                        If dirResult IsNot Nothing Then
+                        Using dirFound As System.DirectoryServices.DirectoryEntry = dirResult.GetDirectoryEntry()
+                        For Each strLine As String In dirFound.Properties.Item("adminDescription")
 
                             'Legacy mapping uses old company codes. Fix here
                             Dim strAdminDescription As String = Regex.Replace(strLine, "bigpartners|bidcomb", "581CCA3D", RegexOptions.IgnoreCase)
@@ -241,7 +244,11 @@ Partial Public Class Tickets
                             End If
                             If RdrData IsNot Nothing Then RdrData.Close()
                         Next
+                        End Using
+                        End If
                     End If
+                    End Using
+                    End Using
 
                 End If
                 LogDebug("Set Tickets list from Job as: " & Tickets & "|")
@@ -345,9 +352,9 @@ Partial Public Class Tickets
             crypto.GetNonZeroBytes(data)
             Dim result As New StringBuilder(size)
             For Each b As Byte In data
-                ' The index is b Mod 35, so it runs from 0 to 34. For example, byte 200 gives 200
-                ' Mod 35 = 25, which selects "z".
-                result.Append(chars(b Mod (chars.Length - 1)))
+                ' The index is b Mod 36, so it runs from 0 to 35. For example, byte 200 gives 200
+                ' Mod 36 = 20, which selects "u".
+                result.Append(chars(b Mod chars.Length))
             Next
             key = result.ToString()
         Catch ex As Exception
