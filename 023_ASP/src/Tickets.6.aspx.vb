@@ -89,7 +89,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While
@@ -107,7 +107,7 @@ Partial Public Class Tickets
                             mySqlDataReader = myCommand.ExecuteReader()
                             Dim fld_val As String
                             While mySqlDataReader.Read()
-                                fld_val = mySqlDataReader(Regex.Replace(Replace(tList.Attributes("ivalue"), ".+}", ""), "\{.+", "")).ToString().Trim()
+                                fld_val = mySqlDataReader(0).ToString().Trim()
                                 If Not (fld_val = "") Then
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
