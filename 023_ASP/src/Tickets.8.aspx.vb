@@ -73,7 +73,7 @@ Partial Public Class Tickets
     End Sub
 
     Private Sub downloadFile_Click(ByVal sender As Object, ByVal e As EventArgs)
-        SendFile(sender.GetValue("value"))
+        SendFile(DirectCast(sender, Button).Attributes("value"))
     End Sub
 
     Protected Sub gridFiles_ItemContentCreated(ByVal sender As Object, ByVal e As ComponentArt.Web.UI.GridItemContentCreatedEventArgs) Handles gridFiles.ItemContentCreated
