@@ -122,7 +122,7 @@ Partial Public Class Tickets
                 If ConfigurationManager.AppSettings("FirstColumnWidth").ToUpper = "AUTO" Then
                     cellContainer.Attributes.Add("style", "padding:0px 10px 0px 5px")
                 Else
-                    cellContainer.Attributes.Add("style", "padding:0px 10px 0px 5px" & ConfigurationManager.AppSettings("FirstColumnWidth"))
+                    cellContainer.Attributes.Add("style", "padding:0px 10px 0px 5px;width:" & ConfigurationManager.AppSettings("FirstColumnWidth") & "px")
                 End If
 
 
@@ -156,7 +156,7 @@ Partial Public Class Tickets
                                 objConn = New SqlConnection(ConfigurationManager.ConnectionStrings("ticketing").ConnectionString)
                                 objConn.Open()
 
-                                Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; SELECT " & Regex.Replace(Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1), "Top \d+ ", ""), objConn)
+                                Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; " & Regex.Replace(Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1), "Top \d+ ", ""), objConn)
                                 objReader = objComm.ExecuteReader()
 
                                 While objReader.Read()
@@ -197,7 +197,7 @@ Partial Public Class Tickets
                         End If
 
 
-                        If Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
+                        If Split(schemaRowItem, "#", -1, CompareMethod.Text)(1).Contains(";RequiredValidator=") AndAlso Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
                             txt.Attributes.Add("ValueData", Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1))
                         Else
                             txt.Attributes.Add("ValueData", txt.Text)
@@ -231,7 +231,7 @@ Partial Public Class Tickets
                             dataFormat = Split(schemaRowItem, "#", -1, CompareMethod.Text)(4)
                         Else
                             dataFormat = Split(schemaRowItem, "#", -1, CompareMethod.Text)(4).Substring(0, 1)
-                            If Split(schemaRowItem, "#", -1, CompareMethod.Text)(4).Substring(1, 1) = "true" Then
+                            If CBool(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4).Substring(1, 1)) Then
                                 txt.TextMode = TextBoxMode.Password
                             End If
                         End If
@@ -240,7 +240,7 @@ Partial Public Class Tickets
                             txt.Text = Request.QueryString(keyName).ToString()
                         End If
 
-                        If dataFormat = "true" Then
+                        If CBool(dataFormat) Then
                             txt.Attributes.Add("style", "width:150px;height:21px; padding-top:0px;padding-bottom:0px;padding-left:0px;padding-right:0px;" & txtCarry)
                             cellContainer.Controls.Add(txt)
 
@@ -354,7 +354,7 @@ Partial Public Class Tickets
                             objConn = New SqlConnection(ConfigurationManager.ConnectionStrings("ticketing").ConnectionString)
                             objConn.Open()
 
-                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; SELECT " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
+                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
                             objReader = objComm.ExecuteReader()
 
                             While objReader.Read()
@@ -470,7 +470,7 @@ Partial Public Class Tickets
                             objConn = New SqlConnection(ConfigurationManager.ConnectionStrings("ticketing").ConnectionString)
                             objConn.Open()
 
-                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; SELECT " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
+                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
                             objReader = objComm.ExecuteReader()
 
                             While objReader.Read()
@@ -633,7 +633,7 @@ Partial Public Class Tickets
                             objConn = New SqlConnection(ConfigurationManager.ConnectionStrings("ticketing").ConnectionString)
                             objConn.Open()
 
-                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; SELECT " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
+                            Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; " & Regex.Replace(Split(schemaRowItem, "#", -1, CompareMethod.Text)(4), "Top \d+ ", ""), objConn)
                             objReader = objComm.ExecuteReader()
 
                             While objReader.Read()
@@ -812,12 +812,14 @@ Partial Public Class Tickets
                         pnlContainer.ID = "pnlSelectedFiles" & cnt.ToString()
                         pnlContainer.CssClass = "pnlSelectedFiles"
                         pnlContainer.EnableViewState = True
+                        cellContainer.Controls.Add(pnlContainer)
                         cnt += 1
 
                         pnl2Container = New Panel()
                         pnl2Container.ID = "pnlUpdateSelectedFiles" & cnt.ToString()
                         pnl2Container.CssClass = "pnlUpdateSelectedFiles"
                         pnl2Container.EnableViewState = True
+                        cellContainer.Controls.Add(pnl2Container)
                         cnt += 1
 
                     Case "MultiLineText"
@@ -852,7 +854,7 @@ Partial Public Class Tickets
                                 objConn = New SqlConnection(ConfigurationManager.ConnectionStrings("ticketing").ConnectionString)
                                 objConn.Open()
 
-                                Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; SELECT " & Regex.Replace(Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1), "Top \d+ ", ""), objConn)
+                                Dim objComm As New SqlCommand("DECLARE @uid varchar(50); DECLARE @sid bigint; " & Regex.Replace(Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1), "Top \d+ ", ""), objConn)
                                 objReader = objComm.ExecuteReader()
 
                                 While objReader.Read()
