@@ -64,7 +64,7 @@ Partial Class Tickets
             com.Parameters.AddWithValue("@ticket_interactive", If(CObj(ticketInteractive), DBNull.Value))
             com.Parameters.AddWithValue("@ticket_data", If(CObj(ticketData), DBNull.Value))
             ' Sent as text with minute precision, so seconds are dropped.
-            com.Parameters.AddWithValue("@ticket_date", Format(Now(), "MM/dd/yyyy hh:mm"))
+            com.Parameters.AddWithValue("@ticket_date", Format(Now(), "MM/dd/yyyy HH:mm"))
             com.Parameters.AddWithValue("@owner_login_id", If(Session("user_id"), DBNull.Value))
             Dim intRecordsAffected As Integer = com.ExecuteNonQuery()
 
