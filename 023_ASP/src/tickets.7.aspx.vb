@@ -197,7 +197,7 @@ Partial Public Class Tickets
                     .ClearHeaders()
                     .ClearContent()
                     .ContentType = GetMimeType(System.IO.Path.GetExtension(fi.Name))
-                    .AddHeader("content-disposition", "inline; attachement; filename=""" & System.IO.Path.GetFileName(fi.FullName) & """")
+                    .AddHeader("content-disposition", "attachment; filename=""" & System.IO.Path.GetFileName(fi.FullName) & """")
                     .AddHeader("Content-Length", fi.Length.ToString())
                     .AddHeader("Connection", "close")
                     ' Flush sends the headers before TransmitFile streams the body.
@@ -208,8 +208,10 @@ Partial Public Class Tickets
                     .End()
                 End With
             End If
+        Catch tae As System.Threading.ThreadAbortException
+            Throw
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Error downloading file", True)
         End Try
     End Sub
 
