@@ -106,7 +106,8 @@ Partial Public Class Search
             osqlConnection = New SqlConnection(ConfigurationManager.ConnectionStrings(CrossCutter.N.B(372)).ConnectionString)
             osqlConnection.Open()
 
-            osqlCommand = New SqlCommand(CrossCutter.N.B(940) + e.Item(CrossCutter.N.B(1015)).ToString(), osqlConnection)
+            osqlCommand = New SqlCommand(CrossCutter.N.B(940) + "@ItemKey", osqlConnection)
+            osqlCommand.Parameters.AddWithValue("@ItemKey", e.Item(CrossCutter.N.B(1015)).ToString())
             osqlDataReader = osqlCommand.ExecuteReader()
 
             If (osqlDataReader.Read()) Then
@@ -119,12 +120,12 @@ Partial Public Class Search
                     Case Else
                         lblHotfolder.Text = CrossCutter.N.B(1165)
                 End Select
-                ssqlStatement = Regex.Replace((osqlDataReader(CrossCutter.N.B(1172)) & ""), CrossCutter.N.B(1203) + Regex.Escape(txtFind.Text) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblWorkflowName.Text = Replace((osqlDataReader(CrossCutter.N.B(1172)) & ""), txtFind.Text, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
-                ssqlStatement = Regex.Replace((osqlDataReader(CrossCutter.N.B(1360)) & ""), CrossCutter.N.B(1203) + Regex.Escape(txtFind.Text) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblCommands.Text = Replace((osqlDataReader(CrossCutter.N.B(1360)) & ""), txtFind.Text, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
-                ssqlStatement = Regex.Replace((osqlDataReader(CrossCutter.N.B(1383)) & ""), CrossCutter.N.B(1203) + Regex.Escape(txtFind.Text) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblComments.Text = Replace((osqlDataReader(CrossCutter.N.B(1383)) & ""), txtFind.Text, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblWorkflowName.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblCommands.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblComments.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
                 panelResult.Visible = True
             End If
         Catch ex As Exception
