@@ -72,7 +72,7 @@ Class DatabaseORACLE
 			If tableName = "" Then
 				SchemaColumns = dbCon.GetSchema("Columns")
 			Else
-				SchemaColumns = dbCon.GetSchema("Columns", New String() {Nothing, Nothing, tableName, Nothing})
+				SchemaColumns = dbCon.GetSchema("Columns", New String() {Nothing, tableName, Nothing})
 			End If
 		End Get
 	End Property
@@ -153,12 +153,16 @@ Class DatabaseORACLE
 	Public Sub CommitTransaction()
 		Try
 			dbTrans.Commit()
+			dbTrans.Dispose()
+			dbTrans = Nothing
 		Catch eox As Exception
 			lErrorMessage = eox.Message
+			Throw
+		Finally
+			' The flag is cleared even when the commit throws. The message is also left in
+			' ErrorMessage.
+			lTransaction = False
 		End Try
-		' The flag is cleared even when the commit throws. The message is left in
-		' ErrorMessage.
-		lTransaction = False
 	End Sub
 
 	Public Sub RollbackTransaction()
@@ -167,6 +171,10 @@ Class DatabaseORACLE
 		Catch eox As Exception
 			lErrorMessage = eox.Message
 		End Try
+		If Not dbTrans Is Nothing Then
+			dbTrans.Dispose()
+			dbTrans = Nothing
+		End If
 		lTransaction = False
 	End Sub
 
@@ -304,13 +312,14 @@ Class DatabaseORACLE
 	Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
 		' Connect to a server and run a stored procedure. That
 		' is, it uses a Command object.
+		Dim dbCmd As OracleCommand = Nothing
 		Try
 			' set transaction containers
 			lLastTimeDuration = 0
 			Dim dateFirst As Date = Now
 			Dim dateLast As TimeSpan
 			' set database objects
-			Dim dbCmd As New OracleCommand(colSPname, dbCon)
+			dbCmd = New OracleCommand(colSPname, dbCon)
 			dbCmd.CommandType = Data.CommandType.StoredProcedure
 			Dim lsType As String
 			' add parameters
@@ -348,7 +357,7 @@ Class DatabaseORACLE
 								dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
 							Case "Numeric"
 								dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
-							Case "VarChar"
+							Case "VarChar", "Varchar2"
 								dbCmd.Parameters(colName(i)).Value = colValue(i)
 						End Select
 					End If
@@ -365,7 +374,7 @@ Class DatabaseORACLE
 			For i As Integer = 0 To (colDirection.Length - 1)
 				If colDirection(i) = "Output" Then
 					LogMessage("output parameter " & colName(i) & "=" & dbCmd.Parameters(colName(i)).Value.ToString(), LogMessageEnum.eNormal, dbAutoLog)
-					SetUserVar(colVariable(i), CStr(dbCmd.Parameters(colName(i)).Value))
+					SetUserVar(colVariable(i), dbCmd.Parameters(colName(i)).Value.ToString())
 				End If
 			Next
 		Catch eox As Exception
@@ -373,6 +382,9 @@ Class DatabaseORACLE
 			Return False
 		Finally
 			gLastAffectedRecordsCount = lAffectedRecords
+			If Not dbCmd Is Nothing Then
+				dbCmd.Dispose()
+			End If
 		End Try
 		Return True
 	End Function
