@@ -243,11 +243,11 @@ Imports System.Text.RegularExpressions
                         lCurrentSchema.TableName = CheckFixSchemaName(lCurrentSchema.TableName)
 
                         Do Until oSICRreader.EndOfStream
+                            ' A section ends at a blank line or at the next header. The next
+                            ' header is left unread, so the outer loop sees it and loads that
+                            ' section.
+                            If oSICRreader.Peek = AscW("["c) Then Exit Do
                             strLine = oSICRreader.ReadLine
-                            ' A section ends at a blank line or at the next header. A header that
-                            ' ends it here has already been read, so the outer loop never sees it
-                            ' and that next section is not loaded; sections need a blank line
-                            ' between them.
                             If (strLine = "") Or (Regex.IsMatch(strLine, "^\[")) Then
                                 Exit Do
                             End If
@@ -276,13 +276,13 @@ Imports System.Text.RegularExpressions
 
                                     ' Column entries look like "ColN=name type Width size". The
                                     ' name is token 0, the type is token 1 and the size is read
-                                    ' from token 3. With fewer than three tokens the size defaults
+                                    ' from token 3. With fewer than four tokens the size defaults
                                     ' to 1.
                                     If Left(strItem, 3).ToUpper = "COL" Then
                                         Dim lColum As New clsColumn
                                         lColum.colName = strValue.Split(" ")(0)
                                         lColum.colDataType = strValue.Split(" ")(1)
-                                        If strValue.Split(" ").Length >= 3 Then
+                                        If strValue.Split(" ").Length >= 4 Then
                                             ' The size is the fourth token: "Amount Float Width
                                             ' 10" gives 10.
                                             lColum.colDataSize = Integer.Parse(strValue.Split(" ")(3))
@@ -505,11 +505,11 @@ Imports System.Text.RegularExpressions
                                     Case "CURRENCY" : If IsNumeric(strColumns(lColumnNum)) Then lNewRow(lCol.colName) = Single.Parse(Trim(strColumns(lColumnNum)))
                                     Case "INTEGER" : If IsNumeric(strColumns(lColumnNum)) Then lNewRow(lCol.colName) = Int32.Parse(Trim(strColumns(lColumnNum)))
                                     Case "DATE" : If IsDate(strColumns(lColumnNum)) Then lNewRow(lCol.colName) = Convert.ToDateTime(Trim(strColumns(lColumnNum)))
-                                    ' BIT and BYTE are converted without a check. A blank or
+                                    ' BIT and BYTE are set only when the field is not blank. An
                                     ' invalid value throws and fails the whole import through the
                                     ' outer Catch.
-                                    Case "BIT" : lNewRow(lCol.colName) = Convert.ToBoolean(Trim(strColumns(lColumnNum)))
-                                    Case "BYTE" : lNewRow(lCol.colName) = Convert.ToByte(Trim(strColumns(lColumnNum)))
+                                    Case "BIT" : If Trim(strColumns(lColumnNum)) <> "" Then lNewRow(lCol.colName) = Convert.ToBoolean(Trim(strColumns(lColumnNum)))
+                                    Case "BYTE" : If Trim(strColumns(lColumnNum)) <> "" Then lNewRow(lCol.colName) = Convert.ToByte(Trim(strColumns(lColumnNum)))
                                     Case "LONGCHAR" : lNewRow(lCol.colName) = strColumns(lColumnNum)
                                     Case "SHORT" : If IsNumeric(strColumns(lColumnNum)) Then lNewRow(lCol.colName) = Int16.Parse(Trim(strColumns(lColumnNum)))
                                     Case "SINGLE" : If IsNumeric(strColumns(lColumnNum)) Then lNewRow(lCol.colName) = Single.Parse(Trim(strColumns(lColumnNum)))
@@ -548,13 +548,14 @@ Imports System.Text.RegularExpressions
             For Each lDT As DataTable In lDataSet.Tables
 
                 For Each lCurrentSchema In cSchemaInfo
-                    If lCurrentSchema.TableName = lDT.TableName Then
+                    If lCurrentSchema.TableName.ToUpper = lDT.TableName.ToUpper Then
                         Exit For
                     End If
                 Next
 
-                ' A table with no rows is skipped, so its file is neither deleted nor emptied.
-                If lDT.Rows.Count > 0 Then
+                ' A table with no rows is skipped only when its file does not exist, so an emptied
+                ' table leaves an empty file.
+                If lDT.Rows.Count > 0 OrElse FileExists(lSchemaFolder & "\" & lDT.TableName & ".txt") Then
                     If FileExists(lSchemaFolder & "\" & lDT.TableName & ".txt") Then
                         File.Delete(lSchemaFolder & "\" & lDT.TableName & ".txt")
                     End If
@@ -683,6 +684,9 @@ Imports System.Text.RegularExpressions
                 ElseIf Regex.IsMatch(sqlQuery & " ", "^update ([^ ]+) .*", RegexOptions.IgnoreCase) Then
                     lColl.Add(Regex.Replace(sqlQuery & " ", "^update ([^ ]+) .*", "$1", RegexOptions.IgnoreCase))
                     LogMessage(" • found tablename [" & Regex.Replace(sqlQuery & " ", "^update ([^ ]+) .*", "$1", RegexOptions.IgnoreCase) & "]", LogMessageEnum.eNormal, True)
+                ElseIf Regex.IsMatch(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", RegexOptions.IgnoreCase) Then
+                    lColl.Add(Regex.Replace(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", "$1", RegexOptions.IgnoreCase))
+                    LogMessage(" • found tablename [" & Regex.Replace(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", "$1", RegexOptions.IgnoreCase) & "]", LogMessageEnum.eNormal, True)
                 Else
                     lErrorMessage = "[Query] Could not parse tablename(s) from query!"
                     Return False
@@ -716,11 +720,12 @@ Imports System.Text.RegularExpressions
 
                     Next
 
+                    RemoveHandler DsCommand.Print, AddressOf dsCommandWriteline
                     AddHandler DsCommand.Print, AddressOf dsCommandWriteline
 
                     ' Anything that does not start with SELECT, after leading spaces, is run as a
                     ' write. ExportDatabase then rewrites the text file of every loaded table that
-                    ' has rows.
+                    ' has rows or an existing file.
                     If Not Regex.IsMatch(sqlQuery, "^([ ]*)(?i:select)") Then
                         ' UPDATE, INSERT, DELETE
                         lIsNonquery = True
@@ -767,6 +772,7 @@ Imports System.Text.RegularExpressions
 
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
+            Return False
         Finally
             ' Runs on every exit, including early returns and exceptions. lAffectedRecords is not
             ' reset at the start, so it can still hold the count from an earlier query.
