@@ -27,7 +27,9 @@ Partial Module modCommonAll
     ''' <summary>
     ''' Rewrites files still using the old separator tokens. "0" checks accounts.dat, servers.dat
     ''' and every Config\*.ini; "-1" checks otherFilename and may prompt; any other value checks the
-    ''' dInstance ini and the shared ini. Only a Cancel in the prompt gives False.
+    ''' dInstance ini and the shared ini. A Cancel in the prompt, a closed save dialog, or a failed
+    ''' read or write of accounts.dat or servers.dat gives False. A failed write of one ini leaves
+    ''' that file as it is, and the other files are still converted.
     ''' </summary>
     Friend Function CheckUpdateConfiguration(Optional ByVal myInstance As String = "0", Optional ByVal otherFilename As String = "", Optional bSilent As Boolean = False) As Boolean
         Try
@@ -77,12 +79,12 @@ Partial Module modCommonAll
                         For Each s As String In tok
                             If s.StartsWith("; CFGV") Then
                                 ' pos 7 contains the actual version number
-                                inifile = Regex.Replace(s, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                inifile = Regex.Replace(s, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                 Exit For
                             End If
                         Next
                         ' A file with no "; CFGV" line keeps the value "1" and is converted. A
-                        ' marker line sets a different value and stops it being converted again.
+                        ' marker line sets its version digit, and only "1" is converted again.
                         If inifile = "1" Then
                             UpdateConfigToV2(st, tmpstr)
                         End If
@@ -99,7 +101,7 @@ Partial Module modCommonAll
                         For Each s As String In tok
                             If s.StartsWith("; CFGV") Then
                                 ' pos 7 contains the actual version number
-                                inifile = Regex.Replace(s, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                inifile = Regex.Replace(s, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                 Exit For
                             End If
                         Next
@@ -111,8 +113,8 @@ Partial Module modCommonAll
                                     Return False
                                 ElseIf myresult = DialogResult.No Then
                                     ' Continue Do shows the save dialog again when the user picks
-                                    ' the source file. Closing the dialog without a name leaves
-                                    ' the loop, and the source file is converted in place.
+                                    ' the source file. Closing the dialog without a name returns
+                                    ' False and leaves the source file as it is.
                                     Do
                                         Using ofd As New SaveFileDialog
                                             With ofd
@@ -130,6 +132,8 @@ Partial Module modCommonAll
                                                     _FileCopy(otherFilename, .FileName, True)
                                                     otherFilename = .FileName
                                                     gInifile = .FileName
+                                                Else
+                                                    Return False
                                                 End If
                                             End With
                                         End Using
@@ -153,7 +157,7 @@ Partial Module modCommonAll
                         For Each s As String In tok
                             If s.StartsWith("; CFGV") Then
                                 ' pos 7 contains the actual version number
-                                inifile = Regex.Replace(s, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                inifile = Regex.Replace(s, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                 Exit For
                             End If
                         Next
@@ -174,7 +178,7 @@ Partial Module modCommonAll
                         For Each s As String In tok
                             If s.StartsWith("; CFGV") Then
                                 ' pos 7 contains the actual version number
-                                inifile = Regex.Replace(s, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                inifile = Regex.Replace(s, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                 Exit For
                             End If
                         Next
@@ -187,8 +191,10 @@ Partial Module modCommonAll
             End If
 
         Catch ex As Exception
+            Return False
         End Try
-        ' Every exception is caught without action, so a failed read or write still returns True.
+        ' A failed read, or a failed write of accounts.dat or servers.dat, is caught above and
+        ' returns False.
         Return True
     End Function
     ''' <summary>
@@ -231,11 +237,12 @@ Partial Module modCommonAll
 
     ''' <summary>
     ''' Reverses the mapping of UpdateConfigToV2. It reads the raw file rather than going through
-    ''' GetDecrypted, and it leaves the CFGV2 header lines in place.
+    ''' GetDecrypted, and it removes the CFGV marker line so the file can be converted again.
     ''' </summary>
     Friend Sub UpdateConfigToV1(ByVal strFilename As String)
         Try
             Dim str As String = IO.File.ReadAllText(strFilename, Text.Encoding.Default)
+            str = Regex.Replace(str, "^; CFGV.*\r?\n", "", RegexOptions.Multiline)
 
             str = Replace(str, MASTER_SEP_1, ")L(")
             str = Replace(str, MASTER_SEP_2, "]~[")
