@@ -145,6 +145,7 @@ Public Sub CommitTransaction()
     End Try
     ' The flag is cleared even when Commit failed.
     lTransaction = False
+    dbTrans = Nothing
 End Sub
 
 Public Sub RollbackTransaction()
@@ -155,6 +156,7 @@ Public Sub RollbackTransaction()
         lErrorMessage = ex.Message
     End Try
     lTransaction = False
+    dbTrans = Nothing
 End Sub
 
 Public Function Open() As Boolean
@@ -232,14 +234,15 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
     Dim tNow As DateTime
     Try
         lLastTimeDuration = 0
+        lAffectedRecords = 0
         tNow = Now
 
         lIsNonquery = False
 
         dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 
-        ' The path is chosen by dbTrans, not by lTransaction. Open resets dbTrans, while Commit
-        ' and Rollback only clear the flag.
+        ' The path is chosen by dbTrans, not by lTransaction. Open, Commit and Rollback reset
+        ' dbTrans.
         If dbTrans Is Nothing Then
             'no transaction is being used, so:
             Dim theResultDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
@@ -263,8 +266,11 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
             dbAdapter.SelectCommand = New MySqlCommand(sqlQuery, dbCon)
             dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
             dbAdapter.SelectCommand.Transaction = dbTrans
-            ' Fill returns the number of rows added to the dataset.
-            lAffectedRecords = dbAdapter.Fill(dbDataset)
+            ' RecordsAffected is read before Load consumes the reader, as in the path above.
+            dbRecordset = dbAdapter.SelectCommand.ExecuteReader
+            lAffectedRecords = dbRecordset.RecordsAffected
+            dbDataset.Load(dbRecordset, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+            If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
 
             'change datatable name
             If dbDataset.Tables.Count > 0 Then
@@ -277,13 +283,14 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
         If lAffectedRecords < 0 Then lAffectedRecords = 0
 
         'set duration
-        lLastTimeDuration = Now.Subtract(tNow).Minutes * 60000 + Now.Subtract(tNow).Seconds * 1000 + Now.Subtract(tNow).Milliseconds
+        Dim tDuration As TimeSpan = Now.Subtract(tNow)
+        lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
     Catch ex As Exception
         lErrorMessage = "[Query] " & ex.Message 'return error
         Return False
     Finally
         ' This runs on failure as well, so the global receives whatever lAffectedRecords holds
-        ' here. That is the previous call's count if the error came before it was set.
+        ' here. That is zero if the error came before it was set.
         gLastAffectedRecordsCount = lAffectedRecords
         If Not dbRecordset Is Nothing Then
             dbRecordset.Close()
@@ -338,6 +345,10 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
                 ' False.
                 If colType(x) = "Int" Then
                     dbTmptype = MySqlDbType.Int32
+                ElseIf colType(x) = "Char" Then
+                    dbTmptype = MySqlDbType.String
+                ElseIf colType(x) = "Numeric" Then
+                    dbTmptype = MySqlDbType.Decimal
                 Else
                     dbTmptype = [Enum].Parse(GetType(MySqlDbType), colType(x))
                 End If
@@ -383,7 +394,7 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
             ' Output values are copied into the user variable named at the same index.
             If colDirection(x) = "Output" Then
                 LogMessage("output parameter " & colName(x) & "=" & dbCMD.Parameters.Item(colName(x)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-                SetUserVar(colVariable(x), CStr(dbCMD.Parameters.Item(colName(x)).Value))
+                SetUserVar(colVariable(x), CStr(If(IsDBNull(dbCMD.Parameters.Item(colName(x)).Value), "", dbCMD.Parameters.Item(colName(x)).Value)))
             End If
         Next
     Catch ex As Exception
