@@ -173,6 +173,7 @@ Partial Module modCommonDaemons
                                         File.Delete(strDesitnationFilename)
                                     Else
                                         LogMessage(">>> ERROR: Destination file exists and OVERWRITE=off!", LogMessageEnum.eError, True)
+                                        riInfo.FileByteStream.Close()
                                         Continue For
                                     End If
                                 End If
@@ -193,6 +194,7 @@ Partial Module modCommonDaemons
                                         bytesRead = riInfo.FileByteStream.Read(Buffer, 0, Buffer.Length)
                                     End While
                                 End Using
+                                riInfo.FileByteStream.Close()
                                 'Calculate download-time and KBps
                                 dEndtime = Now
                                 Dim lngDownloadTime As Integer = DateDiff(DateInterval.Second, dStarttime, dEndtime)
