@@ -419,6 +419,7 @@ Partial Module modCommonDaemons
     Private Function ADgroupContainsUser(userPath As String, groupPath As String) As Boolean
 
         Dim l__Result As Boolean = False
+        Dim t__userContext As DirectoryServices.AccountManagement.PrincipalContext = Nothing
 
         Try
 
@@ -447,7 +448,7 @@ Partial Module modCommonDaemons
                 End If
             Next
 
-            Dim t__user As DirectoryServices.AccountManagement.UserPrincipal = GetUserPrincipal(userPath, "", strDC, lUsername, lPassword)
+            Dim t__user As DirectoryServices.AccountManagement.UserPrincipal = GetUserPrincipal(userPath, "", strDC, lUsername, lPassword, t__userContext)
             ' The group is searched by the value of its first CN=, e.g. "Admins" from the path
             ' above. Any text before "CN=" stays in the result.
             Dim t__group As DirectoryServices.AccountManagement.GroupPrincipal = GetGroupPrincipal(System.Text.RegularExpressions.Regex.Replace(groupPath, "(CN=)([^,]*).*", "$2", RegexOptions.IgnoreCase), "", strDC, lUsername, lPassword)
@@ -472,6 +473,10 @@ Partial Module modCommonDaemons
             If Not ex.Message.Trim = "" Then
                 LogMessage(">>> ERROR in ADgroupContainsUser: " & ex.Message, LogMessageEnum.eError, True)
             End If
+        Finally
+            ' The context holds the directory bind. It is released through IDisposable, which the
+            ' stand-in context (stubs/) does not implement.
+            If TypeOf t__userContext Is IDisposable Then DirectCast(t__userContext, IDisposable).Dispose()
         End Try
 
         Return l__Result
@@ -480,28 +485,31 @@ Partial Module modCommonDaemons
 
     ''' <summary>
     ''' An empty strContainer searches the whole domain. An empty lUsername binds with the process
-    ''' credentials. Any failure is logged and returns Nothing.
+    ''' credentials. Any failure is logged and returns Nothing. The context it binds with is
+    ''' handed back in l__Context, for the caller to release.
     ''' </summary>
-    Private Function GetUserPrincipal(strIdentity As String, strContainer As String, lServer As String, lUsername As String, lPassword As String) As DirectoryServices.AccountManagement.UserPrincipal
+    Private Function GetUserPrincipal(strIdentity As String, strContainer As String, lServer As String, lUsername As String, lPassword As String, ByRef l__Context As DirectoryServices.AccountManagement.PrincipalContext) As DirectoryServices.AccountManagement.UserPrincipal
 
         Try
 
             If Not strContainer = "" Then
 
                 If lUsername = "" Then
-                    Return DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer), strIdentity)
+                    l__Context = New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer)
                 Else
-                    Return DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer, lUsername, lPassword), strIdentity)
+                    l__Context = New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer, lUsername, lPassword)
                 End If
 
             Else
                 If lUsername = "" Then
-                    Return DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer), strIdentity)
+                    l__Context = New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer)
                 Else
-                    Return DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, lUsername, lPassword), strIdentity)
+                    l__Context = New DirectoryServices.AccountManagement.PrincipalContext(DirectoryServices.AccountManagement.ContextType.Domain, lServer, lUsername, lPassword)
                 End If
 
             End If
+
+            Return DirectoryServices.AccountManagement.UserPrincipal.FindByIdentity(l__Context, strIdentity)
 
         Catch ex As Exception
             LogMessage(">>> ERROR in GetUserPrincipal: " & ex.Message, LogMessageEnum.eError, True)
