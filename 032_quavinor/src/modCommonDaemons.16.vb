@@ -87,6 +87,8 @@ Partial Module modCommonDaemons
                 lAdobject.Guid.ToString()
             Catch ex As Exception
                 Return False
+            Finally
+                lAdobject.Dispose()
             End Try
             Return True
 
@@ -98,14 +100,15 @@ Partial Module modCommonDaemons
     End Function
     Private Function ValidADuser(ByVal strPath As String, ByVal strAccountID As String, ByVal strPassword As String) As Boolean
 
+        Dim d As DirectoryServices.DirectoryEntry = Nothing
+        Dim searcher As DirectoryServices.DirectorySearcher = Nothing
         Try
-            Dim d As DirectoryServices.DirectoryEntry
             If strAccountID = "" Then
                 d = New DirectoryServices.DirectoryEntry(strPath)
             Else
                 d = New DirectoryServices.DirectoryEntry(strPath, strAccountID, strPassword)
             End If
-            Dim searcher As New DirectoryServices.DirectorySearcher(d)
+            searcher = New DirectoryServices.DirectorySearcher(d)
             ' Backslash is escaped first so the escapes added for *, ( and ) are not escaped a
             ' second time. This keeps the account name from changing the meaning of the LDAP
             ' filter.
@@ -113,10 +116,14 @@ Partial Module modCommonDaemons
             searcher.Filter = "(sAMAccountName=" & strFilterValue & ")"
             ' When no account matches, FindOne returns Nothing and GetDirectoryEntry throws. The
             ' Catch turns that, and any bind failure with bad credentials, into False.
-            Dim result = searcher.FindOne.GetDirectoryEntry
-            Return (result IsNot Nothing)
+            Using result = searcher.FindOne.GetDirectoryEntry
+                Return (result IsNot Nothing)
+            End Using
         Catch exc As Exception
             Return False
+        Finally
+            If searcher IsNot Nothing Then searcher.Dispose()
+            If d IsNot Nothing Then d.Dispose()
         End Try
 
     End Function
@@ -173,7 +180,7 @@ Partial Module modCommonDaemons
                         ' The first pass counts the lines the second pass will run, using the same
                         ' rule, so gForEachMaxStep is known before the first step. Data(8) "0"
                         ' takes every line. "1" skips lines that are empty or only whitespace.
-                        If Data(8) = "0" Or (Data(8) = "1" And strLine.Trim <> "") Then gForEachMaxStep = 1
+                        If strLine IsNot Nothing AndAlso (Data(8) = "0" OrElse (Data(8) = "1" AndAlso strLine.Trim <> "")) Then gForEachMaxStep = 1
                         Do Until sR.EndOfStream
                             strLine = sR.ReadLine
                             If Data(8) = "0" Or (Data(8) = "1" And strLine.Trim <> "") Then gForEachMaxStep += 1
@@ -256,7 +263,7 @@ Partial Module modCommonDaemons
                     LogMessage("-- Executing For Each Worksheet in Workbook [" & Data(14) & "]", LogMessageEnum.eNormal, gAutoLog)
                     Dim lExcel As New clsExcel
                     Dim lCol As Collection = lExcel.RetrieveAllSheets(Data(14), True)
-                    gForEachMaxStep = lCol.Count
+                    If lCol IsNot Nothing Then gForEachMaxStep = lCol.Count
                     If lCol Is Nothing Then
                         LogMessage(">>> WARNING: Worksheet [" & Data(14) & "] didn't return any worksheets!", LogMessageEnum.eWarning, True)
                         ' Exit Try skips the "-- Done" log, but Finally still resets the step
