@@ -233,7 +233,8 @@ Partial Module modCommonDaemons
             If Data(3).Length = 0 Then lngStep = 1 Else lngStep = Integer.Parse(Data(3))
             ' Start 1, end 10, step 3 gives k = 1, 4, 7, 10. With a step of 0 and start not above
             ' end, the body repeats until DaemonStopping returns True.
-            For k = lngStart To lngEnd Step lngStep
+            k = lngStart
+            Do While (lngStep >= 0 AndAlso k <= lngEnd) OrElse (lngStep < 0 AndAlso k >= lngEnd)
                 LogMessage("ForNext from:" & lngStart.ToString & " to:" & lngEnd.ToString & " step:" & lngStep.ToString & ", current:" & k.ToString & " .....", LogMessageEnum.eNormal, gAutoLog)
                 strIndex = k.ToString
                 'F090225
@@ -257,9 +258,10 @@ Partial Module modCommonDaemons
                 lngEnd = Integer.Parse(CommandInterpreter(orgData(2)))
                 If Data(3).Length = 0 Then lngStep = 1 Else lngStep = Integer.Parse(CommandInterpreter(orgData(3)))
                 ' Checked after the body, so once the loop is entered at least one pass completes.
-                If DaemonStopping() Then Exit For
+                If DaemonStopping() Then Exit Do
                 CheckFlushBuffer()
-            Next k
+                k += lngStep
+            Loop
 
 
         Catch ex As Exception
