@@ -321,6 +321,9 @@ Partial Module modCommonDaemons
                                                 'We can safely assume an Exit Workflow command was executed and re-activate the parent scanner
                                                 'Otherwise, user-code would not know there was a Fork workflow command in this fork workflow
                                                 If gRunning = False Then
+                                                    If bFTPconnectionEstablished = True Then
+                                                        RunFTPquickDownload(FTPdata, "DISCONNECT", "")
+                                                    End If
                                                     gActiveWorkflow = gWorkflows(gWorkflows(strForkWorkflowIndex).ParentScanner)
 
                                                     'Reset the parent scanner index, making fork workflow reusable in the same iteration
@@ -466,9 +469,13 @@ Partial Module modCommonDaemons
             gWorkflows(strForkWorkflowIndex).ParentScanner = "-2"
 
         Catch ex As Exception
-            ' Errors are logged and not rethrown. The caller is only restored on the paths above,
-            ' so an exception after the switch leaves gActiveWorkflow on the fork workflow.
+            ' Errors are logged and not rethrown. If the exception came after the switch, the
+            ' caller is made active again and the parent scanner index is reset.
             LogMessage(">>> ERROR in ForkWorkflow: " & ex.Message, LogMessageEnum.eError, True)
+            If strForkWorkflowIndex <> "-1" AndAlso gActiveWorkflow.Index = strForkWorkflowIndex Then
+                gActiveWorkflow = gWorkflows(gWorkflows(strForkWorkflowIndex).ParentScanner)
+                gWorkflows(strForkWorkflowIndex).ParentScanner = "-2"
+            End If
         End Try
     End Sub
 
