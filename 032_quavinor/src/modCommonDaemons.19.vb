@@ -207,7 +207,7 @@ Partial Module modCommonDaemons
             Else
                 LogMessage("Stopping daemon#" & DaemonIndex & ".....", LogMessageEnum.eNormal, gAutoLog)
             End If
-            Dim mscService As ServiceController = New ServiceController()
+            Using mscService As ServiceController = New ServiceController()
             ' "." selects the local machine.
             mscService.MachineName = "."
             If DaemonIndex <> dInstance Then  'Workflow Daemon
@@ -222,6 +222,7 @@ Partial Module modCommonDaemons
                 gRunning = False
                 Thread.Sleep(2000)
             End If
+            End Using
         Catch ex As Exception
             LogMessage(">>> ERROR in StopDaemon: " & ex.Message, LogMessageEnum.eError, True)
         End Try
@@ -245,6 +246,7 @@ Partial Module modCommonDaemons
                         Exit For
                     End If
                 Next
+                If iWorkflow.Name <> Data(2) Then Throw New Exception("Workflow [" & Data(2) & "] not found")
             End If
 
             '------------------------
