@@ -44,7 +44,9 @@ Partial Module modCommonDaemons
             ' A missing key or value, or a read failure, is swallowed here and treated as access
             ' control being off.
             Try
-                sAccessControl = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AccessControl")
+                Using oKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True)
+                    sAccessControl = oKey.GetValue("AccessControl")
+                End Using
             Catch ex As Exception
             End Try
 
@@ -74,6 +76,7 @@ Partial Module modCommonDaemons
                         ' Shared settings come from the master row whose strInstance is '0'.
                         ' Exactly one matching row is required; otherwise the local shared file is
                         ' left as it is.
+                        Try
                         If gDatabase.Item("PAIRING").Query("SELECT [strConfig] FROM " & gConfiguration.PairedPartnerTable & " WHERE strServer LIKE '::MASTER::%' AND strInstance='0'") AndAlso gDatabase.Item("PAIRING").ReadDataset().Tables.Item(0).Rows.Count = 1 Then
                             Dim sCT As String = UnZip(gDatabase.Item("PAIRING").ReadDataset().Tables.Item(0).Rows.Item(0).Item(0).ToString, True)
                             Dim sCF As String = GetDecrypted(gInfo.StartupDir & "\Config\" & gInfo.SharedIni)
@@ -87,7 +90,9 @@ Partial Module modCommonDaemons
                                 End If
                             End If
                         End If
+                        Finally
                         gDatabase.Item("PAIRING").Close()
+                        End Try
                     End If
                 End If
             End If
@@ -114,8 +119,8 @@ Partial Module modCommonDaemons
 
                         If gConfiguration.DaemonPooling = True Then
                             ' gPool, a module field, is the loop variable, so afterwards it keeps
-                            ' the last pool enumerated; step 14 reads it to prefix the workflow
-                            ' hashes.
+                            ' the last pool enumerated; step 7 then sets it to this instance's
+                            ' pool, which step 14 reads to prefix the workflow hashes.
                             For Each gPool In gPools
                                 If gPool.varInitialized Then
                                     For Each xx In gPool.varDaemons.Split(":"c)
@@ -148,10 +153,12 @@ Partial Module modCommonDaemons
 
             iStep = 7
             If gConfiguration.DaemonPooling = True Then
+                Dim oOwnPool As clsPool = Nothing
                 For Each gPool In gPools
                     If gPool.varInitialized Then
                         For Each xx In gPool.varDaemons.Split(":"c)
                             If xx = dInstance Then
+                                oOwnPool = gPool
                                 If bEncryption Then
                                     If Not isEncrypted(gInfo.StartupDir & "\Config\" & gInfo.ConfigIni & gPool.varDaemons.Split(":"c)(0) & ".ini") Then
                                         EncryptFile(gInfo.StartupDir & "\Config\" & gInfo.ConfigIni & gPool.varDaemons.Split(":"c)(0) & ".ini")
@@ -164,6 +171,7 @@ Partial Module modCommonDaemons
                         Next
                     End If
                 Next
+                gPool = oOwnPool
             Else
                 If bEncryption Then
                     If Not isEncrypted(gInifile) Then
