@@ -135,6 +135,11 @@ Partial Module modCommonDaemons
                      Exit Do
                   End If
                Loop
+               If q > 0 And gActiveWorkflow.FileListCount = 1 Then
+                  Dim stableQueue As DataTable = gActiveWorkflow.FileQueue.Clone
+                  stableQueue.ImportRow(gActiveWorkflow.FileQueue.DefaultView(q).Row)
+                  gActiveWorkflow.FileQueue = stableQueue
+               End If
                If gConfiguration.Pairing And gActiveWorkflow.isPaired Then
                   P_ResetWorkflow("")
                End If
@@ -215,7 +220,7 @@ Partial Module modCommonDaemons
    Private Sub ExecuteTriggerError(ByVal ErrorID As String)
       Try
          ' Both an empty name and the literal "None" mean no error workflow. Any exception here is
-         ' swallowed without logging.
+         ' logged and not rethrown.
          If gActiveWorkflow.OnErrorWorkflow <> "" And gActiveWorkflow.OnErrorWorkflow <> "None" Then
             ' The ID is stored in a module field before the fork starts.
             gErrorID = ErrorID
@@ -225,6 +230,7 @@ Partial Module modCommonDaemons
          End If
 
       Catch ex As Exception
+         LogMessage(">>> ERROR in ExecuteTriggerError: " & ex.Message, LogMessageEnum.eError, True)
       End Try
    End Sub
 
@@ -396,7 +402,7 @@ Partial Module modCommonDaemons
 
          If gSyslogEnabled Then
             ' Create a cursor for the peek.
-            Dim qe As System.Messaging.Cursor = syslogQueue.CreateCursor
+            Using qe As System.Messaging.Cursor = syslogQueue.CreateCursor
             Dim qem As System.Messaging.Message = Nothing
             ' Get the first message in the queue
             qem = PeekWithoutTimeout(syslogQueue, qe, PeekAction.Current)
@@ -404,12 +410,16 @@ Partial Module modCommonDaemons
             ' parsing fails part way.
             mQueueEntry.hasdata = False
             If qem IsNot Nothing Then
+               qem.Dispose()
                ' Get the first message in the queue.
-               Dim m As System.Messaging.Message = syslogQueue.Receive
+               Using m As System.Messaging.Message = syslogQueue.Receive
                ' define that the body is in XML format
                m.Formatter = New XmlMessageFormatter
                ' Get message from the queue using the body
-               Dim sr As String = New StreamReader(m.BodyStream, System.Text.Encoding.Default).ReadToEnd()
+               Dim sr As String
+               Using bodyReader As New StreamReader(m.BodyStream, System.Text.Encoding.Default)
+                  sr = bodyReader.ReadToEnd()
+               End Using
                ' Encoding.Default is the system ANSI code page, not UTF-8.
                Dim stringReader As New StringReader(sr)
                Dim xmlReader As New XmlTextReader(stringReader)
@@ -439,7 +449,9 @@ Partial Module modCommonDaemons
                   .hasdata = True
                End With
                xmlReader.Close()
+               End Using
             End If
+            End Using
          End If
 
       Catch ex As Exception
