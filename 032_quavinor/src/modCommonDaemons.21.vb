@@ -208,10 +208,14 @@ Partial Module modCommonDaemons
                             End If
 
                             If IsNumeric(Parms(0)) Then
-                                Dim objProcess As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(Integer.Parse(Parms(0)), strMCName)
-                                If objProcess Is Nothing = False Then
-                                    iProcCounter = 1
-                                End If
+                                Try
+                                    Dim objProcess As System.Diagnostics.Process = System.Diagnostics.Process.GetProcessById(Integer.Parse(Parms(0)), strMCName)
+                                    If objProcess Is Nothing = False Then
+                                        iProcCounter = 1
+                                    End If
+                                Catch argEx As ArgumentException
+                                    iProcCounter = 0
+                                End Try
                             Else
                                 Dim p() As Process = System.Diagnostics.Process.GetProcesses(strMCName)
                                 For Each Proc As System.Diagnostics.Process In p
@@ -261,6 +265,7 @@ Partial Module modCommonDaemons
                                                 Dim objProcess As System.Diagnostics.Process = cProcess
                                                 ProcessName = objProcess.ProcessName
                                                 ProcessID = objProcess.Id.ToString
+                                                If strMCName = "." Then
                                                 ProcessStart = Format(objProcess.StartTime, "dd-MM-yyyy HH:mm:ss")
                                                 ' Minutes since start as counted by DateDiff, which
                                                 ' counts minute boundaries. A start at 10:59:50
@@ -273,6 +278,7 @@ Partial Module modCommonDaemons
                                                 ' 1.5, written with the current culture's decimal
                                                 ' separator.
                                                 ProcessTime = ProcTime.TotalMinutes.ToString
+                                                End If
                                                 If orgParms(7) <> "" Then
                                                     SetUserVar(orgParms(7), ProcessName)
                                                 End If
@@ -317,8 +323,8 @@ Partial Module modCommonDaemons
     ''' <summary>
     ''' Second pass of the process trigger. It applies the runtime and CPU limits, resets and
     ''' recounts iTriggerProcessMatchCount, and returns the oldest qualifying process or Nothing.
-    ''' Any exception, for example from reading StartTime, ends the whole scan with Nothing, which
-    ''' the caller treats as no qualifying process.
+    ''' In the name scan, an exception on one process skips that process. Any other exception ends
+    ''' the scan with Nothing, which the caller treats as no qualifying process.
     ''' </summary>
     Private Function TriggerCheckProcess(processName As String, checkRunTime As String, intRunTime As Integer,
                                          checkProcessorTime As String, intProcessorTime As Double,
@@ -353,6 +359,7 @@ Partial Module modCommonDaemons
             Else
                 Dim processCollection As Process() = System.Diagnostics.Process.GetProcesses(strMachineName)
                 For Each Process As System.Diagnostics.Process In processCollection
+                    Try
                     Dim bRunTimeOK As Boolean = True
                     ' Unanchored match, so a pattern such as "note" also selects "notepad" and any
                     ' other name containing it.
@@ -376,16 +383,20 @@ Partial Module modCommonDaemons
                             If outProc Is Nothing Then
                                 outProc = Process
                             End If
-                            ' Keeps the earliest-started match. DateDiff counts minute boundaries,
+                            ' Keeps the earliest-started match (the first one enumerated on a remote
+                            ' machine, where start times cannot be read). DateDiff counts minute boundaries,
                             ' so a process started at 10:58:30 replaces one started at 10:59:10,
                             ' while two started within the same minute keep the one enumerated
                             ' first.
-                            If DateDiff(DateInterval.Minute, Process.StartTime, outProc.StartTime) > 0 Then
+                            If strMachineName = "." AndAlso DateDiff(DateInterval.Minute, Process.StartTime, outProc.StartTime) > 0 Then
                                 outProc = Process
                             End If
                             iTriggerProcessMatchCount += 1
                         End If
                     End If
+                    Catch procEx As Exception
+                        If outProc Is Process Then outProc = Nothing
+                    End Try
                 Next
             End If
 
