@@ -680,6 +680,7 @@ Partial Module modCommonDaemons
 
             ' After this, syslogQueue stays Nothing until OpenMessageQueue assigns it again.
             gSyslogEnabled = False
+            If syslogQueue IsNot Nothing Then syslogQueue.Close()
             syslogQueue = Nothing
 
         Catch ex As Exception
@@ -698,10 +699,11 @@ Partial Module modCommonDaemons
             If MessageQueue.Exists(".\Private$\" & gInfo.ProductNameShort & ".syslog") Then
                 syslogQueue = New MessageQueue(".\Private$\" & gInfo.ProductNameShort & ".syslog")
                 Try
-                    Dim c As System.Messaging.Cursor = syslogQueue.CreateCursor()
-                    ' The peek probes read access. Any exception here is reported as an account
-                    ' mismatch with the syslog service, and the function returns False.
-                    PeekWithoutTimeout(syslogQueue, c, PeekAction.Current)
+                    Using c As System.Messaging.Cursor = syslogQueue.CreateCursor()
+                        ' The peek probes read access. Any exception here is reported as an account
+                        ' mismatch with the syslog service, and the function returns False.
+                        PeekWithoutTimeout(syslogQueue, c, PeekAction.Current)
+                    End Using
                 Catch ex As Exception
                     LogMessage(">>> Could not access MessageQueue! Does this Daemon run with the same account as the Syslog Daemon?", LogMessageEnum.eSystemError, True)
                     Return False
