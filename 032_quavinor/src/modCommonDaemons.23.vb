@@ -206,14 +206,14 @@ Partial Module modCommonDaemons
                 For Each poTrigger As TriggerType In gActiveWorkflow.Triggers
                     Select Case poTrigger.Trigger
                         Case "JobTicket"
-                            ' JobTicket, OnCondition and Workflow run without checking Enabled;
-                            ' only the Case Else branch tests Enabled. The interpreted split goes
+                            ' JobTicket, OnCondition and Workflow run only when Enabled, like
+                            ' the Case Else branch. The interpreted split goes
                             ' first, and the raw split is passed too for the database query text.
-                            If Trigger_JOBTICKET(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text), Split(poTrigger.Data, MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
+                            If poTrigger.Enabled = 1 AndAlso Trigger_JOBTICKET(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text), Split(poTrigger.Data, MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
                         Case "OnCondition"
-                            If Trigger_ONCONDITION_trigger(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
+                            If poTrigger.Enabled = 1 AndAlso Trigger_ONCONDITION_trigger(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
                         Case "Workflow"
-                            If Trigger_WORKFLOW(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
+                            If poTrigger.Enabled = 1 AndAlso Trigger_WORKFLOW(Split(CommandInterpreter(poTrigger.Data), MASTER_SEP_5, -1, CompareMethod.Text)) = True Then bReturn = True
                         Case Is = "", "Hotfolder", "EventLog", "Syslog", "Process", "S3 Hotfolder"
                             'Do Nothing, is not an external trigger
                         Case Else
