@@ -82,7 +82,7 @@ Partial Module modCommonDaemons
     End Function
 
     ''' <summary>
-    ''' The Try wraps the whole loop, so one exception stops setup of every later workflow.
+    ''' Each workflow has its own Try, so one exception stops setup of that workflow only.
     ''' </summary>
     Private Sub InitializeEventTimers(Optional ByVal bReInit As Boolean = False)
         Try
@@ -92,6 +92,7 @@ Partial Module modCommonDaemons
             ' restarts at cal1.
             calForm = New Form
             For Each thisWorkflow In gWorkflows
+              Try
                 'CALENDAR support
                 If thisWorkflow.RunDays.Contains(MASTER_SEP_7) Then
                     ' Item 1 is the CalendarRUN Boolean text and item 3 the '#'-separated dates;
@@ -195,6 +196,9 @@ Partial Module modCommonDaemons
                 End If
                 ' Keeps the trigger type chosen at initialisation.
                 thisWorkflow.TriggerTypeOrg = thisWorkflow.TriggerType
+              Catch exWorkflow As Exception
+                LogMessage(">>> ERROR in InitializeEventTimers: worklow [" & thisWorkflow.Name & "]: " & exWorkflow.Message, LogMessageEnum.eSystemError, True)
+              End Try
             Next
         Catch ex As Exception
             LogMessage(">>> ERROR in InitializeEventTimers: " & ex.Message, LogMessageEnum.eSystemError, True)
