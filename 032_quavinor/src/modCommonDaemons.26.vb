@@ -111,7 +111,7 @@ Partial Module modCommonDaemons
                                     varValue = Date.Now().ToString("yyyy-MMM-dd")
                                 Case "YYYY-MM-DD HH:MM:SS.MS"
                                     ' Milliseconds are padded to three digits, so 7 becomes "007".
-                                    varValue = Date.Now().ToString("yyyy-MM-dd HH:mm:ss") & "." & Date.Now.Millisecond.ToString.PadLeft(3, "0")
+                                    varValue = Date.Now().ToString("yyyy-MM-dd HH:mm:ss.fff")
                                 Case "DD-MM-YYYY HH:MM:SS"
                                     varValue = Date.Now().ToString("dd-MM-yyyy HH:mm:ss")
                                 Case "DDMMYYYY"
@@ -592,7 +592,7 @@ SaveVarRestart:
                 ' is left.
                 Do While Text.RegularExpressions.Regex.Matches(strCommand, ".*(?i:\[chr\(([0-9]{1,3})\))\].*").Count > 0
                     Dim tmpChrToken As Text.RegularExpressions.Match = Text.RegularExpressions.Regex.Matches(strCommand, ".*(?i:\[chr\(([0-9]{1,3})\))\].*")(0)
-                    strCommand = Text.RegularExpressions.Regex.Replace(strCommand, "(.*)(?i:\[chr\(([0-9]{1,3})\))\](.*)", "$1" & Chr(Integer.Parse(tmpChrToken.Result("$1"))) & "$3")
+                    strCommand = New Text.RegularExpressions.Regex("(.*)(?i:\[chr\(([0-9]{1,3})\))\](.*)").Replace(strCommand, Function(m As Text.RegularExpressions.Match) m.Groups(1).Value & Chr(Integer.Parse(m.Groups(2).Value)) & m.Groups(3).Value, 1)
                     ' The check hash is taken once, before the first conversion. This exit is
                     ' taken only when a pass leaves the text as it was at that point, which
                     ' prevents an endless loop.
