@@ -154,7 +154,7 @@ Partial Module modCommonDaemons
             For x = 1 To strData.Length
                 Select Case Mid(strData, x, 1)
                     Case "+"
-                        If Value = 0 Then
+                        If lastAction = "" Then
                             Value = Double.Parse(milValue)
                         Else
                             Value = MF_SubCalculate(lastAction, Value, milValue)
@@ -162,7 +162,7 @@ Partial Module modCommonDaemons
                         milValue = ""
                         lastAction = "+"
                     Case "-"
-                        If Value = 0 Then
+                        If lastAction = "" Then
                             Value = Double.Parse(milValue)
                         Else
                             Value = MF_SubCalculate(lastAction, Value, milValue)
@@ -170,7 +170,7 @@ Partial Module modCommonDaemons
                         milValue = ""
                         lastAction = "-"
                     Case "*"
-                        If Value = 0 Then
+                        If lastAction = "" Then
                             Value = Double.Parse(milValue)
                         Else
                             Value = MF_SubCalculate(lastAction, Value, milValue)
@@ -178,7 +178,7 @@ Partial Module modCommonDaemons
                         milValue = ""
                         lastAction = "*"
                     Case "/"
-                        If Value = 0 Then
+                        If lastAction = "" Then
                             Value = Double.Parse(milValue)
                         Else
                             Value = MF_SubCalculate(lastAction, Value, milValue)
@@ -189,7 +189,7 @@ Partial Module modCommonDaemons
                         milValue &= Mid(strData, x, 1)
                 End Select
             Next
-            Return MF_SubCalculate(lastAction, Value, milValue).ToString
+            Return MF_SubCalculate(If(lastAction = "", "+", lastAction), Value, milValue).ToString
         Catch ex As Exception
             LogMessage(">>> ERROR in Calculate: " & ex.Message, LogMessageEnum.eError, True)
             Return ""
@@ -247,7 +247,7 @@ Partial Module modCommonDaemons
                     ' errors are counted even when nothing is written.
                     gErrorMessage = strMessage
                     gErrorCounter += 1
-                    gActiveWorkflow.ErrorCounter += 1
+                    If gActiveWorkflow IsNot Nothing Then gActiveWorkflow.ErrorCounter += 1
                     gOnError = True
                 Case LogMessageEnum.eSystemError
                     gErrorMessage = strMessage
@@ -386,7 +386,7 @@ Partial Module modCommonDaemons
                             Try
                                 ' The lock check above and this open are separate steps, so the
                                 ' open can still fail; this loop retries every 10 ms, with no
-                                ' limit, until all lines are written.
+                                ' limit, while the failure is an IOException.
                                 Using writer As StreamWriter = New StreamWriter(logDir & "\" & logFilename, True, Encoding.Default)
                                     ' Blank lines are dropped, and each remaining line gets its
                                     ' own timestamp and prefix.
@@ -401,8 +401,11 @@ Partial Module modCommonDaemons
                                     Next
                                 End Using
                                 Exit While
-                            Catch ex As Exception
+                            Catch ex As IOException
                                 Thread.Sleep(10)
+                            Catch ex As Exception
+                                LogEvent(">>> ERROR_LogMessage[3] [" & ex.Message & "]", EventLogEntryType.Error)
+                                Exit While
                             End Try
                         End While
 
@@ -438,9 +441,9 @@ Partial Module modCommonDaemons
                         End If
 
                         If gConfiguration.Log2Database Then
-                            ' The time part is the TimeSpan text cut to 13 characters, e.g.
+                            ' The time part is the TimeSpan with four fraction digits, e.g.
                             ' 14:05:09.1234567 becomes 14:05:09.1234.
-                            Log2Database(logData.Message, logData.MessageType, logData.Timestamp.ToString("dd-MM-yyyy ") + logData.Timestamp.TimeOfDay.ToString.Substring(0, 13))
+                            Log2Database(logData.Message, logData.MessageType, logData.Timestamp.ToString("dd-MM-yyyy ") + logData.Timestamp.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
                         End If
                     End If
                 End If
@@ -449,7 +452,7 @@ Partial Module modCommonDaemons
                 ' EnableLogging.
                 If (gConfiguration.MonitorWarning And (logData.MessageType = "eWarning" Or logData.MessageType = "eSystemWarning")) _
                     Or (gConfiguration.MonitorError And (logData.MessageType = "eError" Or logData.MessageType = "eSystemError")) Then
-                    Log2WEB(logData.Message, logData.MessageType, logData.Timestamp.ToString("dd-MM-yyyy ") + logData.Timestamp.TimeOfDay.ToString.Substring(0, 13), logData.wID, logData.wName)
+                    Log2WEB(logData.Message, logData.MessageType, logData.Timestamp.ToString("dd-MM-yyyy ") + logData.Timestamp.TimeOfDay.ToString("hh\:mm\:ss\.ffff"), logData.wID, logData.wName)
                 End If
 
                 ' Recovery runs only after the message has been written and posted, including the
