@@ -428,7 +428,7 @@ Partial Module modCommonDaemons
                         objPlugin.Author = libPlugin.Control.Author
                         objPlugin.Category = libPlugin.Control.ModCat(c)
                         objPlugin.Command = libPlugin.Control.ModName(c)
-                        objPlugin.MyKey = libPlugin.Command.ToUpper
+                        objPlugin.MyKey = objPlugin.Command.ToUpper
                         ' Hidden commands get no entry at all and are not counted, so a lookup by
                         ' that command name fails as if it did not exist.
                         If Not hidePlugins.Contains("*" & objPlugin.Command & "*") Then
