@@ -684,6 +684,9 @@ L2:
                                                                         ' A stop request during a file leaves the remaining
                                                                         ' entries unprocessed.
                                                                         If Not gRunning Then
+                                                                            If gActiveWorkflow.Trigger = enumTrigger.eFTP And bConnectedFtp Then
+                                                                                RunFTPquickDownload(FTPdata, "DISCONNECT", "")
+                                                                            End If
                                                                             bRunNowRestart = ""
                                                                             bRunNowOption = ""
                                                                             GoTo cMC
@@ -1016,10 +1019,23 @@ L9:
 
             Exit Sub
         Catch ex As Exception
-            ' On this path the cleanup at L9 is not run. Only gRunning is cleared, and crash
-            ' recovery is triggered when configured.
+            ' On this path the tracking updates at L9 are not run. gRunning is cleared, resources
+            ' are released, and crash recovery is triggered when configured.
             LogMessage(">>> ERROR in RunMainEventLoop: " & ex.Message, LogMessageEnum.eSystemError, True)
             gRunning = False
+
+            Try
+                If gConfiguration.BackgroundLogging Then
+                    gConfiguration.BackgroundLogging = False
+                    LogThreadStop()
+                End If
+                CloseTrackingDB(True)
+                CloseAllHandles(False, True)
+                Trigger_EVENTLOG_STOP()
+                Trigger_SYSLOG_STOP()
+                calForm.Dispose()
+            Catch exCleanup As Exception
+            End Try
 
             If gConfiguration.AutomaticCrashRecovery Then
                 TriggerACR("*** Critical MainEventLoop Error ***")
