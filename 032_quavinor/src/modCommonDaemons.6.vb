@@ -238,7 +238,7 @@ ResetEventTimer:
                     myWorkflow.LastRun = ""
                     myWorkflow.TriggerType = modCommonAll.enumTriggerType.eTime
                 ElseIf Not myWorkflow.Interval.Contains(":") And myWorkflow.Interval.Contains("-") _
-                        And Not myWorkflow.Interval.Contains("*ON-STARTUP*") Then
+                        And Not myWorkflow.Interval.Contains("*ON-STARTUP*") And Not myWorkflow.Interval.Contains("*ON-SHUTDOWN*") Then
                     'DATE ONLY
                     myWorkflow.EventTimer = CDate(myWorkflow.Interval & " " & DateTime.Now.ToString("HH:mm"))
 
