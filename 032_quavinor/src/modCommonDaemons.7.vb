@@ -86,6 +86,7 @@ Partial Module modCommonDaemons
                                     End If
                                  Catch ex As Exception
                                     LogMessage(">>> ERROR in ListFiles_timestamp1: " & ex.Message, LogMessageEnum.eError, True)
+                                    bResult = False
                                  End Try
                                  Select Case gActiveWorkflow.TimestampType
                                     Case enumTimestamp.CreationDate
@@ -104,7 +105,7 @@ Partial Module modCommonDaemons
                                  End Select
                                  Select Case gActiveWorkflow.TimestampOption
                                     Case enumTimestampOption.Exact
-                                       If Not timestamp1 = timestamp2 Then
+                                       If Not timestamp1.AddTicks(-(timestamp1.Ticks Mod TimeSpan.TicksPerSecond)) = timestamp2 Then
                                           bResult = False
                                        End If
                                     Case enumTimestampOption.Before
