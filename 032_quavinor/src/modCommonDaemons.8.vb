@@ -131,7 +131,7 @@ Partial Module modCommonDaemons
                         End If
 
                         'Error tracking: Must be done before OnError-action or goto commands will trigger it. Only writes a record once during workflow, even if command triggers more than 1 error
-                        If gOnError AndAlso TrackingEnabled() = True Then
+                        If gOnError AndAlso bHasError = False AndAlso TrackingEnabled() = True Then
                             'signal the at-least-one onError action in this workflow
                             bHasError = True
                             Select Case gActiveWorkflow.Trigger
