@@ -20,6 +20,7 @@ Partial Module modCommonDaemons
     ''' database command while DBO is off, or on any exception.
     ''' </summary>
     Private Function RunCommandsSubSub(CurrentCommand As Integer, Command As String, arData() As String, arOrgData() As String) As Boolean
+        Dim lateBoundControl As Object = Nothing
         Try
             gLastCommand = Command
             If Not gPlugins(Command).isInternal Then
@@ -101,6 +102,7 @@ Partial Module modCommonDaemons
                             Case Else
                                 gPlugins(gPlugins(Command).ControlName).Control = CreateObject(gPlugins(gPlugins(Command).ControlName).classPath)
                         End Select
+                        lateBoundControl = gPlugins(gPlugins(Command).ControlName).Control
                     End If
                     gPlugins(gPlugins(Command).ControlName).Control.Settings = gSettings
                     gPlugins(gPlugins(Command).ControlName).Control.SettingsDB = gSettingsDB
@@ -214,8 +216,8 @@ Partial Module modCommonDaemons
                             ' The error list holds records split by MASTER_SEP_6. Each record has
                             ' six fields split by MASTER_SEP_5: Command, ErrorID, ErrorMessage,
                             ' Logfile, Timestamp, WorkflowName. A record with fewer fields throws
-                            ' into the outer Catch, which returns False and skips disposing the
-                            ' plugin and every step after it.
+                            ' into the outer Catch, which disposes a late-bound plugin, returns
+                            ' False and skips every step after it.
                             For Each errorLine In Split(gSettingsRuntime.Rows(0)("ErrorList").ToString, MASTER_SEP_6, -1, CompareMethod.Text)
                                 If errorLine = "" Then Continue For
                                 Dim errorElement As New clsErrorList
@@ -232,6 +234,7 @@ Partial Module modCommonDaemons
                     ' Only a late-bound instance was created for this call, so only it is
                     ' disposed.
                     If gConfiguration.PluginLateBinding Then gPlugins(gPlugins(Command).ControlName).Control.Dispose()
+                    lateBoundControl = Nothing
                     ' This stays set when an exception is thrown, because the Catch does not clear
                     ' it.
                     gCommandPlugin = ""
@@ -253,7 +256,9 @@ Partial Module modCommonDaemons
                             ' instance, which keeps each instance's messages apart. If the key is
                             ' missing, OpenSubKey returns Nothing and the next call throws into
                             ' the outer Catch.
-                            Dim tmpMessages = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools", True).GetValue("ApiLogMessage" & dInstance)
+                            Dim toolsKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools", True)
+                            Dim tmpMessages = toolsKey.GetValue("ApiLogMessage" & dInstance)
+                            toolsKey.Close()
                             If tmpMessages IsNot Nothing Then
                                 ' Records are split by MASTER_SEP_4 and fields by MASTER_SEP_7
                                 ' into message and level. Level 0 logs as normal with the gAutoLog
@@ -274,7 +279,9 @@ Partial Module modCommonDaemons
                                 ' logged again after the next script command.
                                 My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\Tools", "ApiLogMessage" & dInstance, "")
                             End If
-                            tmpMessages = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools", True).GetValue("ApiSetVariable" & dInstance)
+                            toolsKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\Tools", True)
+                            tmpMessages = toolsKey.GetValue("ApiSetVariable" & dInstance)
+                            toolsKey.Close()
                             If tmpMessages IsNot Nothing Then
                                 For Each arTmpMessage In Split(tmpMessages.ToString, MASTER_SEP_4, -1, CompareMethod.Text)
                                     If arTmpMessage = "" Then Continue For
@@ -499,6 +506,7 @@ Partial Module modCommonDaemons
             Return True
         Catch ex As Exception
             LogMessage(">>> ERROR in RunCommands[3]: " & ex.Message, LogMessageEnum.eError, True)
+            If lateBoundControl IsNot Nothing Then lateBoundControl.Dispose()
             Return False
         End Try
     End Function
