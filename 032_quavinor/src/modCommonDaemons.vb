@@ -95,7 +95,7 @@ Partial Module modCommonDaemons
             ' worker sets logQueueStopped only when it leaves the loop normally.
             logQueueRunning = False
 
-            Do While Not logQueueStopped
+            Do While Not logQueueStopped AndAlso _logThread IsNot Nothing AndAlso _logThread.IsAlive
                 MainSleep(10)
             Loop
 
@@ -115,7 +115,7 @@ Partial Module modCommonDaemons
                 logQueue = Nothing
             End If
             ' Waits up to 1000 ms for the worker to end, then aborts it.
-            If Not _logThread.Join(1000) Then _logThread.Abort()
+            If _logThread IsNot Nothing AndAlso Not _logThread.Join(1000) Then _logThread.Abort()
             _logThread = Nothing
         Catch ex As Exception
             LogEvent(">>> ERROR_LogThreadStop: " & ex.Message, EventLogEntryType.Error)
