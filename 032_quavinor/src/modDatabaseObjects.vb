@@ -44,8 +44,8 @@ Module modDatabaseObjects
             For Each mPreset As clsDBpreset In gDatabasePresets
                 If (mPreset.dbName = strName) Then
                     If Not noInterpreter Then
-                        If Not IsNumeric(mPreset.dbConnectionTimeout) Then mPreset.dbConnectionTimeout = mPreset.dbConnectionTimeout
-                        If Not IsNumeric(mPreset.dbQueryTimeout) Then mPreset.dbQueryTimeout = mPreset.dbQueryTimeout
+                        If Not IsNumeric(mPreset.dbConnectionTimeout) Then mPreset.dbConnectionTimeout = CommandInterpreter(mPreset.dbConnectionTimeout)
+                        If Not IsNumeric(mPreset.dbQueryTimeout) Then mPreset.dbQueryTimeout = CommandInterpreter(mPreset.dbQueryTimeout)
                         ' The working fields are rebuilt from the *Org values on every call, so
                         ' interpreted text is never interpreted a second time. With noInterpreter
                         ' they keep whatever the last call left in them.
