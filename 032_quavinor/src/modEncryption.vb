@@ -259,7 +259,7 @@ Module modEncryption
             objRijndaelManaged = New System.Security.Cryptography.RijndaelManaged
 
         Catch
-
+            Throw
         End Try
 
         Try
@@ -273,6 +273,7 @@ Module modEncryption
             objMemoryStream.Close()
             objCryptoStream.Close()
         Catch
+            Throw
         End Try
 
         Return Convert.ToBase64String(bytEncoded)
@@ -332,8 +333,12 @@ Module modEncryption
 
             'Read in the decrypted bytes from the decrypting stream
             'and place them in a byte array
-            objCryptoStream.Read(bytTemp, 0, bytTemp.Length)
-            objCryptoStream.FlushFinalBlock()
+            Dim intRead As Integer
+            Dim intTotal As Integer = 0
+            Do
+                intRead = objCryptoStream.Read(bytTemp, intTotal, bytTemp.Length - intTotal)
+                intTotal += intRead
+            Loop While intRead > 0
 
             objMemoryStream.Close()
             objCryptoStream.Close()
