@@ -30,8 +30,8 @@ Module modPairing
 			End If
 			
 			' A MEMBER pairs only while a ::MASTER:: row for its pool, or its own instance if no
-			' pool is active, exists in the partner table. If this query itself fails, setup
-			' carries on.
+			' pool is active, exists in the partner table. If this query returns False, setup
+			' carries on; if it throws, pairing is turned off and setup stops.
 			If gConfiguration.PairingType = "MEMBER" Then
 				Try
 					If P_OpenDatabase(True) Then
@@ -49,6 +49,7 @@ Module modPairing
 					End If
 				Catch ex As Exception
 					gConfiguration.Pairing = False
+					Exit Sub
 				End Try
 			Else
 				If Not P_OpenDatabase(False) Then
@@ -61,7 +62,9 @@ Module modPairing
 			
 			Dim rdlRetryDelay As Object = Nothing
 			Try
-				rdlRetryDelay = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("PairingRetryDelay")
+				Using rkRetryDelay As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True)
+					rdlRetryDelay = rkRetryDelay.GetValue("PairingRetryDelay")
+				End Using
 			Catch
 			End Try
 			Try
@@ -82,10 +85,10 @@ Module modPairing
 			
 			If Not P_CheckDatabase() Then
 				LogMessage("Pairing Database Check Failed!", LogMessageEnum.eSystemError, True)
-				gConfiguration.Pairing = False
-				' P_CloseAll acts only while Pairing is True. With the flag already cleared here,
-				' it neither deletes rows nor closes the connection.
+				' P_CloseAll acts only while Pairing is True, so it runs before the flag is
+				' cleared here.
 				P_CloseAll()
+				gConfiguration.Pairing = False
 				Exit Sub
 			End If
 			
@@ -96,8 +99,8 @@ Module modPairing
 			
 			If Not gDatabase.Item("PAIRING").Query("INSERT INTO " & gConfiguration.PairedPartnerTable & " ([strServer],[strInstance],[intRestart]) VALUES ('" & System.Windows.Forms.SystemInformation.ComputerName.ToUpper & "','" & dInstance & "',0)") Then
 				LogMessage("Can't Register Server In Partner Table : " & gDatabase.Item("PAIRING").ErrorMessage, LogMessageEnum.eSystemError, True)
-				gConfiguration.Pairing = False
 				P_CloseAll()
+				gConfiguration.Pairing = False
 				Exit Sub
 			End If
 			
@@ -283,7 +286,7 @@ Module modPairing
 			
 			bOK = False
 			For i = 0 To oSchemaColumn.Rows.Count - 1
-				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString() = gConfiguration.PairedHashingTable Then
+				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString().ToUpper = gConfiguration.PairedHashingTable.ToUpper Then
 					If oSchemaColumn.Rows(i).Item("COLUMN_NAME").ToString.ToUpper = "STRWORKFLOWINFO" Then
 						bOK = True
 						Exit For
@@ -300,7 +303,7 @@ Module modPairing
 			
 			bOK = False
 			For i = 0 To oSchemaColumn.Rows.Count - 1
-				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString() = gConfiguration.PairedHashingTable Then
+				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString().ToUpper = gConfiguration.PairedHashingTable.ToUpper Then
 					If oSchemaColumn.Rows(i).Item("COLUMN_NAME").ToString.ToUpper = "STRSTAGE" Then
 						bOK = True
 						Exit For
@@ -317,7 +320,7 @@ Module modPairing
 			
 			bOK = False
 			For i = 0 To oSchemaColumn.Rows.Count - 1
-				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString() = gConfiguration.PairedHashingTable Then
+				If oSchemaColumn.Rows(i).Item("TABLE_NAME").ToString().ToUpper = gConfiguration.PairedHashingTable.ToUpper Then
 					If oSchemaColumn.Rows(i).Item("COLUMN_NAME").ToString.ToUpper = "STRTIMESTAMP" Then
 						bOK = True
 						Exit For
