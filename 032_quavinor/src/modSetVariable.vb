@@ -180,7 +180,9 @@ Module modSetVariable
                 response = CType(request.GetResponse(), HttpWebResponse)
                 Return CInt(response.StatusCode).ToString()
             Catch ex As WebException
-                Return CInt(CType(ex.Response, HttpWebResponse).StatusCode).ToString()
+                Using errResponse As HttpWebResponse = CType(ex.Response, HttpWebResponse)
+                    Return CInt(errResponse.StatusCode).ToString()
+                End Using
             Finally
                 If response IsNot Nothing Then
                     response.Close()
@@ -546,13 +548,14 @@ Module modSetVariable
     Private Function GetCpuLoad() As String
         Try
             ' Determine CPU load
-            Dim cpuCounter As New PerformanceCounter("Processor", "% Processor Time", "_Total")
-            ' The first NextValue of a rate counter returns 0. The second value, read after
-            ' the pause, is the average over those 1.5 s, and it blocks the calling thread for
-            ' that long. Int drops the fraction.
-            cpuCounter.NextValue()
-            Threading.Thread.Sleep(1500)
-            Return Int(cpuCounter.NextValue()).ToString
+            Using cpuCounter As New PerformanceCounter("Processor", "% Processor Time", "_Total")
+                ' The first NextValue of a rate counter returns 0. The second value, read after
+                ' the pause, is the average over those 1.5 s, and it blocks the calling thread for
+                ' that long. Int drops the fraction.
+                cpuCounter.NextValue()
+                Threading.Thread.Sleep(1500)
+                Return Int(cpuCounter.NextValue()).ToString
+            End Using
         Catch ex As Exception
             LogMessage(">>> ERROR in GetCpuLoad: " & ex.Message, LogMessageEnum.eError, True)
             Return ""
@@ -596,9 +599,10 @@ Module modSetVariable
             Next
 
             If awsRegion IsNot Nothing Then
-                Dim clientConfig As New AmazonGlacierClient(strConnectInfo.Split("@"c)(0), strConnectInfo.Split("@"c)(1), awsRegion)
-                Dim describeJobRequest As New DescribeJobRequest With {.VaultName = strVault, .JobId = strJobID}
-                Return clientConfig.DescribeJob(describeJobRequest).StatusCode.ToString()
+                Using clientConfig As New AmazonGlacierClient(strConnectInfo.Split("@"c)(0), strConnectInfo.Split("@"c)(1), awsRegion)
+                    Dim describeJobRequest As New DescribeJobRequest With {.VaultName = strVault, .JobId = strJobID}
+                    Return clientConfig.DescribeJob(describeJobRequest).StatusCode.ToString()
+                End Using
             End If
         Catch ex As Exception
             LogMessage(">>> ERROR in AwsGlacierJobStatus: " & ex.Message, LogMessageEnum.eError, True)
@@ -814,9 +818,9 @@ Module modSetVariable
                     Dim objObjectSearcher As New ManagementObjectSearcher(objManagementScope, objObjectQuery)
                     For Each ob As ManagementObject In objObjectSearcher.Get
                         Select Case strData1.ToUpper
-                            Case "M" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024).ToString
-                            Case "G" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024 / 1024).ToString
-                            Case "T" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024 / 1024 / 1024).ToString
+                            Case "M" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024 / 1024).ToString
+                            Case "G" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024 / 1024 / 1024).ToString
+                            Case "T" : Return CLng(CLng(ob("TotalPhysicalMemory")) / 1024 / 1024 / 1024 / 1024).ToString
                             Case Else : Return ob("TotalPhysicalMemory").ToString
                         End Select
                     Next
@@ -1248,11 +1252,11 @@ Module modSetVariable
             Uptime = Environment.TickCount / 1000
 
             'days
-            Days = Uptime / (24 * 3600)
+            Days = Int(Uptime / (24 * 3600))
             remHours = Uptime - (Int(Uptime / (24 * 3600)) * (24 * 3600))
-            Hours = remHours / 3600
+            Hours = Int(remHours / 3600)
             remMinutes = remHours - (Int(remHours / 3600) * 3600)
-            Minutes = remMinutes / 60
+            Minutes = Int(remMinutes / 60)
             Seconds = Int(remMinutes / 60)
 
             Return (CInt(Days * 24 * 60) + CInt(Hours * 60) + CInt(Minutes)).ToString
@@ -1408,6 +1412,7 @@ Module modSetVariable
                         strContent &= strRecord & vbCrLf
                         Index += 1
                     Loop
+                    If IsNumeric(strData3) Then strResult = strContent
 
                 ElseIf strData3 = "END" Then
                     ' Return specified block from START till (incl.) end
@@ -1415,6 +1420,7 @@ Module modSetVariable
                         strRecord = objReader.ReadLine
                         If IsNumeric(strData2) Then
                             If Index = Integer.Parse(strData2) - 1 Then Exit Do
+                            If Index = Integer.Parse(strData2) Then strContent = strRecord & vbCrLf : Exit Do
                         Else
                             If Regex.IsMatch(strRecord, strData2) Then Exit Do
                         End If
@@ -1438,7 +1444,7 @@ Module modSetVariable
                             If Index = Integer.Parse(strData2) Then strContent = strRecord & vbCrLf : Index += 1 : Exit Do
                         Else
                             ' With a regex start, the matching line itself is not collected.
-                            If Regex.IsMatch(strRecord, strData2) Then Exit Do
+                            If Regex.IsMatch(strRecord, strData2) Then Index += 1 : Exit Do
                         End If
 
                         Index += 1
@@ -1446,8 +1452,7 @@ Module modSetVariable
 
                     strResult = strContent
 
-                    If IsNumeric(strData3) Then
-                        If Integer.Parse(strData3) > Integer.Parse(strData2) Then
+                    If Not IsNumeric(strData3) OrElse Not IsNumeric(strData2) OrElse Integer.Parse(strData3) > Integer.Parse(strData2) Then
                             Do While objReader.EndOfStream = False
                                 strRecord = objReader.ReadLine
 
@@ -1460,7 +1465,6 @@ Module modSetVariable
                                 strContent &= strRecord & vbCrLf
                                 Index += 1
                             Loop
-                        End If
                     End If
                 End If
             End Using
