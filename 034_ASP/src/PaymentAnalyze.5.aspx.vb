@@ -75,8 +75,8 @@ Partial Public Class PaymentAnalyze
                             Exit Sub
                         Else
                             Cmd = New SqlCommand("SELECT tblEnterprisePayments." & Session("Language") & "PaymentFile" & " FROM tblEnterprisePayments" & _
-                                         " WHERE tblEnterprisePayments.NatAdmReceiver = @NatAdmReceiver" & _
-                                         " OR tblEnterprisePayments.NatAdmReceiver = 'Apparel Link Cambodia'" & _
+                                         " WHERE (tblEnterprisePayments.NatAdmReceiver = @NatAdmReceiver" & _
+                                         " OR tblEnterprisePayments.NatAdmReceiver = 'Apparel Link Cambodia')" & _
                                          " AND tblEnterprisePayments.FinancialInstitute = @FinancialInstitute" & _
                                          " AND tblEnterprisePayments.isdeleted='0'", Connection)
                             Cmd.Parameters.AddWithValue("@NatAdmReceiver", cmbCompanyBGC.SelectedItem.Text)
@@ -85,7 +85,7 @@ Partial Public Class PaymentAnalyze
 
                             While DR.Read
 
-                                cmbFilesBGC.Items.Add(DR("DanishPaymentFile").ToString & "")
+                                cmbFilesBGC.Items.Add(DR("EnglishPaymentFile").ToString & "")
 
                             End While
                         End If
@@ -111,7 +111,7 @@ Partial Public Class PaymentAnalyze
 
                             While DR.Read
 
-                                cmbFilesBGC.Items.Add(DR("DanishPaymentFile").ToString & "")
+                                cmbFilesBGC.Items.Add(DR("EnglishPaymentFile").ToString & "")
 
                             End While
                         Else
@@ -232,8 +232,8 @@ Partial Public Class PaymentAnalyze
 
                         While DR.Read
 
-                            If Not FileList.Contains(DR("DanishPaymentFile") & "") Then
-                                FileList.Add(DR("DanishPaymentFile") & "")
+                            If Not FileList.Contains(DR("EnglishPaymentFile") & "") Then
+                                FileList.Add(DR("EnglishPaymentFile") & "")
                             End If
 
                         End While
@@ -322,8 +322,8 @@ Partial Public Class PaymentAnalyze
                 DR = Cmd.ExecuteReader
 
                 While DR.Read
-                    If Not FileList.Contains(DR("DanishPaymentFile") & "") Then
-                        FileList.Add(DR("DanishPaymentFile") & "")
+                    If Not FileList.Contains(DR(0) & "") Then
+                        FileList.Add(DR(0) & "")
                     End If
                 End While
 
@@ -478,8 +478,8 @@ Partial Public Class PaymentAnalyze
 
                 While DR.Read
                     ' Repeated file names are kept only once, and a null column value becomes "".
-                    If Not FileList.Contains(DR("DanishPaymentFile") & "") Then
-                        FileList.Add(DR("DanishPaymentFile") & "")
+                    If Not FileList.Contains(DR("EnglishPaymentFile") & "") Then
+                        FileList.Add(DR("EnglishPaymentFile") & "")
                     End If
                 End While
 
@@ -532,8 +532,8 @@ Partial Public Class PaymentAnalyze
                                  " WHERE NatAdmReceiver = @NatAdmReceiver" & _
                                  " AND FinancialInstitute = @FinancialInstitute" & _
                                  " AND TypeOfFile = 'HTML'", Connection)
-            Cmd.Parameters.AddWithValue("@NatAdmReceiver", Session("Language") & "")
-            Cmd.Parameters.AddWithValue("@FinancialInstitute", strReference & "")
+            Cmd.Parameters.AddWithValue("@NatAdmReceiver", cmbCompanyBGC.SelectedItem.Text)
+            Cmd.Parameters.AddWithValue("@FinancialInstitute", Session("FinancialInstitution") & "")
             DR = Cmd.ExecuteReader
 
             If DR.Read Then
@@ -590,8 +590,8 @@ Partial Public Class PaymentAnalyze
                                 " WHERE NatAdmReceiver = @NatAdmReceiver" & _
                                 " AND FinancialInstitute = @FinancialInstitute" & _
                                 " AND TypeOfFile = 'HTML'", Connection)
-            Cmd.Parameters.AddWithValue("@NatAdmReceiver", Session("Language") & "")
-            Cmd.Parameters.AddWithValue("@FinancialInstitute", strReference & "")
+            Cmd.Parameters.AddWithValue("@NatAdmReceiver", cmbCompanyBGC.SelectedItem.Text)
+            Cmd.Parameters.AddWithValue("@FinancialInstitute", Session("FinancialInstitution") & "")
             DR = Cmd.ExecuteReader
 
             If DR.Read Then
