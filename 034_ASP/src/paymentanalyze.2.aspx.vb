@@ -131,12 +131,14 @@ Partial Public Class PaymentAnalyze
                                     ' full-access value.
                                     If xType = A.H.B(783) And (Session(A.H.B(1623)).ToString.Contains(A.H.B(1670)) Or Session(A.H.B(437)) = A.H.B(446)) Then
                                         cmbType.Items.Add(GetTypeSynonym(A.H.B(918)))
+                                        clientNumsake = clientNumsake & A.H.B(918).ToUpper & A.H.B(1591)
                                     End If
                                     If xType = A.H.B(1239) And (Session(A.H.B(1623)).ToString.Contains(A.H.B(1670)) Or Session(A.H.B(437)) = A.H.B(446)) Then
                                         cmbType.Items.Add(GetTypeSynonym(A.H.B(1381)))
+                                        clientNumsake = clientNumsake & A.H.B(1381).ToUpper & A.H.B(1591)
                                     End If
 
-                                    ' Only the type read from the session is recorded here.
+                                    ' The type read from the session is recorded here.
                                     clientNumsake = clientNumsake & xType.ToUpper & A.H.B(1591)
                                 End If
                             End If
@@ -208,7 +210,7 @@ Partial Public Class PaymentAnalyze
             End If
 
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Page_Load", True)
         End Try
     End Sub
 
