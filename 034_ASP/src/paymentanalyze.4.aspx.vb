@@ -145,7 +145,7 @@ Partial Public Class PaymentAnalyze
             Else
                 'BGC Deposit
 
-                da = New SqlCommand("SELECT customerName FROM tblReconcileBGCrecords WHERE " & Session("for_BGC_PaymentDateOrCreditDateField") & " >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
+                da = New SqlCommand("SELECT DISTINCT customerName FROM tblReconcileBGCrecords WHERE " & Session("for_BGC_PaymentDateOrCreditDateField") & " >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
 
                 fns = da.ExecuteReader
                 While fns.Read
@@ -365,7 +365,7 @@ Partial Public Class PaymentAnalyze
             Session("for_BGC_wherequery") = ""
             Select Case strType
                 Case Manual_Reconcile
-                    Session("for_BGC_wherequery") = Manual_Reconcile
+                    Session("for_BGC_wherequery") = ""
             End Select
 
             lblReportBGMAXheader.Text = header & strType
@@ -413,7 +413,7 @@ Partial Public Class PaymentAnalyze
             Session("for_BGC_wherequery") = ""
             Select Case strType
                 Case "Manual"
-                    Session("for_BGC_wherequery") = Manual_Reconcile
+                    Session("for_BGC_wherequery") = ""
             End Select
 
             'finns något??
