@@ -106,7 +106,7 @@ Partial Class PaymentAnalyze
             Select Case Session(jalvatraVBNet.ActivePayerType)
                 Case jalvatraVBNet.ActivePayerNordea
 
-                    cmd = New SqlClient.SqlCommand("select distinct PayerName as Reference, 'NORDEA' as ReportType, '' as BGC, '' as PG, '' as Name from contractupload where Reference = @Reference", conn)
+                    cmd = New SqlClient.SqlCommand("select distinct PayerName as Reference, 'NORDEA' as ReportType, '' as BGC, '' as PG, '' as Name from ContractUploadNOR where Reference = @Reference", conn)
 
                 Case jalvatraVBNet.ActivePayerSUS
 
@@ -359,7 +359,7 @@ Partial Class PaymentAnalyze
 
             End If
         Catch ex As Exception
-            File.WriteAllText("C:\UnZipError.txt", ex.Message & vbCrLf)
+            ShowMessage(ex.Message, "Visa rapport från databasen", True)
         End Try
         Return ""
     End Function
