@@ -134,7 +134,7 @@ Partial Public Class PaymentAnalyze
 
             End Select
         Catch ex As Exception
-
+            ShowMessage(ex.Message, "Failed to load companies", True)
         End Try
 
 
