@@ -52,7 +52,7 @@ Public Class Details : Inherits System.Web.UI.Page
             Response.Redirect(Login)
         Else
             ' Check user's Role to make sure he has rights other than be a guest
-            If Session(SeS & "Role") <> 1 Then
+            If Session(SeS & "Role") <> 1 And Session(SeS & "Role") <> 2 Then
                 Session(SeS & "MsgLogin") = "You are guest. Please contact admin to gain access rights."
                 Response.Redirect(Login)
             End If
@@ -110,14 +110,14 @@ Public Class Details : Inherits System.Web.UI.Page
                     End If
                 End If
 
-                If Request.QueryString("server") & "" <> "" Then
+                If Request.QueryString("server") & "" <> "" AndAlso cmbServers.Items.FindByValue(Request.QueryString("server")) IsNot Nothing Then
                     cmbServers.Text = Request.QueryString("server")
                     LoadFlows(strQueryGroup, Request.QueryString("server"))
                 End If
 
-                If Request.QueryString("flow") & "" <> "" Then
+                If Request.QueryString("flow") & "" <> "" AndAlso cmbFlowsDetails.Items.FindByValue(Request.QueryString("flow")) IsNot Nothing Then
                     cmbFlowsDetails.Text = Request.QueryString("flow")
-                    LoadFlows(strQueryGroup)
+                    LoadFlows(strQueryGroup, cmbServers.SelectedValue)
                 End If
             End If
 
