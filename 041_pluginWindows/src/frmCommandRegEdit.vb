@@ -83,6 +83,7 @@ Friend Class frmCommandRegEdit
 
         ' DELETE SUBKEY
         txtSubkeyName.Text = gData(9)
+        If gData.Length > 10 AndAlso gData(10) = "1" Then chkDeleteTree.Checked = True
 
     End Sub
 
