@@ -212,6 +212,7 @@ Imports System.Data.Odbc
 			If dbDataset.Tables.Count > 0 Then
 				lAffectedRecords = dbDataset.Tables(0).Rows.Count
 			Else
+				lAffectedRecords = 0
 				' A statement without a result set still yields one empty table, so
 				' ReadDataset.Tables(0) exists after every successful call.
 				dbDataset.Tables.Add(New DataTable("Query"))
@@ -263,6 +264,8 @@ Imports System.Data.Odbc
 			Dim dbCmd As OdbcCommand
 			dbCmd = New OdbcCommand(colSPname, dbCon)
 			dbCmd.CommandType = CommandType.StoredProcedure
+			dbCmd.CommandTimeout = dbQueryTimeout
+			dbCmd.Transaction = dbTrans
 			
 			If colName.Length > 0 Then
 				Dim Param As Integer
@@ -310,7 +313,7 @@ Imports System.Data.Odbc
 			For Param1 = 0 To colDirection.Length - 1
 				If colDirection(Param1) = "Output" Then
 					LogMessage("output parameter " & colName(Param1) & "=" & dbCmd.Parameters.Item(colName(Param1)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-					SetUserVar(colVariable(Param1), CStr(dbCmd.Parameters.Item(colName(Param1)).Value))
+					SetUserVar(colVariable(Param1), Convert.ToString(dbCmd.Parameters.Item(colName(Param1)).Value))
 				End If
 			Next Param1
 		Catch ex As Exception
