@@ -199,6 +199,7 @@ Friend Class DatabaseMYSQL
                 ' A statement that returns no result set still yields one empty table named
                 ' "Query", so callers can read Tables(0).
                 dbDataset.Tables.Add(New DataTable("Query"))
+                lAffectedRecords = 0
             End If
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
@@ -286,7 +287,7 @@ Friend Class DatabaseMYSQL
             For c As Integer = 0 To colDirection.Length - 1
                 If colDirection(c) = "Output" Then
                     LogMessage("output parameter " & colName(c) & "=" & sqlCmd.Parameters(colName(c)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-                    SetUserVar(colVariable(c), CStr(sqlCmd.Parameters(colName(c)).Value))
+                    SetUserVar(colVariable(c), Convert.ToString(sqlCmd.Parameters(colName(c)).Value))
                 End If
             Next
         Catch ex As Exception
