@@ -199,6 +199,7 @@ Imports System.Data.Odbc
             If dbDataset.Tables.Count > 0 Then
                 lAffectedRecords = dbDataset.Tables(0).Rows.Count
             Else
+                lAffectedRecords = 0
                 dbDataset.Tables.Add(New DataTable("Query"))
             End If
             ' The row count is kept at zero or above.
@@ -245,6 +246,7 @@ Imports System.Data.Odbc
             Dim cmd As OdbcCommand
             cmd = New OdbcCommand(colSPname, dbCon)
             cmd.CommandType = CommandType.StoredProcedure
+            cmd.Transaction = dbTrans
             If colName.Length > 0 Then
                 For c As Integer = 0 To colName.Length - 1
                     Dim t As OdbcType
@@ -269,7 +271,7 @@ Imports System.Data.Odbc
                             Case "Int"
                                 cmd.Parameters(colName(c)).Value = Convert.ToInt32(colValue(c))
                             Case "Numeric"
-                                cmd.Parameters(colName(c)).Value = Convert.ToInt32(colValue(c))
+                                cmd.Parameters(colName(c)).Value = Convert.ToDecimal(colValue(c))
                             Case "VarChar"
                                 cmd.Parameters(colName(c)).Value = colValue(c)
                         End Select
@@ -285,7 +287,7 @@ Imports System.Data.Odbc
             For c As Integer = 0 To colDirection.Length - 1
                 If colDirection(c) = "Output" Then
                     LogMessage("output parameter " & colName(c) & "=" & cmd.Parameters(colName(c)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-                    SetUserVar(colVariable(c), CStr(cmd.Parameters(colName(c)).Value))
+                    SetUserVar(colVariable(c), Convert.ToString(cmd.Parameters(colName(c)).Value))
                 End If
             Next
         Catch e As Exception
@@ -320,6 +322,7 @@ Imports System.Data.Odbc
                     Exit For
                 End If
             Next
+            Dim bTableExists As Boolean = bFound
             ' The table is kept only when every required column is present; extra columns do not
             ' matter, and column names are compared case-insensitively.
             If bFound Then
@@ -347,9 +350,9 @@ Imports System.Data.Odbc
                     LogMessage(">>> ERROR in CheckCreatePartnerTable: invalid table name [" & strTable & "]", LogMessageEnum.eError, True)
                     Return False
                 End If
-                ' CREATE runs only after the DROP succeeded, and rebuilding discards every row the
-                ' old table held.
-                If Query("DROP TABLE " & strTable) Then
+                ' CREATE runs only when the table was absent or the DROP succeeded, and rebuilding
+                ' discards every row the old table held.
+                If Not bTableExists OrElse Query("DROP TABLE " & strTable) Then
                     ' The column names match the required list checked above.
                     If Query("CREATE TABLE " & strTable & " ([strServer] VarChar(50), [strInstance] VarChar(2))") Then
                         LogMessage(">>> Created Pairing Partner table [" & strTable & "]", LogMessageEnum.eNormal, True)
@@ -390,6 +393,7 @@ Imports System.Data.Odbc
                     Exit For
                 End If
             Next
+            Dim bTableExists As Boolean = bFound
             If bFound Then
                 ' Table exist, check the contents
                 For Each iENV As String In lENV
@@ -413,7 +417,7 @@ Imports System.Data.Odbc
                     LogMessage(">>> ERROR in CheckCreateHashingTable: invalid table name [" & strTable & "]", LogMessageEnum.eError, True)
                     Return False
                 End If
-                If Query("DROP TABLE " & strTable) Then
+                If Not bTableExists OrElse Query("DROP TABLE " & strTable) Then
                     ' strHash is the primary key, so the database rejects duplicate or empty hash
                     ' rows.
                     If Query("CREATE TABLE " & strTable & " ([strHash] varchar(50) not null, [strServer] varchar(50), [strInstance] varchar(50), primary key (strHash))") Then
