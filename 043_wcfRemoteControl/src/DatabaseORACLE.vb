@@ -157,6 +157,9 @@ Imports System.ComponentModel
       lLastTimeDuration = 0
       lDtStart = Now()
 
+      lOpen = False
+      If dbCon IsNot Nothing Then dbCon.Dispose()
+
       ' There is no operating system logon here, so Username and Password are always sent.
       dbCon = New OracleConnection("Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
       ' dbCon is declared WithEvents, so the InfoMessage handler follows each newly assigned
@@ -211,6 +214,7 @@ Imports System.ComponentModel
       If dbDataset.Tables.Count > 0 Then
         lAffectedRecords = dbDataset.Tables(0).Rows.Count
       Else
+        lAffectedRecords = 0
         ' An empty table named "Query" is added so callers can always read Tables(0).
         dbDataset.Tables.Add(New System.Data.DataTable("Query"))
       End If
@@ -252,6 +256,7 @@ Imports System.ComponentModel
   Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
     Dim i As Integer
     Dim paramType As Oracle.DataAccess.Client.OracleDbType
+    Dim lCmd As Oracle.DataAccess.Client.OracleCommand = Nothing
 
     Dim lDtStart As DateTime
 
@@ -260,7 +265,6 @@ Imports System.ComponentModel
       lLastTimeDuration = 0
       lDtStart = Now()
 
-      Dim lCmd As Oracle.DataAccess.Client.OracleCommand
       lCmd = New Oracle.DataAccess.Client.OracleCommand(colSPname, dbCon)
       lCmd.CommandType = CommandType.StoredProcedure
       If colName.Length > 0 Then
@@ -294,7 +298,7 @@ Imports System.ComponentModel
                 lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
               Case "Numeric"
                 lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
-              Case "VarChar"
+              Case "VarChar", "Varchar2"
                 lCmd.Parameters(colName(i)).Value = colValue(i)
             End Select
           End If
@@ -322,6 +326,8 @@ Imports System.ComponentModel
     Catch ex As Exception
       lErrorMessage = "[RunStoredProcedure] " & ex.Message
       Return False
+    Finally
+      If lCmd IsNot Nothing Then lCmd.Dispose()
     End Try
 
     'Query ended
