@@ -232,6 +232,7 @@ Imports System.Data.OleDb
 			If dbDataset.Tables.Count > 0 Then
 				lAffectedRecords = dbDataset.Tables(0).Rows.Count
 			Else
+				lAffectedRecords = 0
 				' A statement without a result set still yields one empty table, so
 				' ReadDataset.Tables(0) exists after every successful call.
 				dbDataset.Tables.Add(New DataTable("Query"))
@@ -284,6 +285,7 @@ Imports System.Data.OleDb
 			Dim dbCmd As OleDbCommand
 			dbCmd = New OleDbCommand(colSPname, dbCon)
 			dbCmd.CommandType = CommandType.StoredProcedure
+			dbCmd.Transaction = dbTrans
 			
 			If colName.Length > 0 Then
 				Dim Param As Integer
@@ -305,7 +307,7 @@ Imports System.Data.OleDb
 						LogMessage("add parameter " & colName(Param) & "=" & colValue(Param), LogMessageEnum.eNormal, gAutoLog)
 						Select Case colType(Param)
 							Case "Char"
-								dbCmd.Parameters.Item(colName(Param)).Value = CType(colValue(Param), Char)
+								dbCmd.Parameters.Item(colName(Param)).Value = colValue(Param)
 							Case "Date"
 								dbCmd.Parameters.Item(colName(Param)).Value = Convert.ToDateTime(colValue(Param))
 							Case "Decimal"
@@ -336,7 +338,7 @@ Imports System.Data.OleDb
 			For Param1 = 0 To colDirection.Length - 1
 				If colDirection(Param1) = "Output" Then
 					LogMessage("output parameter " & colName(Param1) & "=" & dbCmd.Parameters.Item(colName(Param1)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-					SetUserVar(colVariable(Param1), CStr(dbCmd.Parameters.Item(colName(Param1)).Value))
+					SetUserVar(colVariable(Param1), Convert.ToString(dbCmd.Parameters.Item(colName(Param1)).Value))
 				End If
 			Next Param1
 			
