@@ -216,6 +216,7 @@ Imports System.ComponentModel
         lAffectedRecords = dbDataset.Tables(0).Rows.Count
       Else
         ' An empty table named "Query" is added so callers can always read Tables(0).
+        lAffectedRecords = 0
         dbDataset.Tables.Add(New System.Data.DataTable("Query"))
       End If
       If lAffectedRecords < 0 Then
@@ -266,6 +267,9 @@ Imports System.ComponentModel
 
       Dim lCmd As System.Data.OleDb.OleDbCommand
       lCmd = New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
+      lCmd.CommandTimeout = dbQueryTimeout
+      ' When no transaction was begun dbTrans is Nothing and the command runs outside one.
+      lCmd.Transaction = dbTrans
       lCmd.CommandType = CommandType.StoredProcedure
       If colName.Length > 0 Then
         For i = 0 To colName.Length - 1
