@@ -406,7 +406,7 @@ Class DatabaseSQLSERVER
     ' Exports xml file Function
     '</summary>
     Public Function XMLoutput(ByVal XMLfile As String) As Boolean
-        Dim tempfile As String
+        Dim tempfile As String = Nothing
         Dim xmlDoc As XmlDocument
         Try
 
@@ -418,7 +418,9 @@ Class DatabaseSQLSERVER
             Using writer As XmlWriter = XmlWriter.Create(tempfile)
                 ' ExecuteXmlReader runs the select a second time, so its SQL must return XML, for
                 ' example with FOR XML.
-                writer.WriteNode(dbAdapter.SelectCommand.ExecuteXmlReader, False)
+                Using xmlRdr As XmlReader = dbAdapter.SelectCommand.ExecuteXmlReader
+                    writer.WriteNode(xmlRdr, False)
+                End Using
             End Using
 
             'read xml data from temp file
@@ -437,6 +439,13 @@ Class DatabaseSQLSERVER
         Catch ex As Exception
             lErrorMessage = "[XMLoutput] " & ex.Message
             Return False
+        Finally
+            If tempfile IsNot Nothing Then
+                Try
+                    System.IO.File.Delete(tempfile)
+                Catch
+                End Try
+            End If
         End Try
 
     End Function 'XMLoutput
@@ -462,6 +471,7 @@ Class DatabaseSQLSERVER
             lLastTimeDuration = 0
             Dim startDate As Date = System.DateTime.Now()
             Dim cmd As New SqlClient.SqlCommand(colSPname, dbCon)
+            cmd.Transaction = dbTrans
             cmd.CommandType = CommandType.StoredProcedure
 
             'build command object.
@@ -483,8 +493,8 @@ Class DatabaseSQLSERVER
                     cmd.Parameters.Item(colName(i)).Direction = [Enum].Parse(GetType(ParameterDirection), colDirection(i))
                     If colDirection(i) = "Input" Then
                         LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, gAutoLog)
-                        ' Only the type names listed below get a value; any other input type is
-                        ' sent without one.
+                        ' The type names listed below get a converted value; any other input
+                        ' type is sent the string as given.
                         Select Case colType(i)
                             Case "Char"
                                 ' CType to Char keeps only the first character of the string.
@@ -503,6 +513,8 @@ Class DatabaseSQLSERVER
                                 ' numbers within the Int32 range.
                                 cmd.Parameters.Item(colName(i)).Value = Convert.ToInt32(colValue(i))
                             Case "VarChar"
+                                cmd.Parameters.Item(colName(i)).Value = colValue(i)
+                            Case Else
                                 cmd.Parameters.Item(colName(i)).Value = colValue(i)
                         End Select
                     End If
