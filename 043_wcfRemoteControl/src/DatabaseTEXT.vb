@@ -213,6 +213,7 @@ Friend Class DatabaseTEXT
                         End If
                         lSchema.TableName = CheckFixSchemaName(lSchema.TableName)
                         Do Until srSchema.EndOfStream
+                            If srSchema.Peek = AscW("["c) Then Exit Do
                             s = srSchema.ReadLine
 
                             ' A section ends at a blank line or at the next line starting with
@@ -247,7 +248,7 @@ Friend Class DatabaseTEXT
                                             ' gives Name, Char and 10.
                                             lColumn.colName = sVal.Split(" "c)(0)
                                             lColumn.colDataType = sVal.Split(" "c)(1)
-                                            If sVal.Split(" "c).Length >= 3 Then
+                                            If sVal.Split(" "c).Length >= 4 Then
                                                 lColumn.colDataSize = CInt(sVal.Split(" "c)(3))
                                             Else
                                                 ' A column without a width counts as one character
@@ -502,12 +503,13 @@ Friend Class DatabaseTEXT
     ''' </summary>
     Private Function ExportDatabase() As Boolean
         Try
-            For Each dt As DataTable In lDataSet.Tables
+            For Each dt As DataTable In lDataTable
+                If dt Is Nothing OrElse dt.DataSet Is Nothing Then Continue For
                 Dim lSchema As New clsSchemaEntry
-                ' Names are compared here with case, unlike in Query. If nothing matches, lSchema
+                ' Names are compared here without regard to case, as in Query. If nothing matches, lSchema
                 ' keeps the last entry the loop visited.
                 For Each lSchema In cSchemaInfo
-                    If lSchema.TableName = dt.TableName Then
+                    If lSchema.TableName.ToUpper = dt.TableName.ToUpper Then
                         Exit For
                     End If
                 Next
