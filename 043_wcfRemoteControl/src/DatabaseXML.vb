@@ -253,7 +253,7 @@ Friend Class DatabaseXML
             Do While myIttChild.MoveNext
                 lTreeInfo = strTreeInfo & ":" & intChild.ToString
                 ' lTreeInfo is set first because getAttributes stamps attribute rows with it.
-                If myIttChild.Current.HasAttributes Then
+                If lHorizontal AndAlso myIttChild.Current.HasAttributes Then
                     If Not getAttributes(myIttChild, lDataTable, lRow) Then
                         Return False
                     End If
@@ -290,6 +290,11 @@ Friend Class DatabaseXML
                         lRowNode.Item("BaseURI") = myIttChild.Current.BaseURI
                         lRowNode.Item("NamespaceURI") = myIttChild.Current.NamespaceURI
                         lDataTable.Rows.Add(lRowNode)
+                    End If
+                End If
+                If Not lHorizontal AndAlso myIttChild.Current.HasAttributes Then
+                    If Not getAttributes(myIttChild, lDataTable, lRow) Then
+                        Return False
                     End If
                 End If
                 If myIttChild.Current.HasChildren Then
