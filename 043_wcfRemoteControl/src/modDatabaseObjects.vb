@@ -82,29 +82,51 @@ Module modDatabaseObjects
                         xDBpreset.dbPWD = xDBpreset.dbPWD
                         xDBpreset.dbDB = xDBpreset.dbDB
                     Else
+                        Dim xCopy As clsDBpreset = CopyDBpreset(xDBpreset)
+
                         ' check and correct values if nothing numeric is set
-                        If IsNumeric(xDBpreset.dbConnectionTimeout) = False Then xDBpreset.dbConnectionTimeout = Integer.Parse(CommandInterpreter(CStr(xDBpreset.dbConnectionTimeout)))
-                        If IsNumeric(xDBpreset.dbQueryTimeout) = False Then xDBpreset.dbQueryTimeout = Integer.Parse(CommandInterpreter(CStr(xDBpreset.dbQueryTimeout)))
+                        If IsNumeric(xCopy.dbConnectionTimeout) = False Then xCopy.dbConnectionTimeout = Integer.Parse(CommandInterpreter(CStr(xCopy.dbConnectionTimeout)))
+                        If IsNumeric(xCopy.dbQueryTimeout) = False Then xCopy.dbQueryTimeout = Integer.Parse(CommandInterpreter(CStr(xCopy.dbQueryTimeout)))
 
-                        ' Interpreted values are written back into the preset object held in
-                        ' gDatabasePresets, not into a copy. Later calls therefore start from the
-                        ' already-interpreted values.
-                        xDBpreset.dbServer = CommandInterpreter(xDBpreset.dbServer)
-                        xDBpreset.dbDSN = CommandInterpreter(xDBpreset.dbDSN)
-                        xDBpreset.dbMDB = CommandInterpreter(xDBpreset.dbMDB)
-                        xDBpreset.dbUID = CommandInterpreter(xDBpreset.dbUID)
-                        xDBpreset.dbPWD = CommandInterpreter(xDBpreset.dbPWD)
-                        xDBpreset.dbDB = CommandInterpreter(xDBpreset.dbDB)
+                        ' Interpreted values are written into a copy of the preset, so the preset
+                        ' object held in gDatabasePresets keeps its original values for later calls.
+                        xCopy.dbServer = CommandInterpreter(xDBpreset.dbServer)
+                        xCopy.dbDSN = CommandInterpreter(xDBpreset.dbDSN)
+                        xCopy.dbMDB = CommandInterpreter(xDBpreset.dbMDB)
+                        xCopy.dbUID = CommandInterpreter(xDBpreset.dbUID)
+                        xCopy.dbPWD = CommandInterpreter(xDBpreset.dbPWD)
+                        xCopy.dbDB = CommandInterpreter(xDBpreset.dbDB)
 
+                        Return xCopy
                     End If
                     Return xDBpreset
                 End If
             Next
         Catch ex As Exception
-
+            LogMessage(">>> ERROR in GetPresetDatabase:" & ex.Message, LogMessageEnum.eError, False)
         End Try
 
         Return Nothing
+    End Function
+
+    Private Function CopyDBpreset(ByVal lPreset As clsDBpreset) As clsDBpreset
+        Dim xCopy As New clsDBpreset
+        xCopy.dbName = lPreset.dbName
+        xCopy.dbDescription = lPreset.dbDescription
+        xCopy.dbDriver = lPreset.dbDriver
+        xCopy.dbServer = lPreset.dbServer
+        xCopy.dbMDB = lPreset.dbMDB
+        xCopy.dbDSN = lPreset.dbDSN
+        xCopy.dbUID = lPreset.dbUID
+        xCopy.dbPWD = lPreset.dbPWD
+        xCopy.dbDB = lPreset.dbDB
+        xCopy.dbConnectionTimeout = lPreset.dbConnectionTimeout
+        xCopy.dbQueryTimeout = lPreset.dbQueryTimeout
+        xCopy.dbType = lPreset.dbType
+        xCopy.dbUseLogonIdentity = lPreset.dbUseLogonIdentity
+        xCopy.dbPersistSecurityInfo = lPreset.dbPersistSecurityInfo
+        xCopy.dbTrustedConnection = lPreset.dbTrustedConnection
+        Return xCopy
     End Function
 
     ''' <summary>
