@@ -66,6 +66,8 @@ Partial Public Module modMain
                         End If
 
                         If aUser.Password = EncryptString128Bit(strPassword, "UserPassword" & aUser.machineID) And aUser.Enabled Then
+                            newClient.Account.Username = aUser.Username
+                            newClient.Account.Enabled = aUser.Enabled
                             If Not AuthorizationOK Then
                                 newClient.Account.AuthorizedDaemons = aUser.AuthorizedDaemons
                                 newClient.Account.CreateWorkflows = aUser.CreateWorkflows
@@ -100,8 +102,10 @@ Partial Public Module modMain
                 newClient.Account.SaveConfiguration = True
                 Dim strAdminPW As Object = Nothing
                 Try
-                    strAdminPW = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AdminPassword")
+                    strAdminPW = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", "AdminPassword", Nothing)
                 Catch ex As Exception
+                    LogMessage(">>> ERROR in Logon: " & ex.Message, LogMessageEnum.eError)
+                    Return "ERROR: " & ex.Message
                 End Try
                 Dim strAdminPassword As String = ""
                 If Not strAdminPW Is Nothing Then
@@ -434,10 +438,12 @@ Partial Public Module modMain
                                     .DeleteWorkflows = CBool(a(6).Substring(1, 1))
                                     .EditVariables = CBool(a(6).Substring(2, 1))
                                     .ChangePassword = CBool(a(6).Substring(3, 1))
+                                    .ManageDatabases = CBool(a(6).Substring(4, 1))
                                     .ManageServices = CBool(a(6).Substring(5, 1))
                                     .QueryDatabase = CBool(a(6).Substring(6, 1))
                                     .SaveConfiguration = CBool(a(6).Substring(7, 1))
                                     .MultiInstance = CBool(a(6).Substring(8, 1))
+                                    .EditSharedVariables = CBool(a(6).Substring(9, 1))
                                     .ViewVariables = CBool(a(6).Substring(10, 1))
                                     .ViewSharedVariables = CBool(a(6).Substring(11, 1))
                                     .Administrator = CBool(a(6).Substring(12, 1))
