@@ -253,7 +253,9 @@ Partial Module modMain
                             Case ServiceControllerStatus.Running
                                 Dim objStatInfo As Object = Nothing
                                 Try
-                                    objStatInfo = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True).GetValue("StatInfo")
+                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True)
+                                        objStatInfo = objKey.GetValue("StatInfo")
+                                    End Using
                                 Catch ex As Exception
 
                                 End Try
@@ -274,7 +276,9 @@ Partial Module modMain
                                 End If
 
                                 Try
-                                    objStatInfo = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True).GetValue("StatInfo")
+                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True)
+                                        objStatInfo = objKey.GetValue("StatInfo")
+                                    End Using
                                 Catch ex As Exception
 
                                 End Try
@@ -350,7 +354,7 @@ Partial Module modMain
 
     Private Function ServiceStatus(strService As String) As ServiceControllerStatus
 
-        Dim Service As New ServiceController
+        Using Service As New ServiceController
         Try
 
             Service.MachineName = "."
@@ -360,6 +364,7 @@ Partial Module modMain
 
         End Try
         Return Service.Status
+        End Using
 
     End Function
 
@@ -372,6 +377,7 @@ Partial Module modMain
         Try
 
             Service.ServiceName = strServiceName
+            Dim svcStatus As ServiceControllerStatus = Service.Status
             Service.Dispose()
             Return True
         Catch ex As Exception
@@ -392,7 +398,7 @@ Partial Module modMain
 
         Try
 
-            Dim Service As New ServiceController
+            Using Service As New ServiceController
 
             Service.MachineName = "."
             Service.ServiceName = strServiceName
@@ -405,6 +411,7 @@ Partial Module modMain
             Else
                 Return "1"
             End If
+            End Using
         Catch ex As Exception
             LogMessage(">>> ERROR in ServiceStart:" & ex.Message, LogMessageEnum.eError, False)
         End Try
@@ -417,7 +424,7 @@ Partial Module modMain
 
         Try
 
-            Dim Service As New ServiceController
+            Using Service As New ServiceController
 
             Service.MachineName = "."
             Service.ServiceName = strServiceName
@@ -442,6 +449,7 @@ Partial Module modMain
             Else
                 Return "1"
             End If
+            End Using
 
         Catch ex As Exception
             LogMessage(">>> ERROR in ServiceStop:" & ex.Message, LogMessageEnum.eError, False)
@@ -470,6 +478,7 @@ Partial Module modMain
     End Function
 
     Private lastLogHash As Integer
+    Private lastLogHashes As New System.Collections.Generic.Dictionary(Of String, Integer)
 
     Friend Function GetLogData(strSessionID As String, strFilename As String, iReadSize As Long) As String
 
@@ -532,18 +541,25 @@ Partial Module modMain
                     End Using
 
                     ' Check if ReadLogdata is identical to previous ReadLogdata
-                    If strData.ToString.GetHashCode = lastLogHash Then
-                        Return "_NO_UPDATE_"
-                    Else
-                        lastLogHash = strData.ToString.GetHashCode
-                        Return strData.ToString
-                    End If
+                    SyncLock lastLogHashes
+                        Dim iLastHash As Integer
+                        If lastLogHashes.TryGetValue(strSessionID, iLastHash) AndAlso strData.ToString.GetHashCode = iLastHash Then
+                            Return "_NO_UPDATE_"
+                        Else
+                            lastLogHashes(strSessionID) = strData.ToString.GetHashCode
+                            Return strData.ToString
+                        End If
+                    End SyncLock
                 Else
-                    lastLogHash = 0
+                    SyncLock lastLogHashes
+                        lastLogHashes.Remove(strSessionID)
+                    End SyncLock
                     Return strData.ToString
                 End If
             Else
-                lastLogHash = 0
+                SyncLock lastLogHashes
+                    lastLogHashes.Remove(strSessionID)
+                End SyncLock
                 Return ""
             End If
 
