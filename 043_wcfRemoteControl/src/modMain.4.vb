@@ -416,7 +416,9 @@ errorhandler:
                 Try
                     ' OpenSubKey returns Nothing for a missing key, so GetValue throws and the
                     ' caller gets " ".
-                    tmpTransactions = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & dInstance, False).GetValue("Transactions")
+                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & dInstance, False)
+                        tmpTransactions = regKey.GetValue("Transactions")
+                    End Using
                 Catch ex As Exception
                     Return " "
                 End Try
@@ -435,7 +437,9 @@ errorhandler:
                         For Each lInstance As String In arrDaemons
                             If lInstance <> "" Then
                                 Try
-                                    tmpTransactions = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & lInstance, False).GetValue("Transactions")
+                                    Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & lInstance, False)
+                                        tmpTransactions = regKey.GetValue("Transactions")
+                                    End Using
                                 Catch ex As Exception
                                     ' One unreadable daemon key makes the whole pool return " "
                                     ' rather than a partial total.
