@@ -56,6 +56,11 @@ Partial Module modMain
                                     strReturn = strReturn & "0" & MASTER_SEP_7 & "CREATE TABLE test: failed!" & MASTER_SEP_7 & objDatabase.ErrorMessage & MASTER_SEP_4
                             End Select
                         End If
+                        Try
+                            objDatabase.Close()
+                        Catch ex As Exception
+
+                        End Try
 
                     Case Else
                         strReturn = "0" & MASTER_SEP_7 & "Connecting database: failed!" & MASTER_SEP_7 & objDatabase.ErrorMessage & MASTER_SEP_4
@@ -163,7 +168,7 @@ Partial Module modMain
                                 Select Case strVariable
                                     Case "DATABASE"
                                         Dim strParts As String() = Split(strValue, MASTER_SEP_6, -1, CompareMethod.Text)
-                                        If strParts.Length > 6 Then
+                                        If strParts.Length > 13 Then
                                             ' Only presets named WEB, REMOTECONTROL or PAIRING are
                                             ' kept.
                                             If strParts(0) = "WEB" Or strParts(0) = "REMOTECONTROL" Or strParts(0) = "PAIRING" Then
@@ -274,7 +279,7 @@ Partial Module modMain
                                         Dim objPool As New clsPool
                                         objPool.varName = strParts(0)
                                         objPool.varDaemons = strParts(1)
-                                        objPool.varInitialized = CBool(strParts(6))
+                                        objPool.varInitialized = strParts(6) <> "" AndAlso CBool(strParts(6))
                                         newPools.Add(objPool)
                                     End If
                                 End If
@@ -309,7 +314,7 @@ Partial Module modMain
 
             'Add new pools
             For Each objPool As clsPool In newPools
-                ' Only initialized pools count as existing.
+                ' A pool already listed under the same name counts as existing.
                 If poolExists(objPool.varName) = False Then
                     ' A new object is added, so gPools holds no objects from newPools.
                     Dim objTemp As New clsPool
@@ -318,6 +323,14 @@ Partial Module modMain
                     objTemp.varInitialized = objPool.varInitialized
                     gPools.Add(objTemp)
                     LogMessage("-> added pool [" & objPool.varName & "] to list", LogMessageEnum.eNormal, False)
+                Else
+                    ' A listed pool that is not yet initialized takes the reloaded settings.
+                    For Each objTemp As clsPool In gPools
+                        If objTemp.varName = objPool.varName AndAlso Not objTemp.varInitialized Then
+                            objTemp.varDaemons = objPool.varDaemons
+                            objTemp.varInitialized = objPool.varInitialized
+                        End If
+                    Next
                 End If
             Next
             ' The flag is only ever set to True here. Emptying the list leaves the earlier value.
@@ -331,9 +344,7 @@ Partial Module modMain
     End Sub
     Private Function poolExists(strPoolName As String) As Boolean
         For Each objPool As clsPool In gPools
-            If objPool.varInitialized = True Then
-                If objPool.varName = strPoolName Then Return True
-            End If
+            If objPool.varName = strPoolName Then Return True
         Next
         Return False
     End Function
@@ -394,6 +405,7 @@ Partial Module modMain
                             objSchemaEntry.strName = CheckFixSchemaName(objSchemaEntry.strName)
                             strNames = strNames & objSchemaEntry.strName & MASTER_SEP_7
                             While Not objReader.EndOfStream
+                                If objReader.Peek() = AscW("["c) Then Exit While
                                 strLine = objReader.ReadLine()
                                 ' A blank line or the next header ends the current section.
                                 If strLine = "" Or Regex.IsMatch(strLine, "^\[") Then Exit While
@@ -421,7 +433,7 @@ Partial Module modMain
                                             ' "Integer". A value needs a second space-separated
                                             ' token, or this throws.
                                             objColumn.colDataType = strValue.Split(" "c)(1).Substring(0, 1).ToUpper & strValue.Split(" "c)(1).Substring(1, strValue.Split(" "c)(1).Length - 1).ToLower
-                                            If strValue.Split(" "c).Length >= 3 Then
+                                            If strValue.Split(" "c).Length >= 4 Then
                                                 objColumn.colDataSize = CInt(strValue.Split(" "c)(3))
                                             Else
                                                 ' Columns without a size get 1.
