@@ -66,7 +66,9 @@ Partial Module modMain
   Function GetStatistics(iInstance As Integer) As String
     Dim strStatString As Object, strStat As String = ""
     Try
-      strStatString = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iInstance.ToString, True).GetValue("StatInfo")
+      Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iInstance.ToString, False)
+        strStatString = regKey.GetValue("StatInfo")
+      End Using
       If Not strStatString Is Nothing Then
         strStat = CStr(strStatString)
       End If
@@ -357,6 +359,8 @@ Partial Module modMain
     Catch ex As Exception
       sAns = ex.Message
       LogMessage(">>> ERROR in TestWEBDatabase:" & ex.Message, LogMessageEnum.eError, False)
+    Finally
+      Try : gDB.Close() : Catch : End Try
     End Try
     Return sAns
   End Function
