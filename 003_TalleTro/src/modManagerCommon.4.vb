@@ -375,9 +375,9 @@ Partial Module modManagerCommon
                 End Select
             Next
 
-            ' If no operator was seen, the sub-calculation returns 0, so "7" alone gives "0" and
-            ' an empty string also gives "0".
-            Return MF_SubCalculate(sFormula, rTot, lastAction).ToString()
+            ' If no operator was seen, the number read is added to 0, so "7" alone gives "7" and
+            ' an empty string gives "0".
+            Return MF_SubCalculate(If(sFormula = "", "+", sFormula), rTot, lastAction).ToString()
         Catch ex As Exception
             Return ex.Message
         End Try
