@@ -146,7 +146,7 @@ Partial Module modManagerCommon
                                 strCommand = Regex.Replace(strCommand, varOldName, vbTab)
 
                             Case "DAEMONDESCRIPTION"
-                                strCommand = Regex.Replace(strCommand, varOldName, gConfiguration.Title)
+                                strCommand = Regex.Replace(strCommand, varOldName, gConfiguration.Title.Replace("$", "$$"))
 
                             Case Else
 
@@ -176,16 +176,16 @@ Partial Module modManagerCommon
                                                     ' This produces "True" or "False".
                                                     strCommand = Regex.Replace(strCommand, varOldName, Regex.IsMatch(arrStr(1), arrStr(2), reOptions).ToString())
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "RE_REPLACE"
                                                 '<RE_REPLACE¦valore_da_cercare¦espressione_regolare¦valore_da_rimpiazzare¦Options>
                                                 If arrStr.Length = 5 Then
                                                     If arrStr(4).ToUpper = "I" Then reOptions = RegexOptions.IgnoreCase
-                                                    strCommand = Regex.Replace(strCommand, varOldName, Regex.Replace(arrStr(1), arrStr(2), arrStr(3), reOptions).ToString())
+                                                    strCommand = Regex.Replace(strCommand, varOldName, Regex.Replace(arrStr(1), arrStr(2), arrStr(3), reOptions).ToString().Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                         End Select
@@ -203,9 +203,9 @@ Partial Module modManagerCommon
                                                     ' Mid is 1-based, so SF_SUBSTRING¦abcdef¦2¦3 gives
                                                     ' "bcd". A non-numeric index throws into the outer
                                                     ' handler.
-                                                    strCommand = Regex.Replace(strCommand, varOldName, Mid(arrStr(1), Integer.Parse(arrStr(2)), Integer.Parse(arrStr(3))))
+                                                    strCommand = Regex.Replace(strCommand, varOldName, Mid(arrStr(1), Integer.Parse(arrStr(2)), Integer.Parse(arrStr(3))).Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_LENGTH"
@@ -213,7 +213,7 @@ Partial Module modManagerCommon
                                                 If arrStr.Length = 2 Then
                                                     strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).Length.ToString())
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_LEFT"
@@ -221,49 +221,49 @@ Partial Module modManagerCommon
                                                 If arrStr.Length = 3 Then
                                                     ' If the length exceeds the string, the whole string
                                                     ' is returned. A negative length throws.
-                                                    strCommand = Regex.Replace(strCommand, varOldName, Left(arrStr(1), Integer.Parse(arrStr(2))))
+                                                    strCommand = Regex.Replace(strCommand, varOldName, Left(arrStr(1), Integer.Parse(arrStr(2))).Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_RIGHT"
                                                 '<SF_RIGHT¦stringa¦lunghezza>
                                                 If arrStr.Length = 3 Then
-                                                    strCommand = Regex.Replace(strCommand, varOldName, Right(arrStr(1), Integer.Parse(arrStr(2))))
+                                                    strCommand = Regex.Replace(strCommand, varOldName, Right(arrStr(1), Integer.Parse(arrStr(2))).Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_TRIM"
                                                 '<SF_TRIM¦stringa>
                                                 If arrStr.Length = 2 Then
-                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).Trim())
+                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).Trim().Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_UPPERCASE"
                                                 '<SF_UPPERCASE¦stringa>
                                                 If arrStr.Length = 2 Then
-                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).ToUpper())
+                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).ToUpper().Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_LOWERCASE"
                                                 '<SF_LOWERCASE¦stringa>
                                                 If arrStr.Length = 2 Then
-                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).ToLower())
+                                                    strCommand = Regex.Replace(strCommand, varOldName, arrStr(1).ToLower().Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                             Case "SF_FORMAT"
                                                 '<SF_FORMAT¦stringa¦formato>
                                                 If arrStr.Length = 3 Then
-                                                    strCommand = Regex.Replace(strCommand, varOldName, Format(arrStr(1), arrStr(2)))
+                                                    strCommand = Regex.Replace(strCommand, varOldName, Format(arrStr(1), arrStr(2)).Replace("$", "$$"))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
                                         End Select
 
@@ -277,7 +277,7 @@ Partial Module modManagerCommon
                                                 If arrStr.Length = 2 Then
                                                     strCommand = Regex.Replace(strCommand, varOldName, MF_Calculate(arrStr(1)))
                                                 Else
-                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName & "??")
+                                                    strCommand = Regex.Replace(strCommand, varOldName, "??" & varName.Replace("$", "$$") & "??")
                                                 End If
 
                                         End Select
