@@ -482,7 +482,7 @@ Partial Module modManagerCommon
                 frmMain.lblStatusAccount.ToolTipText = "Administrator"
 
                 If frmMain.lRemoteServer = "localhost" Then
-                    frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Red
+                    frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Green
                     If Not gActiveAccount Is Nothing Then
                         If gActiveAccount.Username.ToUpper = "ADMIN" Then
                             frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Green
