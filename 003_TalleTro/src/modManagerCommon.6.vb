@@ -588,7 +588,7 @@ Partial Module modManagerCommon
 					frmMain.tsMainFileQueues.Enabled = False
 				End If
 			Else
-				frmMain.navPrefsPools.Visible = True
+				frmMain.navPrefsPools.Visible = (gActiveAccount Is Nothing OrElse gActiveAccount.Username.ToUpper = "ADMIN")
 				frmMain.tsMainFileQueues.Enabled = True
 			End If
 
