@@ -125,7 +125,7 @@ Partial Public Class frmManageServices
                                         ' the invariant culture and compared to local time. If the
                                         ' value is missing, empty or unparsable, the exception is
                                         ' swallowed and the status stays "healthy".
-                                        Using rkAction As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True)
+                                        Using rkAction As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, False)
                                             sTest = rkAction.GetValue("LastAction")
                                         End Using
                                         If sTest.ToString <> "" Then
@@ -140,7 +140,7 @@ Partial Public Class frmManageServices
                                     Catch ex As Exception
                                     End Try
                                     Try
-                                        Using rkStat As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, True)
+                                        Using rkStat As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & iDaemon.ToString, False)
                                             sTest = rkStat.GetValue("StatInfo")
                                         End Using
                                     Catch ex As Exception
