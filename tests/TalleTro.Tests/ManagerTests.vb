@@ -201,6 +201,25 @@ Public Class ManagerTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Renaming a variable renames its tag in a trigger's data of two lines and keeps the other
+    ''' line (UpdateVariables, as the variables grid calls it).
+    ''' </summary>
+    <Fact>
+    Public Sub RenamingAVariableKeepsTheOtherLinesOfATrigger()
+        Manager.Run(Sub()
+                        OpenNewConfiguration()
+                        Dim watched As New clsWorkflow With {.Name = "Watched", .Enabled = enumEnabled.eEnabled}
+                        ReDim watched.Triggers(0)
+                        watched.Triggers(0).Trigger = "Query"
+                        watched.Triggers(0).Data = "Orders of" & vbCrLf & "<Customer>"
+                        gWorkflows.Add(watched, watched.Index)
+
+                        UpdateVariables("Customer", "Client", UserDefType.optLocal)
+                        Assert.Equal("Orders of" & vbCrLf & "<Client>", watched.Triggers(0).Data)
+                    End Sub)
+    End Sub
+
     ''' <summary>A new workflow given the name of one that exists is refused and its name asked for again.</summary>
     <Fact>
     Public Sub ANewWorkflowNamedAsAnExistingOneIsAskedForAgain()
