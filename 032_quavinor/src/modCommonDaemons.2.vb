@@ -113,6 +113,7 @@ Partial Module modCommonDaemons
                     ' there is no pool. Quotes are doubled for the SQL literal.
                     Dim sNAME As String = dInstance
                     If Not gActivePool Is Nothing Then sNAME = gActivePool.varName
+                    Try
                     If gDatabase.Item("PAIRING").Query("SELECT [strConfig] FROM " & gConfiguration.PairedPartnerTable & " WHERE strServer LIKE '::MASTER::%' AND strInstance='" & sNAME.Replace("'", "''") & "'") AndAlso gDatabase.Item("PAIRING").ReadDataset().Tables.Item(0).Rows.Count = 1 Then
                         Dim sCT As String = UnZip(gDatabase.Item("PAIRING").ReadDataset().Tables.Item(0).Rows.Item(0).Item(0).ToString, True)
                         Dim sIniFile As String = ""
@@ -147,7 +148,9 @@ Partial Module modCommonDaemons
                             End If
                         End If
                     End If
+                    Finally
                     gDatabase.Item("PAIRING").Close()
+                    End Try
                 End If
             End If
 
