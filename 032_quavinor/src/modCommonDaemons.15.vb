@@ -420,6 +420,7 @@ Partial Module modCommonDaemons
 
         Dim l__Result As Boolean = False
         Dim t__userContext As DirectoryServices.AccountManagement.PrincipalContext = Nothing
+        Dim t__groupContext As DirectoryServices.AccountManagement.PrincipalContext = Nothing
 
         Try
 
@@ -451,7 +452,7 @@ Partial Module modCommonDaemons
             Dim t__user As DirectoryServices.AccountManagement.UserPrincipal = GetUserPrincipal(userPath, "", strDC, lUsername, lPassword, t__userContext)
             ' The group is searched by the value of its first CN=, e.g. "Admins" from the path
             ' above. Any text before "CN=" stays in the result.
-            Dim t__group As DirectoryServices.AccountManagement.GroupPrincipal = GetGroupPrincipal(System.Text.RegularExpressions.Regex.Replace(groupPath, "(CN=)([^,]*).*", "$2", RegexOptions.IgnoreCase), "", strDC, lUsername, lPassword)
+            Dim t__group As DirectoryServices.AccountManagement.GroupPrincipal = GetGroupPrincipal(System.Text.RegularExpressions.Regex.Replace(groupPath, "(CN=)([^,]*).*", "$2", RegexOptions.IgnoreCase), "", strDC, lUsername, lPassword, t__groupContext)
 
             If t__user Is Nothing Or t__group Is Nothing Then
                 l__Result = False
@@ -477,6 +478,7 @@ Partial Module modCommonDaemons
             ' The context holds the directory bind. It is released through IDisposable, which the
             ' stand-in context (stubs/) does not implement.
             If TypeOf t__userContext Is IDisposable Then DirectCast(t__userContext, IDisposable).Dispose()
+            If TypeOf t__groupContext Is IDisposable Then DirectCast(t__groupContext, IDisposable).Dispose()
         End Try
 
         Return l__Result

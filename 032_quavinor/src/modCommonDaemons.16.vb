@@ -9,24 +9,25 @@ Imports System.Data.OleDb
 
 Partial Module modCommonDaemons
 
-    Private Function GetGroupPrincipal(ByVal strIdentity As String, ByVal strContainer As String, ByVal lServer As String, ByVal lUsername As String, ByVal lPassword As String) As System.DirectoryServices.AccountManagement.GroupPrincipal
+    Private Function GetGroupPrincipal(ByVal strIdentity As String, ByVal strContainer As String, ByVal lServer As String, ByVal lUsername As String, ByVal lPassword As String, ByRef l__Context As System.DirectoryServices.AccountManagement.PrincipalContext) As System.DirectoryServices.AccountManagement.GroupPrincipal
 
         Try
             If strContainer <> "" Then
                 If lUsername = "" Then
                     ' The principal context is chosen by whether a container and a username are
                     ' given. An empty username binds with the current process identity.
-                    Return System.DirectoryServices.AccountManagement.GroupPrincipal.FindByIdentity(New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer), strIdentity)
+                    l__Context = New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer)
                 Else
-                    Return System.DirectoryServices.AccountManagement.GroupPrincipal.FindByIdentity(New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer, lUsername, lPassword), strIdentity)
+                    l__Context = New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, strContainer, lUsername, lPassword)
                 End If
             Else
                 If lUsername = "" Then
-                    Return System.DirectoryServices.AccountManagement.GroupPrincipal.FindByIdentity(New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer), strIdentity)
+                    l__Context = New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer)
                 Else
-                    Return System.DirectoryServices.AccountManagement.GroupPrincipal.FindByIdentity(New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, lUsername, lPassword), strIdentity)
+                    l__Context = New System.DirectoryServices.AccountManagement.PrincipalContext(System.DirectoryServices.AccountManagement.ContextType.Domain, lServer, lUsername, lPassword)
                 End If
             End If
+            Return System.DirectoryServices.AccountManagement.GroupPrincipal.FindByIdentity(l__Context, strIdentity)
         Catch ex As Exception
             ' Errors are logged and Nothing is returned. Callers must handle Nothing for both "not
             ' found" and "failed".
