@@ -40,4 +40,39 @@ Public Class EngineTests
         Assert.Equal(EventLogEntryType.Warning, found.EntryType)
     End Sub
 
+    ''' <summary>
+    ''' Background logging switched on in the configuration while the daemon runs (a RunNow reloads it) has
+    ''' no log worker; when the daemon stops, the main loop still ends.
+    ''' </summary>
+    <Fact>
+    Public Sub MainLoopEndsWhenAReloadSwitchedBackgroundLoggingOn()
+        Load(Workflow("Idle", 8, "TIME", "3600", "", Cmd("Write2File", Path.Combine(NewDir("idle"), "out.txt"), "x", "0", "0", "1", "")))
+        Dim ini As String = Path.Combine(Work, "Config", gInfo.ConfigIni & "1.ini")
+        File.WriteAllText(ini, File.ReadAllText(ini, System.Text.Encoding.Default).Replace("BACKGROUNDLOGGING=False", "BACKGROUNDLOGGING=True"), System.Text.Encoding.Default)
+        Engine("Reload", True)
+        Assert.True(gConfiguration.BackgroundLogging)
+        Dim mainLoop As New Threading.Thread(Sub() RunMainEventLoop(True)) With {.IsBackground = True}
+        mainLoop.SetApartmentState(Threading.ApartmentState.STA)
+        mainLoop.Start()
+        Threading.Thread.Sleep(1000)
+        gRunning = False
+        Dim ended As Boolean = mainLoop.Join(20000)
+        TaskCheckTimer.Stop()
+        Assert.True(ended)
+    End Sub
+
+    ''' <summary>A hot folder that takes files by their exact modification time (with a time of day) finds the file written at that second.</summary>
+    <Fact>
+    Public Sub HotFolderTakesAFileByItsExactModificationTime()
+        Dim hot As String = NewDir("exact")
+        Dim scan As String = Path.Combine(hot, "scan1.txt")
+        File.WriteAllText(scan, "1")
+        Dim stamp As String = File.GetLastWriteTime(scan).ToString("dd-MM-yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
+        Load(Workflow("Exact", 9, "FILE", "60", "SCANDIRECTORY=" & hot & vbCrLf & "USETIMESTAMP=True" & vbCrLf & "TIMESTAMPTYPE=ModificationDate" & vbCrLf &
+                      "TIMESTAMP=" & stamp & vbCrLf & "TIMESTAMPOPTION=Exact", Cmd("DeleteFile", "<SCANPATHFILENAME>", "0", "0")))
+        gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).Single()
+        Assert.True(CBool(Engine("Trigger_FILE", False)))
+        Assert.Equal(1, gActiveWorkflow.FileListCount)
+    End Sub
+
 End Class
