@@ -112,7 +112,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While
@@ -139,7 +139,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While
@@ -163,7 +163,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While
@@ -189,7 +189,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While
@@ -213,7 +213,7 @@ Partial Public Class Tickets
                                     Dim newli As New ListItem()
                                     newli.Text = Regex.Replace(fld_val, ".+\{", "")
                                     newli.Attributes.Add("ivalue", Regex.Replace(fld_val, ".+\{", ""))
-                                    newli.Selected = Regex.Replace(fld_val, ".+\{", "")
+                                    Boolean.TryParse(Regex.Replace(fld_val, ".+\{", ""), newli.Selected)
                                     tList.Items().Add(newli)
                                 End If
                             End While

@@ -366,7 +366,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -396,7 +396,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -414,7 +414,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(selectItem, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(selectItem, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(selectItem, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(selectItem, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -482,7 +482,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -512,7 +512,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -530,7 +530,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(selectItem, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(selectItem, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(selectItem, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(selectItem, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -645,7 +645,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -675,7 +675,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(strValue, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(strValue, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(strValue, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(strValue, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
@@ -693,7 +693,7 @@ Partial Public Class Tickets
                                     cardDataItem.Text = Regex.Replace(selectItem, "\|.+", "")
                                     cardDataItem.Attributes.Add("valueData", Regex.Replace(selectItem, "\|.+", ""))
 
-                                    cardDataItem.Selected = Regex.Replace(selectItem, "\|.+", "")
+                                    Boolean.TryParse(Regex.Replace(selectItem, "\|.+", ""), cardDataItem.Selected)
                                     If cardDataItem.Selected Then
                                         select_values += cardDataItem.Text & "|"
                                     End If
