@@ -424,7 +424,7 @@ Partial Public Class Tickets
                         End If
 
 
-                        If Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
+                        If Split(schemaRowItem, "#", -1, CompareMethod.Text)(1).Contains(";RequiredValidator=") AndAlso Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
                             listBox.Attributes.Add("ValueData", Split(schemaRowItem, "#", -1, CompareMethod.Text)(4))
                         Else
                             listBox.Attributes.Add("ValueData", select_values)
@@ -539,7 +539,7 @@ Partial Public Class Tickets
                             Next
                         End If
 
-                        If Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
+                        If Split(schemaRowItem, "#", -1, CompareMethod.Text)(1).Contains(";RequiredValidator=") AndAlso Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
                             dropBox.Attributes.Add("ValueData", Split(schemaRowItem, "#", -1, CompareMethod.Text)(4))
                         Else
                             dropBox.Attributes.Add("ValueData", select_values)
@@ -703,7 +703,7 @@ Partial Public Class Tickets
 
                         End If
 
-                        If Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
+                        If Split(schemaRowItem, "#", -1, CompareMethod.Text)(1).Contains(";RequiredValidator=") AndAlso Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
                             lstCheck.Attributes.Add("ValueData", Split(schemaRowItem, "#", -1, CompareMethod.Text)(4))
                         Else
                             lstCheck.Attributes.Add("ValueData", select_values)
@@ -904,7 +904,7 @@ Partial Public Class Tickets
                         End If
 
 
-                        If Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
+                        If Split(schemaRowItem, "#", -1, CompareMethod.Text)(1).Contains(";RequiredValidator=") AndAlso Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(1), ";RequiredValidator=", -1, CompareMethod.Text)(1) = "false" Then
                             txtArea.Attributes.Add("ValueData", Split(Split(schemaRowItem, "#", -1, CompareMethod.Text)(5), ";assign;", -1, CompareMethod.Text)(1))
                         Else
                             txtArea.Attributes.Add("ValueData", txtArea.InnerText)
