@@ -111,12 +111,12 @@ Partial Public Class Search
             osqlDataReader = osqlCommand.ExecuteReader()
 
             If (osqlDataReader.Read()) Then
-                lblWorkflowType.Text = osqlDataReader(CrossCutter.N.B(1026)) & ""
-                lblDaemonDescription.Text = osqlDataReader(CrossCutter.N.B(1057)) & ""
-                lblInterval.Text = osqlDataReader(CrossCutter.N.B(1098)) & ""
+                lblWorkflowType.Text = Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1026)) & "")
+                lblDaemonDescription.Text = Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1057)) & "")
+                lblInterval.Text = Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1098)) & "")
                 Select Case (osqlDataReader(CrossCutter.N.B(1026)) & "")
                     Case CrossCutter.N.B(1121)
-                        lblHotfolder.Text = osqlDataReader(CrossCutter.N.B(1140)) & ""
+                        lblHotfolder.Text = Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1140)) & "")
                     Case Else
                         lblHotfolder.Text = CrossCutter.N.B(1165)
                 End Select
