@@ -252,11 +252,11 @@ Partial Public Class PaymentAnalyze
                 Case "CD-OT-DB"
                     ' CD-OT-DB lists customers by dateTo within five days, while CD-DB lists them
                     ' by dateFrom within 60 days.
-                    da = New SqlCommand("SELECT customerName FROM tblReconcileNORDEAnew WHERE dateTo >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
+                    da = New SqlCommand("SELECT DISTINCT customerName FROM tblReconcileNORDEAnew WHERE dateTo >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
 
                 Case "CD-DB"
 
-                    da = New SqlCommand("SELECT customerName FROM tblReconcileNORDEAnew WHERE dateFrom >= DATEADD(day, -60, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
+                    da = New SqlCommand("SELECT DISTINCT customerName FROM tblReconcileNORDEAnew WHERE dateFrom >= DATEADD(day, -60, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
 
             End Select
 
@@ -376,7 +376,7 @@ Partial Public Class PaymentAnalyze
 
             Select Case strType
                 Case Manual_Reconcile
-                    da = New SqlCommand("SELECT customerName FROM tblReconcileBGMAXrecords WHERE dateFrom >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
+                    da = New SqlCommand("SELECT DISTINCT customerName FROM tblReconcileBGMAXrecords WHERE dateFrom >= DATEADD(day, -5, GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
 
             End Select
 
@@ -441,7 +441,7 @@ Partial Public Class PaymentAnalyze
 
                     ' Payment dates after the current moment are left out, so the window is at
                     ' most five days wide.
-                    da = New SqlCommand("SELECT customerName FROM tblReconcileTOINrecords WHERE (paymentDate >= DATEADD(day, -5, GETDATE())) AND (paymentDate <= GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
+                    da = New SqlCommand("SELECT DISTINCT customerName FROM tblReconcileTOINrecords WHERE (paymentDate >= DATEADD(day, -5, GETDATE())) AND (paymentDate <= GETDATE()) " & Session("for_BGC_wherequery") & " ORDER BY customerName", con)
 
             End Select
 
