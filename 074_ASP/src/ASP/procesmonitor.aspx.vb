@@ -59,7 +59,7 @@ Namespace ASP
         Private Sub __Render__control3(ByVal __w As System.Web.UI.HtmlTextWriter, ByVal parameterContainer As System.Web.UI.Control)
             ' AppSettings returns Nothing when the key is missing from configuration, so the title
             ' then gets no text from this call.
-            Response.Write(System.Configuration.ConfigurationManager.AppSettings(A.J.B(5266)))
+            __w.Write(System.Configuration.ConfigurationManager.AppSettings(A.J.B(5266)))
         End Sub
 
         <System.Diagnostics.DebuggerNonUserCode()>
