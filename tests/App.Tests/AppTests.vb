@@ -1,5 +1,10 @@
 Imports System.IO
+Imports System.Reflection
+Imports System.Security.Principal
 Imports System.Text.RegularExpressions
+Imports System.Web
+Imports System.Web.Hosting
+Imports System.Web.SessionState
 Imports Xunit
 
 Public Class AppTests
@@ -83,5 +88,48 @@ Public Class AppTests
         Assert.Equal("&gt;&gt;&gt; ERROR in <mark>Disk</mark> check: <mark>disk</mark> &lt;full&gt;<br/>", html)
         Assert.Contains("old line", CStr(readLog.Invoke(Nothing, New Object() {log, True, "ERROR", ""})))
     End Sub
+
+    ' Job: the details page lets a signed-in user of role 1 or 2 (administrator) in; any other role is sent to
+    ' the login page as a guest.
+    <Fact>
+    Public Sub DetailsLetsARole2AdministratorIn()
+        Dim domain As DetailsDomain = DetailsDomain.Create()
+        Assert.Equal("", domain.LoginMessage(2))
+        Assert.StartsWith("You are guest.", domain.LoginMessage(0))
+    End Sub
+
+End Class
+
+''' <summary>Runs the details page's Page_Load inside an ASP.NET application domain of a copy of the site.</summary>
+Public Class DetailsDomain
+    Inherits MarshalByRefObject
+
+    Public Shared Function Create() As DetailsDomain
+        Dim site As String = Path.Combine(Path.GetTempPath(), "appsite_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(site, "bin"))
+        File.Copy(Path.Combine(AppSite.SourceDir, "site", "web.config"), Path.Combine(site, "web.config"))
+        For Each dll As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory, "*.dll")
+            File.Copy(dll, Path.Combine(site, "bin", Path.GetFileName(dll)), True)
+        Next
+        Return CType(ApplicationHost.CreateApplicationHost(GetType(DetailsDomain), "/", site), DetailsDomain)
+    End Function
+
+    ''' <summary>Opens the page signed in (licence already checked) with the given role; returns the message
+    ''' it leaves for the login page, "" when it lets the user in.</summary>
+    Public Function LoginMessage(ByVal role As Integer) As String
+        Dim context As New HttpContext(New SimpleWorkerRequest("details.aspx", "", New StringWriter()))
+        SessionStateUtility.AddHttpSessionStateToContext(context, New HttpSessionStateContainer("test", New SessionStateItemCollection(), New HttpStaticObjectsCollection(), 20, True, HttpCookieMode.UseCookies, SessionStateMode.InProc, False))
+        context.Session("calculate") = True
+        context.Session("Role") = role
+        context.User = New GenericPrincipal(New GenericIdentity("admin"), New String() {})
+        HttpContext.Current = context
+        Dim page As New Details()
+        For Each name As String In {"tmrRefresh", "gridJobs", "chkHide", "cmbGroupsDetails"}
+            Dim control As PropertyInfo = GetType(Details).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+            control.SetValue(page, Activator.CreateInstance(control.PropertyType))
+        Next
+        page.ProcessRequest(context)
+        Return CStr(context.Session("MsgLogin")) & ""
+    End Function
 
 End Class
