@@ -90,6 +90,7 @@ Public Class Syslog
         ' because CanShutdown is True.
         While gStopped = False
 
+            gRunning = False
             Threading.Thread.Sleep(50)
 
         End While
