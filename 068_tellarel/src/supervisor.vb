@@ -130,6 +130,7 @@ Public Class Supervisor
 
         ' Polls every 50 ms, with no time limit, until gStopped becomes true.
         While Not gStopped
+            gRunning = False
             Thread.Sleep(50)
         End While
 
@@ -145,6 +146,7 @@ Public Class Supervisor
         gRunning = False
 
         While Not gStopped
+            gRunning = False
             Thread.Sleep(50)
         End While
 
