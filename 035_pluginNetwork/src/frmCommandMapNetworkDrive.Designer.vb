@@ -19,6 +19,7 @@ Partial Class frmCommandMapNetworkDrive
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonLabel5 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.KryptonLabel4 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
@@ -38,7 +39,7 @@ Partial Class frmCommandMapNetworkDrive
         Me.picDriveLetter = New System.Windows.Forms.PictureBox()
         Me.cmbDriveLetter = New ComponentFactory.Krypton.Toolkit.KryptonComboBox()
         Me.chkMap = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel,System.ComponentModel.ISupportInitialize).BeginInit
         Me.KryptonPanel.SuspendLayout
         CType(Me.picIcon,System.ComponentModel.ISupportInitialize).BeginInit

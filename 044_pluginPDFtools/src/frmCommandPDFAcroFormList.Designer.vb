@@ -19,6 +19,7 @@ Partial Class frmCommandPDFAcroFormList
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picTableName = New System.Windows.Forms.PictureBox()
         Me.txtTableName = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -33,9 +34,9 @@ Partial Class frmCommandPDFAcroFormList
         Me.txtSourcefile = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.cmdBrowseSource = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picTableName, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandBackupEventLog
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As ComponentModel.ComponentResourceManager = New ComponentModel.ComponentResourceManager(GetType(frmCommandBackupEventLog))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.cmdBrowseOutput = New ComponentFactory.Krypton.Toolkit.KryptonButton()
@@ -36,7 +37,7 @@ Partial Class frmCommandBackupEventLog
         Me.txtRemoteMachine = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.optRemoteMachine = New ComponentFactory.Krypton.Toolkit.KryptonRadioButton()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picOutputfile, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandCopyFile
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCommandCopyFile))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkNumber = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -39,7 +40,7 @@ Partial Class frmCommandCopyFile
         Me.cmdBrowseSource = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picDestination = New System.Windows.Forms.PictureBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

@@ -19,6 +19,7 @@ Partial Class frmCommandDeleteFile
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCommandDeleteFile))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
@@ -32,7 +33,7 @@ Partial Class frmCommandDeleteFile
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.txtSourcefile = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandLogMessage
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCommandLogMessage))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkEnableWEBmonitor = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -51,7 +52,7 @@ Partial Class frmCommandLogMessage
         Me.picFile = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.SaveFileDialog = New System.Windows.Forms.SaveFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.navWEBmonitor, System.ComponentModel.ISupportInitialize).BeginInit()

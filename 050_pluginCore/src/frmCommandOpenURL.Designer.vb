@@ -19,6 +19,7 @@ Partial Class frmCommandOpenURL
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picComment = New System.Windows.Forms.PictureBox()
         Me.txtURL = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -27,7 +28,7 @@ Partial Class frmCommandOpenURL
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picComment, System.ComponentModel.ISupportInitialize).BeginInit()

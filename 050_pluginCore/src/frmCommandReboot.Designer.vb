@@ -19,6 +19,7 @@ Partial Class frmCommandReboot
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picComment = New System.Windows.Forms.PictureBox()
         Me.txtComment = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -29,7 +30,7 @@ Partial Class frmCommandReboot
         Me.cmbOption = New ComponentFactory.Krypton.Toolkit.KryptonComboBox()
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picComment, System.ComponentModel.ISupportInitialize).BeginInit()

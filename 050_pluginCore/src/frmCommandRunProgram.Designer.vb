@@ -21,6 +21,7 @@ Partial Class frmCommandRunProgram
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCommandRunProgram))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkWaitForExit = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -50,7 +51,7 @@ Partial Class frmCommandRunProgram
         Me.txtCommandline = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.cmdBrowseCommandline = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

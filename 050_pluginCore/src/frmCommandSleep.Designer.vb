@@ -19,6 +19,7 @@ Partial Class frmCommandSleep
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel4 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
@@ -31,7 +32,7 @@ Partial Class frmCommandSleep
         Me.picMessage = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.txtUnits = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()

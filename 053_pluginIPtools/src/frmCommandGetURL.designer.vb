@@ -19,6 +19,7 @@ Partial Class frmCommandGetURL
     'Das Bearbeiten mit dem Code-Editor ist nicht möglich.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.cmdReloadVariables = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picEncoding = New System.Windows.Forms.PictureBox()
@@ -41,9 +42,9 @@ Partial Class frmCommandGetURL
         Me.picFilename = New System.Windows.Forms.PictureBox()
         Me.cmdBrowseFilename = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.txtFilename = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picEncoding, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandIMAPreceiveMail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+    Me.components = New System.ComponentModel.Container()
     Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmCommandIMAPreceiveMail))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkIncludeHeader = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -68,9 +69,9 @@ Partial Class frmCommandIMAPreceiveMail
         Me.chkCreateSubdir = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.chkFetchUnreadOnly = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.KryptonLabel2 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.cmbMailbox, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandPOPreceiveMail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkIncludeHeader = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.chkHTML = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -61,7 +62,7 @@ Partial Class frmCommandPOPreceiveMail
         Me.KryptonLabel2 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.picPassword = New System.Windows.Forms.PictureBox()
         Me.txtPassword = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.FolderBrowserDialog1 = New System.Windows.Forms.FolderBrowserDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

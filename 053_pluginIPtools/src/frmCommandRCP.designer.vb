@@ -19,6 +19,7 @@ Partial Class frmCommandRCP
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonNavigator1 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
         Me.KryptonPage1 = New ComponentFactory.Krypton.Navigator.KryptonPage()
@@ -66,7 +67,7 @@ Partial Class frmCommandRCP
         Me.picIcon = New System.Windows.Forms.PictureBox()
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandREXEC
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonNavigator1 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
         Me.KryptonPage1 = New ComponentFactory.Krypton.Navigator.KryptonPage()
@@ -63,8 +64,8 @@ Partial Class frmCommandREXEC
         Me.picIcon = New System.Windows.Forms.PictureBox()
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.KryptonNavigator1, System.ComponentModel.ISupportInitialize).BeginInit()

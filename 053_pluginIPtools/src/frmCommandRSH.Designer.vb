@@ -19,6 +19,7 @@ Partial Class frmCommandRSH
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonNavigator1 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
         Me.KryptonPage1 = New ComponentFactory.Krypton.Navigator.KryptonPage()
         Me.cmdReloadVariables = New ComponentFactory.Krypton.Toolkit.KryptonButton()
@@ -59,8 +60,8 @@ Partial Class frmCommandRSH
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picIcon = New System.Windows.Forms.PictureBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         CType(Me.KryptonNavigator1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonNavigator1.SuspendLayout()

@@ -19,6 +19,7 @@ Partial Class frmCommandOutlookSendMail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonNavigator1 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
         Me.KryptonPage1 = New ComponentFactory.Krypton.Navigator.KryptonPage()
@@ -59,7 +60,7 @@ Partial Class frmCommandOutlookSendMail
         Me.txtBCCaddress = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.picSubject = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel7 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

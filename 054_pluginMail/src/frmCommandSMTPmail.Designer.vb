@@ -19,6 +19,7 @@ Partial Class frmCommandSMTPmail
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picSendMail = New System.Windows.Forms.PictureBox()
         Me.KryptonNavigator1 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
@@ -84,7 +85,7 @@ Partial Class frmCommandSMTPmail
         Me.txtSMTPserver = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.picSMTPserver = New System.Windows.Forms.PictureBox()
         Me.lblSource = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

@@ -19,6 +19,7 @@ Partial Class frmCommandBulkImport
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonNavigator2 = New ComponentFactory.Krypton.Navigator.KryptonNavigator()
         Me.KryptonPage2 = New ComponentFactory.Krypton.Navigator.KryptonPage()
@@ -61,7 +62,7 @@ Partial Class frmCommandBulkImport
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

@@ -19,6 +19,7 @@ Partial Class frmCommandDBcompact
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.optDAO = New ComponentFactory.Krypton.Toolkit.KryptonRadioButton()
         Me.optJet = New ComponentFactory.Krypton.Toolkit.KryptonRadioButton()
@@ -41,7 +42,7 @@ Partial Class frmCommandDBcompact
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.txtSourcefile = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit
         Me.KryptonPanel.SuspendLayout
         CType(Me.picDatabase, System.ComponentModel.ISupportInitialize).BeginInit

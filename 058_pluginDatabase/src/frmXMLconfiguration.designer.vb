@@ -19,6 +19,7 @@ Partial Class frmXMLconfiguration
     'No lo modifique con el editor de código.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmXMLconfiguration))
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.cmdImportXML = New ComponentFactory.Krypton.Toolkit.KryptonButton()
@@ -41,7 +42,7 @@ Partial Class frmXMLconfiguration
         Me.cmdRight = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdChange = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdAdd = New ComponentFactory.Krypton.Toolkit.KryptonButton()
-        Me.ToolTip1 = New System.Windows.Forms.ToolTip()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

@@ -19,6 +19,7 @@ Partial Class frmCommandADcreateGroup
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picPassword = New System.Windows.Forms.PictureBox()
         Me.txtPassword = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -54,7 +55,7 @@ Partial Class frmCommandADcreateGroup
         Me.txtOU = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.picGroupName = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picPassword, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandADcreateUser
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picPasswordLogon = New System.Windows.Forms.PictureBox()
         Me.txtPasswordLogon = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -106,7 +107,7 @@ Partial Class frmCommandADcreateUser
         Me.picLogonName = New System.Windows.Forms.PictureBox()
         Me.KryptonLabel1 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.txtLogonName = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picPasswordLogon, System.ComponentModel.ISupportInitialize).BeginInit()

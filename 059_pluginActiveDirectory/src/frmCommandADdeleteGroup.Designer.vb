@@ -19,6 +19,7 @@ Partial Class frmCommandADdeleteGroup
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+    Me.components = New System.ComponentModel.Container()
     Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
     Me.picPasswordLogon = New System.Windows.Forms.PictureBox()
     Me.txtPasswordLogon = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -43,7 +44,7 @@ Partial Class frmCommandADdeleteGroup
     Me.txtDomain = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
     Me.txtOU = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
     Me.picOU = New System.Windows.Forms.PictureBox()
-    Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+    Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
     CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
     Me.KryptonPanel.SuspendLayout()
     CType(Me.picPasswordLogon, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandADdeleteUser
     'Non modificarla nell'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picPasswordLogon = New System.Windows.Forms.PictureBox()
         Me.txtPasswordLogon = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -38,7 +39,7 @@ Partial Class frmCommandADdeleteUser
         Me.picLogonName = New System.Windows.Forms.PictureBox()
         Me.txtDomain = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.KryptonLabel2 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picPasswordLogon, System.ComponentModel.ISupportInitialize).BeginInit()

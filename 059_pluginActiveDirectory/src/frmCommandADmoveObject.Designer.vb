@@ -19,6 +19,7 @@ Partial Class frmCommandADmoveObject
     'Non modificarla nell'editor del codice.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.picPasswordLogon = New System.Windows.Forms.PictureBox()
         Me.txtPasswordLogon = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
@@ -36,7 +37,7 @@ Partial Class frmCommandADmoveObject
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.cmdOk = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picIcon = New System.Windows.Forms.PictureBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.picPasswordLogon, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandCreateDirectory
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.PictureBox1 = New System.Windows.Forms.PictureBox()
         Me.cmdBrowseDir = New ComponentFactory.Krypton.Toolkit.KryptonButton()
@@ -29,7 +30,7 @@ Partial Class frmCommandCreateDirectory
         Me.cmdCancel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picSource = New System.Windows.Forms.PictureBox()
         Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()
         CType(Me.PictureBox1, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandDecompressFile
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkOverwrite = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.chkPreservePath = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -39,7 +40,7 @@ Partial Class frmCommandDecompressFile
         Me.cmdBrowseSource = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.chkRemoveSource = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.OpenFileDialog = New System.Windows.Forms.OpenFileDialog()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.KryptonPanel.SuspendLayout()

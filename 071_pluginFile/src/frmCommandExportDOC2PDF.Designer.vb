@@ -19,6 +19,7 @@ Partial Class frmCommandExportDOC2PDF
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.KryptonLabel5 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
         Me.KryptonLabel11 = New ComponentFactory.Krypton.Toolkit.KryptonLabel()
@@ -61,7 +62,7 @@ Partial Class frmCommandExportDOC2PDF
         Me.cmdBrowseWordfile = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.txtPDFoutput = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.picPDFoutput = New System.Windows.Forms.PictureBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()

@@ -19,6 +19,7 @@ Partial Class frmCommandExportXLS2PDF
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
         Me.KryptonPanel = New ComponentFactory.Krypton.Toolkit.KryptonPanel()
         Me.chkAlwaysOverwrite = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
         Me.chkAutoCreate = New ComponentFactory.Krypton.Toolkit.KryptonCheckBox()
@@ -50,7 +51,7 @@ Partial Class frmCommandExportXLS2PDF
         Me.txtPDFoutput = New ComponentFactory.Krypton.Toolkit.KryptonTextBox()
         Me.cmdBrowseExcel = New ComponentFactory.Krypton.Toolkit.KryptonButton()
         Me.picPDFoutput = New System.Windows.Forms.PictureBox()
-        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider(Me.components)
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         CType(Me.KryptonPanel, System.ComponentModel.ISupportInitialize).BeginInit()
