@@ -27,14 +27,18 @@ Public Class SyslogTests
         File.Delete(LogFile)
         File.WriteAllText(Path.Combine(Bin, "Config", "obterel5shared.ini"), String.Join(vbCrLf, {
             ";", "; CFGV2", ";", "[CONFIGURATION]", "LOGDIRECTORY=" & Path.Combine(Bin, "Logging"), "SYSLOGDAEMONPORT=" & Port}) & vbCrLf)
+        service = StartReceiver()
+        WaitFor(Function() Logged("Syslog Daemon started (port:" & Port & ")"), "the receiver to start")
+    End Sub
+
+    Private Function StartReceiver() As Process
         Dim lockFile As String = Path.Combine(Path.GetTempPath(), "quavinorsyslog-tests.lock")
         File.Delete(lockFile)
         Dim start As New ProcessStartInfo("mono-service", "--no-daemon -l:" & lockFile & " """ & Path.Combine(Bin, "quavinorsyslog.exe") & """")
         start.UseShellExecute = False
         start.EnvironmentVariables("MONO_IOMAP") = "all"
-        service = Process.Start(start)
-        WaitFor(Function() Logged("Syslog Daemon started (port:" & Port & ")"), "the receiver to start")
-    End Sub
+        Return Process.Start(start)
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Not service.HasExited Then service.Kill()
@@ -159,6 +163,28 @@ Public Class SyslogTests
         Assert.True(Logged("Syslog Daemon stopped"))
         Engine("Trigger_SYSLOG_START")
         Assert.False(CBool(EngineField("gSyslogEnabled")))
+    End Sub
+
+    ''' <summary>SIGTERM, as mono-service takes a stop; sent at once, with no kill process to start.</summary>
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function kill(pid As Integer, sig As Integer) As Integer
+    End Function
+
+    <Fact>
+    Public Sub ReceiverStoppedWhileItStartsEnds()
+        Process.Start("kill", "-TERM " & service.Id).WaitForExit()
+        Assert.True(service.WaitForExit(60000))
+        File.Delete(LogFile)
+        ' stopped as soon as it has made its queue, before its server loop runs
+        Dim starting As Process = StartReceiver()
+        Try
+            Assert.True(Threading.SpinWait.SpinUntil(Function() Messaging.MessageQueue.Exists(".\Private$\" & modCommonAll.gInfo.ProductNameShort & ".syslog"), 60000))
+            kill(starting.Id, 15)
+            Assert.True(starting.WaitForExit(60000))
+            Assert.True(Logged("Syslog Daemon stopped"))
+        Finally
+            If Not starting.HasExited Then starting.Kill()
+        End Try
     End Sub
 
 End Class
