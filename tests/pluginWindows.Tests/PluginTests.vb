@@ -68,6 +68,15 @@ Public Class PluginTests
         Assert.Equal({"True,True,Gone", "True,{username:password@}computername :,Manual"}, shown.ToArray())
     End Sub
 
+    <Fact>
+    Public Sub ReopenedDeleteTreeStepKeepsItsFlag()
+        Dim stored As String = "2|-5-|Software\Old|-5-|DELETESUBKEY|-5-||-5-||-5-||-5-|String|-5-||-5-||-5-|Child|-5-|1"
+        Using plugin As pluginWindows.comClass = NewPlugin("")
+            RunSetup(plugin, "RegEdit", stored, Sub(f As pluginWindows.frmCommandRegEdit) f.cmdOk.PerformClick())
+            Assert.Equal(stored, SetupData(plugin))
+        End Using
+    End Sub
+
     Private Shared Sub RunSetup(Of T As Form)(plugin As pluginWindows.comClass, command As String, data As String, fill As Action(Of T))
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
