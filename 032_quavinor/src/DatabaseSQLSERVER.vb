@@ -484,6 +484,7 @@ Imports System.IO
             'init SP
             Dim cmd As New SqlCommand(colSPname, dbCon)
             cmd.CommandType = Data.CommandType.StoredProcedure
+            cmd.Transaction = dbTrans
 
             'init SP parameters
             Dim p As SqlParameter
