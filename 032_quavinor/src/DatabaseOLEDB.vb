@@ -264,6 +264,7 @@ Imports quavinor.modDatabaseObjects
             dStartTime = Now
             Dim dbCommandSP As New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
             dbCommandSP.CommandType = Data.CommandType.StoredProcedure
+            dbCommandSP.CommandTimeout = dbQueryTimeout
             dbCommandSP.Transaction = dbTrans
             'add parameters if any
             If colName.Length > 0 Then

@@ -359,6 +359,7 @@ Friend Class DatabaseORACLEmicrosoft
             Dim sqlCommand As OleDb.OleDbCommand
             sqlCommand = New OleDb.OleDbCommand(colSPname, dbCon)
             sqlCommand.CommandType = Data.CommandType.StoredProcedure
+            sqlCommand.CommandTimeout = dbQueryTimeout
             sqlCommand.Transaction = dbTrans
 
             ' set parameters if any defined

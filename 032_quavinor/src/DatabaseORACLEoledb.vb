@@ -301,6 +301,7 @@ Imports System.Data.OleDb
             timeStart = Now
             Dim oCommand As New OleDbCommand(colSPname, dbCon)
             oCommand.CommandType = Data.CommandType.StoredProcedure
+            oCommand.CommandTimeout = dbQueryTimeout
             oCommand.Transaction = dbTrans
             ' All column arrays are read at the same index as colName, so each must be at least as
             ' long as colName.

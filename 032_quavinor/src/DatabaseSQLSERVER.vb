@@ -484,6 +484,7 @@ Imports System.IO
             'init SP
             Dim cmd As New SqlCommand(colSPname, dbCon)
             cmd.CommandType = Data.CommandType.StoredProcedure
+            cmd.CommandTimeout = dbQueryTimeout
             cmd.Transaction = dbTrans
 
             'init SP parameters

@@ -334,6 +334,7 @@ Friend Class DatabaseODBC
 
             Dim dbCmd As New OdbcCommand(colSPname, dbCon)
             dbCmd.CommandType = Data.CommandType.StoredProcedure 'stored procedure on server
+            dbCmd.CommandTimeout = dbQueryTimeout
             dbCmd.Transaction = dbTrans
 
             If colName.Length > 0 Then

@@ -234,6 +234,7 @@ Friend Class DatabaseMYSQL
             Dim lTime As DateTime = Now
             Dim sqlCmd As New MySqlCommand(colSPname, dbCon)
             sqlCmd.CommandType = CommandType.StoredProcedure
+            sqlCmd.CommandTimeout = dbQueryTimeout
             If colName.Length > 0 Then
                 For c As Integer = 0 To colName.Length - 1
                     Dim sqlType As MySqlDbType

@@ -246,6 +246,7 @@ Imports System.Data.Odbc
             Dim cmd As OdbcCommand
             cmd = New OdbcCommand(colSPname, dbCon)
             cmd.CommandType = CommandType.StoredProcedure
+            cmd.CommandTimeout = dbQueryTimeout
             cmd.Transaction = dbTrans
             If colName.Length > 0 Then
                 For c As Integer = 0 To colName.Length - 1

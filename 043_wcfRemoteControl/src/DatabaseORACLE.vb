@@ -267,6 +267,7 @@ Imports System.ComponentModel
 
       lCmd = New Oracle.DataAccess.Client.OracleCommand(colSPname, dbCon)
       lCmd.CommandType = CommandType.StoredProcedure
+      lCmd.CommandTimeout = dbQueryTimeout
       If colName.Length > 0 Then
         For i = 0 To colName.Length - 1
           Select Case colType(i)

@@ -285,6 +285,7 @@ Imports System.Data.OleDb
 			Dim dbCmd As OleDbCommand
 			dbCmd = New OleDbCommand(colSPname, dbCon)
 			dbCmd.CommandType = CommandType.StoredProcedure
+			dbCmd.CommandTimeout = dbQueryTimeout
 			dbCmd.Transaction = dbTrans
 			
 			If colName.Length > 0 Then

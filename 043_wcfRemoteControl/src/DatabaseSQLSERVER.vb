@@ -473,6 +473,7 @@ Class DatabaseSQLSERVER
             Dim cmd As New SqlClient.SqlCommand(colSPname, dbCon)
             cmd.Transaction = dbTrans
             cmd.CommandType = CommandType.StoredProcedure
+            cmd.CommandTimeout = dbQueryTimeout
 
             'build command object.
             If colName.Length > 0 Then

@@ -308,6 +308,7 @@ Friend Class DatabaseODBC
 
             Dim dbCmd As New Odbc.OdbcCommand(colSPname, dbCon)
             dbCmd.CommandType = CommandType.StoredProcedure
+            dbCmd.CommandTimeout = dbQueryTimeout
             dbCmd.Transaction = dbTrans
 
             If colName.Length > 0 Then

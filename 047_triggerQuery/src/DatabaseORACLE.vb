@@ -317,6 +317,7 @@ Friend Class DatabaseORACLE
 
             dbCmd = New OracleCommand(colSPname, dbCon)
             dbCmd.CommandType = CommandType.StoredProcedure
+            dbCmd.CommandTimeout = dbQueryTimeout
 
             If colName.Length > 0 Then
                 For i As Integer = 0 To colName.Length - 1

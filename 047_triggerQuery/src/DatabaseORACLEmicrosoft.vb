@@ -357,6 +357,7 @@ Imports System.Globalization.CultureInfo
             Dim dbCommand As New OleDbCommand(colSPname, dbCon)
 
             dbCommand.CommandType = CommandType.StoredProcedure
+            dbCommand.CommandTimeout = dbQueryTimeout
             dbCommand.Transaction = dbTrans
 
 

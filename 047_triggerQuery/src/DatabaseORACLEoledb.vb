@@ -280,6 +280,7 @@ Imports System.Data.OleDb
 			Dim dbCmdSP As OleDbCommand
 			dbCmdSP = New OleDbCommand(colSPname, dbCon)
 			dbCmdSP.CommandType = CommandType.StoredProcedure
+			dbCmdSP.CommandTimeout = dbQueryTimeout
 			dbCmdSP.Transaction = dbTrans
 			If colName.Length > 0 Then
 				Dim i As Integer

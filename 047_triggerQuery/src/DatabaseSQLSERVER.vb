@@ -388,6 +388,7 @@ Friend Class DatabaseSQLSERVER
             Dim dStartTime As Date = Now
             Dim dbCommand As New SqlCommand(colSPname, dbCon)
             dbCommand.CommandType = CommandType.StoredProcedure
+            dbCommand.CommandTimeout = dbQueryTimeout
             dbCommand.Transaction = dbTrans
             ' All the col arrays are parallel, so index p describes one parameter, and every array
             ' must be at least as long as colName.
