@@ -285,7 +285,7 @@ Imports quavinor.modDatabaseObjects
                             Case "Decimal" : dbCommandSP.Parameters(colName(i)).Value = Decimal.Parse(colValue(i))
                             Case "Double" : dbCommandSP.Parameters(colName(i)).Value = Double.Parse(colValue(i))
                             Case "Int" : dbCommandSP.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
-                            Case "Numeric" : dbCommandSP.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+                            Case "Numeric" : dbCommandSP.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
                             Case "VarChar" : dbCommandSP.Parameters(colName(i)).Value = colValue(i)
                         End Select
                     End If

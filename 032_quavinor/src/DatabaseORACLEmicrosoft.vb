@@ -402,9 +402,7 @@ Friend Class DatabaseORACLEmicrosoft
                             Case "Int"
                                 sqlCommand.Parameters(colName(nI)).Value = Convert.ToInt32(colValue(nI))
                             Case "Numeric"
-                                ' Numeric text is converted to Int32, so it must be a whole number
-                                ' within Int32 range.
-                                sqlCommand.Parameters(colName(nI)).Value = Convert.ToInt32(colValue(nI))
+                                sqlCommand.Parameters(colName(nI)).Value = Convert.ToDecimal(colValue(nI))
                             Case "VarChar"
                                 sqlCommand.Parameters(colName(nI)).Value = colValue(nI)
                         End Select

@@ -338,9 +338,7 @@ Imports System.Data.OleDb
                             Case "Int"
                                 oCommand.Parameters(colName(index)).Value = Convert.ToInt32(colValue(index))
                             Case "Numeric"
-                                ' Numeric values are converted to Int32, so fractional text fails
-                                ' to parse.
-                                oCommand.Parameters(colName(index)).Value = Convert.ToInt32(colValue(index))
+                                oCommand.Parameters(colName(index)).Value = Convert.ToDecimal(colValue(index))
                             Case "VarChar"
                                 oCommand.Parameters(colName(index)).Value = colValue(index)
                         End Select

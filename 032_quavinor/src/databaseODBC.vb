@@ -356,9 +356,7 @@ Friend Class DatabaseODBC
                             Case "Decimal" : dbCmd.Parameters(colName(i)).Value = [Decimal].Parse(colValue(i))
                             Case "Double" : dbCmd.Parameters(colName(i)).Value = [Double].Parse(colValue(i))
                             Case "Int" : dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
-                            ' Numeric input is converted to Int32, so a value with a fraction or
-                            ' beyond Int32 range fails the call.
-                            Case "Numeric" : dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+                            Case "Numeric" : dbCmd.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
                             Case "VarChar" : dbCmd.Parameters(colName(i)).Value = colValue(i)
                             Case Else
                         End Select

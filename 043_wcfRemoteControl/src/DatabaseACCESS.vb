@@ -276,8 +276,7 @@ Imports System.Data.Odbc
 					
 					dbCmd.Parameters.Item(colName(Param)).Direction = [Enum].Parse(GetType(ParameterDirection), colDirection(Param))
 					' Only "Input" parameters get a value. Other directions and unlisted types are
-					' sent without one. "Numeric" converts as an integer, so a value like "1.5"
-					' fails.
+					' sent without one.
 					If (colDirection(Param) = "Input") Then
 						LogMessage("add parameter " & colName(Param) & "=" & colValue(Param), LogMessageEnum.eNormal, gAutoLog)
 						Select Case colType(Param)
@@ -292,7 +291,7 @@ Imports System.Data.Odbc
 							Case "Int"
 								dbCmd.Parameters.Item(colName(Param)).Value = Convert.ToInt32(colValue(Param))
 							Case "Numeric"
-								dbCmd.Parameters.Item(colName(Param)).Value = Convert.ToInt32(colValue(Param))
+								dbCmd.Parameters.Item(colName(Param)).Value = Convert.ToDecimal(colValue(Param))
 							Case "VarChar"
 								dbCmd.Parameters.Item(colName(Param)).Value = colValue(Param)
 						End Select

@@ -287,8 +287,7 @@ Imports System.ComponentModel
           If colDirection(i) = "Input" Then
             LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, gAutoLog)
 
-            ' Types not listed here get no value. "Char" passes only the first character, and
-            ' "Numeric" is converted as a 32-bit integer, so text like "1.5" throws.
+            ' Types not listed here get no value. "Char" passes only the first character.
             Select Case colType(i)
               Case "Char"
                 lCmd.Parameters(colName(i)).Value = CChar(colValue(i))
@@ -301,7 +300,7 @@ Imports System.ComponentModel
               Case "Int"
                 lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
               Case "Numeric"
-                lCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+                lCmd.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
               Case "VarChar"
                 lCmd.Parameters(colName(i)).Value = colValue(i)
             End Select

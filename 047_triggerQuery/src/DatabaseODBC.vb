@@ -338,10 +338,8 @@ Friend Class DatabaseODBC
                                 dbCmd.Parameters(colName(i)).Value = Double.Parse(colValue(i))
                             Case "Int"
                                 dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
-                            ' Numeric goes through Convert.ToInt32, so a fractional value is
-                            ' rounded.
                             Case "Numeric"
-                                dbCmd.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+                                dbCmd.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
                             Case "VarChar"
                                 dbCmd.Parameters(colName(i)).Value = colValue(i)
                         End Select

@@ -395,9 +395,7 @@ Imports System.Globalization.CultureInfo
                             Case "Int"
                                 dbCommand.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
                             Case "Numeric"
-                                ' Numeric values are sent as Int32, so fractional text makes the
-                                ' conversion throw.
-                                dbCommand.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+                                dbCommand.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
                             Case "VarChar"
                                 dbCommand.Parameters(colName(i)).Value = colValue(i)
                         End Select

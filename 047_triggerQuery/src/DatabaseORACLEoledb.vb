@@ -315,8 +315,7 @@ Imports System.Data.OleDb
 							Case "Int"
 								dbCmdSP.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
 							Case "Numeric"
-								' Numeric values must be whole numbers within Int32 range.
-								dbCmdSP.Parameters(colName(i)).Value = Convert.ToInt32(colValue(i))
+								dbCmdSP.Parameters(colName(i)).Value = Convert.ToDecimal(colValue(i))
 							Case "VarChar"
 								dbCmdSP.Parameters(colName(i)).Value = colValue(i)
 							Case Else
