@@ -419,15 +419,14 @@ Friend Class DatabaseORACLEmicrosoft
             lDateTimeInterval = Now().Subtract(lDateTimeBegin)
             lLastTimeDuration = (lDateTimeInterval.Minutes * 60000) + (lDateTimeInterval.Seconds * 1000) + lDateTimeInterval.Milliseconds
 
-            ' Only an exact "Output" is copied back. A failure here, such as CStr on a DBNull
-            ' value, returns False even though the procedure has already run.
+            ' Only an exact "Output" is copied back. A DBNull value gives an empty text.
             For nI = 0 To colDirection.Length - 1
                 If colDirection(nI) = "Output" Then
                     ' get parameter values
                     LogMessage("output parameter " & colName(nI) & "=" & sqlCommand.Parameters(colName(nI)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
 
                     ' put value into variable
-                    SetUserVar(colVariable(nI), CStr(sqlCommand.Parameters(colName(nI)).Value))
+                    SetUserVar(colVariable(nI), If(IsDBNull(sqlCommand.Parameters(colName(nI)).Value), "", CStr(sqlCommand.Parameters(colName(nI)).Value)))
                 End If
             Next nI
         Catch ex As Exception

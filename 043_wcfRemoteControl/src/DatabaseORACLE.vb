@@ -320,7 +320,7 @@ Imports System.ComponentModel
         ' as an empty string.
         If colDirection(i) = "Output" Then
           LogMessage("output parameter " & colName(i) & "=" & lCmd.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-          SetUserVar(colVariable(i), lCmd.Parameters(colName(i)).Value)
+          SetUserVar(colVariable(i), Convert.ToString(lCmd.Parameters(colName(i)).Value))
         End If
       Next i
 

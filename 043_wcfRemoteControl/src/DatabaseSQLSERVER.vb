@@ -533,7 +533,7 @@ Class DatabaseSQLSERVER
             For i As Integer = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then
                     LogMessage("output parameter " & colName(i) & "=" & cmd.Parameters.Item(colName(i)).Value.ToString, LogMessageEnum.eNormal, gAutoLog)
-                    SetUserVar(colVariable(i), cmd.Parameters.Item(colName(i)).Value)
+                    SetUserVar(colVariable(i), Convert.ToString(cmd.Parameters.Item(colName(i)).Value))
                 End If
             Next
         Catch ex As Exception

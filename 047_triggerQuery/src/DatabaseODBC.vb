@@ -357,7 +357,7 @@ Friend Class DatabaseODBC
             For i As Integer = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then
                     LogMessage("output parameter " & colName(i) & "=" & dbCmd.Parameters.Item(colName(i)).Value.ToString(), eNormal, dbAutoLog)
-                    SetUserVar(colVariable(i), dbCmd.Parameters.Item(colName(i)).Value)
+                    SetUserVar(colVariable(i), Convert.ToString(dbCmd.Parameters.Item(colName(i)).Value))
                 End If
             Next
 

@@ -378,7 +378,7 @@ Friend Class DatabaseORACLE
                     LogMessage("output parameter " & colName(i) & "=" & dbCmd.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
                     ' Each output value is stored as text in the user variable named by
                     ' colVariable.
-                    SetUserVar(colVariable(i), CStr(dbCmd.Parameters(colName(i)).Value))
+                    SetUserVar(colVariable(i), Convert.ToString(dbCmd.Parameters(colName(i)).Value))
                 End If
             Next
 

@@ -417,7 +417,7 @@ Imports System.Globalization.CultureInfo
             For i = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then
                     LogMessage("output parameter " & colName(i) & "=" & dbCommand.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-                    SetUserVar(colVariable(i), CType(dbCommand.Parameters(colName(i)).Value, String))
+                    SetUserVar(colVariable(i), Convert.ToString(dbCommand.Parameters(colName(i)).Value))
                 End If
             Next
 

@@ -332,7 +332,7 @@ Imports System.Data.OleDb
 			For i As Integer = 0 To colDirection.Length - 1
 				If colDirection(i) = "Output" Then
 					LogMessage("output parameter " & colName(i) & "=" & dbCmdSP.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-					SetUserVar(colVariable(i), CStr(dbCmdSP.Parameters(colName(i)).Value))
+					SetUserVar(colVariable(i), Convert.ToString(dbCmdSP.Parameters(colName(i)).Value))
 				End If
 			Next i
 

@@ -443,7 +443,7 @@ Friend Class DatabaseSQLSERVER
                 ' index.
                 If colDirection(p) = "Output" Then
                     LogMessage("output parameter " & colName(p) & "=" & dbCommand.Parameters(colName(p)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-                    SetUserVar(colVariable(p), CStr(dbCommand.Parameters(colName(p)).Value))
+                    SetUserVar(colVariable(p), Convert.ToString(dbCommand.Parameters(colName(p)).Value))
                 End If
             Next
 
