@@ -281,7 +281,7 @@ Imports System.Data.Odbc
 						LogMessage("add parameter " & colName(Param) & "=" & colValue(Param), LogMessageEnum.eNormal, gAutoLog)
 						Select Case colType(Param)
 							Case "Char"
-								dbCmd.Parameters.Item(colName(Param)).Value = CType(colValue(Param), Char)
+								dbCmd.Parameters.Item(colName(Param)).Value = colValue(Param)
 							Case "Date"
 								dbCmd.Parameters.Item(colName(Param)).Value = Convert.ToDateTime(colValue(Param))
 							Case "Decimal"

@@ -260,9 +260,7 @@ Imports System.Data.Odbc
                         LogMessage("add parameter " & colName(c) & "=" & colValue(c), LogMessageEnum.eNormal, gAutoLog)
                         Select Case colType(c)
                             Case "Char"
-                                ' A string longer than one character gives only its first
-                                ' character.
-                                cmd.Parameters(colName(c)).Value = CType(colValue(c), Char)
+                                cmd.Parameters(colName(c)).Value = colValue(c)
                             Case "Date"
                                 cmd.Parameters(colName(c)).Value = Convert.ToDateTime(colValue(c))
                             Case "Decimal"

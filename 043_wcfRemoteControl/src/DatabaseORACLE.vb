@@ -284,11 +284,11 @@ Imports System.ComponentModel
           If colDirection(i) = "Input" Then
             LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, gAutoLog)
 
-            ' Types not listed here get no value. "Char" passes only the first character, and
-            ' "Numeric" is converted as a 32-bit integer, so text like "1.5" throws.
+            ' Types not listed here get no value. "Numeric" is converted as a 32-bit integer,
+            ' so text like "1.5" throws.
             Select Case colType(i)
               Case "Char"
-                lCmd.Parameters(colName(i)).Value = CChar(colValue(i))
+                lCmd.Parameters(colName(i)).Value = colValue(i)
               Case "Date"
                 lCmd.Parameters(colName(i)).Value = Convert.ToDateTime(colValue(i))
               Case "Decimal"

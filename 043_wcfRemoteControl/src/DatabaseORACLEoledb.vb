@@ -287,10 +287,10 @@ Imports System.ComponentModel
           If colDirection(i) = "Input" Then
             LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, gAutoLog)
 
-            ' Types not listed here get no value. "Char" passes only the first character.
+            ' Types not listed here get no value.
             Select Case colType(i)
               Case "Char"
-                lCmd.Parameters(colName(i)).Value = CChar(colValue(i))
+                lCmd.Parameters(colName(i)).Value = colValue(i)
               Case "Date"
                 lCmd.Parameters(colName(i)).Value = Convert.ToDateTime(colValue(i))
               Case "Decimal"

@@ -498,8 +498,7 @@ Class DatabaseSQLSERVER
                         ' type is sent the string as given.
                         Select Case colType(i)
                             Case "Char"
-                                ' CType to Char keeps only the first character of the string.
-                                cmd.Parameters.Item(colName(i)).Value = CType(colValue(i), Char)
+                                cmd.Parameters.Item(colName(i)).Value = colValue(i)
                             Case "Date"
                                 ' Parsed with the current culture's date format.
                                 cmd.Parameters.Item(colName(i)).Value = Convert.ToDateTime(colValue(i))
