@@ -385,6 +385,7 @@ Friend Class DatabaseODBC
                     Exit For
                 End If
             Next
+            Dim bTableExists As Boolean = bRet
 
             If bRet Then
                 'check for partner columns
@@ -405,7 +406,7 @@ Friend Class DatabaseODBC
 
             If Not bRet Then
                 'drop existing table
-                If Query("DROP TABLE " & strTable) Then
+                If Not bTableExists OrElse Query("DROP TABLE " & strTable) Then
                     If Query("CREATE TABLE " & strTable & " ([strServer] VarChar(50), [strInstance] VarChar(2))") Then
                         LogMessage(">>> Created Pairing Partner table [" & strTable & "]", eNormal, True)
                         Return True
@@ -439,6 +440,7 @@ Friend Class DatabaseODBC
                     Exit For
                 End If
             Next
+            Dim bTableExists As Boolean = bRet
             If bRet Then
                 'check for partner columns
                 For Each partnerColumn In partnerColumns
@@ -456,7 +458,7 @@ Friend Class DatabaseODBC
 
             If Not bRet Then
                 'drop existing table
-                If Query("DROP TABLE " & strTable) Then
+                If Not bTableExists OrElse Query("DROP TABLE " & strTable) Then
                     ' strHash is the primary key, so each hash can be stored only once.
                     If Query("CREATE TABLE " & strTable & " ([strHash] varchar(50) not null, [strServer] varchar(50), [strInstance] varchar(50), primary key (strHash))") Then
                         LogMessage(">>> Created Pairing Hashing table [" & strTable & "]", eNormal, True)
