@@ -410,7 +410,9 @@ Imports System.IO
             Using xWriter As XmlWriter = XmlWriter.Create(sTempFile, sSettings)
                 ' This runs the stored SelectCommand a second time. Fill in Query already ran it
                 ' once, so any side effects of the statement happen twice.
-                xWriter.WriteNode(dbAdapter.SelectCommand.ExecuteXmlReader, True)
+                Using xReader As XmlReader = dbAdapter.SelectCommand.ExecuteXmlReader
+                    xWriter.WriteNode(xReader, True)
+                End Using
             End Using
 
             'write formatted or raw XML data to disk

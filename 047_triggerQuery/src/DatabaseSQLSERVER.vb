@@ -335,7 +335,9 @@ Friend Class DatabaseSQLSERVER
             Using xmlWrite As XmlWriter = XmlWriter.Create(XMLtempfile, xmlSettings)
                 ' Runs the adapter's SelectCommand again, so a query ending in ":::XMLDATA:::"
                 ' must have run first, and it must return XML.
-                xmlWrite.WriteNode(dbAdapter.SelectCommand.ExecuteXmlReader, True)
+                Using xmlRead As XmlReader = dbAdapter.SelectCommand.ExecuteXmlReader
+                    xmlWrite.WriteNode(xmlRead, True)
+                End Using
             End Using
             If bFormat Then
                 LogMessage(" • formatting XML data...", LogMessageEnum.eNormal, dbAutoLog)
