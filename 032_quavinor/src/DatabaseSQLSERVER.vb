@@ -511,7 +511,7 @@ Imports System.IO
                     p.Direction = [Enum].Parse(GetType(ParameterDirection), colDirection(i))
 
                     ' Only the exact text "Input" gets a value assigned. Only the types listed
-                    ' below are converted.
+                    ' below are converted; any other type gets the text as given.
                     If colDirection(i) = "Input" Then
                         'write to log
                         LogMessage("add parameter " & colName(i) & "=" & colValue(i), LogMessageEnum.eNormal, dbAutoLog)
@@ -533,6 +533,8 @@ Imports System.IO
                                 ' raises FormatException and the call returns False.
                                 p.Value = Convert.ToInt32(colValue(i))
                             Case "VarChar"
+                                p.Value = colValue(i)
+                            Case Else
                                 p.Value = colValue(i)
                         End Select
                     End If

@@ -409,8 +409,8 @@ Friend Class DatabaseSQLSERVER
                     ' colDirection must be a ParameterDirection member name such as Input or
                     ' Output.
                     dbCommand.Parameters(colName(p)).Direction = CType(System.Enum.Parse(GetType(System.Data.ParameterDirection), colDirection(p)), System.Data.ParameterDirection)
-                    ' Only Input parameters get a value, and only for the types listed below; all
-                    ' others are sent without one.
+                    ' Only Input parameters get a value; types not listed below get the text as
+                    ' given.
                     If colDirection(p) = "Input" Then
                         LogMessage("add parameter " & colName(p) & "=" & colValue(p), LogMessageEnum.eNormal, dbAutoLog)
                         Select Case colType(p)
@@ -430,6 +430,8 @@ Friend Class DatabaseSQLSERVER
                             Case "Numeric"
                                 dbCommand.Parameters(colName(p)).Value = Convert.ToInt32(colValue(p))
                             Case "VarChar"
+                                dbCommand.Parameters(colName(p)).Value = colValue(p)
+                            Case Else
                                 dbCommand.Parameters(colName(p)).Value = colValue(p)
                         End Select
                     End If
