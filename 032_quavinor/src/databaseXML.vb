@@ -319,8 +319,7 @@ Class DatabaseXML
                 lTreeInfo = strTreeInfo & ":" & myRowIdx.ToString
 
                 'also search attributes
-                If myChildItt.Current.HasAttributes = True Then
-                    ' A child's attribute rows are added before its own node row.
+                If lHorizontal = True AndAlso myChildItt.Current.HasAttributes = True Then
                     If getAttributes(myChildItt, lDataTable, lRow) = False Then
                         Return False
                     End If
@@ -364,6 +363,13 @@ Class DatabaseXML
                         lDataTable.Rows.Add(myRow)
                     End If
 
+                End If
+
+                ' In vertical mode a child's attribute rows follow its own node row.
+                If lHorizontal = False AndAlso myChildItt.Current.HasAttributes = True Then
+                    If getAttributes(myChildItt, lDataTable, lRow) = False Then
+                        Return False
+                    End If
                 End If
 
                 'if nodes has children, run recursive function to lookup children

@@ -411,7 +411,7 @@ Class DatabaseXML
                 ' Set TreeInfo
                 lTreeInfo = strTreeInfo & ":" & lChildRow.ToString
                 ' get Attributes
-                If lChildren.Current.HasAttributes = True AndAlso getAttributes(lChildren, lDataTable, lRow) = False Then
+                If lHorizontal = True AndAlso lChildren.Current.HasAttributes = True AndAlso getAttributes(lChildren, lDataTable, lRow) = False Then
                     Return (False)
                 End If
                 ' skip empty nodes
@@ -442,6 +442,10 @@ Class DatabaseXML
                         dRow("NamespaceURI") = lChildren.Current.NamespaceURI
                         lDataTable.Rows.Add(dRow)
                     End If
+                End If
+                ' in vertical mode the attribute rows follow the node row
+                If lHorizontal = False AndAlso lChildren.Current.HasAttributes = True AndAlso getAttributes(lChildren, lDataTable, lRow) = False Then
+                    Return (False)
                 End If
                 ' if it has children then get it too
                 If lChildren.Current.HasChildren = True AndAlso getChildren(lChildren, lDataTable, lTreeInfo, lRow) = False Then
