@@ -253,7 +253,7 @@ Partial Module modMain
                             Case ServiceControllerStatus.Running
                                 Dim objStatInfo As Object = Nothing
                                 Try
-                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True)
+                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, False)
                                         objStatInfo = objKey.GetValue("StatInfo")
                                     End Using
                                 Catch ex As Exception
@@ -276,7 +276,7 @@ Partial Module modMain
                                 End If
 
                                 Try
-                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, True)
+                                    Using objKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Daemon" & i.ToString, False)
                                         objStatInfo = objKey.GetValue("StatInfo")
                                     End Using
                                 Catch ex As Exception
