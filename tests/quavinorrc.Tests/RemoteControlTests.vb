@@ -124,6 +124,42 @@ Public Class RemoteControlTests
         Assert.Equal("ERROR:Incorrect password for user [admin]", rc.Server.Task("", "requestlogon", "TESTS", "admin", "wrong"))
     End Sub
 
+    <Fact>
+    Public Sub TextPresetReadsASectionThatFollowsAnotherWithoutABlankLine()
+        Dim folder As String = TextFolder("[first.txt]" & vbCrLf & "Format=Delimited(;)" & vbCrLf & "Col1=id Integer" & vbCrLf &
+                                          "[second.txt]" & vbCrLf & "Format=Delimited(;)" & vbCrLf & "Col1=id Integer" & vbCrLf & "Col2=name Char Width 20" & vbCrLf)
+        File.WriteAllText(Path.Combine(folder, "second.txt"), "1;alpha" & vbCrLf & "2;beta" & vbCrLf, Encoding.Default)
+
+        Dim result As DataSet = rc.Server.QueryDatabase(rc.SessionID, TextPreset("second", folder), "SELECT name FROM second")
+        Assert.Equal("", rc.Server.Task(rc.SessionID, "querydatabasemessage"))
+        Assert.Equal({"alpha", "beta"}, result.Tables(0).Rows.Cast(Of DataRow).Select(Function(r) r("name").ToString()).ToArray())
+        Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub TextPresetWritesAnUpdateBackToItsFile()
+        Dim folder As String = TextFolder("[items.txt]" & vbCrLf & "Format=Delimited(;)" & vbCrLf & "Col1=id Integer" & vbCrLf & "Col2=name Char Width 20" & vbCrLf)
+        File.WriteAllText(Path.Combine(folder, "items.txt"), "1;alpha" & vbCrLf & "2;beta" & vbCrLf, Encoding.Default)
+
+        rc.Server.QueryDatabase(rc.SessionID, TextPreset("items", folder), "UPDATE items SET name='gamma' WHERE id=2")
+        Assert.Equal("", rc.Server.Task(rc.SessionID, "querydatabasemessage"))
+        Assert.Equal({"1;alpha", "2;gamma"}, File.ReadAllLines(Path.Combine(folder, "items.txt"), Encoding.Default))
+        Directory.Delete(folder, True)
+    End Sub
+
+    ''' <summary>A folder holding the given schema.ini, for a TEXT preset.</summary>
+    Private Function TextFolder(ByVal schema As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "quavinorrc.Tests", Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "schema.ini"), schema, Encoding.Default)
+        Return folder
+    End Function
+
+    ''' <summary>A TEXT preset as the manager passes it: type, table, schema folder.</summary>
+    Private Function TextPreset(ByVal table As String, ByVal folder As String) As String
+        Return String.Join(MASTER_SEP_7, {"TEXT", table, folder})
+    End Function
+
     Private Function Upload(ByVal target As String, ByVal content As String, ByVal password As String) As IwcfRemoteControl.RemoteFileInfo
         Dim info As New IwcfRemoteControl.RemoteFileInfo
         info.strKey = rc.Info.CertificateKEY
