@@ -634,7 +634,7 @@ Public Class clsExcel
 
             For Each cell In gemboxSheet.Cells.GetSubrange(lCell)
                 cell.Value = strEmail
-                cell.Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & strEmail & """)"
+                cell.Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & strEmail.Replace("""", """""") & """)"
             Next
 
             Return True
