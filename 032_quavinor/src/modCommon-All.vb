@@ -188,7 +188,7 @@ Partial Module modCommonAll
                 Dim m As Match = matches(i)
                 ' Quoted literals are kept. Tabs and comments become one space, so "SELECT 'a--b'
                 ' -- x" becomes "SELECT 'a--b'  ".
-                If Not m.Value.StartsWith("'") And Not m.Value.EndsWith("'") Then
+                If Not m.Value.StartsWith("'") Then
                     cleanedUpCommandText = cleanedUpCommandText.Substring(0, m.Index) & " " & cleanedUpCommandText.Substring(m.Index + m.Length)
                 End If
                 m = Nothing
