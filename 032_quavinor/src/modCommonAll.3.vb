@@ -1138,15 +1138,16 @@ Partial Module modCommonAll
 
                                             ' check for additional run once or restart workflow
                                             If oWorkflow.Name = bRunNowRestart Then
-                                                ' Each entry in gWorkflows with the named workflow's
-                                                ' name is replaced by the freshly loaded object
-                                                ' under its Index. Entries with other names stay as
-                                                ' they were.
+                                                ' The first entry in gWorkflows with the named
+                                                ' workflow's name is replaced by the freshly loaded
+                                                ' object under its Index. Entries with other names
+                                                ' stay as they were.
                                                 For Each o As clsWorkflow In gWorkflows
                                                     If o.Name = bRunNowRestart Then
                                                         ' remove and add updated workflow (emulate overwrite)
                                                         gWorkflows.Remove(o.Index)
                                                         gWorkflows.Add(oWorkflow, oWorkflow.Index)
+                                                        Exit For
                                                     End If
                                                 Next
                                             End If
