@@ -1165,8 +1165,10 @@ Partial Module modCommonAll
                 ' check additional encrypted configuration parameters
 
                 ' validationServerOption
-                Try : registryValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", _
-                        False).GetValue("ValidationServerOption")
+                Try
+                    Using rkRemote As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                        registryValue = rkRemote.GetValue("ValidationServerOption")
+                    End Using
                     ' A registry value under HKLM\Software\<company>\<product>\RemoteControl
                     ' overrides the value read from the file. If the key is missing,
                     ' OpenSubKey returns Nothing and the resulting exception is swallowed, so
@@ -1176,21 +1178,27 @@ Partial Module modCommonAll
                 End Try
 
                 ' remoteLoginServerName
-                Try : registryValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", _
-                        False).GetValue("RemoteLoginServerName")
+                Try
+                    Using rkRemote As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                        registryValue = rkRemote.GetValue("RemoteLoginServerName")
+                    End Using
                     If registryValue IsNot Nothing Then gConfiguration.RemoteLoginServerName = registryValue.ToString
                 Catch ex As Exception
                 End Try
                 ' remoteLoginServerPort
-                Try : registryValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", _
-                        False).GetValue("RemoteLoginServerPort")
+                Try
+                    Using rkRemote As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                        registryValue = rkRemote.GetValue("RemoteLoginServerPort")
+                    End Using
                     If registryValue IsNot Nothing Then gConfiguration.RemoteLoginServerPort = registryValue.ToString
                 Catch ex As Exception
                 End Try
 
                 ' remoteControlFolderTransferPassword
-                Try : registryValue = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", _
-                        False).GetValue("FileTransferPassword")
+                Try
+                    Using rkRemote As RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
+                        registryValue = rkRemote.GetValue("FileTransferPassword")
+                    End Using
                     ' The stored password is passed through UnZip before it is kept. A missing
                     ' key or value leaves the current password unchanged.
                     If registryValue IsNot Nothing Then gConfiguration.RemoteControlFileTransferPassword = UnZip(registryValue.ToString, True)
