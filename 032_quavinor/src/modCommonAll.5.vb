@@ -70,19 +70,19 @@ Partial Module modCommonAll
                         Return System.Text.Encoding.ASCII
 
                     Case "BIGENDIANUNICODE", "BIGENDIANUNICODE NOBOM"
-                        Return New UnicodeEncoding(True, Not strEncoding.Contains("NoBOM"))
+                        Return New UnicodeEncoding(True, Not strEncoding.ToUpper.Contains("NOBOM"))
 
                     Case "UNICODE", "UNICODE NOBOM"
-                        Return New UnicodeEncoding(False, Not strEncoding.Contains("NoBOM"))
+                        Return New UnicodeEncoding(False, Not strEncoding.ToUpper.Contains("NOBOM"))
 
                     Case "BIGENDIANUTF32", "BIGENDIANUTF-32", "BIGENDIANUTF32 NOBOM", "BIGENDIANUTF-32 NOBOM"
-                        Return New UTF32Encoding(True, Not strEncoding.Contains("NoBOM"))
+                        Return New UTF32Encoding(True, Not strEncoding.ToUpper.Contains("NOBOM"))
 
                     Case "UTF32", "UTF-32", "UTF32 NOBOM", "UTF-32 NOBOM"
-                        Return New UTF32Encoding(False, Not strEncoding.Contains("NoBOM"))
+                        Return New UTF32Encoding(False, Not strEncoding.ToUpper.Contains("NOBOM"))
 
                     Case "UTF8", "UTF-8", "UTF8 NOBOM", "UTF-8 NOBOM"
-                        Return New UTF8Encoding(Not strEncoding.Contains("NoBOM"))
+                        Return New UTF8Encoding(Not strEncoding.ToUpper.Contains("NOBOM"))
 
                     Case "UTF7", "UTF-7"
                         Return New UTF7Encoding()
