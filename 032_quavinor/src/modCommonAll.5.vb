@@ -214,9 +214,10 @@ Partial Module modCommonAll
             End Using
 
         Catch ex As Exception
+            LogMessage(">>> ERROR in UnZip: " & ex.Message, LogMessageEnum.eError, True)
         End Try
 
-        ' Malformed Base64 or corrupt data ends here as "".
+        ' Malformed Base64 or corrupt data is logged and ends here as "".
         Return ""
 
     End Function
