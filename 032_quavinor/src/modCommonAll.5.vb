@@ -392,9 +392,11 @@ Partial Module modCommonAll
                     Return "bit"
                 Case "DateTime"
                     Return "DateTime"
-                Case "Object:"
+                Case "Object"
                     Return "sql_variant"
-                Case "Byte[]", "Byte"
+                Case "Byte"
+                    Return "tinyint"
+                Case "Byte[]"
                     Return "image"
                 ' Unknown type names are returned unchanged.
                 Case Else
