@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Text
+Imports System.Text.RegularExpressions
 Imports Xunit
 Imports quavinor
 
@@ -197,6 +198,49 @@ Public Class DatabaseTests
                       Cmd("CloseHandle", "TESTDB")),
              "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
         Assert.True(Run("Cargo"))
+        Assert.Equal("Bob", File.ReadAllText(trace))
+    End Sub
+
+    ''' <summary>
+    ''' The Text driver writes an inserted row to its file, a write it cannot run is an error of the workflow, and a
+    ''' delete of every row leaves the file empty.
+    ''' </summary>
+    <Fact>
+    Public Sub TextDriverWritesInsertsAndDeletes()
+        Dim dir As String = NewDir("textwrite")
+        File.WriteAllText(Path.Combine(dir, "schema.ini"), "[orders.txt]" & vbCrLf & "Format=Delimited(,)" & vbCrLf & "Encoding=Default" & vbCrLf &
+                          "Col1=id Integer Width 4" & vbCrLf & "Col2=status Char Width 20" & vbCrLf & "Col3=amount Integer Width 6" & vbCrLf & vbCrLf)
+        File.WriteAllText(Path.Combine(dir, "orders.txt"), "1,closed,10" & vbCrLf)
+        Dim trace As String = Path.Combine(dir, "trace.txt")
+        Load(Workflow("TextWrite", 19, "TIME", "60", "",
+                      Cmd("OpenDatabase", "ORDERS"),
+                      Cmd("QueryDatabase", "ORDERS", "INSERT INTO orders VALUES (2, 'open', 20);", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("QueryDatabase", "ORDERS", "SELECT * FROM orders;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("Write2File", trace, "<RS:COUNT:ORDERS>", "0", "0", "1", "UTF8 NoBOM"),
+                      Cmd("QueryDatabase", "ORDERS", "UPDATE orders SET nosuchcolumn = 1;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("QueryDatabase", "ORDERS", "DELETE FROM orders;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("CloseHandle", "ORDERS")),
+             "[DATABASES]" & vbCrLf & Preset("ORDERS", "TEXT", dir, "", "", "orders", ""), registered:={"pluginCore"})
+        Assert.True(Run("TextWrite"))
+        Assert.Equal("2", File.ReadAllText(trace))
+        Assert.Equal("", File.ReadAllText(Path.Combine(dir, "orders.txt")))
+        Dim log As String = WorkflowLog(19, "TextWrite")
+        Assert.Equal(1, Regex.Matches(log, ">>> ERROR in QueryDatabase:").Count)
+        Assert.True(log.IndexOf(">>> ERROR in QueryDatabase:") > log.IndexOf("UPDATE orders SET nosuchcolumn"))
+    End Sub
+
+    ''' <summary>A line comment that ends in a quote is taken out of the query, as any other comment.</summary>
+    <Fact>
+    Public Sub ALineCommentEndingInAQuoteIsRemoved()
+        MySqlRun("DROP TABLE IF EXISTS q032_notes", "CREATE TABLE q032_notes (id INT, name VARCHAR(40))", "INSERT INTO q032_notes VALUES (1, 'Ann'), (2, 'Bob')")
+        Dim trace As String = Path.Combine(NewDir("notes"), "trace.txt")
+        Load(Workflow("Notes", 20, "TIME", "60", "",
+                      Cmd("OpenDatabase", "TESTDB"),
+                      Cmd("QueryDatabase", "TESTDB", "SELECT name FROM q032_notes -- the customers'" & MASTER_SEP_8 & "WHERE id = 2;", "0", "", "", "0", "0", "", "", "0", "0"),
+                      Cmd("Write2File", trace, "<RS:READ:TESTDB:name>", "0", "0", "1", "UTF8 NoBOM"),
+                      Cmd("CloseHandle", "TESTDB")),
+             "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
+        Assert.True(Run("Notes"))
         Assert.Equal("Bob", File.ReadAllText(trace))
     End Sub
 
