@@ -123,6 +123,7 @@ Imports quavinor.modDatabaseObjects
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally
@@ -133,6 +134,7 @@ Imports quavinor.modDatabaseObjects
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally

@@ -154,6 +154,7 @@ Friend Class DatabaseORACLEmicrosoft
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -165,6 +166,7 @@ Friend Class DatabaseORACLEmicrosoft
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try

@@ -160,6 +160,7 @@ Imports System.IO
             ' If BeginTransaction was never called, dbTrans is Nothing. The resulting exception
             ' only sets ErrorMessage; the transaction flag is reset in every case.
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally
@@ -172,6 +173,7 @@ Imports System.IO
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally

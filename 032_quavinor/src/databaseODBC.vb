@@ -165,6 +165,7 @@ Friend Class DatabaseODBC
 			' lTransaction is cleared after this even when Commit throws; the error is kept in
 			' ErrorMessage.
 			dbTrans.Commit()
+			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
         End Try
@@ -174,6 +175,7 @@ Friend Class DatabaseODBC
 	Public Sub RollbackTransaction()
 		Try
 			dbTrans.Rollback()
+			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
         End Try

@@ -139,6 +139,7 @@ Friend Class DatabaseODBC
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -149,6 +150,7 @@ Friend Class DatabaseODBC
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try

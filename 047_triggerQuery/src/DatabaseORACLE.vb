@@ -137,6 +137,7 @@ Friend Class DatabaseORACLE
     Sub CommitTransaction()
         Try
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -147,6 +148,7 @@ Friend Class DatabaseORACLE
     Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try

@@ -126,6 +126,7 @@ Imports System.Data.OleDb
 	Public Sub CommitTransaction()
 		Try
 			dbTrans.Commit()
+			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 		End Try
@@ -135,6 +136,7 @@ Imports System.Data.OleDb
 	Public Sub RollbackTransaction()
 		Try
 			dbTrans.Rollback()
+			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 		End Try

@@ -151,6 +151,7 @@ Friend Class DatabaseSQLSERVER
 
         Try
             dbTrans.Commit()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -163,6 +164,7 @@ Friend Class DatabaseSQLSERVER
 
         Try
             dbTrans.Rollback()
+            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
