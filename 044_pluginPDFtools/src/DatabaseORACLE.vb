@@ -47,9 +47,9 @@ Class DatabaseORACLE
             If tableName = "" Then
                 Return dbCon.GetSchema("Columns")
             Else
-                ' The table name goes in the third restriction slot; the Nothing slots do not
-                ' filter.
-                Return dbCon.GetSchema("Columns", New String() {Nothing, Nothing, tableName, Nothing})
+                ' ODP.NET's Columns restrictions are owner, table and column, so the table name
+                ' goes in the second slot; the Nothing slots do not filter.
+                Return dbCon.GetSchema("Columns", New String() {Nothing, tableName, Nothing})
             End If
         End Get
     End Property

@@ -64,7 +64,7 @@ Friend Class DatabaseORACLE
             If tableName = "" Then
                 Return dbCon.GetSchema("Columns")
             Else
-                Return dbCon.GetSchema("Columns", New String() {Nothing, Nothing, tableName, Nothing})
+                Return dbCon.GetSchema("Columns", New String() {Nothing, tableName, Nothing})
             End If
         End Get
     End Property
