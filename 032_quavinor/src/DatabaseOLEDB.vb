@@ -126,6 +126,7 @@ Imports quavinor.modDatabaseObjects
             dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
+            Throw
         Finally
             lTransaction = False
         End Try

@@ -157,10 +157,11 @@ Friend Class DatabaseORACLEmicrosoft
             dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
+            Throw
+        Finally
+            ' reset transaction flag
+            lTransaction = False
         End Try
-
-        ' reset transaction flag
-        lTransaction = False
     End Sub
 
     Public Sub RollbackTransaction()

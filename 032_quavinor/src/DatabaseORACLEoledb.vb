@@ -140,13 +140,15 @@ Imports System.Data.OleDb
     Sub CommitTransaction()
         Try
             ' If Commit fails, dbTrans stays set and later queries keep taking the transaction
-            ' path, although lTransaction is cleared.
+            ' path, although lTransaction is cleared. The error reaches the caller.
             dbTrans.Commit()
             dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
+            Throw
+        Finally
+            lTransaction = False
         End Try
-        lTransaction = False
     End Sub
 
     Sub RollbackTransaction()

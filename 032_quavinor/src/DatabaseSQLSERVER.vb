@@ -158,11 +158,13 @@ Imports System.IO
     Public Sub CommitTransaction()
         Try
             ' If BeginTransaction was never called, dbTrans is Nothing. The resulting exception
-            ' only sets ErrorMessage; the transaction flag is reset in every case.
+            ' sets ErrorMessage and reaches the caller; the transaction flag is reset in every
+            ' case.
             dbTrans.Commit()
             dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
+            Throw
         Finally
             'reset transaction state
             lTransaction = False

@@ -142,10 +142,12 @@ Public Sub CommitTransaction()
         dbTrans.Commit()
     Catch ex As Exception
         lErrorMessage = ex.Message
+        Throw
+    Finally
+        ' The flag is cleared even when Commit failed; the error also reaches the caller.
+        lTransaction = False
+        dbTrans = Nothing
     End Try
-    ' The flag is cleared even when Commit failed.
-    lTransaction = False
-    dbTrans = Nothing
 End Sub
 
 Public Sub RollbackTransaction()

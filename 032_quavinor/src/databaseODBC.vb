@@ -162,14 +162,16 @@ Friend Class DatabaseODBC
 
 	Public Sub CommitTransaction()
 		Try
-			' lTransaction is cleared after this even when Commit throws; the error is kept in
-			' ErrorMessage.
+			' lTransaction is cleared even when Commit throws; the error is kept in ErrorMessage
+			' and reaches the caller.
 			dbTrans.Commit()
 			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
+			Throw
+		Finally
+			lTransaction = False
         End Try
-        lTransaction = False
 	End Sub
 
 	Public Sub RollbackTransaction()
