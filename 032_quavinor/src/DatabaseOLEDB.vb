@@ -217,7 +217,12 @@ Imports quavinor.modDatabaseObjects
                 dbAdapter.SelectCommand = New System.Data.OleDb.OleDbCommand(sqlQuery, dbCon)
                 dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
                 dbAdapter.SelectCommand.Transaction = dbTrans
-                lAffectedRecords = dbAdapter.Fill(dbDataset)
+                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+                ' would count only the rows it adds, so a changed row would not be counted.
+                dbReader = dbAdapter.SelectCommand.ExecuteReader()
+                lAffectedRecords = dbReader.RecordsAffected
+                dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
                 If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
             End If
             If lAffectedRecords < 0 Then lAffectedRecords = 0

@@ -262,10 +262,12 @@ Class DatabaseORACLE
 				dbAdapter.SelectCommand = New OracleCommand(sqlQuery, dbCon)
 				dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
 				dbAdapter.SelectCommand.Transaction = dbTrans
-				lAffectedRecords = dbAdapter.Fill(dbDataset)
-				' Fill names the first table "Table". Renaming it gives both paths the same
-				' table name.
-				If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
+				' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+				' would count only the rows it adds, so a changed row would not be counted.
+				dbReader = dbAdapter.SelectCommand.ExecuteReader()
+				lAffectedRecords = dbReader.RecordsAffected
+				dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+				If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
 			End If
 			' This keeps the count at zero or above for callers and for the global count set
 			' in Finally.

@@ -288,8 +288,12 @@ Friend Class DatabaseORACLEmicrosoft
                 ' Transaction property set, or ADO.NET refuses to run it.
                 dbDataAdapter.SelectCommand.Transaction = dbTrans
 
-                ' Fill returns the number of rows added to the data set.
-                lAffectedRecords = dbDataAdapter.Fill(dbDataset)
+                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+                ' would count only the rows it adds, so a changed row would not be counted.
+                OleDbReader = dbDataAdapter.SelectCommand.ExecuteReader()
+                lAffectedRecords = OleDbReader.RecordsAffected
+                dbDataset.Load(OleDbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
 
                 If dbDataset.Tables.Count > 0 Then
                     ' The first table is renamed so callers find the same table name as in the

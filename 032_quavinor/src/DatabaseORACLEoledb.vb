@@ -247,7 +247,12 @@ Imports System.Data.OleDb
                 ' OLE DB rejects a command on a connection with a pending transaction unless the
                 ' command is enlisted in that transaction.
                 oAdapter.SelectCommand.Transaction = dbTrans
-                lAffectedRecords = oAdapter.Fill(dbDataset)
+                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+                ' would count only the rows it adds, so a changed row would not be counted.
+                oReader = oAdapter.SelectCommand.ExecuteReader()
+                lAffectedRecords = oReader.RecordsAffected
+                dbDataset.Load(oReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
                 ' Renames the first table so callers find the same table name on both paths.
                 If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
             End If

@@ -359,8 +359,12 @@ Imports System.IO
                     'pass transaction
                     dbAdapter.SelectCommand.Transaction = dbTrans
 
-                    'fill dataset from query
-                    lAffectedRecords = dbAdapter.Fill(dbDataset)
+                    ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+                    ' would count only the rows it adds, so a changed row would not be counted.
+                    currReader = dbAdapter.SelectCommand.ExecuteReader()
+                    lAffectedRecords = currReader.RecordsAffected
+                    dbDataset.Load(currReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+                    If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
 
                     'assign dataset name
                     If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = String.Concat(gInfo.ProductNameShort, "_DataTable")

@@ -278,8 +278,12 @@ Friend Class DatabaseODBC
                 dbDataAdapter.SelectCommand = New OdbcCommand(sqlQuery, dbCon)
                 dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
                 dbDataAdapter.SelectCommand.Transaction = dbTrans
-                ' Fill returns the number of rows added to the DataSet.
-                lAffectedRecords = dbDataAdapter.Fill(dbDataset)
+                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
+                ' would count only the rows it adds, so a changed row would not be counted.
+                dbReader = dbDataAdapter.SelectCommand.ExecuteReader()
+                lAffectedRecords = dbReader.RecordsAffected
+                dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
+                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
                 If dbDataset.Tables.Count > 0 Then
                     ' Renamed so callers find the same table name whichever path filled the
                     ' DataSet.
