@@ -195,6 +195,7 @@ Imports quavinor.modDatabaseObjects
         Dim dbReader As System.Data.OleDb.OleDbDataReader = Nothing
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             'start timer
             dStartTime = Now
             lIsNonquery = False
@@ -268,6 +269,7 @@ Imports quavinor.modDatabaseObjects
         Dim tDuration As TimeSpan
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             'start timer
             dStartTime = Now
             Dim dbCommandSP As New System.Data.OleDb.OleDbCommand(colSPname, dbCon)

@@ -239,6 +239,7 @@ Class DatabaseORACLE
 		Try
 			' set transaction containers
 			lLastTimeDuration = 0
+			lAffectedRecords = 0
 			Dim dateFirst As Date = Now
 			Dim dateLast As TimeSpan
 			lIsNonquery = False
@@ -279,8 +280,8 @@ Class DatabaseORACLE
 			lErrorMessage = "[Query] " & eox.Message
 			Return False
 		Finally
-			' This also runs on failure. If the query fails, the count kept is whatever the
-			' previous call left.
+			' This also runs on failure. If the query fails before a count is set, the count is
+			' the 0 set at the start.
 			gLastAffectedRecordsCount = lAffectedRecords
 			If Not dbReader Is Nothing Then
 				dbReader.Close()
@@ -318,6 +319,7 @@ Class DatabaseORACLE
 		Try
 			' set transaction containers
 			lLastTimeDuration = 0
+			lAffectedRecords = 0
 			Dim dateFirst As Date = Now
 			Dim dateLast As TimeSpan
 			' set database objects

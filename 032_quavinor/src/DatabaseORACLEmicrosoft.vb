@@ -249,6 +249,7 @@ Friend Class DatabaseORACLEmicrosoft
 
         Dim lDateTimeBegin As DateTime
         lLastTimeDuration = 0
+        lAffectedRecords = 0
         Try
             ' start timer
             lDateTimeBegin = Now()
@@ -317,7 +318,7 @@ Friend Class DatabaseORACLEmicrosoft
             Return False
         Finally
             ' This runs on failure too, so the global then gets whatever lAffectedRecords still
-            ' holds, which may be left over from an earlier call.
+            ' holds: 0 if the failure came before a count was set.
             gLastAffectedRecordsCount = lAffectedRecords
 
             If Not OleDbReader Is Nothing Then
@@ -358,6 +359,7 @@ Friend Class DatabaseORACLEmicrosoft
         Dim nI As Integer
         Dim lDateTimeBegin As DateTime
         lLastTimeDuration = 0
+        lAffectedRecords = 0
 
         Try
             ' start timer

@@ -224,6 +224,7 @@ Imports System.Data.OleDb
         Dim timeDone As TimeSpan
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             timeStart = Now
             lIsNonquery = False
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
@@ -264,7 +265,8 @@ Imports System.Data.OleDb
             lErrorMessage = "[Query] " & ex.Message
             Return False
         Finally
-            ' Runs on failure too, so the global keeps whatever count was set before the error.
+            ' Runs on failure too, so the global gets the count set before the error, 0 at the
+            ' least.
             gLastAffectedRecordsCount = lAffectedRecords
             If oReader IsNot Nothing Then
                 oReader.Close()
@@ -305,6 +307,7 @@ Imports System.Data.OleDb
         Dim timeDone As TimeSpan
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             timeStart = Now
             Dim oCommand As New OleDbCommand(colSPname, dbCon)
             oCommand.CommandType = Data.CommandType.StoredProcedure

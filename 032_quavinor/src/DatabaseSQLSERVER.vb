@@ -269,6 +269,7 @@ Imports System.IO
         Try
             'INIT MEASURING last query execution time
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             Dim lStartTime As DateTime = Now
 
             lIsNonquery = False
@@ -489,6 +490,7 @@ Imports System.IO
         Try
             'INIT MEASURING last query execution time
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             Dim lStartTime As DateTime = Now
 
             'init SP

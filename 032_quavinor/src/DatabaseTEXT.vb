@@ -656,6 +656,7 @@ Imports System.Text.RegularExpressions
     Function Query(ByVal sqlQuery As String) As Boolean
 
         Try
+            lAffectedRecords = 0
             If lOpen Then
                 lLastTimeDuration = 0
                 Dim _ft As DateTime = Now
@@ -774,8 +775,8 @@ Imports System.Text.RegularExpressions
             lErrorMessage = "[Query] " & ex.Message
             Return False
         Finally
-            ' Runs on every exit, including early returns and exceptions. lAffectedRecords is not
-            ' reset at the start, so it can still hold the count from an earlier query.
+            ' Runs on every exit, including early returns and exceptions. lAffectedRecords is
+            ' reset at the start, so a failed query gives 0.
             gLastAffectedRecordsCount = lAffectedRecords
         End Try
 

@@ -333,6 +333,7 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
 
     Try
         lLastTimeDuration = 0
+        lAffectedRecords = 0
         tNow = Now
         '-----
         Dim dbTmptype As MySqlDbType

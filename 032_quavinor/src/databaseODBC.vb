@@ -255,6 +255,7 @@ Friend Class DatabaseODBC
         Dim sDuration As TimeSpan
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             sStart = DateAndTime.Now
             lIsNonquery = False
             ' Fill the DataSet.
@@ -338,6 +339,7 @@ Friend Class DatabaseODBC
             Dim sFinish As Date
             Dim sDuration As TimeSpan
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             sStart = DateAndTime.Now
 
             Dim dbCmd As New OdbcCommand(colSPname, dbCon)

@@ -222,6 +222,7 @@ Friend Class DatabaseODBC
         Dim dataReader As Odbc.OdbcDataReader = Nothing
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             Dim dbTime As Date = Now
 
             lIsNonquery = False
@@ -266,8 +267,7 @@ Friend Class DatabaseODBC
             Exit Function
         Finally
             ' Runs on the error path too; if the failure comes before a new count is set, the
-            ' global gets the previous call's count, because lAffectedRecords is not reset at the
-            ' start.
+            ' global gets 0, because lAffectedRecords is reset at the start.
             gLastAffectedRecordsCount = lAffectedRecords
             If Not dataReader Is Nothing Then
                 dataReader.Close()

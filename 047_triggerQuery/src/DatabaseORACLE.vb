@@ -216,6 +216,7 @@ Friend Class DatabaseORACLE
 
         Try
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             Dim dtmStartTime As Date = Now
 
             lIsNonquery = False

@@ -261,6 +261,7 @@ Imports System.Globalization.CultureInfo
             Dim aElapsed As TimeSpan
 
             lLastTimeDuration = 0
+            lAffectedRecords = 0
 
             aNow = Now
 

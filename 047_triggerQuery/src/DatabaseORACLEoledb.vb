@@ -205,6 +205,7 @@ Imports System.Data.OleDb
 			Dim dbNow As DateTime
 			Dim dbDuration As TimeSpan
 			lLastTimeDuration = 0
+			lAffectedRecords = 0
 			dbNow = Now
 			lIsNonquery = False
 			dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")

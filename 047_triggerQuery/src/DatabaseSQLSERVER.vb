@@ -238,6 +238,7 @@ Friend Class DatabaseSQLSERVER
         Try
 
             lLastTimeDuration = 0
+            lAffectedRecords = 0
             Dim dStartTime As Date = Now
             lIsNonquery = False
             ' Every call replaces the DataSet that ReadDataset returns.
