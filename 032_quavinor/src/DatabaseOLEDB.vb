@@ -310,7 +310,7 @@ Imports quavinor.modDatabaseObjects
             For i = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then
                     LogMessage("output parameter " & colName(i) & "=" & dbCommandSP.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-                    SetUserVar(colVariable(i), If(IsDBNull(dbCommandSP.Parameters(colName(i)).Value), "", CStr(dbCommandSP.Parameters(colName(i)).Value)))
+                    SetUserVar(colVariable(i), CStr(If(IsDBNull(dbCommandSP.Parameters(colName(i)).Value), "", dbCommandSP.Parameters(colName(i)).Value)))
                 End If
             Next
         Catch ex As Exception

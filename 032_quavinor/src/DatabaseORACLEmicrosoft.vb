@@ -435,7 +435,7 @@ Friend Class DatabaseORACLEmicrosoft
                     LogMessage("output parameter " & colName(nI) & "=" & sqlCommand.Parameters(colName(nI)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
 
                     ' put value into variable
-                    SetUserVar(colVariable(nI), If(IsDBNull(sqlCommand.Parameters(colName(nI)).Value), "", CStr(sqlCommand.Parameters(colName(nI)).Value)))
+                    SetUserVar(colVariable(nI), CStr(If(IsDBNull(sqlCommand.Parameters(colName(nI)).Value), "", sqlCommand.Parameters(colName(nI)).Value)))
                 End If
             Next nI
         Catch ex As Exception

@@ -367,7 +367,7 @@ Imports System.Data.OleDb
                                oCommand.Parameters(colName(index)).Value.ToString(), _
                                LogMessageEnum.eNormal, dbAutoLog)
                     ' Each output value is copied into the user variable named at the same index.
-                    SetUserVar(colVariable(index), If(IsDBNull(oCommand.Parameters(colName(index)).Value), "", CStr(oCommand.Parameters(colName(index)).Value)))
+                    SetUserVar(colVariable(index), CStr(If(IsDBNull(oCommand.Parameters(colName(index)).Value), "", oCommand.Parameters(colName(index)).Value)))
                 End If
             Next
         Catch ex As Exception

@@ -570,7 +570,7 @@ Imports System.IO
                     LogMessage("output parameter " & colName(i) & "=" & cmd.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
 
                     'insert it in the variable database
-                    SetUserVar(colVariable(i), If(IsDBNull(cmd.Parameters(colName(i)).Value), "", CStr(cmd.Parameters(colName(i)).Value)))
+                    SetUserVar(colVariable(i), CStr(If(IsDBNull(cmd.Parameters(colName(i)).Value), "", cmd.Parameters(colName(i)).Value)))
                 End If
             Next
 

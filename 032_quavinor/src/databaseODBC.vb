@@ -385,7 +385,7 @@ Friend Class DatabaseODBC
             For i As Integer = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then
                     LogMessage("output parameter " & colName(i) & "=" & dbCmd.Parameters(colName(i)).Value.ToString, LogMessageEnum.eNormal, dbAutoLog)
-                    SetUserVar(colVariable(i), If(IsDBNull(dbCmd.Parameters(colName(i)).Value), "", CStr(dbCmd.Parameters(colName(i)).Value)))
+                    SetUserVar(colVariable(i), CStr(If(IsDBNull(dbCmd.Parameters(colName(i)).Value), "", dbCmd.Parameters(colName(i)).Value)))
                 End If
             Next
 
