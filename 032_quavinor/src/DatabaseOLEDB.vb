@@ -267,12 +267,13 @@ Imports quavinor.modDatabaseObjects
         Dim intDataType As System.Data.OleDb.OleDbType
         Dim dStartTime As Date
         Dim tDuration As TimeSpan
+        Dim dbCommandSP As System.Data.OleDb.OleDbCommand = Nothing
         Try
             lLastTimeDuration = 0
             lAffectedRecords = 0
             'start timer
             dStartTime = Now
-            Dim dbCommandSP As New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
+            dbCommandSP = New System.Data.OleDb.OleDbCommand(colSPname, dbCon)
             dbCommandSP.CommandType = Data.CommandType.StoredProcedure
             dbCommandSP.CommandTimeout = dbQueryTimeout
             dbCommandSP.Transaction = dbTrans
@@ -318,6 +319,7 @@ Imports quavinor.modDatabaseObjects
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not dbCommandSP Is Nothing Then dbCommandSP.Dispose()
         End Try
         Return True
     End Function

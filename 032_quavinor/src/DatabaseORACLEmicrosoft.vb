@@ -361,11 +361,11 @@ Friend Class DatabaseORACLEmicrosoft
         lLastTimeDuration = 0
         lAffectedRecords = 0
 
+        Dim sqlCommand As OleDb.OleDbCommand = Nothing
         Try
             ' start timer
             lDateTimeBegin = Now()
 
-            Dim sqlCommand As OleDb.OleDbCommand
             sqlCommand = New OleDb.OleDbCommand(colSPname, dbCon)
             sqlCommand.CommandType = Data.CommandType.StoredProcedure
             sqlCommand.CommandTimeout = dbQueryTimeout
@@ -443,6 +443,7 @@ Friend Class DatabaseORACLEmicrosoft
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not sqlCommand Is Nothing Then sqlCommand.Dispose()
         End Try
         Return True
     End Function

@@ -305,11 +305,12 @@ Imports System.Data.OleDb
         Dim oType As OleDbType
         Dim timeStart As Date
         Dim timeDone As TimeSpan
+        Dim oCommand As OleDbCommand = Nothing
         Try
             lLastTimeDuration = 0
             lAffectedRecords = 0
             timeStart = Now
-            Dim oCommand As New OleDbCommand(colSPname, dbCon)
+            oCommand = New OleDbCommand(colSPname, dbCon)
             oCommand.CommandType = Data.CommandType.StoredProcedure
             oCommand.CommandTimeout = dbQueryTimeout
             oCommand.Transaction = dbTrans
@@ -375,6 +376,7 @@ Imports System.Data.OleDb
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not oCommand Is Nothing Then oCommand.Dispose()
         End Try
         Return True
     End Function

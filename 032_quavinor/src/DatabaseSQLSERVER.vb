@@ -487,6 +487,7 @@ Imports System.IO
     ''' read-back loop walks colDirection, and colVariable is read for each "Output" entry.
     ''' </summary>
     Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
+        Dim cmd As SqlCommand = Nothing
         Try
             'INIT MEASURING last query execution time
             lLastTimeDuration = 0
@@ -494,7 +495,7 @@ Imports System.IO
             Dim lStartTime As DateTime = Now
 
             'init SP
-            Dim cmd As New SqlCommand(colSPname, dbCon)
+            cmd = New SqlCommand(colSPname, dbCon)
             cmd.CommandType = Data.CommandType.StoredProcedure
             cmd.CommandTimeout = dbQueryTimeout
             cmd.Transaction = dbTrans
@@ -581,6 +582,7 @@ Imports System.IO
         Finally
             'write to global var
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not cmd Is Nothing Then cmd.Dispose()
         End Try
     End Function
 

@@ -331,13 +331,14 @@ End Property
 Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
     Dim tNow As DateTime
 
+    Dim dbCMD As MySqlCommand = Nothing
     Try
         lLastTimeDuration = 0
         lAffectedRecords = 0
         tNow = Now
         '-----
         Dim dbTmptype As MySqlDbType
-        Dim dbCMD As MySqlCommand = New MySqlCommand(colSPname, dbCon)
+        dbCMD = New MySqlCommand(colSPname, dbCon)
         Dim x As Integer
         dbCMD.CommandType = Data.CommandType.StoredProcedure
         Dim tDuration As TimeSpan
@@ -406,6 +407,7 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
     Finally
         ' Set on failure too, as in Query.
         gLastAffectedRecordsCount = lAffectedRecords
+        If Not dbCMD Is Nothing Then dbCMD.Dispose()
     End Try
 
     Return True

@@ -334,6 +334,7 @@ Friend Class DatabaseODBC
     ''' </summary>
     Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
 
+        Dim dbCmd As OdbcCommand = Nothing
         Try
             Dim sStart As Date
             Dim sFinish As Date
@@ -342,7 +343,7 @@ Friend Class DatabaseODBC
             lAffectedRecords = 0
             sStart = DateAndTime.Now
 
-            Dim dbCmd As New OdbcCommand(colSPname, dbCon)
+            dbCmd = New OdbcCommand(colSPname, dbCon)
             dbCmd.CommandType = Data.CommandType.StoredProcedure 'stored procedure on server
             dbCmd.CommandTimeout = dbQueryTimeout
             dbCmd.Transaction = dbTrans
@@ -395,6 +396,7 @@ Friend Class DatabaseODBC
 
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not dbCmd Is Nothing Then dbCmd.Dispose()
         End Try
 
         Return True
