@@ -75,7 +75,7 @@ Partial Module modCommonAll
                             ' untouched.
                             For Each Zeile As String In Split(strContent, vbCrLf, -1, CompareMethod.Text)
                                 If Zeile.StartsWith("; CFGV") Then
-                                    oldVersion = Regex.Replace(Zeile, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                    oldVersion = Regex.Replace(Zeile, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                     Exit For
                                 End If
                             Next
@@ -96,7 +96,7 @@ Partial Module modCommonAll
                         If strContent <> "" Then
                             For Each Zeile As String In Split(strContent, vbCrLf, -1, CompareMethod.Text)
                                 If Zeile.StartsWith("; CFGV") Then
-                                    oldVersion = Regex.Replace(Zeile, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                    oldVersion = Regex.Replace(Zeile, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                     Exit For
                                 End If
                             Next
@@ -162,7 +162,7 @@ Partial Module modCommonAll
                         If strContent <> "" Then
                             For Each Zeile As String In Split(strContent, vbCrLf, -1, CompareMethod.Text)
                                 If Zeile.StartsWith("; CFGV") Then
-                                    oldVersion = Regex.Replace(Zeile, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                    oldVersion = Regex.Replace(Zeile, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                     Exit For
                                 End If
                             Next
@@ -184,7 +184,7 @@ Partial Module modCommonAll
                         If strContent <> "" Then
                             For Each Zeile As String In Split(strContent, vbCrLf, -1, CompareMethod.Text)
                                 If Zeile.StartsWith("; CFGV") Then
-                                    oldVersion = Regex.Replace(Zeile, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                    oldVersion = Regex.Replace(Zeile, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                     Exit For
                                 End If
                             Next

@@ -159,7 +159,7 @@ Module modMain
 
                     For Each line As String In Split(sContent, vbCrLf, -1, CompareMethod.Text)
                         If line.StartsWith("; CFGV") Then
-                            CFGVersion = System.Text.RegularExpressions.Regex.Replace(line, ".+;.*CFGV(.).+", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                            CFGVersion = System.Text.RegularExpressions.Regex.Replace(line, ".*;.*CFGV(.).*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                             Exit For
                         End If
 

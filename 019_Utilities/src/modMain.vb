@@ -228,7 +228,7 @@ Module modMain
                                 ' pattern matches, the line is replaced by the single captured
                                 ' character. When it does not match, Regex.Replace returns the
                                 ' line unchanged, which is never "1", so the file is not migrated.
-                                strCFGv = Regex.Replace(strLine, ".+;.*CFGV(.).+", "$1", RegexOptions.IgnoreCase)
+                                strCFGv = Regex.Replace(strLine, ".*;.*CFGV(.).*", "$1", RegexOptions.IgnoreCase)
                                 Exit For
                             End If
                         Next

@@ -1050,7 +1050,7 @@ Module modMain
                 If Not strContent = "" Then
                     For Each s As String In Split(strContent, vbCrLf, -1, CompareMethod.Text)
                         If s.StartsWith("; CFGV") Then
-                            strCFGV = System.Text.RegularExpressions.Regex.Replace(s, ".+;.*CFGV(.).+", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                            strCFGV = System.Text.RegularExpressions.Regex.Replace(s, ".*;.*CFGV(.).*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
                             Exit For
                         End If
                     Next
