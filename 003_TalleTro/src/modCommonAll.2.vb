@@ -257,11 +257,12 @@ Partial Module modCommonAll
 
     ''' <summary>
     ''' This reads the file as plain text and maps each new separator back to its old token. The
-    ''' header lines added by UpdateConfigToV2 are not removed.
+    ''' CFGV marker line is removed, so the file is converted again when it is opened.
     ''' </summary>
     Friend Sub UpdateConfigToV1(strFilename As String)
         Try
             Dim strContent As String = File.ReadAllText(strFilename, Encoding.Default)
+            strContent = Regex.Replace(strContent, "^; CFGV.*\r?\n", "", RegexOptions.Multiline)
             strContent = Replace(strContent, MASTER_SEP_1, ")L(")
             strContent = Replace(strContent, MASTER_SEP_2, "]~[")
             strContent = Replace(strContent, MASTER_SEP_3, ")~(")
