@@ -452,7 +452,7 @@ Partial Module modCommonAll
             'it reduce string only one space
             For i As Integer = results.Count - 1 To 0 Step -1
                 With results(i)
-                    If Not .Value.StartsWith("'") And Not .Value.EndsWith("'") Then
+                    If Not .Value.StartsWith("'") Then
                         tmpQuery = tmpQuery.Substring(0, .Index) & " " & tmpQuery.Substring(.Index + .Length)
                     End If
                 End With
