@@ -366,9 +366,11 @@ Partial Module modMain
 					Return "bigint"
 				Case "Boolean"
 					Return "bit"
-				Case "Object:"
+				Case "Object"
 					Return "sql_variant"
-				Case "Byte[]", "Byte"
+				Case "Byte"
+					Return "tinyint"
+				Case "Byte[]"
 					Return "image"
 				Case Else
 					LogMessage("DEBUG: Column Name: " & lColumn.ColumnName & ", Type: " & lColumn.DataType.Name, LogMessageEnum.eWarning, True)
