@@ -986,17 +986,16 @@ ErrorHandler:
                     Case "ASCII"
                         Return System.Text.Encoding.ASCII
                     Case "BIGENDIANUNICODE", "BIGENDIANUNICODE NOBOM"
-                        ' The match is done in upper case, but the BOM test is case-sensitive:
-                        ' only the exact spelling "NoBOM" suppresses the byte order mark.
-                        Return New System.Text.UnicodeEncoding(True, Not strEncoding.Contains("NoBOM"))
+                        ' The match and the BOM test are both done in upper case.
+                        Return New System.Text.UnicodeEncoding(True, Not strEncoding.ToUpper.Contains("NOBOM"))
                     Case "UNICODE", "UNICODE NOBOM"
-                        Return New System.Text.UnicodeEncoding(False, Not strEncoding.Contains("NoBOM"))
+                        Return New System.Text.UnicodeEncoding(False, Not strEncoding.ToUpper.Contains("NOBOM"))
                     Case "BIGENDIANUTF32", "BIGENDIANUTF-32", "BIGENDIANUTF32 NOBOM", "BIGENDIANUTF-32 NOBOM"
-                        Return New System.Text.UTF32Encoding(True, Not strEncoding.Contains("NoBOM"))
+                        Return New System.Text.UTF32Encoding(True, Not strEncoding.ToUpper.Contains("NOBOM"))
                     Case "UTF32", "UTF-32", "UTF32 NOBOM", "UTF-32 NOBOM"
-                        Return New System.Text.UTF32Encoding(False, Not strEncoding.Contains("NoBOM"))
+                        Return New System.Text.UTF32Encoding(False, Not strEncoding.ToUpper.Contains("NOBOM"))
                     Case "UTF8", "UTF-8", "UTF8 NOBOM", "UTF-8 NOBOM"
-                        Return New System.Text.UTF8Encoding(Not strEncoding.Contains("NoBOM"))
+                        Return New System.Text.UTF8Encoding(Not strEncoding.ToUpper.Contains("NOBOM"))
                     Case "UTF7", "UTF-7"
                         Return New System.Text.UTF7Encoding
                     Case Else
