@@ -724,7 +724,7 @@ Public Class clsExcel
 
       If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
 
-        gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData & """)"
+        gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
 
       Else
         _UpdateCell(lRow, lCell, lData, columnDataType, Nothing)
@@ -751,7 +751,7 @@ Public Class clsExcel
       If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
 
         For Each itemCell In gemboxSheet.Cells.GetSubrange(lCell)
-          itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData & """)"
+          itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
         Next
       Else
 
@@ -788,7 +788,7 @@ Public Class clsExcel
       End If
 
       gemboxSheet.Cells(lRow - 1, lCell - 1).Value = lAddr
-      gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr & """)"
+      gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr.Replace("""", """""") & """)"
 
       Return True
 
@@ -814,7 +814,7 @@ Public Class clsExcel
 
       For Each itemCell In gemboxSheet.Cells.GetSubrange(lCell)
         itemCell.Value = lAddr
-        itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr & """)"
+        itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr.Replace("""", """""") & """)"
       Next
 
       Return True
