@@ -96,7 +96,7 @@ Partial Module modMain
             crypto.GetNonZeroBytes(data)
             Dim result As New Text.StringBuilder(maxSize)
             For Each b As Byte In data
-                result.Append(chars(b Mod (chars.Length - 1)))
+                result.Append(chars(b Mod chars.Length))
             Next
             key = result.ToString()
         Catch ex As Exception
