@@ -448,12 +448,12 @@ Friend Class DatabaseTEXT
                                             drData(lColumn.colName) = Convert.ToDateTime(Trim(aRowData(iColumn)))
                                         End If
                                     Case "BIT"
-                                        ' BIT and BYTE values are converted without a check. An
-                                        ' empty or invalid value throws here, the whole import
-                                        ' fails, and Query returns False.
-                                        drData(lColumn.colName) = Convert.ToBoolean(Trim(aRowData(iColumn)))
+                                        ' BIT and BYTE are set only when the field is not blank. An
+                                        ' invalid value throws here, the whole import fails, and
+                                        ' Query returns False.
+                                        If Trim(aRowData(iColumn)) <> "" Then drData(lColumn.colName) = Convert.ToBoolean(Trim(aRowData(iColumn)))
                                     Case "BYTE"
-                                        drData(lColumn.colName) = Convert.ToByte(Trim(aRowData(iColumn)))
+                                        If Trim(aRowData(iColumn)) <> "" Then drData(lColumn.colName) = Convert.ToByte(Trim(aRowData(iColumn)))
                                     Case "CURRENCY"
                                         If IsNumeric(aRowData(iColumn)) Then
                                             If Single.TryParse(Trim(aRowData(iColumn)), Result) Then
@@ -498,8 +498,8 @@ Friend Class DatabaseTEXT
     End Function
 
     ''' <summary>
-    ''' Every table with rows is written back in full. A table with no rows leaves its existing file
-    ''' untouched. The old file is deleted first, then recreated.
+    ''' Every table with rows or an existing file is written back in full, so an emptied table leaves
+    ''' an empty file. The old file is deleted first, then recreated.
     ''' </summary>
     Private Function ExportDatabase() As Boolean
         Try
@@ -513,7 +513,7 @@ Friend Class DatabaseTEXT
                         Exit For
                     End If
                 Next
-                If dt.Rows.Count > 0 Then
+                If dt.Rows.Count > 0 OrElse modMain.FileExists(lSchemaFolder & "\" & dt.TableName & ".txt") Then
                     If modMain.FileExists(lSchemaFolder & "\" & dt.TableName & ".txt") Then
                         System.IO.File.Delete(lSchemaFolder & "\" & dt.TableName & ".txt")
                     End If
@@ -611,6 +611,9 @@ Friend Class DatabaseTEXT
                 ElseIf System.Text.RegularExpressions.Regex.IsMatch(sqlQuery & " ", "^update ([^ ]+) .*", System.Text.RegularExpressions.RegexOptions.IgnoreCase) = True Then
                     tables.Add(System.Text.RegularExpressions.Regex.Replace(sqlQuery & " ", "^update ([^ ]+) .*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
                     LogMessage(" • found tablename [" & System.Text.RegularExpressions.Regex.Replace(sqlQuery & " ", "^update ([^ ]+) .*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "]", LogMessageEnum.eNormal, True)
+                ElseIf System.Text.RegularExpressions.Regex.IsMatch(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", System.Text.RegularExpressions.RegexOptions.IgnoreCase) = True Then
+                    tables.Add(System.Text.RegularExpressions.Regex.Replace(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase))
+                    LogMessage(" • found tablename [" & System.Text.RegularExpressions.Regex.Replace(sqlQuery & " ", "^insert into ([^ (]+)[ (].*", "$1", System.Text.RegularExpressions.RegexOptions.IgnoreCase) & "]", LogMessageEnum.eNormal, True)
                 Else
                     lErrorMessage = "[Query] Could not parse tablename(s) from query!"
                     Return False
