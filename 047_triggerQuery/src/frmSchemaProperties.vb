@@ -138,8 +138,10 @@ Friend Class frmSchemaProperties
                                 lEntryCheck = lEntry.strName
                                 listSchemaEntries.Items.Add(lEntry.strName)
                                 ' Reads keys until a blank line or the next header. The writer
-                                ' below puts a blank line after each section.
+                                ' below puts a blank line after each section. The next header is
+                                ' left unread, so the outer loop sees it.
                                 Do While Not sr.EndOfStream
+                                    If sr.Peek = AscW("["c) Then Exit Do
                                     lLine = sr.ReadLine
                                     If lLine = "" Or Regex.IsMatch(lLine, "^\[") Then
                                         Exit Do
@@ -171,7 +173,7 @@ Friend Class frmSchemaProperties
                                                     ' The type is recased to "Integer" so it matches an
                                                     ' item of the grid's DataType combo column.
                                                     lColumn.colDataType = lValue.Split(" "c)(1).Substring(0, 1).ToUpper + lValue.Split(" "c)(1).Substring(1, lValue.Split(" "c)(1).Length - 1).ToLower
-                                                    If lValue.Split(" "c).Length >= 3 Then
+                                                    If lValue.Split(" "c).Length >= 4 Then
                                                         ' Index 3 is the number after "Width": [Name, Char,
                                                         ' Width, 20] gives 20.
                                                         lColumn.colDataSize = Integer.Parse(lValue.Split(" "c)(3))
