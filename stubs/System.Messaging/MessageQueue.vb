@@ -16,6 +16,9 @@ Namespace System.Messaging
 
     ''' <summary>A read position in a queue; a new cursor stands at the first message.</summary>
     Public Class Cursor
+        Implements IDisposable
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     ''' <summary>Writes an object into a message body as XML (XmlSerializer).</summary>
@@ -30,8 +33,11 @@ Namespace System.Messaging
     End Class
 
     Public Class Message
+        Implements IDisposable
         Public Property BodyStream As Stream
         Public Property Formatter As XmlMessageFormatter
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     ''' <summary>
@@ -82,6 +88,10 @@ Namespace System.Messaging
                 m.BodyStream.CopyTo(f)
             End Using
             File.Move(temp, IO.Path.Combine(_folder, name & ".msg"))
+        End Sub
+
+        ''' <summary>Nothing is held open between calls, so there is nothing to free.</summary>
+        Public Sub Close()
         End Sub
 
         Public Function CreateCursor() As Cursor
