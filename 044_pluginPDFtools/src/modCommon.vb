@@ -408,10 +408,9 @@ Module modCommon
 
                     'Write to LogDatabase Database
                     If CType(gSettingsRuntime.Rows(0)("Log2Database"), Boolean) Then
-                        ' TimeOfDay.ToString gives "hh:mm:ss.fffffff"; the first 13 characters
-                        ' keep four fractional digits, so "14:05:09.1234567" becomes
-                        ' "14:05:09.1234".
-                        Log2Database(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString.Substring(0, 13))
+                        ' The time of day with four fractional digits, so "14:05:09.1234567"
+                        ' becomes "14:05:09.1234", and a whole second "14:05:09.0000".
+                        Log2Database(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
                     End If
                 End If
             End If
@@ -421,7 +420,7 @@ Module modCommon
             ' bDoLog is set.
             If CType(gSettingsDB.Rows(0)("MonitorWarning"), Boolean) And (mStatus = LogMessageEnum.eWarning Or mStatus = LogMessageEnum.eSystemWarning) Or
                CType(gSettingsDB.Rows(0)("MonitorError"), Boolean) And (mStatus = LogMessageEnum.eError Or mStatus = LogMessageEnum.eSystemError) Then
-                Log2WEB(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString.Substring(0, 13))
+                Log2WEB(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
             End If
 
             'Trigger Automatic Crash Recovery if enabled

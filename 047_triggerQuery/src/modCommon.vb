@@ -255,10 +255,10 @@ Module modCommon
 
                             '--- LOG2DATABASE ---
                             If CBool(gSettingsTriggersRuntime.Rows(0).Item("Log2Database")) Then
-                                ' TimeOfDay.ToString gives "hh:mm:ss.fffffff"; keeping 13
-                                ' characters leaves four fractional digits, e.g.
-                                ' "14:05:09.1234567" becomes "14:05:09.1234".
-                                Log2Database(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString.Substring(0, 13))
+                                ' The time of day with four fractional digits, e.g.
+                                ' "14:05:09.1234567" becomes "14:05:09.1234", and a whole
+                                ' second "14:05:09.0000".
+                                Log2Database(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
                             End If
 
                         End If
@@ -267,7 +267,7 @@ Module modCommon
                     '--- MONITOR WEB ---
                     If CBool(gSettingsTriggersDB.Rows(0).Item("MonitorWarning")) And (mStatus = LogMessageEnum.eWarning Or mStatus = LogMessageEnum.eSystemWarning) Or
                         CBool(gSettingsTriggersDB.Rows(0).Item("MonitorError")) And (mStatus = LogMessageEnum.eError Or mStatus = LogMessageEnum.eSystemError) Then
-                        Log2WEB(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString.Substring(0, 13))
+                        Log2WEB(strMessage, mStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
                     End If
 
                     '--- Automatic Crash Recovery ---

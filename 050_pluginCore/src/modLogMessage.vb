@@ -39,7 +39,7 @@ Module modLogMessage
                     Case "Error"
                         eStatus = LogMessageEnum.eError
                 End Select
-                Log2WEB(Data(1), eStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString.Substring(0, 13))
+                Log2WEB(Data(1), eStatus, Date.Now.ToString("dd-MM-yyyy ") & Date.Now.TimeOfDay.ToString("hh\:mm\:ss\.ffff"))
             End If
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
