@@ -202,4 +202,88 @@ Public Class WorkflowTests
         Assert.Contains("[2][WF004] >>> ERROR in ExecuteOperator:", log)
     End Sub
 
+    ''' <summary>SetWorkflow naming a workflow that does not exist changes no other workflow and is logged as an error.</summary>
+    <Fact>
+    Public Sub SetWorkflowOnAnUnknownNameLeavesTheOtherWorkflowsAlone()
+        Load(Workflow("Setter", 10, "TIME", "60", "", Cmd("SetWorkflow", "OTHER", "Nightly", "1", "0")) &
+             Workflow("Hourly", 11, "TIME", "60", "", Cmd("Write2File", Path.Combine(NewDir("setworkflow"), "x.txt"), "x", "0", "0", "1", "")))
+        Assert.True(Run("Setter"))
+        Assert.Equal(enumEnabled.eEnabled, gWorkflows.Cast(Of clsWorkflow).Last().Enabled)
+        Assert.Contains("[2][WF010] >>> ERROR in SetWorkflow: Workflow [Nightly] not found", WorkflowLog(10, "Setter"))
+    End Sub
+
+    ''' <summary>
+    ''' A hot folder with single file handling: the first file in name order was written just now and is not
+    ''' yet stable, the second is old; the old one is processed.
+    ''' </summary>
+    <Fact>
+    Public Sub SingleFileHandlingProcessesTheStableFile()
+        Dim dir As String = NewDir("single")
+        Dim hot As String = Path.Combine(dir, "hot")
+        Directory.CreateDirectory(hot)
+        File.WriteAllText(Path.Combine(hot, "a.txt"), "new")
+        File.WriteAllText(Path.Combine(hot, "b.txt"), "old")
+        File.SetLastWriteTime(Path.Combine(hot, "b.txt"), Now.AddHours(-1))
+        Dim seen As String = Path.Combine(dir, "seen.txt")
+        Load(Workflow("Single", 12, "FILE", "1", "SCANDIRECTORY=" & hot & vbCrLf & "STABLETIMER=600" & vbCrLf & "SINGLEFILEHANDLING=True" & vbCrLf & "FILEORDER=NAMEA",
+                      Cmd("Write2File", seen, "<FILENAME>}={", "1", "0", "1", "UTF8 NoBOM")),
+             registered:={"pluginCore"})
+        RunMainLoopUntil(Function() File.Exists(seen))
+        Assert.Equal({"b.txt"}, File.ReadAllLines(seen))
+    End Sub
+
+    ''' <summary>A disabled JobTicket trigger whose ticket is there does not fire the workflow; its enabled one waits for its ticket.</summary>
+    <Fact>
+    Public Sub DisabledExtraTriggerDoesNotFire()
+        Dim dir As String = NewDir("disabledtrigger")
+        File.WriteAllText(Path.Combine(dir, "old.ticket"), "")
+        Dim ticket As Func(Of String, String, String) = Function(file, enabled) "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "JobTicket" & MASTER_SEP_1 & "JobTicket", enabled, "0", "0", String.Join(MASTER_SEP_5, {Path.Combine(dir, file), "", "", "", "", "TICKET"}))
+        Load(Workflow("Tickets", 13, "TIME", "60", ticket("old.ticket", "0") & vbCrLf & ticket("new.ticket", "1"),
+                      Cmd("Write2File", Path.Combine(dir, "x.txt"), "x", "0", "0", "1", "")))
+        gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
+        Assert.True(CBool(Engine("HasExtraTriggers")))
+        Assert.False(CBool(Engine("CheckExtraTriggers", False)))
+    End Sub
+
+    ''' <summary>A workflow whose date interval is no date does not keep the workflows after it from their schedule.</summary>
+    <Fact>
+    Public Sub BadIntervalLeavesTheLaterWorkflowsScheduled()
+        Dim ticks As String = Path.Combine(NewDir("badinterval"), "ticks.txt")
+        Load(Workflow("Broken", 14, "TIME", "31-02-2021", "", Cmd("Write2File", Path.Combine(Work, "badinterval", "x.txt"), "x", "0", "0", "1", "")) &
+             Workflow("Ticker", 15, "TIME", "1", "", Cmd("Write2File", ticks, "tick}={", "1", "0", "1", "UTF8 NoBOM")),
+             registered:={"pluginCore"})
+        RunMainLoopUntil(Function() File.Exists(ticks))
+        Assert.True(File.Exists(ticks))
+    End Sub
+
+    ''' <summary>A Process trigger on a process id that is not running, set to fire when it is not running, fires.</summary>
+    <Fact>
+    Public Sub NotRunningTriggerFiresForAnIdThatIsNotRunning()
+        Dim data As String = String.Join(MASTER_SEP_5, {"99999999", "NOTRUNNING", "1", "0", "0", "0", "0", "", "", "", "", "", "", "", ""})
+        Load(Workflow("Watch", 16, "TIME", "60", "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "Process" & MASTER_SEP_1 & "Process", "1", "0", "0", data),
+                      Cmd("Write2File", Path.Combine(NewDir("process"), "x.txt"), "x", "0", "0", "1", "")))
+        gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
+        Assert.True(CBool(Engine("Trigger_PROCESS")))
+    End Sub
+
+    ''' <summary>Character-code tokens on two lines, one of them a dollar sign, each become their own character.</summary>
+    <Fact>
+    Public Sub CharacterCodesOnSeveralLinesAreEachTheirOwn()
+        Dim target As String = Path.Combine(NewDir("chr"), "out.txt")
+        Load(Workflow("Codes", 17, "TIME", "60", "", Cmd("Write2File", target, "Price [Chr(36)]12<CRLF>Code [Chr(66)]7", "0", "0", "1", "UTF8 NoBOM")),
+             registered:={"pluginCore"})
+        Assert.True(Run("Codes"))
+        Assert.Equal("Price $12" & vbCrLf & "Code B7", File.ReadAllText(target))
+    End Sub
+
+    ''' <summary>MF_Calculate goes on from an intermediate zero, and a plain number is that number.</summary>
+    <Fact>
+    Public Sub CalculateGoesOnFromZeroAndKeepsAPlainNumber()
+        Dim target As String = Path.Combine(NewDir("calc"), "out.txt")
+        Load(Workflow("Calc", 18, "TIME", "60", "", Cmd("Write2File", target, "<MF_CALCULATE¦2-2*5+1> <MF_CALCULATE¦7>", "0", "0", "1", "UTF8 NoBOM")),
+             registered:={"pluginCore"})
+        Assert.True(Run("Calc"))
+        Assert.Equal("1 7", File.ReadAllText(target))
+    End Sub
+
 End Class
