@@ -190,7 +190,6 @@ Imports quavinor.modDatabaseObjects
         Dim dStartTime As Date
         Dim tDuration As TimeSpan
 
-        Dim dbAdapter As New System.Data.OleDb.OleDbDataAdapter
         Dim dbCommand As System.Data.OleDb.OleDbCommand = Nothing
         Dim dbReader As System.Data.OleDb.OleDbDataReader = Nothing
         Try
@@ -202,30 +201,16 @@ Imports quavinor.modDatabaseObjects
             'create new empty dataset
             dbDataset = New System.Data.DataSet(gInfo.ProductNameShort & "_DataSet")
             'create new data adapter
-            If dbTrans Is Nothing Then
-                Dim dbTable As New System.Data.DataTable(gInfo.ProductNameShort & "_DataTable")
-                dbCommand = New System.Data.OleDb.OleDbCommand(sqlQuery, dbCon)
-                dbCommand.CommandTimeout = dbQueryTimeout
-                dbReader = dbCommand.ExecuteReader()
-                lAffectedRecords = dbReader.RecordsAffected
-                dbTable.Load(dbReader)
-                If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
-                'add table to dataset
-                dbDataset.Tables.Add(dbTable)
-            Else
-                'transaction doesn't supported adapter approach here
-                dbAdapter = New System.Data.OleDb.OleDbDataAdapter
-                dbAdapter.SelectCommand = New System.Data.OleDb.OleDbCommand(sqlQuery, dbCon)
-                dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                dbAdapter.SelectCommand.Transaction = dbTrans
-                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-                ' would count only the rows it adds, so a changed row would not be counted.
-                dbReader = dbAdapter.SelectCommand.ExecuteReader()
-                lAffectedRecords = dbReader.RecordsAffected
-                dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-                If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-            End If
+            Dim dbTable As New System.Data.DataTable(gInfo.ProductNameShort & "_DataTable")
+            dbCommand = New System.Data.OleDb.OleDbCommand(sqlQuery, dbCon)
+            dbCommand.CommandTimeout = dbQueryTimeout
+            dbCommand.Transaction = dbTrans
+            dbReader = dbCommand.ExecuteReader()
+            lAffectedRecords = dbReader.RecordsAffected
+            dbTable.Load(dbReader)
+            If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
+            'add table to dataset
+            dbDataset.Tables.Add(dbTable)
             If lAffectedRecords < 0 Then lAffectedRecords = 0
 
             'stop timer
@@ -241,7 +226,6 @@ Imports quavinor.modDatabaseObjects
                 dbReader = Nothing
             End If
             If dbCommand IsNot Nothing Then dbCommand.Dispose()
-            dbAdapter.Dispose()
         End Try
         Return True
     End Function

@@ -230,7 +230,6 @@ Class DatabaseORACLE
 	End Sub
 
 	Public Function Query(ByVal sqlQuery As String) As Boolean
-		Dim dbAdapter As New OracleDataAdapter
 		Dim dbCmd As OracleCommand = Nothing
 		Dim dbReader As OracleDataReader = Nothing
 		' Connect to a server and format for fast access. That
@@ -247,29 +246,17 @@ Class DatabaseORACLE
 			dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 			' Outside a transaction, a reader fills one table. Inside one, the adapter must
 			' carry dbTrans so the query runs in that transaction.
-			If dbTrans Is Nothing Then
-				Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-				dbCmd = New OracleCommand(sqlQuery, dbCon)
-				dbCmd.CommandTimeout = dbQueryTimeout
-				dbReader = dbCmd.ExecuteReader()
-				lAffectedRecords = dbReader.RecordsAffected
-				dbTable.Load(dbReader)
-				' For a SELECT, RecordsAffected is usually -1, so the loaded row count is used
-				' whenever it is larger.
-				If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
-				dbDataset.Tables.Add(dbTable)
-			Else
-				dbAdapter = New OracleDataAdapter
-				dbAdapter.SelectCommand = New OracleCommand(sqlQuery, dbCon)
-				dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-				dbAdapter.SelectCommand.Transaction = dbTrans
-				' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-				' would count only the rows it adds, so a changed row would not be counted.
-				dbReader = dbAdapter.SelectCommand.ExecuteReader()
-				lAffectedRecords = dbReader.RecordsAffected
-				dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-				If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-			End If
+			Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+			dbCmd = New OracleCommand(sqlQuery, dbCon)
+			dbCmd.CommandTimeout = dbQueryTimeout
+			dbCmd.Transaction = dbTrans
+			dbReader = dbCmd.ExecuteReader()
+			lAffectedRecords = dbReader.RecordsAffected
+			dbTable.Load(dbReader)
+			' For a SELECT, RecordsAffected is usually -1, so the loaded row count is used
+			' whenever it is larger.
+			If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
+			dbDataset.Tables.Add(dbTable)
 			' This keeps the count at zero or above for callers and for the global count set
 			' in Finally.
 			If lAffectedRecords < 0 Then lAffectedRecords = 0
@@ -291,7 +278,6 @@ Class DatabaseORACLE
 				dbCmd.Dispose()
 			End If
 			' This is never Nothing, because it is created at declaration.
-			dbAdapter.Dispose()
 		End Try
 		Return True
 	End Function

@@ -243,7 +243,6 @@ Friend Class DatabaseORACLEmicrosoft
 
     Public Function Query(ByVal sqlQuery As String) As Boolean
         ' prepare datatable
-        Dim dbDataAdapter As New OleDb.OleDbDataAdapter
         Dim OleDbCmd As OleDb.OleDbCommand = Nothing
         Dim OleDbReader As OleDb.OleDbDataReader = Nothing
 
@@ -260,48 +259,28 @@ Friend Class DatabaseORACLEmicrosoft
             ' result. After a failure it may hold no table.
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 
-            ' without Transactions
-            If dbTrans Is Nothing Then
-                Dim dtTable As DataTable = New DataTable(gInfo.ProductNameShort & "_DataTable")
+            ' with or without a transaction
+            Dim dtTable As DataTable = New DataTable(gInfo.ProductNameShort & "_DataTable")
 
-                OleDbCmd = New OleDb.OleDbCommand(sqlQuery, dbCon)
-                OleDbCmd.CommandTimeout = dbQueryTimeout
-                OleDbReader = OleDbCmd.ExecuteReader()
+            OleDbCmd = New OleDb.OleDbCommand(sqlQuery, dbCon)
+            OleDbCmd.CommandTimeout = dbQueryTimeout
+            ' A command on a connection with a pending local transaction must have its
+            ' Transaction property set, or ADO.NET refuses to run it.
+            OleDbCmd.Transaction = dbTrans
+            OleDbReader = OleDbCmd.ExecuteReader()
 
-                lAffectedRecords = OleDbReader.RecordsAffected
+            lAffectedRecords = OleDbReader.RecordsAffected
 
-                dtTable.Load(OleDbReader)
+            dtTable.Load(OleDbReader)
 
-                ' For a SELECT the reader reports RecordsAffected as -1, so the loaded row count
-                ' is used instead. For example, 12 rows loaded against -1 gives 12.
-                If dtTable.Rows.Count > lAffectedRecords Then
-                    lAffectedRecords = dtTable.Rows.Count
-                End If
-
-                ' add table to dataset
-                dbDataset.Tables.Add(dtTable)
-            Else
-                ' with Transactions
-                dbDataAdapter = New OleDb.OleDbDataAdapter
-                dbDataAdapter.SelectCommand = New OleDb.OleDbCommand(sqlQuery, dbCon)
-                dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                ' A command on a connection with a pending local transaction must have its
-                ' Transaction property set, or ADO.NET refuses to run it.
-                dbDataAdapter.SelectCommand.Transaction = dbTrans
-
-                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-                ' would count only the rows it adds, so a changed row would not be counted.
-                OleDbReader = dbDataAdapter.SelectCommand.ExecuteReader()
-                lAffectedRecords = OleDbReader.RecordsAffected
-                dbDataset.Load(OleDbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-
-                If dbDataset.Tables.Count > 0 Then
-                    ' The first table is renamed so callers find the same table name as in the
-                    ' branch without a transaction.
-                    dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-                End If
+            ' For a SELECT the reader reports RecordsAffected as -1, so the loaded row count
+            ' is used instead. For example, 12 rows loaded against -1 gives 12.
+            If dtTable.Rows.Count > lAffectedRecords Then
+                lAffectedRecords = dtTable.Rows.Count
             End If
+
+            ' add table to dataset
+            dbDataset.Tables.Add(dtTable)
 
             ' Statements that report -1 are stored as 0, so callers never see a negative count.
             If lAffectedRecords < 0 Then
@@ -331,7 +310,6 @@ Friend Class DatabaseORACLEmicrosoft
             End If
 
             ' The adapter is always created at declaration, so it is never Nothing here.
-            dbDataAdapter.Dispose()
         End Try
         Return True
     End Function

@@ -217,7 +217,6 @@ Imports System.Data.OleDb
     End Sub
 
     Public Function Query(ByVal sqlQuery As String) As Boolean
-        Dim oAdapter As New OleDbDataAdapter
         Dim oCommand As OleDbCommand = Nothing
         Dim oReader As OleDbDataReader = Nothing
         Dim timeStart As Date
@@ -230,33 +229,19 @@ Imports System.Data.OleDb
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
             ' With no transaction, a reader fills one named table. Inside a transaction, an
             ' adapter is used so that the command can be tied to dbTrans.
-            If dbTrans Is Nothing Then
-                Dim oDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                oCommand = New OleDbCommand(sqlQuery, dbCon)
-                oCommand.CommandTimeout = dbQueryTimeout
-                oReader = oCommand.ExecuteReader()
-                lAffectedRecords = oReader.RecordsAffected
-                oDatatable.Load(oReader)
-                ' SELECT statements usually report RecordsAffected as -1, so the loaded row count
-                ' is used whenever it is larger.
-                If oDatatable.Rows.Count > lAffectedRecords Then lAffectedRecords = oDatatable.Rows.Count
-                dbDataset.Tables.Add(oDatatable)
-            Else
-                oAdapter = New OleDbDataAdapter
-                oAdapter.SelectCommand = New OleDbCommand(sqlQuery, dbCon)
-                oAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                ' OLE DB rejects a command on a connection with a pending transaction unless the
-                ' command is enlisted in that transaction.
-                oAdapter.SelectCommand.Transaction = dbTrans
-                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-                ' would count only the rows it adds, so a changed row would not be counted.
-                oReader = oAdapter.SelectCommand.ExecuteReader()
-                lAffectedRecords = oReader.RecordsAffected
-                dbDataset.Load(oReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-                ' Renames the first table so callers find the same table name on both paths.
-                If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-            End If
+            Dim oDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+            oCommand = New OleDbCommand(sqlQuery, dbCon)
+            oCommand.CommandTimeout = dbQueryTimeout
+            ' OLE DB rejects a command on a connection with a pending transaction unless the
+            ' command is enlisted in that transaction.
+            oCommand.Transaction = dbTrans
+            oReader = oCommand.ExecuteReader()
+            lAffectedRecords = oReader.RecordsAffected
+            oDatatable.Load(oReader)
+            ' SELECT statements usually report RecordsAffected as -1, so the loaded row count
+            ' is used whenever it is larger.
+            If oDatatable.Rows.Count > lAffectedRecords Then lAffectedRecords = oDatatable.Rows.Count
+            dbDataset.Tables.Add(oDatatable)
             ' Never reports a negative count, so -1 becomes 0.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             timeDone = Now.Subtract(timeStart)
@@ -273,7 +258,6 @@ Imports System.Data.OleDb
                 oReader = Nothing
             End If
             If oCommand IsNot Nothing Then oCommand.Dispose()
-            oAdapter.Dispose()
         End Try
         Return True
     End Function

@@ -330,46 +330,26 @@ Imports System.IO
 
             Else
                 'check for datatable
-                If dbTrans Is Nothing Then
-                    Dim dTable As New DataTable(String.Concat(gInfo.ProductNameShort, "_DataTable"))
+                Dim dTable As New DataTable(String.Concat(gInfo.ProductNameShort, "_DataTable"))
 
-                    currCmd = New SqlCommand(sqlQuery, dbCon)
-                    currCmd.CommandTimeout = dbQueryTimeout
-                    currReader = currCmd.ExecuteReader
-                    ' RecordsAffected is -1 for a plain SELECT and the changed-row count for
-                    ' INSERT/UPDATE/DELETE. The comparison below and the clamp at the end make the
-                    ' result a non-negative count.
-                    lAffectedRecords = currReader.RecordsAffected
+                currCmd = New SqlCommand(sqlQuery, dbCon)
+                currCmd.CommandTimeout = dbQueryTimeout
+                'pass transaction
+                currCmd.Transaction = dbTrans
+                currReader = currCmd.ExecuteReader
+                ' RecordsAffected is -1 for a plain SELECT and the changed-row count for
+                ' INSERT/UPDATE/DELETE. The comparison below and the clamp at the end make the
+                ' result a non-negative count.
+                lAffectedRecords = currReader.RecordsAffected
 
-                    dTable.Load(currReader)
+                dTable.Load(currReader)
 
-                    'compare affected rows count with datatable rows count
-                    If dTable.Rows.Count > lAffectedRecords Then
-                        lAffectedRecords = dTable.Rows.Count
-                    End If
-
-                    dbDataset.Tables.Add(dTable)
-                Else
-                    'init adapter
-                    dbAdapter = New SqlDataAdapter
-                    dbAdapter.SelectCommand = New SqlCommand(sqlQuery, dbCon)
-
-                    'set runtime
-                    dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-
-                    'pass transaction
-                    dbAdapter.SelectCommand.Transaction = dbTrans
-
-                    ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-                    ' would count only the rows it adds, so a changed row would not be counted.
-                    currReader = dbAdapter.SelectCommand.ExecuteReader()
-                    lAffectedRecords = currReader.RecordsAffected
-                    dbDataset.Load(currReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-                    If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-
-                    'assign dataset name
-                    If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = String.Concat(gInfo.ProductNameShort, "_DataTable")
+                'compare affected rows count with datatable rows count
+                If dTable.Rows.Count > lAffectedRecords Then
+                    lAffectedRecords = dTable.Rows.Count
                 End If
+
+                dbDataset.Tables.Add(dTable)
             End If
 
             ' Fill and RecordsAffected can yield -1. This clamp means callers never see a negative

@@ -247,7 +247,6 @@ Friend Class DatabaseODBC
 	End Sub
 
     Public Function Query(ByVal sqlQuery As String) As Boolean
-        Dim dbDataAdapter As New OdbcDataAdapter
         Dim dbCmd As OdbcCommand = Nothing
         Dim dbReader As OdbcDataReader = Nothing
         Dim sStart As Date
@@ -262,35 +261,17 @@ Friend Class DatabaseODBC
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
             ' With a transaction active, the command must carry it, so the adapter path sets
             ' Transaction; the reader path is used only when no transaction exists.
-            If dbTrans Is Nothing Then
-                Dim dbDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                dbCmd = New OdbcCommand(sqlQuery, dbCon)
-                dbCmd.CommandTimeout = dbQueryTimeout
-                dbReader = dbCmd.ExecuteReader()
-                ' RecordsAffected is -1 for a plain SELECT, so the loaded row count replaces it
-                ' below when larger.
-                lAffectedRecords = dbReader.RecordsAffected
-                dbDatatable.Load(dbReader)
-                If dbDatatable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbDatatable.Rows.Count
-                dbDataset.Tables.Add(dbDatatable)
-            Else
-                'enlist database calls in a single transaction
-                dbDataAdapter = New OdbcDataAdapter
-                dbDataAdapter.SelectCommand = New OdbcCommand(sqlQuery, dbCon)
-                dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                dbDataAdapter.SelectCommand.Transaction = dbTrans
-                ' RecordsAffected is read before Load consumes the reader, as in the path above; Fill
-                ' would count only the rows it adds, so a changed row would not be counted.
-                dbReader = dbDataAdapter.SelectCommand.ExecuteReader()
-                lAffectedRecords = dbReader.RecordsAffected
-                dbDataset.Load(dbReader, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-                If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-                If dbDataset.Tables.Count > 0 Then
-                    ' Renamed so callers find the same table name whichever path filled the
-                    ' DataSet.
-                    dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-                End If
-            End If
+            Dim dbDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+            dbCmd = New OdbcCommand(sqlQuery, dbCon)
+            dbCmd.CommandTimeout = dbQueryTimeout
+            dbCmd.Transaction = dbTrans
+            dbReader = dbCmd.ExecuteReader()
+            ' RecordsAffected is -1 for a plain SELECT, so the loaded row count replaces it
+            ' below when larger.
+            lAffectedRecords = dbReader.RecordsAffected
+            dbDatatable.Load(dbReader)
+            If dbDatatable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbDatatable.Rows.Count
+            dbDataset.Tables.Add(dbDatatable)
             ' Negative counts are reported as 0, so AffectedRecords is never below zero after a
             ' successful query.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
@@ -309,7 +290,6 @@ Friend Class DatabaseODBC
                 dbReader = Nothing
             End If
             If Not dbCmd Is Nothing Then dbCmd.Dispose()
-            dbDataAdapter.Dispose()
         End Try
         Return True
     End Function
