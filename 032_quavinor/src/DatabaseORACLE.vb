@@ -244,8 +244,8 @@ Class DatabaseORACLE
 			lIsNonquery = False
 			' set database objects
 			dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
-			' Outside a transaction, a reader fills one table. Inside one, the adapter must
-			' carry dbTrans so the query runs in that transaction.
+			' A reader fills one table. The command carries dbTrans, so inside a transaction
+			' the query runs in that transaction.
 			Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
 			dbCmd = New OracleCommand(sqlQuery, dbCon)
 			dbCmd.CommandTimeout = dbQueryTimeout

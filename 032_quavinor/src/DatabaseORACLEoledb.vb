@@ -227,8 +227,8 @@ Imports System.Data.OleDb
             timeStart = Now
             lIsNonquery = False
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
-            ' With no transaction, a reader fills one named table. Inside a transaction, an
-            ' adapter is used so that the command can be tied to dbTrans.
+            ' A reader fills one named table. The command is tied to dbTrans, which is
+            ' Nothing outside a transaction.
             Dim oDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
             oCommand = New OleDbCommand(sqlQuery, dbCon)
             oCommand.CommandTimeout = dbQueryTimeout

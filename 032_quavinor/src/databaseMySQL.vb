@@ -230,7 +230,6 @@ Public Sub Close()
 End Sub
 
 Public Function Query(ByVal sqlQuery As String) As Boolean
-    Dim dbAdapter As New MySqlDataAdapter
     Dim dbCMD As MySqlCommand = Nothing
     Dim dbRecordset As MySqlDataReader = Nothing
     Dim tNow As DateTime
@@ -243,44 +242,24 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
 
         dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 
-        ' The path is chosen by dbTrans, not by lTransaction. Open, Commit and Rollback reset
-        ' dbTrans.
-        If dbTrans Is Nothing Then
-            'no transaction is being used, so:
-            Dim theResultDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+        ' The command joins dbTrans, which is Nothing outside a transaction: Open, Commit and
+        ' Rollback reset it.
+        Dim theResultDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
 
-            dbCMD = New MySqlCommand(sqlQuery, dbCon)
-            dbCMD.CommandTimeout = dbQueryTimeout
-            dbRecordset = dbCMD.ExecuteReader
+        dbCMD = New MySqlCommand(sqlQuery, dbCon)
+        dbCMD.CommandTimeout = dbQueryTimeout
+        dbCMD.Transaction = dbTrans
+        dbRecordset = dbCMD.ExecuteReader
 
-            ' RecordsAffected is read before Load consumes the reader. For a SELECT it is usually
-            ' -1, so the row-count check and the clamp below turn it into the row count. For
-            ' example, -1 with 5 rows gives 5, and an UPDATE of 3 rows with no result rows gives
-            ' 3.
-            lAffectedRecords = dbRecordset.RecordsAffected
-            theResultDataTable.Load(dbRecordset)
+        ' RecordsAffected is read before Load consumes the reader. For a SELECT it is usually
+        ' -1, so the row-count check and the clamp below turn it into the row count. For
+        ' example, -1 with 5 rows gives 5, and an UPDATE of 3 rows with no result rows gives
+        ' 3.
+        lAffectedRecords = dbRecordset.RecordsAffected
+        theResultDataTable.Load(dbRecordset)
 
-            If theResultDataTable.Rows.Count > lAffectedRecords Then lAffectedRecords = theResultDataTable.Rows.Count
-            dbDataset.Tables.Add(theResultDataTable)
-        Else
-            ' transaction is being used, so:
-            dbAdapter = New MySqlDataAdapter
-            dbAdapter.SelectCommand = New MySqlCommand(sqlQuery, dbCon)
-            dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-            dbAdapter.SelectCommand.Transaction = dbTrans
-            ' RecordsAffected is read before Load consumes the reader, as in the path above.
-            dbRecordset = dbAdapter.SelectCommand.ExecuteReader
-            lAffectedRecords = dbRecordset.RecordsAffected
-            dbDataset.Load(dbRecordset, LoadOption.OverwriteChanges, gInfo.ProductNameShort & "_DataTable")
-            If dbDataset.Tables.Count > 0 AndAlso dbDataset.Tables(0).Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataset.Tables(0).Rows.Count
-
-            'change datatable name
-            If dbDataset.Tables.Count > 0 Then
-                ' Gives the first table the same name the reader path uses, so callers find the
-                ' result under one name either way.
-                dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-            End If
-        End If
+        If theResultDataTable.Rows.Count > lAffectedRecords Then lAffectedRecords = theResultDataTable.Rows.Count
+        dbDataset.Tables.Add(theResultDataTable)
 
         If lAffectedRecords < 0 Then lAffectedRecords = 0
 
@@ -302,8 +281,6 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
             dbCMD.Dispose()
             dbCMD = Nothing
         End If
-        ' dbAdapter is created at declaration, so it is never Nothing here.
-        dbAdapter.Dispose()
     End Try
 
     Return True

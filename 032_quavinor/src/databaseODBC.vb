@@ -259,8 +259,8 @@ Friend Class DatabaseODBC
             lIsNonquery = False
             ' Fill the DataSet.
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
-            ' With a transaction active, the command must carry it, so the adapter path sets
-            ' Transaction; the reader path is used only when no transaction exists.
+            ' With a transaction active, the command must carry it, so Transaction is set;
+            ' it is Nothing when no transaction exists.
             Dim dbDatatable As New DataTable(gInfo.ProductNameShort & "_DataTable")
             dbCmd = New OdbcCommand(sqlQuery, dbCon)
             dbCmd.CommandTimeout = dbQueryTimeout
