@@ -477,7 +477,6 @@ Partial Module modMain
 
     End Function
 
-    Private lastLogHash As Integer
     Private lastLogHashes As New System.Collections.Generic.Dictionary(Of String, Integer)
 
     Friend Function GetLogData(strSessionID As String, strFilename As String, iReadSize As Long) As String
