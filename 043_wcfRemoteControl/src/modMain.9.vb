@@ -131,11 +131,11 @@ Partial Module modMain
                         If Regex.IsMatch(strFile, strRE, optionsRE) Then
                             'Add file information
                             If logFile.StartsWith("\\") Then
-                                htmlFile.Append("<tr><td><a href='file://" & logFile & "' target='_blank'>" & logFile & "</a></td></tr>")
+                                htmlFile.Append("<tr><td><a href='file://" & System.Net.WebUtility.HtmlEncode(logFile) & "' target='_blank'>" & System.Net.WebUtility.HtmlEncode(logFile) & "</a></td></tr>")
                             Else
-                                htmlFile.Append("<tr><td><a href='file://\\\\" & Environment.MachineName & Regex.Replace(logFile, "^(.)\:(.+)", "\$1$$$2") & "' target='_blank'>\\" & Environment.MachineName & Regex.Replace(logFile, "^(.)\:(.+)", "\$1$$$2") & "</a></td></tr>")
+                                htmlFile.Append("<tr><td><a href='file://\\\\" & System.Net.WebUtility.HtmlEncode(Environment.MachineName & Regex.Replace(logFile, "^(.)\:(.+)", "\$1$$$2")) & "' target='_blank'>\\" & System.Net.WebUtility.HtmlEncode(Environment.MachineName & Regex.Replace(logFile, "^(.)\:(.+)", "\$1$$$2")) & "</a></td></tr>")
                             End If
-                            htmlFile.Append("<tr><td class='daemon'>" & Environment.MachineName & "::" & strFilename & ":" & Regex.Replace(logFile, ".+\\WF(...).(.+)\....", "$1_$2", RegexOptions.IgnoreCase) & "</td></tr>")
+                            htmlFile.Append("<tr><td class='daemon'>" & System.Net.WebUtility.HtmlEncode(Environment.MachineName & "::" & strFilename & ":" & Regex.Replace(logFile, ".+\\WF(...).(.+)\....", "$1_$2", RegexOptions.IgnoreCase)) & "</td></tr>")
 
                             'Check log file headers and footers
                             Dim lsLines() As String = File.ReadAllLines(logfile, System.Text.Encoding.Default)
@@ -143,13 +143,14 @@ Partial Module modMain
                             empty_line = False
                             For Line As Integer = 0 To lsLines.Length - 1                           'scan lines (general)
                                 If Regex.IsMatch(lsLines(Line), strRE, optionsRE) Then               'if this line is the one I'm looking for...
+                                    emptyHeader = False
 
                                     ' First scan the header
 
                                     For myLineToCheck As Integer = Line - 1 To 0 Step -1      'back off in this file until we find the beginning of this block
                                         If myLineToCheck >= 0 Then
                                             If lsLines(myLineToCheck).Contains("[End.") Then
-                                                htmlFile.Append("<tr><td class='" & _getclass(lsLines(Line)) & "'>" & lsLines(Line & "") & "</td></tr>")    'found the start of the block before finding the end of a previous block
+                                                htmlFile.Append("<tr><td class='" & _getclass(lsLines(Line)) & "'>" & System.Net.WebUtility.HtmlEncode(lsLines(Line & "")) & "</td></tr>")    'found the start of the block before finding the end of a previous block
                                                 emptyHeader = True
                                                 htmlFile.Append("<tr><td>&nbsp;</td></tr>")
                                                 Exit For
@@ -157,9 +158,9 @@ Partial Module modMain
                                                 emptyHeader = True
                                                 Exit For
                                             ElseIf lsLines(myLineToCheck).Contains("[Start.") Then
-                                                htmlFile.Append("<tr><td class='" & _getclass(lsLines(myLineToCheck)) & "'>" & lsLines(myLineToCheck & "") & "</td></tr>")   'found the start of the block
+                                                htmlFile.Append("<tr><td class='" & _getclass(lsLines(myLineToCheck)) & "'>" & System.Net.WebUtility.HtmlEncode(lsLines(myLineToCheck & "")) & "</td></tr>")   'found the start of the block
                                                 For print As Integer = myLineToCheck + 1 To Line
-                                                    htmlFile.Append("<tr><td class='" & _getclass(lsLines(print)) & "'>" & lsLines(print & "") & "</td></tr>")
+                                                    htmlFile.Append("<tr><td class='" & _getclass(lsLines(print)) & "'>" & System.Net.WebUtility.HtmlEncode(lsLines(print & "")) & "</td></tr>")
                                                 Next
                                                 Exit For
                                             End If
@@ -172,7 +173,7 @@ Partial Module modMain
                                         For myLineToCheck As Integer = Line + 1 To lsLines.Length - 1    'at this point, we found the expression in this line, so we now print the lines below to complete the block (error or rejections).
                                             If lsLines(myLineToCheck).Contains("[End.") Then
                                                 For print As Integer = Line + 1 To myLineToCheck
-                                                    htmlFile.Append("<tr><td class='" & _getclass(lsLines(print)) & "'>" & lsLines(print & "") & "</td></tr>")
+                                                    htmlFile.Append("<tr><td class='" & _getclass(lsLines(print)) & "'>" & System.Net.WebUtility.HtmlEncode(lsLines(print & "")) & "</td></tr>")
                                                 Next
                                                 Exit For
                                             End If
@@ -211,7 +212,7 @@ Partial Module modMain
 
             Return True
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "SearchFile", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            LogMessage(">>> ERROR in SearchFile: " & ex.Message, LogMessageEnum.eError, False)
             Return False
         End Try
     End Function
