@@ -48,7 +48,7 @@ Imports System.Windows.Forms
             LogMessage("=== STARTUP COMPLETE ===")
             bStarted = True
         Catch ex As Exception
-            EventLog.WriteEntry(gInfo.ServiceName & "rc", "New", EventLogEntryType.Information)
+            EventLog.WriteEntry(gInfo.ServiceName & "rc", "New: " & ex.ToString, EventLogEntryType.Error)
         End Try
     End Sub
 
@@ -462,7 +462,10 @@ Imports System.Windows.Forms
                                     Return PutFileAccounts(accountFile, strParams(1))
                                 Case Else
                                     LogMessage("[" & ClientInfo(strSessionID) & "] SaveConfiguration [" & strParams(0) & "]")
-                                    Return PutFile(Application.StartupPath & "\Config\" & strParams(0), strParams(1))
+                                    Dim cfgDir As String = Path.GetFullPath(Application.StartupPath & "\Config\")
+                                    Dim cfgPath As String = Path.GetFullPath(cfgDir & strParams(0))
+                                    If Not cfgPath.StartsWith(cfgDir, StringComparison.OrdinalIgnoreCase) Then Return "0"
+                                    Return PutFile(cfgPath, strParams(1))
                             End Select
                         End If
                     Catch ex As Exception
@@ -1182,11 +1185,13 @@ Imports System.Windows.Forms
             fTransfer.strStatus = "ERROR: " & ex.Message
         Finally
             If fTransfer IsNot Nothing Then
-                Try
-                    colFileTransferStatus.Remove("K" & fTransfer.strRemoteIP)
-                Catch ex As Exception
-                End Try
-                colFileTransferStatus.Add(fTransfer, "K" & fTransfer.strRemoteIP)
+                SyncLock colFileTransferStatus
+                    Try
+                        colFileTransferStatus.Remove("K" & fTransfer.strRemoteIP)
+                    Catch ex As Exception
+                    End Try
+                    colFileTransferStatus.Add(fTransfer, "K" & fTransfer.strRemoteIP)
+                End SyncLock
             End If
         End Try
     End Sub
@@ -1204,8 +1209,11 @@ Imports System.Windows.Forms
                 LogMessage(">>> ERROR in FileTransferStatus: invalid access from: " & ra.Address)
                 Return "ERROR: access denied!"
             End If
-            Dim tmpRes As String = CType(colFileTransferStatus.Item("K" & ra.Address), clsFileTransfer).strStatus
-            colFileTransferStatus.Remove("K" & ra.Address)
+            Dim tmpRes As String
+            SyncLock colFileTransferStatus
+                tmpRes = CType(colFileTransferStatus.Item("K" & ra.Address), clsFileTransfer).strStatus
+                colFileTransferStatus.Remove("K" & ra.Address)
+            End SyncLock
             Return tmpRes
         Catch ex As Exception
             LogMessage(">>> ERROR in FileTransferStatus: " & ex.Message, LogMessageEnum.eError)
