@@ -442,7 +442,8 @@ End Class
             ' Initial Catalog is always written, even when Database was never set.
             sConnectionString = "Connection Timeout=" & dbConnectTimeout.ToString & ";" & _
                                 "Data Source=" & lServer & ";" & _
-                                "Initial Catalog=" & lDatabase & ";"
+                                "Initial Catalog=" & lDatabase & ";" & _
+                                "MultipleActiveResultSets=True;"
 
 
             ' When False, the password is not kept in the connection's ConnectionString once the
