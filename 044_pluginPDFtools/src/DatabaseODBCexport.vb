@@ -13,6 +13,7 @@ Class DatabaseODBCexport
     Private dbCon As OdbcConnection
     Private dbRead As OdbcDataReader
     Private dbTrans As OdbcTransaction
+    Private dbQueryCmd As OdbcCommand
     '
     Private dbConnectTimeout As Integer = 30
     Private dbQueryTimeout As Integer = 300
@@ -188,8 +189,8 @@ Class DatabaseODBCexport
             ' Manage errors
             '
             lErrorMessage = ex.Message
-            ' Open returns False and ErrorMessage holds the exception text. lOpen keeps whatever
-            ' value it had before.
+            ' Open returns False and ErrorMessage holds the exception text. lOpen is set to False.
+            lOpen = False
             Open = False
             '
             ' ------------------------
@@ -218,6 +219,10 @@ Class DatabaseODBCexport
                 dbRead.Close()
                 dbRead = Nothing
             End If
+            If dbQueryCmd IsNot Nothing Then
+                dbQueryCmd.Dispose()
+                dbQueryCmd = Nothing
+            End If
             '
             ' Close database
             If dbCon Is Nothing <> True Then
@@ -236,7 +241,7 @@ Class DatabaseODBCexport
     '  Query
     '-----------------------------------------
     Public Function Query(ByVal sqlQuery As String) As Boolean
-        Dim dbCmd As OdbcCommand
+        Dim dbCmd As OdbcCommand = Nothing
         Dim lStartTime As DateTime
         '
         ' ******************************
@@ -259,6 +264,10 @@ Class DatabaseODBCexport
             If lReadOpen = True Then
                 dbRead.Close()
             End If
+            If dbQueryCmd IsNot Nothing Then
+                dbQueryCmd.Dispose()
+            End If
+            dbQueryCmd = dbCmd
             ' Every statement runs through ExecuteReader, so isNonQuery is reset to False and
             ' AffectedRecords is not updated here.
             lIsNonquery = False
@@ -277,6 +286,9 @@ Class DatabaseODBCexport
             lErrorMessage = ex.Message
             ' A failed query returns False, and ErrorMessage holds the reason. By this point the
             ' previous reader may already be closed.
+            If dbCmd IsNot Nothing AndAlso dbCmd IsNot dbQueryCmd Then
+                dbCmd.Dispose()
+            End If
             Query = False
             Exit Function '
             '
