@@ -134,7 +134,10 @@ Class DatabaseORACLEoledb
             Else
                 strOpen &= "User ID=" & lUsername & ";Password=" & lPassword & ";"
             End If
-            ' Each call replaces dbCon, so Close reaches only the latest connection.
+            ' Each call replaces dbCon, so the previous connection is disposed first.
+            If (Not dbCon Is Nothing) Then
+                dbCon.Dispose()
+            End If
             dbCon = New OleDbConnection(strOpen)
             dbCon.Open()
         Catch ex As Exception
