@@ -177,8 +177,10 @@ Class DatabaseSQLSERVERexport
                 ' Open using simple user id and password
                 sqlStr = sqlStr & "User ID=" & lUsername & ";Password=" & lPassword & ";"
             End If
+            ' Release any earlier connection and its reader before opening a new one
+            Me.Close()
             dbCon = New OleDbConnection(sqlStr)
-            ' If Open fails, lOpen keeps its previous value and ErrorMessage holds the provider's
+            ' If Open fails, lOpen is False and ErrorMessage holds the provider's
             ' message.
             dbCon.Open()
         Catch ex As Exception
