@@ -52,7 +52,7 @@ Class clsDatabase
             Case DatabaseDriver.dbmsOracle
                 dbCONoraclems.Close()
             Case DatabaseDriver.dbOracleODP
-                dbCONoracleoledb.Close()
+                dbCONoledb.Close()
             Case DatabaseDriver.dbOracle
                 dbCONoracle.Close()
             Case DatabaseDriver.dbOdbc
