@@ -205,7 +205,7 @@ Friend Class frmCommandPDFCropPage
 
     ''' <summary>
     ''' Any failure here, such as a missing file or a non-numeric page number, leaves all four crop
-    ''' fields empty, because they are cleared first and the exception is dropped.
+    ''' fields empty, because they are cleared first, and the error is shown in a message.
     ''' </summary>
     Private Sub cmdGetDimensions_Click(sender As Object, e As EventArgs) Handles cmdGetDimensions.Click
 
@@ -247,13 +247,25 @@ Friend Class frmCommandPDFCropPage
             Using myPDF As New GdPicturePDF
 
                 'load document
-                myPDF.LoadFromFile(txtSourcefile.Text, False)
+                Dim status As GdPictureStatus = myPDF.LoadFromFile(txtSourcefile.Text, False)
+                If status <> GdPictureStatus.OK Then
+                    MessageBox.Show("Could not load the source file: " & status.ToString, Me.Text)
+                    Exit Sub
+                End If
 
                 'Goto page
-                myPDF.SelectPage(Integer.Parse(txtPageno.Text))
+                status = myPDF.SelectPage(Integer.Parse(txtPageno.Text))
+                If status <> GdPictureStatus.OK Then
+                    MessageBox.Show("Could not select the page: " & status.ToString, Me.Text)
+                    Exit Sub
+                End If
 
                 'read page dimensions
-                myPDF.GetPageBox(eRenderPageBox, dLeft, dTop, dRight, dBottom)
+                status = myPDF.GetPageBox(eRenderPageBox, dLeft, dTop, dRight, dBottom)
+                If status <> GdPictureStatus.OK Then
+                    MessageBox.Show("Could not read the page box: " & status.ToString, Me.Text)
+                    Exit Sub
+                End If
 
                 txtLeft.Text = dLeft.ToString
                 txtTop.Text = dTop.ToString
@@ -263,7 +275,7 @@ Friend Class frmCommandPDFCropPage
             End Using
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, Me.Text)
         End Try
 
     End Sub
