@@ -70,9 +70,9 @@ Friend Class frmCommandPDFExtractPages
     Private Sub cmdBrowseSource_Click(sender As Object, e As EventArgs) Handles cmdBrowseSource.Click
         With OpenFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            ' A path containing "<" is not used to seed the dialog, because Path.GetDirectoryName
-            ' throws on that character on .NET Framework.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            ' A path containing an invalid path character is not used to seed the dialog, because
+            ' Path.GetDirectoryName throws on those characters on .NET Framework.
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -87,8 +87,8 @@ Friend Class frmCommandPDFExtractPages
     Private Sub cmdBrowseOutput_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            ' Same "<" guard as the source browse, for the same reason.
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            ' Same invalid-character guard as the source browse, for the same reason.
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else
