@@ -150,7 +150,10 @@ Partial Friend Class frmCommandPDFFillAcroForm
                     If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
                         Dim sData As String = ""
                         Using oPDFimport As New GdPicturePDF
-                            oPDFimport.LoadFromFile(.FileName, False)
+                            If oPDFimport.LoadFromFile(.FileName, False) <> GdPictureStatus.OK Then
+                                MessageBox.Show("Unable to load the PDF document!", "Import PDF", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+                                Exit Sub
+                            End If
                             For i As Integer = 0 To oPDFimport.GetFormFieldsCount - 1
                                 ' Titles are joined with MASTER_SEP_7 plus a trailing separator.
                                 ' Empty titles produce empty segments that are skipped later.
