@@ -16,8 +16,12 @@ Partial Friend Class frmCommandPDFpublish
             ' Path.GetDirectoryName throws on '<' under .NET Framework, so text containing it, or
             ' empty text, is not used as a starting path.
             If txtPHlogo.Text <> "" And Not txtPHlogo.Text.Contains("<") Then
-                .InitialDirectory = Path.GetDirectoryName(txtPHlogo.Text)
-                .FileName = Path.GetFileName(txtPHlogo.Text)
+                Try
+                    .InitialDirectory = Path.GetDirectoryName(txtPHlogo.Text)
+                    .FileName = Path.GetFileName(txtPHlogo.Text)
+                Catch ex As ArgumentException
+                    .FileName = ""
+                End Try
             Else
                 ' The dialog is shared with the two test buttons, so the last picked file is
                 ' cleared instead of being offered as the logo.
@@ -153,8 +157,12 @@ Partial Friend Class frmCommandPDFpublish
                 ' The file is read as text in the system ANSI code page, so bytes with no mapping
                 ' in that code page may not come back unchanged. Each run overwrites
                 ' c:\binary.txt.
-                File.WriteAllText("c:\binary.txt", CommonZip(System.IO.File.ReadAllText(.FileName, System.Text.Encoding.Default)))
-                MessageBox.Show("Data saved to c:\binary.txt")
+                Try
+                    File.WriteAllText("c:\binary.txt", CommonZip(System.IO.File.ReadAllText(.FileName, System.Text.Encoding.Default)))
+                    MessageBox.Show("Data saved to c:\binary.txt")
+                Catch ex As UnauthorizedAccessException
+                    MessageBox.Show(ex.Message)
+                End Try
             End If
         End With
     End Sub
