@@ -24,7 +24,8 @@ Module modPDFAcroFormList
 
             '--- Load from file
             Using objGdPicturePDF As New GdPicturePDF
-                objGdPicturePDF.LoadFromFile(Data(1), False)
+                Dim loadStatus As GdPictureStatus = objGdPicturePDF.LoadFromFile(Data(1), False)
+                If loadStatus <> GdPictureStatus.OK Then Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & loadStatus.ToString)
 
                 ' Field indexes are 0-based; each index is turned into a field id before title and
                 ' value are read.
