@@ -21,7 +21,9 @@ Module modPDFAddBookmarks
             LogMessage(" • using chapter text [" & Data(4) & "]", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
             Using objGdPicturePDF As New GdPicturePDF
-                objGdPicturePDF.LoadFromFile(Data(1), False)
+                If objGdPicturePDF.LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then
+                    Throw New Exception("Cannot load PDF file [" & Data(1) & "]: " & objGdPicturePDF.GetStat().ToString)
+                End If
 
                 Dim intBookMarkId2, intBookMarkId, intActionId As Integer
                 ' This is the single parent bookmark; every page bookmark below hangs under it.
@@ -34,7 +36,9 @@ Module modPDFAddBookmarks
                 Next i
 
                 ' The source file is only read; the result goes to Data(2).
-                objGdPicturePDF.SaveToFile(Data(2))
+                If objGdPicturePDF.SaveToFile(Data(2)) <> GdPictureStatus.OK Then
+                    Throw New Exception("Cannot save PDF file [" & Data(2) & "]: " & objGdPicturePDF.GetStat().ToString)
+                End If
             End Using
 
             LogMessage("--- Done", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
