@@ -34,9 +34,9 @@ Module modPDFAddWatermarkText
             Using objGdPicturePDF As New GdPicturePDF
                 objGdPicturePDF.LoadFromFile(Data(1), False)
 
+                objGdPicturePDF.SetMeasurementUnit(PdfMeasurementUnit.PdfMeasurementUnitCentimeter)
                 Dim w As Single = objGdPicturePDF.GetPageWidth
                 Dim h As Single = objGdPicturePDF.GetPageHeight
-                objGdPicturePDF.SetMeasurementUnit(PdfMeasurementUnit.PdfMeasurementUnitCentimeter)
 
                 ' The font is added once and shared by all pages.
                 Dim PDFFont As String = objGdPicturePDF.AddTrueTypeFont(Data(7), True, False, False)
