@@ -32,7 +32,9 @@ Module modPDFCompareFiles
 
             '--- Load file #1
             Using objGdPicture As New GdPicturePDF
-                objGdPicture.LoadFromFile(Data(1), False)
+                If objGdPicture.LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then
+                    Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & objGdPicture.GetStat.ToString)
+                End If
 
                 ' A stop page of 0 means the last page of file #1.
                 If stoppage = 0 Then stoppage = objGdPicture.GetPageCount
@@ -51,7 +53,9 @@ Module modPDFCompareFiles
 
             '--- Load file #2
             Using objGdPicture As New GdPicturePDF
-                objGdPicture.LoadFromFile(Data(2), False)
+                If objGdPicture.LoadFromFile(Data(2), False) <> GdPictureStatus.OK Then
+                    Throw New Exception("Unable to load PDF file [" & Data(2) & "]: " & objGdPicture.GetStat.ToString)
+                End If
 
                 ' Unless file #1 has no pages, stoppage is already set above, so file #2 is read
                 ' over the same range as file #1.
