@@ -65,7 +65,9 @@ Private gdpTools As New GdPictureImaging
 
                 ' get page dimensions
                 With pdfImage
-                    .LoadFromFile(Data(1), False)
+                    If .LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then
+                        Throw New Exception(.GetStat().ToString())
+                    End If
                     .SetMeasurementUnit(PdfMeasurementUnit.PdfMeasurementUnitPoint)
 
                     ' Only this one-page copy is cropped and saved, so the input file is never
@@ -77,7 +79,7 @@ Private gdpTools As New GdPictureImaging
                             ' copy the page from the initial document to the new one
                             .ClonePage(pdfImage, Integer.Parse(Data(3)))
                             ' set the active page
-                            .SelectPage(Integer.Parse(Data(3)))
+                            .SelectPage(1)
                             ' get dimension of page box
                             .GetPageBox(pageBox, pageLeft, pageTop, pageWidth, pageHeight)
 
@@ -117,7 +119,7 @@ Private gdpTools As New GdPictureImaging
                                 Case "Bottom 25%"
                                     .SetPageBox(PdfPageBox.PdfPageBoxCropBox, pageLeft, pageTop / 4, pageWidth, pageHeight)
                                 Case "Bottom 50%"
-                                    .SetPageBox(PdfPageBox.PdfPageBoxCropBox, pageLeft, pageHeight, pageWidth, pageTop / 2)
+                                    .SetPageBox(PdfPageBox.PdfPageBoxCropBox, pageLeft, pageTop / 2, pageWidth, pageHeight)
                                 Case "Bottom 75%"
                                     .SetPageBox(PdfPageBox.PdfPageBoxCropBox, pageLeft, pageTop / 4 * 3, pageWidth, pageHeight)
                                 ' An unknown crop option closes the copy and leaves without
