@@ -154,6 +154,7 @@ Module modPDFDraw2Dbarcode
                 ' path.
                 Case Else
                     LogMessage(">>> WARNING: Unknown barcode type!", LogMessageEnum.eWarning, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                    m_PDF.Abort()
                     Exit Sub
             End Select
             ' Invalid barcode data saves nothing, and Abort discards the output document.
