@@ -61,7 +61,8 @@ Module modPDFExtractText
 
                 ' Every page overwrites this one JPEG, so it holds only the current page when
                 ' Tesseract reads it.
-                Dim sTempExportFileName As String = Path.GetTempFileName & ".jpg"
+                Dim sTempBaseFileName As String = Path.GetTempFileName
+                Dim sTempExportFileName As String = sTempBaseFileName & ".jpg"
                 Try
                     Dim img_ID As Integer = 0
                     Dim bFirstImage As Boolean = True
@@ -69,8 +70,7 @@ Module modPDFExtractText
                         With _GdPDF
                             .LoadFromFile(Data(1), False)
 
-                            ' The password is applied only in the OCR branch, after the file is
-                            ' loaded.
+                            ' The password is applied after the file is loaded.
                             If Data(10) <> "" Then
                                 LogMessage(" • using password to decrypt PDF", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                                 .SetPassword(Data(10))
@@ -125,12 +125,19 @@ Module modPDFExtractText
                     Exit Sub
                 Finally
                     If FileExists(sTempExportFileName) = True Then File.Delete(sTempExportFileName)
+                    If FileExists(sTempBaseFileName) = True Then File.Delete(sTempBaseFileName)
                 End Try
             Else
                 '### NON-OCR PDF ###
                 Using _GdPDF As New GdPicture14.GdPicturePDF
                     With _GdPDF
-                        .LoadFromFile(Data(1), False)
+                        Dim loadStatus As GdPictureStatus = .LoadFromFile(Data(1), False)
+                        If loadStatus <> GdPictureStatus.OK Then Throw New IOException("unable to load PDF file [" & Data(1) & "] (" & loadStatus.ToString & ")")
+
+                        If Data(10) <> "" Then
+                            LogMessage(" • using password to decrypt PDF", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
+                            .SetPassword(Data(10))
+                        End If
 
                         If nStart = 0 Then nStart = 1
                         If nEnd = 0 Then nEnd = _GdPDF.GetPageCount
@@ -177,6 +184,8 @@ Module modPDFExtractText
             LogMessage("--- Done", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, eError, True)
+        Finally
+            _GdImaging.Dispose()
         End Try
     End Sub
 
