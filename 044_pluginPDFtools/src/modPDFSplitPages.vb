@@ -60,10 +60,12 @@ Module modPDFSplitPages
                 myPages(i) = New PDFTech.SplitFileInfo
                 myPages(i).beginPageNumber = b
                 myPages(i).endPageNumber = e
-                ' Single-page files are always named from Data(2). Multi-page ranges fall back to
+                ' Files are named from Data(2). Single-page and multi-page ranges fall back to
                 ' Data(1)'s folder and name when Data(2) is empty.
-                If (myPages(i).beginPageNumber = myPages(i).endPageNumber) Then
+                If (myPages(i).beginPageNumber = myPages(i).endPageNumber) AndAlso Data(2) <> "" Then
                     myPages(i).fileName = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf"
+                ElseIf (myPages(i).beginPageNumber = myPages(i).endPageNumber) Then
+                    myPages(i).fileName = Path.GetDirectoryName(Data(1)) & "\" & Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf"
                 ElseIf Data(2) <> "" Then
                     myPages(i).fileName = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf"
                 Else
