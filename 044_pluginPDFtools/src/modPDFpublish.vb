@@ -154,6 +154,7 @@ Module modPDFpublish
                     If myProcess.HasExited = False Then
                         LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
                         myProcess.Kill()
+                        myProcess.WaitForExit()
                     End If
                     If Data(39) = "1" Then myProcess.CancelOutputRead()
                     myProcess.CancelErrorRead()
@@ -214,6 +215,7 @@ Module modPDFpublish
                     If myProcess.HasExited = False Then
                         LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
                         myProcess.Kill()
+                        myProcess.WaitForExit()
                     End If
                     ' bookinfo.xml is rewritten only when the exit code is not positive.
                     If myProcess.ExitCode > 0 Then
