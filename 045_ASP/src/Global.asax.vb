@@ -33,7 +33,7 @@ Public Class global_asax
                     System.Web.Security.Roles.AddUserToRole(sPrefix & "webadmin", "Administrators")
                 End If
             Catch ex As Exception
-
+                System.IO.File.AppendAllText("c:\web_error.txt", DateAndTime.Now.ToString & "[Application_Start_AdminUser]: " & ex.Message & vbCrLf)
             End Try
 
             'get domain from domain.info file
@@ -93,12 +93,13 @@ Public Class global_asax
 
     Private Sub UpdateWebConfig()
         Dim [Step] As Integer = 1
+        Dim myManager As ServerManager = Nothing
         Try
 
             Dim bUpdateIHandler As Boolean = False
             Dim bUpdateConnectionStrings As Boolean = False
             Dim bUpdateAppSettings As Boolean = False
-            Dim myManager As New ServerManager
+            myManager = New ServerManager
 
             Dim myConfig As Configuration = myManager.GetWebConfiguration(HostingEnvironment.ApplicationHost.GetSiteName, HostingEnvironment.ApplicationVirtualPath)
             [Step] = 2
@@ -263,6 +264,10 @@ Public Class global_asax
 
         Catch ex As Exception
             System.IO.File.AppendAllText("c:\web_error.txt", DateAndTime.Now.ToString & "[UpdateWebConfig." & [Step].ToString & "]: " & ex.Message & vbCrLf)
+        Finally
+            If myManager IsNot Nothing Then
+                myManager.Dispose()
+            End If
         End Try
     End Sub
     Private Function UpdateWebConfigKey(ByRef myWebConfig As System.Configuration.Configuration, ByVal myKey As String, ByVal myValue As String, Optional ByVal bForce As Boolean = False) As Boolean
@@ -299,7 +304,7 @@ Public Class global_asax
                 WEBDB2.Open()
 
                 'if the configuration says 0 or empty do nothing
-                If System.Configuration.ConfigurationManager.AppSettings("AutoPurgeSystemTrackingDays") > 0 Then
+                If Val(System.Configuration.ConfigurationManager.AppSettings("AutoPurgeSystemTrackingDays")) > 0 Then
                     CMD = New SqlClient.SqlCommand("SELECT DISTINCT colServer FROM WEB_STEPS WHERE colGroup='@System Tracking' AND colLastFinishedPurge IS NOT NULL AND colLastFinishedPurge <= CAST('" & (DateAndTime.Now.Subtract(New TimeSpan(System.Configuration.ConfigurationManager.AppSettings("AutoPurgeSystemTrackingDays"), 0, 0, 0))).ToString("yyyy-MM-dd HH:mm") & "' as datetime)", WEBDB)
                     RDR = CMD.ExecuteReader
                     Do While RDR.Read

@@ -2,6 +2,7 @@
 Imports System.Collections
 
 Public Class ServerManager
+    Implements IDisposable
 
     ''' <summary>IIS keeps the site configuration in applicationHost.config; xsp4 has none.</summary>
     Public Function GetWebConfiguration(ByVal siteName As String, ByVal virtualPath As String) As Configuration
@@ -9,6 +10,9 @@ Public Class ServerManager
     End Function
 
     Public Sub CommitChanges()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 
 End Class
