@@ -312,7 +312,7 @@ Friend Class DatabaseORACLE
                                 ByVal colDirection() As String, _
                                 ByVal colVariable() As String) As Boolean
 
-        Dim dbCmd As OracleCommand
+        Dim dbCmd As OracleCommand = Nothing
 
         Try
             lLastTimeDuration = 0
@@ -390,6 +390,9 @@ Friend Class DatabaseORACLE
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not dbCmd Is Nothing Then
+                dbCmd.Dispose()
+            End If
         End Try
 
         Return True
