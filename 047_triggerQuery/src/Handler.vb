@@ -19,10 +19,10 @@ Module Handler
         Dim cmd As New SqlClient.SqlCommand
         cmd.Connection = ImpCN
         cmd.CommandType = CommandType.Text
+        Dim dr As SqlClient.SqlDataReader = Nothing
         Try
             cmd.CommandText = cmd.CommandText
 
-            Dim dr As SqlClient.SqlDataReader
             dr = cmd.ExecuteReader(Readmode)
             Do While dr.Read
                 Dim classID As String = NZS(dr("ClassID"))
@@ -31,13 +31,16 @@ Module Handler
                 mo.ObjectID = classID
                 Dim objtype As Integer = CInt(dr("ClassType"))
                 mo.ObjectType = objtype
-                ' A duplicate ClassID makes Add throw, and the catch then returns only the rows
-                ' added before it.
+                ' A duplicate ClassID makes Add throw, and the exception is passed on to the
+                ' caller.
                 list.Add(classID, mo)
             Loop
             dr.Close()
             Return list
         Catch ex As Exception
+            Throw
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
         Return list
 	End Function
