@@ -95,7 +95,7 @@ Public Class comClass
             Try
                 ' DBlogConfig is a fixed 14-field MASTER_SEP_5 list read by position 0 to 13.
                 ' Fields 0 and 8 must be integers and field 2 a DatabaseDriver name. Any failure
-                ' is caught silently, and gDBlog keeps the fields set before it.
+                ' is caught and logged, and gDBlog keeps the fields set before it.
                 If gSettingsTriggersDB.Rows(0)("DBlogConfig").ToString <> "" Then
                     gDBlog = New clsDBpreset
                     gDBlog.dbConnectionTimeout = Integer.Parse(Split(gSettingsTriggersDB.Rows(0)("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(0))
@@ -114,6 +114,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = Split(gSettingsTriggersDB.Rows(0)("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13)
                 End If
             Catch ex As Exception
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
 
             End Try
         End Set
@@ -282,11 +283,14 @@ Public Class comClass
                 objVar.varReadOnly = dr("varReadOnly")
                 objVar.varHidden = dr("varHidden")
                 objVar.varValue = dr("varValue").ToString
-                ' Variables are keyed by name, so a duplicate name throws. The catch then drops
-                ' that row and every row after it.
-                gVariables.Add(objVar, objVar.varName)
+                ' Variables are keyed by name, so a row with a duplicate name is skipped and the
+                ' first one is kept.
+                If Not gVariables.Contains(objVar.varName) Then
+                    gVariables.Add(objVar, objVar.varName)
+                End If
             Next
         Catch ex As Exception
+            LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
 
         End Try
     End Sub
@@ -301,9 +305,12 @@ Public Class comClass
                 objVar.varReadOnly = dr("varReadOnly")
                 objVar.varHidden = dr("varHidden")
                 objVar.varValue = dr("varValue").ToString
-                gVariablesShared.Add(objVar, objVar.varName)
+                If Not gVariablesShared.Contains(objVar.varName) Then
+                    gVariablesShared.Add(objVar, objVar.varName)
+                End If
             Next
         Catch ex As Exception
+            LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)
 
         End Try
     End Sub
