@@ -88,9 +88,9 @@ Partial Friend Class frmTriggerSetup
     End Sub
     Private Sub cmdBrowseMDB_Click(sender As Object, e As System.EventArgs) Handles cmdBrowseMDB.Click
         With OpenFileDialog
-            ' '<' is not a legal path character, and GetDirectoryName throws on it under .NET
-            ' Framework. Text holding it opens the dialog with no starting folder or name.
-            If Me.txtMDB.Text <> "" And Not Me.txtMDB.Text.Contains("<") Then
+            ' GetDirectoryName throws on illegal path characters under .NET Framework. Text
+            ' holding any of them opens the dialog with no starting folder or name.
+            If Me.txtMDB.Text <> "" And Me.txtMDB.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtMDB.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtMDB.Text)
             Else
@@ -245,8 +245,8 @@ Partial Friend Class frmTriggerSetup
     End Sub
     Private Sub cmdBrowseTextfile_Click(sender As Object, e As System.EventArgs) Handles cmdBrowseTextfile.Click
         With FolderBrowserDialog1
-            ' Same '<' guard as the MDB browse: GetDirectoryName would throw on that character.
-            If Me.txtSchemaFolder.Text <> "" And Not Me.txtSchemaFolder.Text.Contains("<") Then
+            ' Same guard as the MDB browse: GetDirectoryName would throw on illegal path characters.
+            If Me.txtSchemaFolder.Text <> "" And Me.txtSchemaFolder.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName takes the parent, so "C:\data\schemas" opens the browser at
                 ' "C:\data".
                 .SelectedPath = System.IO.Path.GetDirectoryName(Me.txtSchemaFolder.Text)
