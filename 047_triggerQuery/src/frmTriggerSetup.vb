@@ -15,14 +15,19 @@ Partial Friend Class frmTriggerSetup
             Dim r As RegistryKey
             Dim dsns() As String
             Dim s As String
+            Dim p As RegistryKey
 
             ' Each key is opened only if its parent was found. A missing level leaves the DSN list
             ' empty.
             r = Registry.LocalMachine.OpenSubKey("Software")
             If Not r Is Nothing Then
-                r = r.OpenSubKey("ODBC")
+                p = r
+                r = p.OpenSubKey("ODBC")
+                p.Close()
                 If Not r Is Nothing Then
-                    r = r.OpenSubKey("ODBC.INI")
+                    p = r
+                    r = p.OpenSubKey("ODBC.INI")
+                    p.Close()
                     If Not r Is Nothing Then
                         dsns = r.GetSubKeyNames()
                         For Each s In dsns
@@ -30,7 +35,7 @@ Partial Friend Class frmTriggerSetup
                         Next
                     End If
                 End If
-                ' Only the last key opened is closed here. Any exception from Close is ignored.
+                ' Each parent key is closed once its child is opened; the last key opened is closed here. Any exception from Close is ignored.
                 Try
                     r.Close()
                 Catch
