@@ -8,7 +8,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' <summary>
         ''' Defaults to midnight of today's date a century back, like the other record classes.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public TransferPurpose As String = ""
         Public PaymentUrgency As String = ""
