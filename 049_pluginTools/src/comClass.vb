@@ -191,8 +191,8 @@ Public Class comClass
                 If gSettingsDB.Rows(0)("DBlogConfig").ToString <> "" Then
                     ' DBlogConfig holds 14 fields separated by MASTER_SEP_5, in this fixed order.
                     ' Index 0 and 8 must parse as integers, and index 2 must be a DatabaseDriver
-                    ' name or number. Any parse error, missing field or empty table is swallowed
-                    ' by the empty Catch. gDBlog then keeps the fields assigned before the
+                    ' name or number. Any parse error, missing field or empty table is logged
+                    ' by the Catch. gDBlog then keeps the fields assigned before the
                     ' failure.
                     gDBlog.dbConnectionTimeout = Integer.Parse(Split(gSettingsDB.Rows(0)("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(0))
                     gDBlog.dbDB = Split(gSettingsDB.Rows(0)("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(1)
@@ -210,7 +210,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = Split(gSettingsDB.Rows(0)("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13)
                 End If
             Catch ex As Exception
-
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
 
         End Set
