@@ -135,7 +135,7 @@ Friend Class frmCommandPSEXEC
 
             ' Path.GetDirectoryName throws on characters such as "<", so those paths are not used
             ' to prefill the dialog.
-            If Not (txtPSEXEC.Text = "" Or txtPSEXEC.Text.Contains("<")) Then
+            If Not (txtPSEXEC.Text = "" Or txtPSEXEC.Text.IndexOfAny(Path.GetInvalidPathChars()) >= 0) Then
                 .InitialDirectory = Path.GetDirectoryName(txtPSEXEC.Text)
                 .FileName = Path.GetFileName(txtPSEXEC.Text)
             Else
@@ -154,7 +154,7 @@ Friend Class frmCommandPSEXEC
         With OpenFileDialog1
             .Filter = "All files (*.*)|*.*"
 
-            If Not (txtCommand.Text = "" Or txtCommand.Text.Contains("<")) Then
+            If Not (txtCommand.Text = "" Or txtCommand.Text.IndexOfAny(Path.GetInvalidPathChars()) >= 0) Then
                 .InitialDirectory = Path.GetDirectoryName(txtCommand.Text)
                 .FileName = Path.GetFileName(txtCommand.Text)
             Else
