@@ -56,8 +56,12 @@ Friend Class frmCommandPhotoshopAutomation
         End If
 
         ' strSaveOptions changes only when the save options dialog returns OK. If that dialog is
-        ' cancelled, the previously stored options are saved again.
+        ' cancelled, the previously stored options are saved again, unless another file type is
+        ' chosen, in which case just "Type:" is saved.
         gData(3) = strSaveOptions
+        If gData(3).Split(CChar(":"))(0) <> cmbFileType.Text AndAlso (gData(3) <> "" OrElse cmbFileType.Text <> "JPEG") Then
+            gData(3) = (cmbFileType.Text & ":")
+        End If
 
         gData(4) = cmbUnitValue.Text
         'resize option
@@ -131,10 +135,11 @@ Friend Class frmCommandPhotoshopAutomation
         ElseIf gSaveOptions.Split(CChar(":"))(0) <> cmbFileType.Text Then
             gSaveOptions = (cmbFileType.Text & ":")
         End If
-        Dim F As New frmSaveOptions
-        If F.ShowDialog = Windows.Forms.DialogResult.OK Then
-            strSaveOptions = gSaveOptions
-        End If
+        Using F As New frmSaveOptions
+            If F.ShowDialog = Windows.Forms.DialogResult.OK Then
+                strSaveOptions = gSaveOptions
+            End If
+        End Using
     End Sub
 
     Private Sub picDocumentIn_MouseDown(sender As Object, e As MouseEventArgs) Handles picDocumentIn.MouseDown

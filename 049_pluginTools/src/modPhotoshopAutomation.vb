@@ -120,10 +120,10 @@ Module modPhotoshopAutomation
 				Select Case Data(4).Split(":"c)(0)
 					Case "BMP"
 						tgSaveOptions = New Photoshop.BMPSaveOptions
-						tgSaveOptions.RLECompression = CBool(Data(4).Split(":"c)(1).Split(";"c)(0))
+						If Data(4).Split(":"c)(1) <> "" Then tgSaveOptions.RLECompression = CBool(Data(4).Split(":"c)(1).Split(";"c)(0))
 					Case "JPEG"
 						tgSaveOptions = New Photoshop.JPEGSaveOptions
-						tgSaveOptions.Quality = Integer.Parse(Data(4).Split(":"c)(1))
+						If Data(4).Split(":"c)(1) <> "" Then tgSaveOptions.Quality = Integer.Parse(Data(4).Split(":"c)(1))
 					Case "TIFF"
 						tgSaveOptions = New Photoshop.TiffSaveOptions
 						Select Case Data(4).Split(":"c)(1).Split(";"c)(0)
