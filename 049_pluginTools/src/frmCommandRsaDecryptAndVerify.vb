@@ -51,15 +51,16 @@ Friend Class frmCommandRsaDecryptAndVerify
             ErrorProvider1.SetError(txtPrivateKeyFile, "")
         End If
 
-        ' Only four values go back to the host, so the signer flag and signer certificate read at
-        ' load are dropped after OK.
-        ReDim gData(3)  ' resize GLOBAL array
+        ' Six values go back to the host, including the signer flag and signer certificate.
+        ReDim gData(5)  ' resize GLOBAL array
         gData(0) = txtDatafile.Text
         gData(1) = txtOutputfile.Text
         gData(2) = txtPrivateKeyFile.Text
         ' The host receives the password followed by this marker; an empty password arrives as the
         ' marker alone.
         gData(3) = txtPassword.Text & "_$PW$_" ' add a string, so password can be empty under windows
+        If chkVerifySigner.Checked Then gData(4) = "1" Else gData(4) = "0"
+        gData(5) = txtSignerCertificate.Text
 
         Me.DialogResult = DialogResult.OK
 
