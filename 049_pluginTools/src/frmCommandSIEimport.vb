@@ -91,7 +91,7 @@ Friend Class frmCommandSIEimport
             ' holding one, such as a variable placeholder, does not seed the dialog.
             If txtSIEfile.Text <> "" And txtSIEfile.Text.Contains("<") = False Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSIEfile.Text)
-                .FileName = System.IO.Path.GetFileNameWithoutExtension(txtSIEfile.Text)
+                .FileName = System.IO.Path.GetFileName(txtSIEfile.Text)
             End If
             Dim drFboResult As DialogResult = .ShowDialog()
             If drFboResult = Windows.Forms.DialogResult.OK Then
