@@ -229,7 +229,7 @@ Friend Class frmCommandSetVariable
 
         'Variable1:
         varName(1) = gData(1)
-        varFunction(1) = gData(1)
+        varFunction(1) = gData(2)
         varData1(1) = gData(3)
         varData2(1) = gData(4)
         varData3(1) = gData(5)
@@ -878,6 +878,8 @@ Friend Class frmCommandSetVariable
         frmRE = New frmTestRE
 
         frmRE.ShowDialog()
+        frmRE.Dispose()
+        frmTestRegularExpressions.Dispose()
 
     End Sub
 
