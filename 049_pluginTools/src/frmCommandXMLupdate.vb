@@ -402,7 +402,7 @@ Friend Class frmCommandXMLupdate
 
             If Me.txtRemoveConfigFile.Text <> "" And Not Me.txtRemoveConfigFile.Text.Contains("<") Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtRemoveConfigFile.Text)
-                .FileName = Path.GetFileNameWithoutExtension(Me.txtRemoveConfigFile.Text)
+                .FileName = Path.GetFileName(Me.txtRemoveConfigFile.Text)
             End If
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
