@@ -10,8 +10,8 @@ Module modBase64Decode
     Friend Sub RunBase64Decode(Data() As String, orgData() As String)
 
         Try
-            ' Any exception in the file branch is swallowed here, so execution falls through and
-            ' Data(1) is decoded as Base64 text instead.
+            ' Any exception in the file branch is logged here and ends the command, so Data(1)
+            ' is not decoded as Base64 text instead.
             Try
                 ' An empty encoding name becomes "Default" before it is logged or resolved.
                 If Data(5) = "" Then
@@ -39,9 +39,14 @@ Module modBase64Decode
                     Exit Sub
                 End If
             Catch ex As Exception
-
+                LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+                Return
             End Try
-            ' This path has no overwrite check; FileMode.Create replaces an existing target.
+            ' With Data(3) "0" an existing target aborts the command; otherwise FileMode.Create replaces it.
+            If FileExists(Data(2)) = True AndAlso Data(3) = "0" Then
+                LogMessage(">>> ERROR: File [" & Data(2) & "] exists & OVERWRITE=OFF, aborted!", LogMessageEnum.eError, True)
+                Return
+            End If
             LogMessage("-- Decoding Base64 data ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
             If Base64DecodeData(Data(1), Data(2), Data) = True Then
                 LogMessage("-- Done!", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
