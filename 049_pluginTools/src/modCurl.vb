@@ -75,6 +75,7 @@ Module modCurl
             End If
             Dim strCmd As String = Replace(Data(4), "<CrLf>", vbCrLf)
 
+            intTimeout = 0
             If IsNumeric(Data(2)) Then intTimeout = Integer.Parse(Data(2))
             ' A timeout of 0 means no limit in practice: Integer.MaxValue seconds.
             If intTimeout = 0 Then intTimeout = Integer.MaxValue
