@@ -71,6 +71,7 @@ Module modDecodeXML
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
         Finally
+            RemoveHandler DsCommand.Print, AddressOf dsCommandWriteline
             If dtXML IsNot Nothing Then dtXML.Dispose()
             If dtBase64file IsNot Nothing Then dtBase64file.Dispose()
             If dtBase64data IsNot Nothing Then dtBase64data.Dispose()
