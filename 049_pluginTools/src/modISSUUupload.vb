@@ -283,7 +283,16 @@ Module modISSUUupload
         Public Shared Function Upload(ByVal url As String,
                                       ByVal files As UploadFile(),
                                       ByVal form As NameValueCollection) As String
-            Using resStream As Stream = Upload(CType(WebRequest.Create(url), HttpWebRequest), files, form).GetResponseStream()
+            Dim req As HttpWebRequest
+            Try
+                req = CType(WebRequest.Create(url), HttpWebRequest)
+            Catch
+                For Each f As UploadFile In files
+                    If f.Data IsNot Nothing Then f.Data.Dispose()
+                Next
+                Throw
+            End Try
+            Using resStream As Stream = Upload(req, files, form).GetResponseStream()
                 Using sr As StreamReader = New StreamReader(resStream)
                     Return sr.ReadToEnd()
                 End Using
