@@ -113,6 +113,7 @@ Module modInDesignAutomation
 
         Catch Ex As Exception
             LogMessage(">>> ERROR in PrepareInDesignNEW: " & Ex.Message, LogMessageEnum.eError, True)
+            CleanupInDesignNEW(StartupDelay)
             ' Dropping the reference makes later steps fail inside their own handlers instead of
             ' using a half-prepared object.
             myIndesign = Nothing
