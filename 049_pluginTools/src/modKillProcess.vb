@@ -59,7 +59,7 @@ Module modKillProcess
     Private Sub KillProces(ByVal ProcesID As Integer, ByVal ProcesNAME As String, ByVal bTimestamp As Boolean, ByVal iAge As Integer)
 
         ' Errors, such as GetProcessById on an ID that is gone or StartTime on a process that
-        ' cannot be read, end this sub without a log entry.
+        ' cannot be read, end this sub with an error log entry.
         Try
 
             'Kill process
@@ -115,6 +115,7 @@ Module modKillProcess
             End If
 
         Catch ex As Exception
+            LogMessage(">>> ERROR in " & gCommandName & " while killing process " & ProcesNAME & " (" & ProcesID.ToString & "): " & ex.Message, LogMessageEnum.eError, True)
         End Try
 
     End Sub
