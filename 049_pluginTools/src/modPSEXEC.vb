@@ -189,6 +189,7 @@ Module modPSEXEC
 			If Not myProcess.HasExited Then
 				LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
 				myProcess.Kill()
+				myProcess.WaitForExit()
 			End If
 
 			'*** Exit code
