@@ -126,7 +126,7 @@ Partial Module modPaymentAnalyze_BGC
 
                             If myLine.Substring(2, 6).Trim <> "" Then myTK43.DateOfPaymentDeduction = DateTime.ParseExact(myLine.Substring(2, 6), "yyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
                             myTK43.AmountOfInvoicesAndDeductions = myLine.Substring(14, 13)
-                            myTK43.MinusSign1 = myLine.Substring(17, 1)
+                            myTK43.MinusSign1 = myLine.Substring(27, 1)
                             myTK43.AmountOfCreditInvoices = myLine.Substring(28, 13)
                             myTK43.MinusSign2 = myLine.Substring(41, 1)
                             myTK43.CommentCode = myLine.Substring(42, 2)
@@ -244,7 +244,7 @@ Partial Module modPaymentAnalyze_BGC
                             myTK0.SendersBankgiroNumber = myLine.Substring(1, 8)
                             If myLine.Substring(9, 6).Trim <> "" Then myTK0.SendersCreationDate = DateTime.ParseExact(myLine.Substring(9, 6), "yyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
                             myTK0.SendersName = myLine.Substring(15, 22)
-                            If myTK0.SendersName <> "" AndAlso Not myPayees.Contains(myTK0.SendersName) Then myPayees.Add(myTK0.SendersName)
+                            If myTK0.SendersName.Trim <> "" AndAlso Not myPayees.Contains(myTK0.SendersName.Trim) Then myPayees.Add(myTK0.SendersName.Trim, myTK0.SendersName.Trim)
                             myTK0.SendersAddress = myLine.Substring(37, 35)
                             If myLine.Substring(72, 6).Trim <> "" Then myTK0.PaymentDate = DateTime.ParseExact(myLine.Substring(72, 6), "yyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
                             myTK0.LayoutCode = myLine.Substring(78, 1)
@@ -261,9 +261,9 @@ Partial Module modPaymentAnalyze_BGC
 
                             myTK2.PayeeOrSupplierNumber = myLine.Substring(1, 7)
                             myTK2.PayeeName1 = myLine.Substring(8, 30)
-                            If myTK2.PayeeName1 <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName1) Then myPayees.Add(myTK2.PayeeName1)
+                            If myTK2.PayeeName1.Trim <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName1.Trim) Then myPayees.Add(myTK2.PayeeName1.Trim, myTK2.PayeeName1.Trim)
                             myTK2.PayeeName2 = myLine.Substring(38, 35)
-                            If myTK2.PayeeName2 <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName2) Then myPayees.Add(myTK2.PayeeName2)
+                            If myTK2.PayeeName2.Trim <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName2.Trim) Then myPayees.Add(myTK2.PayeeName2.Trim, myTK2.PayeeName2.Trim)
 
                             myTK2.Adjust()
 
