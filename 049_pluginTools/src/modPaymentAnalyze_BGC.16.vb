@@ -55,10 +55,10 @@ Partial Module modPaymentAnalyze_BGC
                 ElseIf (TypeOf obj Is clsBGC_TK26) Then
                     objHtmlTabel.Rows.Add(ReportTableAddRow(iNumberOfColumns, 2, "Name record", "pa_report_section"))
                     If sAllPayees.Contains("::" & StringReverse(CType(obj, clsBGC_TK26).PayeeName) & "::") = False Then
-                        objHtmlTabel.Rows.Add(ReportTableAddRow(iNumberOfColumns, 3, "<a name='" & StringReverse(CType(obj, clsBGC_TK26).PayeeName) & "'></a>Payee's Name: " & CType(obj, clsBGC_TK26).PayeeName, "pa_report_entry"))
+                        objHtmlTabel.Rows.Add(ReportTableAddRow(iNumberOfColumns, 3, "<a name='" & System.Net.WebUtility.HtmlEncode(StringReverse(CType(obj, clsBGC_TK26).PayeeName)) & "'></a>Payee's Name: " & System.Net.WebUtility.HtmlEncode(CType(obj, clsBGC_TK26).PayeeName), "pa_report_entry"))
                         sAllPayees &= StringReverse(CType(obj, clsBGC_TK26).PayeeName) & "::"
                     Else
-                        objHtmlTabel.Rows.Add(ReportTableAddRow(iNumberOfColumns, 3, "Payee's Name: " & CType(obj, clsBGC_TK26).PayeeName, "pa_report_entry"))
+                        objHtmlTabel.Rows.Add(ReportTableAddRow(iNumberOfColumns, 3, "Payee's Name: " & System.Net.WebUtility.HtmlEncode(CType(obj, clsBGC_TK26).PayeeName), "pa_report_entry"))
                     End If
                     sAccountNumber = CType(obj, clsBGC_TK26).PayeeCreditTransferNumber.PadLeft(10, "0"c)
                     If CType(obj, clsBGC_TK26).ExtraInformation.Trim <> "" Then
