@@ -69,10 +69,10 @@ Partial Module modPaymentAnalyze_BGC
 					htmlTable.Rows.Add(ReportTableAddRow(i, 2, "Name record", "pa_report_section"))
 
 					If sDuplicateFindString.Contains("::" & StringReverse(CType(o, clsBGC_TK26).PayeeName) & "::") = False Then
-						htmlTable.Rows.Add(ReportTableAddRow(i, 3, "<a name='" & StringReverse(CType(o, clsBGC_TK26).PayeeName) & "'></a>Payee's Name: " & CType(o, clsBGC_TK26).PayeeName, "pa_report_entry"))
+						htmlTable.Rows.Add(ReportTableAddRow(i, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(o, clsBGC_TK26).PayeeName)) & "'></a>Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsBGC_TK26).PayeeName), "pa_report_entry"))
 						sDuplicateFindString = sDuplicateFindString & StringReverse(CType(o, clsBGC_TK26).PayeeName) & "::"
 					Else
-						htmlTable.Rows.Add(ReportTableAddRow(i, 3, "Payee's Name: " & CType(o, clsBGC_TK26).PayeeName, "pa_report_entry"))
+						htmlTable.Rows.Add(ReportTableAddRow(i, 3, "Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsBGC_TK26).PayeeName), "pa_report_entry"))
 					End If
 
 					sBgcNumber = CType(o, clsBGC_TK26).PayeeCreditTransferNumber.PadLeft(10, "0")
