@@ -101,10 +101,6 @@ Partial Module modPaymentAnalyze_BGC
                         End If
                         If xTK40_RR.TotalAmountProcessedInvoices <> "" Then
                             iRow = iRow + 1
-                            xlWorkSheet.Cells(iRow, 4).Value = "Total Amount Processed Invoices: " & xTK40_RR.TotalAmountProcessedInvoices
-                        End If
-                        If xTK40_RR.TotalAmountProcessedInvoices <> "" Then
-                            iRow = iRow + 1
                             xlWorkSheet.Cells(iRow, 4).Value = "Total Amount Processed Invoices: " & xTK40_RR.NegativeTotalAmount & xTK40_RR.TotalAmountProcessedInvoices
                         End If
                         If xTK40_RR.TotalAmountProcessedDeductions <> "" Then
