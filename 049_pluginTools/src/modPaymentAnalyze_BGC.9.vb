@@ -237,6 +237,7 @@ Partial Module modPaymentAnalyze_BGC
                ElseIf TypeOf clsClass Is clsBGC_TK49 Then
                   Dim clsRt As clsBGC_TK49 = CType(clsClass, clsBGC_TK49)
 
+                  iRow += 1
                   oSheet.Cells(iRow, 4).Value = "Error: " & clsRt.ErrorDescription & " (" & clsRt.AlphabeticalErrorCode & clsRt.NumericErrorCode & ")"
                   If Not clsRt.Comment = "" Then
                      iRow += 1
