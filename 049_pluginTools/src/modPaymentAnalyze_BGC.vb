@@ -104,11 +104,12 @@ Partial Module modPaymentAnalyze_BGC
                                 BGC_CreateReport_Cancellations(Data(6), Data(3))
                                 LogMessage(" • created report [" & Data(6) & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                             End If
-                        ' After this message, execution continues to the dataset lines below.
+                        ' After this message, the method returns before the dataset lines below.
                         Case Else
                             LogMessage(">>> ERROR: unknown type: " & Data(3), LogMessageEnum.eError, True)
+                            Exit Sub
                     End Select
-                    ' These run only after a successful parse or an unknown type. They require
+                    ' These run only after a successful parse. They require
                     ' that gSettingsRuntime already holds at least one row.
                     gSettingsRuntime.Rows(0)("RecordDataSetName") = Data(5)
                     gSettingsRuntime.Rows(0)("PostRecordDataSet") = True
