@@ -41,9 +41,11 @@ Module modPaymentAnalyze_BGMAX
         Try
             'Setup which details to be written to logfile
             If Data(8) = "1" Then
-                ' Nothing in this module sets MAINDEBUG back to False. Once a run asks for line
-                ' logging, later runs in the same process log every line too.
+                ' Each run sets MAINDEBUG from its own Data(8), so line logging follows the
+                ' current run's setting only.
                 MAINDEBUG = True
+            Else
+                MAINDEBUG = False
             End If
 
             ' gSettingsRuntime must have at least one row. AutoLog decides whether these progress
