@@ -65,7 +65,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                     ElseIf TypeOf clsFromNORDEA Is clsNORDEA_MH10 Then
 
-                        objWorkSheet.Cells(iRowIndex, 2).Value = "Currency For The Ordered Amount: " & CType(clsFromNORDEA, clsNORDEA_MH10).CurrencyOrderedAmount.PadLeft(10, "0"c)
+                        objWorkSheet.Cells(iRowIndex, 2).Value = "Currency For The Ordered Amount: " & CType(clsFromNORDEA, clsNORDEA_MH10).CurrencyOrderedAmount
                         iRowIndex = iRowIndex + 1
                         objWorkSheet.Cells(iRowIndex, 2).Value = "Sender's Account Number (IBAN): " & CType(clsFromNORDEA, clsNORDEA_MH10).SendersAccountNumber
                         iRowIndex = iRowIndex + 1
@@ -241,6 +241,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                     ElseIf TypeOf clsFromNORDEA Is clsNORDEA_MT00 Then
 
+                        iRowIndex = iRowIndex + 1
                         objWorkSheet.Cells(iRowIndex, 1).Value = "Trailer"
                         objWorkSheet.Cells(iRowIndex, 1).Style.Font.Bold = True
 
