@@ -138,7 +138,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         ' two rows.
                         If CType(oNORDEA, clsNORDEA_BA00).SendersOwnNotes <> "" Then
                             iRowExcel = iRowExcel + 1
-                            xlsWorksheet.Cells(iRowExcel, 3).Value = "Own Reference: " & CType(oNORDEA, clsNORDEA_BA00).SendersOwnNotes
+                            xlsWorksheet.Cells(iRowExcel, 3).Value = "Sender's Own Notes: " & CType(oNORDEA, clsNORDEA_BA00).SendersOwnNotes
                         End If
                         If CType(oNORDEA, clsNORDEA_BA00).OwnReference <> "" Then
                             iRowExcel = iRowExcel + 1
