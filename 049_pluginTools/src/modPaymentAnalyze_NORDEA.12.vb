@@ -82,7 +82,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         ' This writes on the current row without advancing first. The MH00 block
                         ' ends by stepping past its last line, so MH10 fills that empty row and
                         ' must follow MH00 in the collection.
-                        oWs.Cells(nRowIndex, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount.PadLeft(10, "0")
+                        oWs.Cells(nRowIndex, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount
 
                         nRowIndex = nRowIndex + 1
                         oWs.Cells(nRowIndex, 2).Value = "Sender's Account Number (IBAN): " & CType(o, clsNORDEA_MH10).SendersAccountNumber
@@ -247,8 +247,9 @@ Partial Module modPaymentAnalyze_NORDEA
                         End If
 
                     ElseIf TypeOf o Is clsNORDEA_MT00 Then
-                        ' The trailer label goes on the current row without advancing. Payment
-                        ' detail rows only use columns 2 and 3, so column 1 here is still free.
+                        ' The trailer starts on a new row so its band does not cover the last
+                        ' payment detail row.
+                        nRowIndex = nRowIndex + 1
                         oWs.Cells(nRowIndex, 1).Value = "Trailer"
                         oWs.Cells(nRowIndex, 1).Style.Font.Bold = True
 
