@@ -89,7 +89,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         oWorksheet.Cells(lngRow, 2).Value = "Sender's Corporate Id Number: " & CType(o, clsNORDEA_MH10).SendersCorporateIdNumber
 
                         lngRow = lngRow + 1
-                        oWorksheet.Cells(lngRow, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount.PadLeft(10, "0")
+                        oWorksheet.Cells(lngRow, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount
 
                         lngRow = lngRow + 1
                         oWorksheet.Cells(lngRow, 2).Value = "Sender's Account Number (IBAN): " & CType(o, clsNORDEA_MH10).SendersAccountNumber
@@ -215,7 +215,8 @@ Partial Module modPaymentAnalyze_NORDEA
                         End If
 
                     ElseIf TypeOf o Is clsNORDEA_MT01 Then
-                        ' The trailer title goes on the current row without advancing first.
+                        ' The trailer title goes on the row after the previous block's last line.
+                        lngRow = lngRow + 1
                         oWorksheet.Cells(lngRow, 2).Value = "Trailer"
                         oWorksheet.Cells(lngRow, 2).Style.Font.Bold = True
                         For i As Integer = 2 To lngCol
