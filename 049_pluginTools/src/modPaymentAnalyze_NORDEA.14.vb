@@ -131,10 +131,10 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf oNORDEA Is clsNORDEA_BA01 Then
                     If Not sNames.Contains("::" & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BA01).SendersName) & "::") Then
-                        o.Rows.Add(ReportTableAddRow(iCols, 3, "<a name='" & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BA01).SendersName) & "'></a>Sender's Name: " & CType(oNORDEA, clsNORDEA_BA01).SendersName, "pa_report_entry"))
+                        o.Rows.Add(ReportTableAddRow(iCols, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BA01).SendersName)) & "'></a>Sender's Name: " & System.Web.HttpUtility.HtmlEncode(CType(oNORDEA, clsNORDEA_BA01).SendersName), "pa_report_entry"))
                         sNames = sNames & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BA01).SendersName) & "::"
                     Else
-                        o.Rows.Add(ReportTableAddRow(iCols, 3, "Sender's Name: " & CType(oNORDEA, clsNORDEA_BA01).SendersName, "pa_report_entry"))
+                        o.Rows.Add(ReportTableAddRow(iCols, 3, "Sender's Name: " & System.Web.HttpUtility.HtmlEncode(CType(oNORDEA, clsNORDEA_BA01).SendersName), "pa_report_entry"))
                     End If
 
                 ElseIf TypeOf oNORDEA Is clsNORDEA_BA02 Then
@@ -155,10 +155,10 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf oNORDEA Is clsNORDEA_BE01 Then
                     If Not sNames.Contains("::" & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName) & "::") Then
-                        o.Rows.Add(ReportTableAddRow(iCols, 3, "<a name='" & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        o.Rows.Add(ReportTableAddRow(iCols, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName)) & "'></a>Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                         sNames = sNames & modPaymentAnalyze.StringReverse(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
-                        o.Rows.Add(ReportTableAddRow(iCols, 3, "Beneficiary's Name: " & CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        o.Rows.Add(ReportTableAddRow(iCols, 3, "Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(oNORDEA, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                     End If
 
                 ElseIf TypeOf oNORDEA Is clsNORDEA_BE02 Then
