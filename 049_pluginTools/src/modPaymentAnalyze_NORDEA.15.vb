@@ -98,7 +98,7 @@ Partial Module modPaymentAnalyze_NORDEA
                 ElseIf TypeOf oNORDEA Is clsNORDEA_PI00_06 Then
                     Dim el As clsNORDEA_PI00_06 = oNORDEA
                     reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 2, "Pension payment", "pa_report_section"))
-                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Bankgiro Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
+                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Clearing Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
                     If el.BeneficiaryAccountNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Account Number: " & HttpUtility.HtmlEncode(el.BeneficiaryAccountNumber), "pa_report_entry"))
                     If DateDiff(DateInterval.Year, el.BookingDate, Now) < 50 Then
                         reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Booking Date: " & el.BookingDate.ToString("yyyy-MM-dd"), "pa_report_entry"))
@@ -110,7 +110,7 @@ Partial Module modPaymentAnalyze_NORDEA
                 ElseIf TypeOf oNORDEA Is clsNORDEA_PI00_08 Then
                     Dim el As clsNORDEA_PI00_08 = oNORDEA
                     reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 2, "Salary payment", "pa_report_section"))
-                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Bankgiro Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
+                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Clearing Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
                     If el.BeneficiaryAccountNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Account Number: " & HttpUtility.HtmlEncode(el.BeneficiaryAccountNumber), "pa_report_entry"))
                     If DateDiff(DateInterval.Year, el.BookingDate, Now) < 50 Then
                         reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Booking Date: " & el.BookingDate.ToString("yyyy-MM-dd"), "pa_report_entry"))
@@ -122,7 +122,7 @@ Partial Module modPaymentAnalyze_NORDEA
                 ElseIf TypeOf oNORDEA Is clsNORDEA_PI00_09 Then
                     Dim el As clsNORDEA_PI00_09 = oNORDEA
                     reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 2, "Deposit to a bank account", "pa_report_section"))
-                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Bankgiro Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
+                    If el.ClearingNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Clearing Number: " & HttpUtility.HtmlEncode(el.ClearingNumber), "pa_report_entry"))
                     If el.BeneficiaryAccountNumber <> "" Then reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Beneficiary's Account Number: " & HttpUtility.HtmlEncode(el.BeneficiaryAccountNumber), "pa_report_entry"))
                     If DateDiff(DateInterval.Year, el.BookingDate, Now) < 50 Then
                         reportTable.Rows.Add(ReportTableAddRow(noOfColumns, 3, "Booking Date: " & el.BookingDate.ToString("yyyy-MM-dd"), "pa_report_entry"))
