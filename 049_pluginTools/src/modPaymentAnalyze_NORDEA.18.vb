@@ -68,10 +68,10 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf nn Is clsNORDEA_BE01 Then
                     If sTempBeneficiary.Contains("::" & StringReverse(CType(nn, clsNORDEA_BE01).BeneficiaryName) & "::") = False Then
-                        oTable.Rows.Add(ReportTableAddRow(intColSpan, 3, "<a name='" & StringReverse(CType(nn, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(nn, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        oTable.Rows.Add(ReportTableAddRow(intColSpan, 3, "<a name='" & System.Web.HttpUtility.HtmlAttributeEncode(StringReverse(CType(nn, clsNORDEA_BE01).BeneficiaryName)) & "'></a>Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(nn, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                         sTempBeneficiary = sTempBeneficiary & StringReverse(CType(nn, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
-                        oTable.Rows.Add(ReportTableAddRow(intColSpan, 3, "Beneficiary's Name: " & CType(nn, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        oTable.Rows.Add(ReportTableAddRow(intColSpan, 3, "Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(nn, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                     End If
                     If CType(nn, clsNORDEA_BE01).CountryCode <> "" Then oTable.Rows.Add(ReportTableAddRow(intColSpan, 3, "Country Code: " & CType(nn, clsNORDEA_BE01).CountryCode, "pa_report_entry"))
 
