@@ -73,7 +73,7 @@ Partial Module modPaymentAnalyze_NORDEA
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Beneficiary", "pa_report_section"))
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Beneficiary's Account: " & CType(o, clsNORDEA_BE01).BeneficiaryAccount, "pa_report_entry"))
                     If Not sNames.Contains("::" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::") Then
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'</a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
                         sNames = sNames & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
                         myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
@@ -173,7 +173,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf o Is clsNORDEA_BA00 Then
 
-                    myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Own Reference: " & CType(o, clsNORDEA_BA00).SendersOwnNotes, "pa_report_entry"))
+                    myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Sender's Own Notes: " & CType(o, clsNORDEA_BA00).SendersOwnNotes, "pa_report_entry"))
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Own Reference: " & CType(o, clsNORDEA_BA00).OwnReference, "pa_report_entry"))
 
                 ElseIf TypeOf o Is clsNORDEA_BE00 Then
@@ -192,7 +192,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf o Is clsNORDEA_BE01 Then
                     If Not sNames.Contains("::" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::") Then
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'</a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
                         sNames = sNames & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
                         myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
