@@ -246,7 +246,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         Case "BE03"
                             Dim O As clsNORDEA_BE03 = New clsNORDEA_BE03
 
-                            O.BeneficiaryStreetAddress = myLine.Substring(4, 33)
+                            O.BeneficiaryStreetAddress = myLine.Substring(4, 35)
                             O.BeneficiaryStreetAddressRow2 = myLine.Substring(39, 35)
 
                             O.Adjust()
