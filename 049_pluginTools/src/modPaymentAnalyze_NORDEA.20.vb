@@ -129,8 +129,8 @@ Partial Module modPaymentAnalyze_NORDEA
             ' Zeros are stripped before spaces, so zeros are only removed when they start the
             ' field.
             GrossSalary = GrossSalary.TrimStart("0").Trim
-            If GrossSalary = "" Then
-                GrossSalary = "000"
+            If GrossSalary.Length < 3 Then
+                GrossSalary = GrossSalary.PadLeft(3, "0"c)
             End If
             ' The comma is inserted only when more than two digits remain.
             If GrossSalary.Length > 2 Then
@@ -446,6 +446,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
 
         Public Sub Adjust()
+            BeneficiaryBankAddressRow1 = BeneficiaryBankAddressRow1.Trim
             BeneficiaryBankAddressRow2 = BeneficiaryBankAddressRow2.Trim
 
         End Sub
