@@ -216,7 +216,7 @@ Module modPaymentAnalyze_NORDEA
 
                         Case "BE03"
                             Dim BE03 As New clsNORDEA_BE03
-                            BE03.BeneficiaryStreetAddress = myLine.Substring(4, 33)
+                            BE03.BeneficiaryStreetAddress = myLine.Substring(4, 35)
                             BE03.BeneficiaryStreetAddressRow2 = myLine.Substring(39, 35)
 
                             BE03.Adjust()
