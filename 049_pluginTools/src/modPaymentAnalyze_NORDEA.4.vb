@@ -51,7 +51,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         Select Case myLine.Substring(4, 2)
                             Case "03" ' payments: credit transfer to domestic account
                                 Dim x As New clsNORDEA_PI00_03_CBP
-                                x.PaymentType = myLine.Substring(2, 2)
+                                x.PaymentType = myLine.Substring(4, 2)
                                 ' ParseExact throws on anything but eight digits forming a valid
                                 ' date. One bad PI00 line fails the whole file, and no summary row
                                 ' is stored.
@@ -97,7 +97,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         End If
                     Case "BE03"
                         Dim x As New clsNORDEA_BE03
-                        x.BeneficiaryStreetAddress = myLine.Substring(4, 33)
+                        x.BeneficiaryStreetAddress = myLine.Substring(4, 35)
                         x.BeneficiaryStreetAddressRow2 = myLine.Substring(39, 35)
                         x.Adjust()
                         gNORDEA.Add(x)
@@ -201,10 +201,9 @@ Partial Module modPaymentAnalyze_NORDEA
             myIN = New StreamReader(Data(2), System.Text.Encoding.Default)
 
             Do While Not myIN.EndOfStream
-                ' Padding only reaches 80, but L10 fields run to 260 and U00 fields to 228. Those
-                ' records must arrive at full length, or Substring throws and the import returns
-                ' False.
-                myLine = myIN.ReadLine.PadRight(80, " ")
+                ' Padding to 260 makes every L10 and U00 field reachable on a short line. The
+                ' widest, the L10 CountryCode at 258 plus 2, ends exactly at 260.
+                myLine = myIN.ReadLine.PadRight(260, " ")
                 ' try to skip empty lines
                 If myLine.Trim = "" Then Continue Do
 
