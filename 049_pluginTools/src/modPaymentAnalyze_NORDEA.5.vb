@@ -56,7 +56,7 @@ Partial Module modPaymentAnalyze_NORDEA
               Select Case myLine.Substring(4, 2)
                 Case "03" 'Kotimainen siirto ELSE
                   Dim obj As New clsNORDEA_PI00_03
-                  obj.PaymentType = myLine.Substring(2, 2)
+                  obj.PaymentType = myLine.Substring(4, 2)
                   ' ParseExact throws on a blank or malformed date, which ends the whole import
                   ' through the Catch. No row reaches gRecordDataSet and the function returns
                   ' False.
@@ -99,7 +99,7 @@ Partial Module modPaymentAnalyze_NORDEA
               End If
             Case "BE03"
               Dim obj As New clsNORDEA_BE03
-              obj.BeneficiaryStreetAddress = myLine.Substring(4, 33)
+              obj.BeneficiaryStreetAddress = myLine.Substring(4, 35)
               obj.BeneficiaryStreetAddressRow2 = myLine.Substring(39, 35)
 
               obj.Adjust()
