@@ -53,9 +53,9 @@ Partial Module modPaymentAnalyze_NORDEA
                         ws.Cells(iCurrRow, 2).Value = "Currency Pocket For The Sender's Account: " & CType(oObject, clsNORDEA_MH00).CurrencyPocketSendersAccount
                         iCurrRow = iCurrRow + 1
                     ElseIf TypeOf oObject Is clsNORDEA_MH10 Then
-                        ws.Cells(iCurrRow, 2).Value = "Sender's Corporate Id Number: " & CType(oObject, clsNORDEA_MH10).SendersCorporateIdNumber
+                        ws.Cells(iCurrRow, 2).Value = "Sender's Corporate Id Number: " & CType(oObject, clsNORDEA_MH10).SendersCorporateIdNumber.PadLeft(10, "0"c)
                         iCurrRow = iCurrRow + 1
-                        ws.Cells(iCurrRow, 2).Value = "Currency For The Ordered Amount: " & CType(oObject, clsNORDEA_MH10).CurrencyOrderedAmount.PadLeft(10, "0"c)
+                        ws.Cells(iCurrRow, 2).Value = "Currency For The Ordered Amount: " & CType(oObject, clsNORDEA_MH10).CurrencyOrderedAmount
                         iCurrRow = iCurrRow + 1
                         ws.Cells(iCurrRow, 2).Value = "Sender's Account Number (IBAN): " & CType(oObject, clsNORDEA_MH10).SendersAccountNumber
                         iCurrRow = iCurrRow + 1
