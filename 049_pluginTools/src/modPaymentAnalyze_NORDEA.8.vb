@@ -76,7 +76,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
                     ElseIf TypeOf o Is clsNORDEA_MH10 Then
 
-                        oEPPPlusSheet.Cells(r, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount.PadLeft(10, "0")
+                        oEPPPlusSheet.Cells(r, 2).Value = "Currency For The Ordered Amount: " & CType(o, clsNORDEA_MH10).CurrencyOrderedAmount
                         r = r + 1
                         oEPPPlusSheet.Cells(r, 2).Value = "Sender's Account Number (IBAN): " & CType(o, clsNORDEA_MH10).SendersAccountNumber
                         r = r + 1
