@@ -206,7 +206,7 @@ Module modPaymentAnalyze_SUS
                         gSUS_41.AgreementNo = myLine.Substring(2, 6)
                         gSUS_41.IDpayment = myLine.Substring(8, 44)
                         gSUS_41.CountryName = myLine.Substring(58, 35)
-                        gSUS_41.IntAddress = myLine.Substring(94, 35)
+                        gSUS_41.IntAddress = myLine.Substring(93, 35)
                         gSUS_41.IntPlaceName = myLine.Substring(128, 35)
                         gSUS_41.IntPostcode = myLine.Substring(163, 10)
                         gSUS_41.Adjust()
