@@ -34,10 +34,10 @@ Partial Module modPaymentAnalyze_SUS
                     If DateDiff(DateInterval.Year, CType(FeedbackObject, clsSUS_01).DateRun, Now) < 50 Then HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Date run: " & CType(FeedbackObject, clsSUS_01).DateRun.ToString("yyyy-MM-dd"), "pa_report_entry")) Else HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Date run: ", "pa_report_entry"))
                     If DateDiff(DateInterval.Year, CType(FeedbackObject, clsSUS_01).DatePayment, Now) < 50 Then HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Date payment: " & CType(FeedbackObject, clsSUS_01).DatePayment.ToString("yyyy-MM-dd"), "pa_report_entry")) Else HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Date payment: ", "pa_report_entry"))
                     If Not ClientList.Contains("::" & StringReverse(CType(FeedbackObject, clsSUS_01).NameClient) & "::") Then
-                        HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & StringReverse(CType(FeedbackObject, clsSUS_01).NameClient) & "'></a>" & "Name client: " & CType(FeedbackObject, clsSUS_01).NameClient, "pa_report_entry"))
+                        HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & System.Web.HttpUtility.HtmlAttributeEncode(StringReverse(CType(FeedbackObject, clsSUS_01).NameClient)) & "'></a>" & "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_01).NameClient), "pa_report_entry"))
                         ClientList = ClientList & StringReverse(CType(FeedbackObject, clsSUS_01).NameClient) & "::"
                     Else
-                        HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & CType(FeedbackObject, clsSUS_01).NameClient, "pa_report_entry"))
+                        HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_01).NameClient), "pa_report_entry"))
                     End If
                     HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Client number: " & CType(FeedbackObject, clsSUS_01).ClientNumber, "pa_report_entry"))
                     HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Code cause: " & CType(FeedbackObject, clsSUS_01).CodeCause, "pa_report_entry"))
