@@ -289,10 +289,10 @@ Partial Module modPaymentAnalyze_SUS
             NameClient = NameClient.Trim
             IDpayment = IDpayment.Trim
             ' Amounts arrive as digits with an implied two decimals. "0012345" becomes "123,45",
-            ' and an all-zero or blank field becomes "000", then "0,00". Only strings longer than
-            ' two characters get the comma.
+            ' and an all-zero or blank field becomes "000", then "0,00". Shorter values are padded
+            ' with zeros to three digits before the comma is inserted.
             AmountPaid = AmountPaid.Trim.TrimStart("0"c)
-            If AmountPaid = "" Then AmountPaid = "000"
+            AmountPaid = AmountPaid.PadLeft(3, "0"c)
             If AmountPaid.Length > 2 Then
                 AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
             End If
@@ -438,11 +438,11 @@ Partial Module modPaymentAnalyze_SUS
                 End Try
             End If
 
-            ' The test trims the code, but the lookup key is built from the code as it stands. An
+            ' The test and the lookup key both use the trimmed code. An
             ' unknown code keeps its raw value through the empty Catch.
             If ErrorCode.Trim <> "" Then
                 Try
-                    ErrorCode = gErrorCode("K" & ErrorCode).ToString
+                    ErrorCode = gErrorCode("K" & ErrorCode.Trim).ToString
                 Catch ex As Exception
 
                 End Try
