@@ -118,16 +118,16 @@ Partial Module modPaymentAnalyze_SUS
             Catch ex As Exception
 
             End Try
-			AmountPaid = Me.AmountPaid.TrimStart("0").Trim
-			' A blank or all-zero amount strips to "". Setting "000" gives it three digits, so the
+			AmountPaid = Me.AmountPaid.Trim.TrimStart("0")
+			' A blank or all-zero amount strips to "". Padding to three digits gives "000", so the
 			' next line yields "0,00".
-			If AmountPaid = "" Then AmountPaid = "000"
+			AmountPaid = AmountPaid.PadLeft(3, "0"c)
             ' The last two digits are cents and go to the right of the comma. For example,
             ' "0001250" becomes "1250" and then "12,50".
             If AmountPaid.Length > 2 Then AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
 
-			AmountDeduction = Me.AmountDeduction.TrimStart("0").Trim
-			If AmountDeduction = "" Then AmountDeduction = "000"
+			AmountDeduction = Me.AmountDeduction.Trim.TrimStart("0")
+			AmountDeduction = AmountDeduction.PadLeft(3, "0"c)
             If AmountDeduction.Length > 2 Then AmountDeduction = AmountDeduction.Insert(AmountDeduction.Length - 2, ",")
 
 			DistributionCode1 = DistributionCode1.Trim.TrimStart("0")
@@ -193,12 +193,12 @@ Partial Module modPaymentAnalyze_SUS
             CodeAdjustment = CodeAdjustment.Trim
             ClientNumber = ClientNumber.Trim
             TextCorr = TextCorr.Trim
-            CorrectionAmountPaid = CorrectionAmountPaid.TrimStart("0").Trim
-			If CorrectionAmountPaid = "" Then CorrectionAmountPaid = "000"
+            CorrectionAmountPaid = CorrectionAmountPaid.Trim.TrimStart("0")
+			CorrectionAmountPaid = CorrectionAmountPaid.PadLeft(3, "0"c)
 			If CorrectionAmountPaid.Length > 2 Then CorrectionAmountPaid = CorrectionAmountPaid.Insert(CorrectionAmountPaid.Length - 2, ",")
 
-            CorrectionAmountDeduction = CorrectionAmountDeduction.TrimStart("0").Trim
-			If CorrectionAmountDeduction = "" Then CorrectionAmountDeduction = "000"
+            CorrectionAmountDeduction = CorrectionAmountDeduction.Trim.TrimStart("0")
+			CorrectionAmountDeduction = CorrectionAmountDeduction.PadLeft(3, "0"c)
 			If CorrectionAmountDeduction.Length > 2 Then CorrectionAmountDeduction = CorrectionAmountDeduction.Insert(CorrectionAmountDeduction.Length - 2, ",")
         End Sub
     End Class
@@ -326,8 +326,8 @@ Partial Module modPaymentAnalyze_SUS
             IDpayment = IDpayment.Trim
             LineNumber = LineNumber.Trim.TrimStart("0")
             TextLine = TextLine.Trim
-			Amount = Amount.TrimStart("0").Trim
-			If Amount = "" Then Amount = "000"
+			Amount = Amount.Trim.TrimStart("0")
+			Amount = Amount.PadLeft(3, "0"c)
 			If Amount.Length > 2 Then Amount = Amount.Insert(Amount.Length - 2, ",")
 
             Sign = Sign.Trim
@@ -469,27 +469,27 @@ Partial Module modPaymentAnalyze_SUS
         Public Sub Adjust()
             ' A zero total becomes "0,00" rather than staying empty.
             TotalPaid = TotalPaid.Trim.TrimStart("0")
-            If TotalPaid = "" Then TotalPaid = "000"
+            TotalPaid = TotalPaid.PadLeft(3, "0"c)
             If TotalPaid.Length > 2 Then TotalPaid = TotalPaid.Insert(TotalPaid.Length - 2, ",")
 
             TotalCorrPlus = TotalCorrPlus.Trim.TrimStart("0")
-            If TotalCorrPlus = "" Then TotalCorrPlus = "000"
+            TotalCorrPlus = TotalCorrPlus.PadLeft(3, "0"c)
             If TotalCorrPlus.Length > 2 Then TotalCorrPlus = TotalCorrPlus.Insert(TotalCorrPlus.Length - 2, ",")
 
             TotalCorrMinus = TotalCorrMinus.Trim.TrimStart("0")
-            If TotalCorrMinus = "" Then TotalCorrMinus = "000"
+            TotalCorrMinus = TotalCorrMinus.PadLeft(3, "0"c)
             If TotalCorrMinus.Length > 2 Then TotalCorrMinus = TotalCorrMinus.Insert(TotalCorrMinus.Length - 2, ",")
 
             TotalDeductions = TotalDeductions.Trim.TrimStart("0")
-            If TotalDeductions = "" Then TotalDeductions = "000"
+            TotalDeductions = TotalDeductions.PadLeft(3, "0"c)
             If TotalDeductions.Length > 2 Then TotalDeductions = TotalDeductions.Insert(TotalDeductions.Length - 2, ",")
 
             TotalDeductionCorrPlus = TotalDeductionCorrPlus.Trim.TrimStart("0")
-            If TotalDeductionCorrPlus = "" Then TotalDeductionCorrPlus = "000"
+            TotalDeductionCorrPlus = TotalDeductionCorrPlus.PadLeft(3, "0"c)
             If TotalDeductionCorrPlus.Length > 2 Then TotalDeductionCorrPlus = TotalDeductionCorrPlus.Insert(TotalDeductionCorrPlus.Length - 2, ",")
 
             TotalDeductionCorrMinus = TotalDeductionCorrMinus.Trim.TrimStart("0")
-            If TotalDeductionCorrMinus = "" Then TotalDeductionCorrMinus = "000"
+            TotalDeductionCorrMinus = TotalDeductionCorrMinus.PadLeft(3, "0"c)
             If TotalDeductionCorrMinus.Length > 2 Then TotalDeductionCorrMinus = TotalDeductionCorrMinus.Insert(TotalDeductionCorrMinus.Length - 2, ",")
         End Sub
     End Class
