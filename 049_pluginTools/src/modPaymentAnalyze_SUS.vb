@@ -49,7 +49,7 @@ Partial Module modPaymentAnalyze_SUS
             myIN = New StreamReader(Data(2), System.Text.Encoding.Default)
 
             Do While Not myIN.EndOfStream
-                myLine = myIN.ReadLine().PadRight(80, " "c)
+                myLine = myIN.ReadLine().PadRight(225, " "c)
                 ' Lines holding only whitespace are skipped.
                 If myLine.Trim = "" Then
                 Else
