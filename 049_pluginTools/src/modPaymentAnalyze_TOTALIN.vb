@@ -69,7 +69,7 @@ Module modPaymentAnalyze_TOTALIN
         Public Sub Adjust()
             Me.CustomerReference = Me.CustomerReference.Trim.TrimStart("0"c)
             Me.Amount = Me.Amount.Trim.TrimStart("0"c)
-            If Me.Amount = "" Then Me.Amount = "000"
+            Me.Amount = Me.Amount.PadLeft(3, "0"c)
             ' The file carries amounts as whole numbers with two implied decimals, so a comma goes
             ' in before the last two digits. For example, "000000000012345" trims to "12345" and
             ' becomes "123,45". An all-zero field trims to "" and is replaced by "000", which
@@ -89,7 +89,7 @@ Module modPaymentAnalyze_TOTALIN
         Public Sub Adjust()
             Me.CustomerReference = Me.CustomerReference.Trim.TrimStart("0"c)
             Me.Amount = Me.Amount.Trim.TrimStart("0"c)
-            If Me.Amount = "" Then Me.Amount = "000"
+            Me.Amount = Me.Amount.PadLeft(3, "0"c)
             If Me.Amount.Length > 2 Then Me.Amount = Me.Amount.Insert(Me.Amount.Length - 2, ",")
             Me.TransactionSerialnumber = Me.TransactionSerialnumber.Trim
             Me.DeductionCode = Me.DeductionCode.Trim
@@ -209,15 +209,15 @@ Module modPaymentAnalyze_TOTALIN
 
         Public Sub Adjust()
             Me.CostsInOtherBanks = Me.CostsInOtherBanks.Trim.TrimStart("0"c)
-            If Me.CostsInOtherBanks = "" Then Me.CostsInOtherBanks = "000"
+            Me.CostsInOtherBanks = Me.CostsInOtherBanks.PadLeft(3, "0"c)
             If Me.CostsInOtherBanks.Length > 2 Then Me.CostsInOtherBanks = Me.CostsInOtherBanks.Insert(Me.CostsInOtherBanks.Length - 2, ",")
             Me.CurrencyForCostsInOtherBanks = Me.CurrencyForCostsInOtherBanks.Trim
             Me.AmountFromSendingBank = Me.AmountFromSendingBank.Trim.TrimStart("0"c)
-            If Me.AmountFromSendingBank = "" Then Me.AmountFromSendingBank = "000"
+            Me.AmountFromSendingBank = Me.AmountFromSendingBank.PadLeft(3, "0"c)
             If Me.AmountFromSendingBank.Length > 2 Then Me.AmountFromSendingBank = Me.AmountFromSendingBank.Insert(Me.AmountFromSendingBank.Length - 2, ",")
             Me.CurrencyForAmountFromSendingBank = Me.CurrencyForAmountFromSendingBank.Trim
             Me.ExchangeRateNordea = Me.ExchangeRateNordea.Trim.TrimStart("0"c)
-            If Me.ExchangeRateNordea = "" Then Me.ExchangeRateNordea = "000"
+            Me.ExchangeRateNordea = Me.ExchangeRateNordea.PadLeft(3, "0"c)
             ' The exchange rate gets the same two-decimal comma, so "000000012345" becomes
             ' "123,45".
             If Me.ExchangeRateNordea.Length > 2 Then Me.ExchangeRateNordea = Me.ExchangeRateNordea.Insert(Me.ExchangeRateNordea.Length - 2, ",")
@@ -233,7 +233,7 @@ Module modPaymentAnalyze_TOTALIN
             ' value. The same applies to NumberOfLines.
             Me.NumberOfTransactions = Me.NumberOfTransactions.Trim.TrimStart("0"c)
             Me.TotalAmount = Me.TotalAmount.Trim.TrimStart("0"c)
-            If Me.TotalAmount = "" Then Me.TotalAmount = "000"
+            Me.TotalAmount = Me.TotalAmount.PadLeft(3, "0"c)
             If Me.TotalAmount.Length > 2 Then Me.TotalAmount = Me.TotalAmount.Insert(Me.TotalAmount.Length - 2, ",")
             Me.AccountStatementReference = Me.AccountStatementReference.Trim
         End Sub
@@ -263,7 +263,7 @@ Module modPaymentAnalyze_TOTALIN
             'Data(6) = path for reportfile
             'Data(8) = debug mode (1=on)
 
-            If Data(8) = "1" Then MAINDEBUG = True
+            MAINDEBUG = (Data(8) = "1")
 
             LogMessage(" • initializing tables ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
             TOTALIN_InitTables()
