@@ -200,9 +200,10 @@ Partial Module modPaymentAnalyze_BGC
                         newrow = newrow + 1
                         oSheet.Cells(newrow, 4).Value = "Code For Salary: " & CType(oObject, clsBGC_TK40).CodeForSalary
                     ElseIf TypeOf oObject Is clsBGC_TK49 Then
-                        ' Written on the row newrow already points at, without advancing first.
+                        ' Written on the row after the last one written by the preceding record.
                         ' The two codes are joined with no separator, e.g. "AB" and "12" give
                         ' "(AB12)".
+                        newrow = newrow + 1
                         oSheet.Cells(newrow, 4).Value = "Error: " & CType(oObject, clsBGC_TK49).ErrorDescription & " (" & CType(oObject, clsBGC_TK49).AlphabeticalErrorCode & CType(oObject, clsBGC_TK49).NumericErrorCode & ")"
                         'Additional rows if there's comments or extra information on the errorCode
                         If CType(oObject, clsBGC_TK49).Comment <> "" Then
