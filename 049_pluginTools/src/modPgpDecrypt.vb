@@ -160,9 +160,8 @@ Module modPgpDecrypt
             Dim newF As PgpObjectFactory = Nothing
             Dim clear As PgpObject = Nothing
 
-            Using plain As Stream = pbe.GetDataStream(sKey)
-                newF = New PgpObjectFactory(plain)
-            End Using
+            Dim plain As Stream = pbe.GetDataStream(sKey)
+            newF = New PgpObjectFactory(plain)
 
             clear = newF.NextPgpObject()
 
@@ -170,9 +169,8 @@ Module modPgpDecrypt
                 Dim cData As PgpCompressedData = CType(clear, PgpCompressedData)
                 Dim pgpFact As PgpObjectFactory = Nothing
 
-                Using compDataIn As Stream = cData.GetDataStream()
-                    pgpFact = New PgpObjectFactory(compDataIn)
-                End Using
+                Dim compDataIn As Stream = cData.GetDataStream()
+                pgpFact = New PgpObjectFactory(compDataIn)
 
                 clear = pgpFact.NextPgpObject()
 
@@ -227,6 +225,7 @@ Module modPgpDecrypt
             End If
         Catch ex As PgpException
             LogMessage(">>> ERROR in Decrypt: " & ex.Message, LogMessageEnum.eError, True)
+            Throw
         End Try
     End Sub
 
