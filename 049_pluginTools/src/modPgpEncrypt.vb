@@ -74,6 +74,7 @@ Module modPgpEncrypt
 
         Catch ex As Exception
             LogMessage(">>> ERROR in EncryptFile: " & ex.Message, LogMessageEnum.eError, True)
+            Throw
         End Try
     End Sub
 
@@ -96,7 +97,7 @@ Module modPgpEncrypt
             For Each k As PgpPublicKeyRing In pgpPub.GetKeyRings()
 
                 For Each key As PgpPublicKey In k.GetPublicKeys()
-                    If key.IsEncryptionKey Then
+                    If key.IsEncryptionKey AndAlso (String.IsNullOrEmpty(strKeyID) OrElse Hex(key.KeyId).EndsWith(strKeyID.Trim().Split(" "c)(0).ToUpperInvariant())) Then
 
                         LogMessage(" • using KeyId: " & Hex(key.KeyId).ToString & " (" & userID & ")", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))                      'logging
                         LogMessage(" • encrypting ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))                      'logging
@@ -110,6 +111,7 @@ Module modPgpEncrypt
             Throw New ArgumentException("Can't find encryption key in key ring.")
         Catch ex As Exception
             LogMessage(">>> ERROR in ReadPublicKey: " & ex.Message, LogMessageEnum.eError, True)
+            Throw
         End Try
     End Function
 
