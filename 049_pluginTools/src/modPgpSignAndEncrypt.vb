@@ -54,6 +54,7 @@ Module modPgpSignAndEncrypt
                 End Using
             Catch e As Exception
                 LogMessage(">>> ERROR in EncryptAndSign: " & e.Message, LogMessageEnum.eError, True)
+                Throw
             End Try
         End Sub
 
@@ -84,6 +85,7 @@ Module modPgpSignAndEncrypt
                 signatureGenerator.Generate.Encode(compressedOut)
             Catch ex As Exception
                 LogMessage(">>> ERROR in WriteOutputAndSign: " & ex.Message, LogMessageEnum.eError, True)
+                Throw
             End Try
         End Sub
 
@@ -203,8 +205,7 @@ Module modPgpSignAndEncrypt
                 ByVal privateKeyPath As String,
                 ByVal passPhrase As String)
             Try
-                ' Every failure in this constructor is logged, not rethrown. A key field left
-                ' unset stays Nothing and only fails later, when it is used.
+                ' Every failure that reaches this constructor's Catch is logged and rethrown.
                 If Not File.Exists(publicKeyPath) Then _
                     Throw New ArgumentException("Public key file not found", "publicKeyPath")
 
@@ -220,6 +221,7 @@ Module modPgpSignAndEncrypt
                 Me.PrivateKey = ReadPrivateKey(passPhrase)
             Catch ex As Exception
                 LogMessage(">>> ERROR in PgpEncryptionKeys: " & ex.Message, LogMessageEnum.eError, True)
+                Throw
             End Try
         End Sub
 
@@ -227,8 +229,11 @@ Module modPgpSignAndEncrypt
                 ByVal privateKeyPath As String) As PgpSecretKey
             Try
                 ' The decoder stream accepts both ASCII-armored and binary key files.
-                Dim inputStream As Stream = PgpUtilities.GetDecoderStream(File.OpenRead(privateKeyPath))
-                Dim secretKeyRing = New PgpSecretKeyRingBundle(inputStream)
+                Dim secretKeyRing As PgpSecretKeyRingBundle
+                Using keyFile As FileStream = File.OpenRead(privateKeyPath)
+                    Dim inputStream As Stream = PgpUtilities.GetDecoderStream(keyFile)
+                    secretKeyRing = New PgpSecretKeyRingBundle(inputStream)
+                End Using
 
                 Dim secretKey = GetFirstSecretKey(secretKeyRing)
 
@@ -261,8 +266,11 @@ Module modPgpSignAndEncrypt
                 ByVal publicKeyPath As String) _
                 As PgpPublicKey
             Try
-                Dim inputStream As Stream = PgpUtilities.GetDecoderStream(File.OpenRead(publicKeyPath))
-                Dim pgpPublicKeyRingBundle = New PgpPublicKeyRingBundle(inputStream)
+                Dim pgpPublicKeyRingBundle As PgpPublicKeyRingBundle
+                Using keyFile As FileStream = File.OpenRead(publicKeyPath)
+                    Dim inputStream As Stream = PgpUtilities.GetDecoderStream(keyFile)
+                    pgpPublicKeyRingBundle = New PgpPublicKeyRingBundle(inputStream)
+                End Using
 
                 Dim pgpPublicKey = GetFirstPublicKey(pgpPublicKeyRingBundle)
 
@@ -308,6 +316,7 @@ Module modPgpSignAndEncrypt
                 Throw New ArgumentException("No private key found in secret key.")
             Catch ex As Exception
                 LogMessage(">>> ERROR in ReadPrivateKey: " & ex.Message, LogMessageEnum.eError, True)
+                Throw
             End Try
         End Function
     End Class
@@ -347,8 +356,8 @@ Module modPgpSignAndEncrypt
             Using outputStream As Stream = File.Create(Data(2))
                 pgp.EncryptAndSign(outputStream, New FileInfo(Data(1)))
             End Using
-            ' EncryptAndSign logs its own errors without rethrowing, so this line runs even after
-            ' a failure inside it.
+            ' EncryptAndSign logs its own errors and rethrows them, so this line runs only after
+            ' it completes.
             LogMessage(" • output saved to: " & Data(2), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
             LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
