@@ -29,10 +29,10 @@ Module modRUNCsharpDotNetCode
             ' Waits with no timeout, so the step blocks until runScript.exe exits.
             prc.WaitForExit()
             Dim lRes As Integer = prc.ExitCode
-            ' Only exit code 1 is logged; any other non-zero code passes silently.
+            ' Any non-zero exit code is logged as an error.
             If lRes = 0 Then
                 '*** OK, do nothing
-            ElseIf lRes = 1 Then
+            Else
                 LogMessage(">>> ERROR in runScript", LogMessageEnum.eError, True)
             End If
             prc.Dispose()
