@@ -24,7 +24,7 @@ Module modRsaSignAndEncrypt
 			LogMessage(" • signing (" & Data(4) & ")...", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
 			'create a certificate object
-			Dim mySignerCert As New System.Security.Cryptography.X509Certificates.X509Certificate2(Data(3), Data(6), X509KeyStorageFlags.PersistKeySet)
+			Dim mySignerCert As New System.Security.Cryptography.X509Certificates.X509Certificate2(Data(3), Data(6), X509KeyStorageFlags.DefaultKeySet)
 
 			'prepare the unencrypted information to be signed (read all data as bytes since we don't know if the file is binary or text):
 			Dim vUnencryptedInfoData = IO.File.ReadAllBytes(Data(1))
@@ -42,6 +42,7 @@ Module modRsaSignAndEncrypt
 
 			'compute signature and encode signed message and save:
 			oSignedCms.ComputeSignature(myCmsSigner)
+			mySignerCert.Reset()
 			myVerifiedInfoDatab = oSignedCms.Encode
 
 			'encrypt the file using the recipient's public certificate:
