@@ -248,9 +248,9 @@ Module modSIEimport
                             ' read #TRANS
                             strLine = PrepareLine(sr.ReadLine)
                             If strLine.Trim.ToString.StartsWith("#TRANS") Then
-                                ' Every line up to the one starting with } becomes a row, whatever
-                                ' its record tag.
-                                Do Until strLine.StartsWith("}")
+                                ' Every line up to the one starting with } is read, and only
+                                ' #TRANS lines become rows.
+                                Do Until strLine.Trim.StartsWith("}") OrElse (strLine = "" AndAlso sr.EndOfStream)
                                     ' This array is indexed by dimension number, not by position,
                                     ' so it has intMaxDIM + 1 slots and slot 0 never reaches a
                                     ' column. It is created fresh for each transaction so
@@ -337,7 +337,7 @@ Module modSIEimport
                                         row.Item("QUANTITY") = strQuantity
                                         row.Item("TRANSSIGN") = strTranssign
 
-                                        dt.Rows.Add(row)
+                                        If strLine.Trim.StartsWith("#TRANS") Then dt.Rows.Add(row)
 
                                     Catch ex As Exception
                                         LogMessage(">>> ERROR: " & ex.Message, LogMessageEnum.eError, True)
