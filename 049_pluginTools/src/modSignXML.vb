@@ -6,7 +6,7 @@ Module modSignXML
 
             LogMessage("-- Signing XML file [" & Data(1) & "] ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
-            Dim X509 As New System.Security.Cryptography.X509Certificates.X509Certificate2(Data(3), Data(4), System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.PersistKeySet)
+            Dim X509 As New System.Security.Cryptography.X509Certificates.X509Certificate2(Data(3), Data(4), System.Security.Cryptography.X509Certificates.X509KeyStorageFlags.DefaultKeySet)
             Dim Xml As System.Xml.XmlDocument
 
             LogMessage(" • load XML file ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
@@ -54,6 +54,7 @@ Module modSignXML
             ' Save the signed file.
             LogMessage(" • Saving signed file to [" & Data(2) & "] ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
             Xml.Save(Data(2))
+            X509.Reset()
 
             LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
