@@ -3,11 +3,12 @@ Module modSmsService
     Friend Sub RunSmsService(ByVal Data() As String, ByVal DataOrg() As String)
 
         Dim sms As WebDatatalSE.SmsSoapServerPortType
+        Dim cmSms As System.ServiceModel.ChannelFactory(Of WebDatatalSE.SmsSoapServerPortType) = Nothing
 
         Try
 
             Dim biSms As New System.ServiceModel.BasicHttpBinding
-            Dim cmSms As New System.ServiceModel.ChannelFactory(Of WebDatatalSE.SmsSoapServerPortType)(biSms, New System.ServiceModel.EndpointAddress(New System.Uri("http://sms.datatal.se/v3/soap_server.php")))
+            cmSms = New System.ServiceModel.ChannelFactory(Of WebDatatalSE.SmsSoapServerPortType)(biSms, New System.ServiceModel.EndpointAddress(New System.Uri("http://sms.datatal.se/v3/soap_server.php")))
             sms = cmSms.CreateChannel()
 
             Select Case Data(1)
@@ -49,6 +50,12 @@ Module modSmsService
                 DirectCast(sms, System.ServiceModel.ICommunicationObject).Close()
             Catch ex As Exception
 
+            End Try
+
+            Try
+                If cmSms IsNot Nothing Then cmSms.Close()
+            Catch ex As Exception
+                cmSms.Abort()
             End Try
 
             sms = Nothing
