@@ -21,9 +21,11 @@ Module modXMLformat
 
                 Dim Declaration As System.Xml.XmlDeclaration
                 Declaration = XML.CreateXmlDeclaration("1.0", Nothing, Nothing)
-                Declaration.Encoding = Data(9)
+                Declaration.Encoding = GetEncoding(Data(9), "").WebName
 
                 XML.LoadXml(Replace(Data(1), MASTER_SEP_9, vbCrLf))
+                If XML.FirstChild.NodeType = System.Xml.XmlNodeType.XmlDeclaration Then XML.RemoveChild(XML.FirstChild)
+                XML.InsertBefore(Declaration, XML.FirstChild)
 
                 If Data(3) <> "1" Then
                     If FileExists(Data(2)) = True Then
@@ -33,6 +35,8 @@ Module modXMLformat
                 Else
                     If FileExists(Data(2)) = True Then
                         LogMessage(" • appending data to existing file...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
+                        ' The appended part carries no declaration; without one, Save writes UTF-8.
+                        XML.RemoveChild(Declaration)
                         XML.Save(TmpFile)
 
                         Dim xmlEncoding As String = "UTF-8"
@@ -44,7 +48,7 @@ Module modXMLformat
                         ExistingXML = Nothing
 
                         Using stWriter As New IO.StreamWriter(Data(2), True, GetEncoding(xmlEncoding, ""))
-                            Using srReader As New IO.StreamReader(TmpFile, GetEncoding(xmlEncoding, ""))
+                            Using srReader As New IO.StreamReader(TmpFile, System.Text.Encoding.UTF8)
                                 stWriter.Write(vbCrLf & srReader.ReadToEnd())
                             End Using
                         End Using
@@ -82,6 +86,13 @@ Module modXMLformat
                                     End If
                                     writer.WriteStartElement(xmlDataReader.Prefix, E, xmlDataReader.NamespaceURI)
                                     writer.WriteAttributes(xmlDataReader, True)
+                                    If xmlDataReader.IsEmptyElement Then writer.WriteEndElement()
+                                    Exit Select
+                                Case Xml.XmlNodeType.CDATA
+                                    writer.WriteCData(xmlDataReader.Value)
+                                    Exit Select
+                                Case Xml.XmlNodeType.Comment
+                                    writer.WriteComment(xmlDataReader.Value)
                                     Exit Select
                                 Case Xml.XmlNodeType.Text
                                     writer.WriteString(xmlDataReader.Value)
