@@ -94,6 +94,7 @@ Module modXMLupdate
                             ' are added back when the file is written, because OuterXml of the
                             ' root omits the declaration.
                             xmlDectag = reader.Value
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
                     End Select
                 Loop
                 reader.Close()
@@ -126,11 +127,11 @@ Module modXMLupdate
                 If Data(2) = "1" Then
                     ' The document is written to the temp file first and then copied over the
                     ' input, so a failed write leaves the input as it was.
-                    IO.File.WriteAllText(strOutputFile, "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                    IO.File.WriteAllText(strOutputFile, If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                     modCommon._FileCopy(strOutputFile, Data(1), True)
                     LogMessage(" • updated inputfile", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                 Else
-                    IO.File.WriteAllText(Data(3), "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                    IO.File.WriteAllText(Data(3), If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                     LogMessage(" • output written to [" & Data(3) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                 End If
             Else
