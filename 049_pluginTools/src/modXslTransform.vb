@@ -30,6 +30,7 @@ Module modXslTransform
      If Data(11) = "" Then Data(11) = "1"
      If Data(12) = "" Then Data(12) = "0"
      If Data(13) = "" Then Data(13) = "0"
+     If Data(4) = "" Then Data(4) = "0"
 
      LogMessage("-- Transforming XML-file ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
      LogMessage(" • XML input file: " & Data(1), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
@@ -96,8 +97,7 @@ Module modXslTransform
          ' declaration or no encoding in it, xws.Encoding keeps its default.
          If myDoc.Declaration IsNot Nothing AndAlso Not myDoc.Declaration.Encoding Is Nothing Then
            xws.Encoding = GetEncoding(myDoc.Declaration.Encoding, "")
-           ' Data(5) is overwritten so that the declaration written below names the detected
-           ' encoding.
+           ' Data(5) is overwritten with the detected encoding.
            Data(5) = myDoc.Declaration.Encoding
            LogMessage(" • output encoding, autodetect: " & myDoc.Declaration.Encoding, LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
          Else
@@ -115,25 +115,29 @@ Module modXslTransform
      If Data(13) = "1" Then
 
        LogMessage(" • pre-processing variables in stylesheet...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
-       ' The stylesheet is read and rewritten with the output encoding, not with its own.
-       File.WriteAllText(tempPath, API_CommandInterpreter(File.ReadAllText(stylesheetPath, xws.Encoding)), xws.Encoding)
+       ' The stylesheet is read and rewritten with its own encoding.
+       Dim xslEncoding As Encoding
+       Using xtr As New XmlTextReader(stylesheetPath)
+         xtr.MoveToContent()
+         xslEncoding = xtr.Encoding
+       End Using
+       File.WriteAllText(tempPath, API_CommandInterpreter(File.ReadAllText(stylesheetPath, xslEncoding)), xslEncoding)
        stylesheetPath = tempPath
      End If
 
      LogMessage(" • processing...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
+
+     ' Stylesheet load errors surface before XmlWriter.Create creates the output file.
+     xslt.Load(stylesheetPath, settings, Nothing)
 
      Using xrReader As XmlReader = XmlReader.Create(Data(1), xrs)
        Using xwWriter As XmlWriter = XmlWriter.Create(Data(3), xws)
 
          If Data(12) = "1" Then
            ' This is written before the transform, so it comes ahead of all stylesheet output.
-           xwWriter.WriteProcessingInstruction("xml", "version=""1.0"" encoding=""" & Data(5) & """ ")
+           xwWriter.WriteProcessingInstruction("xml", "version=""1.0"" encoding=""" & xws.Encoding.WebName & """ ")
            LogMessage(" • added XML declaration", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
          End If
-
-         ' Stylesheet load errors surface only after XmlWriter.Create has already created the
-         ' output file.
-         xslt.Load(stylesheetPath, settings, Nothing)
 
          xslt.Transform(xrReader, xwWriter)
 
