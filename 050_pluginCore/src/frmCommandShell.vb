@@ -106,8 +106,12 @@ Friend Class frmCommandShell
             ' A "<" marks a variable placeholder rather than a real path, so no folder is taken
             ' from it.
             If txtCommandline.Text <> "" And Not txtCommandline.Text.Contains("<") Then
-                .InitialDirectory = Path.GetDirectoryName(txtCommandline.Text)
-                .FileName = Path.GetFileName(txtCommandline.Text)
+                Try
+                    .InitialDirectory = Path.GetDirectoryName(txtCommandline.Text)
+                    .FileName = Path.GetFileName(txtCommandline.Text)
+                Catch ex As ArgumentException
+                    .FileName = ""
+                End Try
             Else
                 .FileName = ""
             End If
