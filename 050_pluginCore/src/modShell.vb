@@ -118,7 +118,9 @@ Module modShell
 					myProcess.CancelErrorRead()
 				End If
 
-				If Data(8) = "1" Then
+				If myProcess.HasExited = False Then
+					' No exit code exists while the process is still running.
+				ElseIf Data(8) = "1" Then
 					If myProcess.ExitCode > 0 Then
 						LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
 					Else
