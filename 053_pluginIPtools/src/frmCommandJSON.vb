@@ -458,6 +458,7 @@ Public Class frmCommandJSON
 
         panelNew.Visible = False
 
+        tvwXpath.Nodes.Clear()
         txtRootPath.Text = ""
         txtSelectedValue.Text = ""
 
