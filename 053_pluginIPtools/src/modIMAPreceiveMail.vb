@@ -215,7 +215,11 @@ Module modIMAPreceiveMail
                                 If Data(11) = "1" Then
                                     ' Each UID is inserted before the first item, so deletion runs
                                     ' in reverse order of processing.
-                                    lUidCollection.Add(lEnvelopeCollection(lCounter).Uid, , 1)
+                                    If lUidCollection.Count = 0 Then
+                                        lUidCollection.Add(lEnvelopeCollection(lCounter).Uid)
+                                    Else
+                                        lUidCollection.Add(lEnvelopeCollection(lCounter).Uid, , 1)
+                                    End If
                                     LogMessage(" • message deleted", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                                 End If
                             End If
