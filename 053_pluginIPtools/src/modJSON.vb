@@ -246,10 +246,11 @@ Module modJSON
         If columnName.StartsWith("_") Then
           columnName = columnName.Substring(1, columnName.Length - 1)
         End If
-        ' A second value with the same index-free name makes Columns.Add throw, which ends the
-        ' scan through the caller's catch.
-        gRecordData.Columns.Add(New DataColumn(columnName, System.Type.GetType("System.String")))
-        cellInfo.Add(New clsCellInfo With {.myColumnName = columnName, .myKey = key}, key)
+        ' A later value with the same index-free name already has its column and is skipped.
+        If Not cellInfo.Contains(key) Then
+          gRecordData.Columns.Add(New DataColumn(columnName, System.Type.GetType("System.String")))
+          cellInfo.Add(New clsCellInfo With {.myColumnName = columnName, .myKey = key}, key)
+        End If
       ElseIf TypeOf token Is JObject Then
         ' JSON object
         Dim prop As JProperty
@@ -309,6 +310,7 @@ Module modJSON
       ' myColumnList is shared by the whole module, so it must be cleared before columns are
       ' collected again.
       myColumnList = "::"
+      bOneLevel = False
       With myJSON
         .XPath = rootPath
         If .XChildren.Count > 0 Then
