@@ -204,7 +204,7 @@ Module modPOPreceiveMail
                                     ' Only the index is collected here; the actual delete runs
                                     ' after the loop. Before:=1 inserts at the front, so deletions
                                     ' run from the last match to the first.
-                                    MsgIdx.Add(lMailBeeMsg.IndexOnServer, , 1)
+                                    If MsgIdx.Count = 0 Then MsgIdx.Add(lMailBeeMsg.IndexOnServer) Else MsgIdx.Add(lMailBeeMsg.IndexOnServer, , 1)
                                     LogMessage(" • message deleted", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                                 End If
 
