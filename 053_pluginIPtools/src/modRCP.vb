@@ -93,6 +93,11 @@ Module modRCP
 
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+        Finally
+            If lRCP IsNot Nothing Then
+                lRCP.Dispose()
+                lRCP = Nothing
+            End If
         End Try
 
     End Sub
