@@ -46,10 +46,13 @@ Module modREXEC
 
             LogMessage("-- REXEC execute [" & Data(5) & "] on [" & Data(1) & "]...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
+            If lREXEC IsNot Nothing Then lREXEC.Dispose()
             lREXEC = New Rexec
             bDisconnected = FALSE
             lStdOut = ""
             lStdErr = ""
+            lineStdOut = ""
+            lineStdErr = ""
 
             With lREXEC
 
@@ -79,10 +82,15 @@ Module modREXEC
                 If Not Data(4) = "" Then .RemotePassword = Data(4)
 
                 LogMessage(" • executing command: " & Data(5), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
-                ' Output arrives through the events below. The wait has no limit of its own and
-                ' ends only when OnDisconnected sets the flag, checked every 25 ms.
+                ' Output arrives through the events below. The wait ends when OnDisconnected sets
+                ' the flag, checked every 25 ms, or when the Timeout setting (if above 0) runs out.
                 .Execute(Data(5))
+                Dim waitDeadline As DateTime = DateTime.Now.AddSeconds(.Timeout)
                 Do Until bDisconnected
+                    If .Timeout > 0 AndAlso DateTime.Now > waitDeadline Then
+                        .Dispose()
+                        Throw New TimeoutException("REXEC command did not finish within the timeout.")
+                    End If
                     Thread.Sleep(25)
                 Loop
 
