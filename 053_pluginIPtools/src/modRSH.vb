@@ -23,6 +23,10 @@ Module modRSH
             ' Cleared before Execute so a disconnect left over from an earlier run does not end
             ' the wait loop at once.
             bDisconnected = False
+            lStdOut = ""
+            lStdErr = ""
+            lineStdOut = ""
+            lineStdErr = ""
 
             With lRSH
                 .Config("GuiAvailable=False")
@@ -72,6 +76,8 @@ Module modRSH
 
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+        Finally
+            If lRSH IsNot Nothing Then lRSH.Dispose()
         End Try
 
     End Sub
