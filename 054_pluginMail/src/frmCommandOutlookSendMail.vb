@@ -104,7 +104,7 @@ Friend Class frmCommandOutlookSendMail
             ' Any version text not listed here returns an empty collection.
             Select Case strVersion
                 Case "Outlook 2010 or earlier"
-                    If My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles") Is Nothing Then
+                    If Not RegistryKeyExists("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles") Then
                     Else
                         Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles")
                             Dim subKeyNames As Array = profiles.GetSubKeyNames()
@@ -118,7 +118,7 @@ Friend Class frmCommandOutlookSendMail
                     ' Outlook 2013 reads the 15.0 key and Outlook 2016 reads the 16.0 key.
                     Dim outlookVersion = "15.0"
                     If strVersion = "Outlook 2016" Then outlookVersion = "16.0"
-                    If My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles") Is Nothing Then
+                    If Not RegistryKeyExists("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles") Then
                     Else
                         Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles")
                             Dim subKeyNames As Array = profiles.GetSubKeyNames()
@@ -138,6 +138,12 @@ Friend Class frmCommandOutlookSendMail
         End Try
 
         Return colProfiles
+    End Function
+
+    Private Function RegistryKeyExists(ByVal strPath As String) As Boolean
+        Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(strPath)
+            Return key IsNot Nothing
+        End Using
     End Function
 
     Private Sub chkWait4Outlook_CheckedChanged(sender As System.Object, e As EventArgs) Handles chkWait4Outlook.CheckedChanged
