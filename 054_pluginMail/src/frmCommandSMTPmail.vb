@@ -66,7 +66,7 @@ Friend Class frmCommandSMTPmail
     ''' </summary>
     Private Sub cmdOk_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdOk.Click
 
-        If txtSMTPserver.Text = "" Then
+        If gCommandName = "SMTPmail" AndAlso txtSMTPserver.Text = "" Then
             ErrorProvider1.SetError(txtSMTPserver, "SMTP Server not configured!")
             Return
         Else
