@@ -266,7 +266,7 @@ Public Class FileManager
                     ibDownload.Visible = Session("AllowDownloads") = "1"
                 Case "SubDir"
                     Session("UploadFolder") = e.Node.Value & "\"
-                    PanelUpload.Visible = CBool(Session("AllowUploads") = "1" And e.Node.Value.ToUpper.Contains(Session("username").ToString.ToUpper))
+                    PanelUpload.Visible = CanUploadTo(e.Node.Value)
                     PopulateTreeView(New DirectoryInfo(e.Node.Value), e.Node)
                 Case Else
                     Session("UploadFolder") = ""
@@ -277,6 +277,12 @@ Public Class FileManager
             UpdatePanelUpload.Update()
         End Try
     End Sub
+
+    Private Function CanUploadTo(ByVal folderPath As String) As Boolean
+        Dim userName As String = Convert.ToString(Session("username")).ToUpper
+        If Convert.ToString(Session("AllowUploads")) <> "1" OrElse userName = "" Then Return False
+        Return Array.IndexOf(folderPath.ToUpper.Split("\"c, "/"c), userName) >= 0
+    End Function
 
     Private Sub treeview1_NodeExpanded(ByVal sender As Object, ByVal e As ComponentArt.Web.UI.TreeViewNodeEventArgs) Handles treeview1.NodeExpanded
         Try
@@ -298,7 +304,7 @@ Public Class FileManager
 
     Private Sub ajaxFileUpload1_UploadComplete(ByVal sender As Object, ByVal e As AjaxControlToolkit.AjaxFileUploadEventArgs) Handles ajaxFileUpload1.UploadComplete
         Try
-            If Session("UploadFolder") = "" Then
+            If Session("UploadFolder") = "" OrElse Not CanUploadTo(Convert.ToString(Session("UploadFolder"))) Then
                 '####################################################################
                 '       Ajaxfileupload.ashx handler
                 '####################################################################
@@ -348,7 +354,9 @@ Public Class FileManager
                     nodeFileInfo.Target = "File"
                     If myPath <> "" Then nodeFileInfo.ImageUrl = "~/Images/Extensions/" & myPath & ".png"
                     myNode.Expanded = True
-                    myNode.Nodes.Add(nodeFileInfo)
+                    If Not TreeNodeExists(myNode, nodeFileInfo.Value) Then
+                        myNode.Nodes.Add(nodeFileInfo)
+                    End If
                 End If
             Next
             UpdatePanelTreeview.Update()
@@ -380,6 +388,10 @@ Public Class FileManager
     Private Sub ibDownload_Click(ByVal sender As Object, ByVal e As System.Web.UI.ImageClickEventArgs) Handles ibDownload.Click
         Try
             Dim fi As FileInfo = New FileInfo(treeview1.SelectedNode.Value)
+            Dim baseDir As String = IO.Path.GetFullPath(Convert.ToString(Session("BaseFolder"))).TrimEnd("\"c, "/"c) & IO.Path.DirectorySeparatorChar
+            If Convert.ToString(Session("AllowDownloads")) <> "1" OrElse Not fi.FullName.StartsWith(baseDir, StringComparison.OrdinalIgnoreCase) Then
+                Exit Sub
+            End If
             Response.Clear()
             Response.ClearHeaders()
             Response.ClearContent()
@@ -389,8 +401,14 @@ Public Class FileManager
             Response.Flush()
             Response.TransmitFile(fi.FullName)
             Response.End()
+        Catch ex As Threading.ThreadAbortException
         Catch ex As Exception
-
+            Try
+                Response.ClearHeaders()
+                Response.ClearContent()
+            Catch
+            End Try
+            lblMessage.Text &= "Failed to download file - " + ex.Message + "<br />"
         End Try
     End Sub
 
