@@ -162,7 +162,7 @@ Partial Friend Class frmCommandExportTable
 		End If
 		' Table browsing is not offered in BCP mode. The query handler below applies the same rule
 		' when it re-enables the button.
-		cmdBrowseTables.Enabled = Not chkUseBCP.Checked
+		cmdBrowseTables.Enabled = (Not chkUseBCP.Checked) AndAlso (Not chkUseQuery.Checked)
 		chkAppend.Visible = Not chkUseBCP.Checked
 		chkNativeMode.Visible = chkUseBCP.Checked
 	End Sub
