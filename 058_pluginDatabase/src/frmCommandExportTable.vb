@@ -11,9 +11,13 @@ Partial Class frmCommandExportTable
             ' error is swallowed, so both lists can stay empty, but the dialog still opens.
             Dim HKLM As RegistryKey = Registry.LocalMachine.OpenSubKey("Software")
             If Not HKLM Is Nothing Then
+                Dim keyParent As RegistryKey = HKLM
                 HKLM = HKLM.OpenSubKey("ODBC")
+                keyParent.Close()
                 If Not HKLM Is Nothing Then
+                    keyParent = HKLM
                     HKLM = HKLM.OpenSubKey("ODBC.INI")
+                    keyParent.Close()
                     If Not HKLM Is Nothing Then
                         Dim names() As String = HKLM.GetSubKeyNames()
                         For Each dsnName As String In names
