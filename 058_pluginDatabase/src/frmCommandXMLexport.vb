@@ -13,9 +13,13 @@ Friend Class frmCommandXMLexport
             cmbDSN.Items.Clear()
             Dim local_registrykey As RegistryKey = Registry.LocalMachine.OpenSubKey("Software")
             If local_registrykey IsNot Nothing Then
+                Dim software_key As RegistryKey = local_registrykey
                 local_registrykey = local_registrykey.OpenSubKey("ODBC")
+                software_key.Close()
                 If local_registrykey IsNot Nothing Then
+                    Dim odbc_key As RegistryKey = local_registrykey
                     local_registrykey = local_registrykey.OpenSubKey("ODBC.INI")
+                    odbc_key.Close()
                     If local_registrykey IsNot Nothing Then
                         Dim subkey_names() As String = local_registrykey.GetSubKeyNames()
                         For Each subkey_name As String In subkey_names
@@ -88,9 +92,9 @@ Friend Class frmCommandXMLexport
         txtXMLOutputFile.Text = gData(4)
         If gData(5) <> "" Then
             For Each s As String In cmbOutputConfiguration.Items
-                ' The first item in list order whose text contains the stored ID followed by a
+                ' The first item in list order whose text starts with the stored ID followed by a
                 ' colon is selected. The list is ordered by DatabaseID.
-                If s.Contains(gData(5) & ":") Then
+                If s.StartsWith(gData(5) & ":", StringComparison.Ordinal) Then
                     cmbOutputConfiguration.Text = s
                     ' A saved configuration stays locked until Switch is confirmed.
                     cmbOutputConfiguration.Enabled = False
