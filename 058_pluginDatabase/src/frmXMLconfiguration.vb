@@ -79,7 +79,7 @@ Friend Class frmXMLconfiguration
             Next
 
         Catch ex As Exception
-
+            MessageBox.Show(ex.Message, "LoadFields", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
     End Sub
