@@ -145,8 +145,8 @@ Module modBulkImport
             End If
             myProcess.CancelErrorRead()
 
-            ' Only a positive exit code counts as failure; 0 and negative codes return True.
-            If myProcess.ExitCode > 0 Then
+            ' Any non-zero exit code counts as failure; only 0 returns True.
+            If myProcess.ExitCode <> 0 Then
                 LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
                 Return False
             End If
