@@ -22,7 +22,7 @@ Module modDBcompact
             If Data(2) = "1" Then
                 LogMessage("-- Purging tables older then " & Data(3) & " day(s)...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
-                Dim oCon As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & Data(1))
+                Using oCon As New OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0;User ID=Admin;Data Source=" & Data(1))
                 oCon.Open()
                 Dim oDT As DataTable = oCon.GetOleDbSchemaTable(OleDbSchemaGuid.Tables, Nothing)
 
@@ -47,6 +47,7 @@ Module modDBcompact
                 ' free of open connections.
                 oCon.Close()
                 oCon.Dispose()
+                End Using
             End If
             'purge table(s)
 
