@@ -242,6 +242,8 @@ Module modExportTable
                                         ' Types not listed here, such as int or datetime, get no
                                         ' size suffix.
                                         Select Case lDatabase.dbCONexportODBC.Read()("DATA_TYPE").ToString
+                                            Case "binary" : sSQL &= "(" & ptrmid1 & ")"
+                                            Case "float" : sSQL &= "(" & lDatabase.dbCONexportODBC.Read()("NUMERIC_PRECISION").ToString & ")"
                                             Case "char" : sSQL &= "(" & ptrmid1 & ")"
                                             Case "datetime2" : sSQL &= "(" & lDatabase.dbCONexportODBC.Read()("DATETIME_PRECISION").ToString & ")"
                                             Case "datetimeoffset" : sSQL &= "(" & lDatabase.dbCONexportODBC.Read()("DATETIME_PRECISION").ToString & ")"
@@ -271,6 +273,8 @@ Module modExportTable
                                         If ptrmid1 = "-1" Then ptrmid1 = "MAX"
 
                                         Select Case lDatabase.dbCONexportSQLserver.Read()("DATA_TYPE").ToString
+                                            Case "binary" : sSQL &= "(" & ptrmid1 & ")"
+                                            Case "float" : sSQL &= "(" & lDatabase.dbCONexportSQLserver.Read()("NUMERIC_PRECISION").ToString & ")"
                                             Case "char" : sSQL &= "(" & ptrmid1 & ")"
                                             Case "datetime2" : sSQL &= "(" & lDatabase.dbCONexportSQLserver.Read()("DATETIME_PRECISION").ToString & ")"
                                             Case "datetimeoffset" : sSQL &= "(" & lDatabase.dbCONexportSQLserver.Read()("DATETIME_PRECISION").ToString & ")"
@@ -294,17 +298,22 @@ Module modExportTable
                             End Select
 
 
+                        Else
+                            LogMessage(" -> Error executing query: " & lDatabase.ErrorMessage, LogMessageEnum.eError, True)
                         End If
 
                         ' Each column line ends with "," plus CR LF, so cutting three characters
                         ' removes the last separator: "[Id] [int] NOT NULL,\r\n" ends as "[Id]
-                        ' [int] NOT NULL". With no column rows the cut falls on the "(" and line
-                        ' break of the header instead.
-                        sSQL = sSQL.Substring(0, sSQL.Length - 3) & vbCrLf & vbTab & ");"
-                        ' The target name comes from DataOrg, the unsubstituted field, so a
-                        ' variable name written there is not replaced by its current value.
-                        Save2Variable(DataOrg(23), sSQL)
-                        LogMessage(" • statement exported to variable " & DataOrg(23), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
+                        ' [int] NOT NULL". With no column rows no statement is saved.
+                        If sSQL.EndsWith("(" & vbCrLf) Then
+                            LogMessage(" -> no columns found for table [" & sTableName & "]", LogMessageEnum.eError, True)
+                        Else
+                            sSQL = sSQL.Substring(0, sSQL.Length - 3) & vbCrLf & vbTab & ");"
+                            ' The target name comes from DataOrg, the unsubstituted field, so a
+                            ' variable name written there is not replaced by its current value.
+                            Save2Variable(DataOrg(23), sSQL)
+                            LogMessage(" • statement exported to variable " & DataOrg(23), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
+                        End If
 
                     End If
 
@@ -348,11 +357,11 @@ Module modExportTable
                                         lIndex = New clsIndex
                                         lIndex.Name = lRow("INDEX_NAME").ToString
 
-                                        ' The index is looked up by name alone, and the first row
-                                        ' returned supplies the options. The schema rows are
+                                        ' The index is looked up by name on this table, and the
+                                        ' first row returned supplies the options. The schema rows are
                                         ' already held in lTable, so reusing the connection for
                                         ' this query leaves the loop intact.
-                                        If lDatabase.Query("SELECT * FROM SYS.INDEXES WHERE name='" & lRow("INDEX_NAME").ToString.Replace("'", "''") & "'") Then
+                                        If lDatabase.Query("SELECT * FROM SYS.INDEXES WHERE name='" & lRow("INDEX_NAME").ToString.Replace("'", "''") & "' AND object_id=OBJECT_ID(QUOTENAME(N'" & sTableName.Replace("'", "''") & "'))") Then
                                             If lDatabase.dbCONexportODBC.Read.Read Then
                                                 lIndex.PrimaryKey = CBool(lDatabase.dbCONexportODBC.Read()("is_primary_key"))
                                                 lIndex.Unique = CBool(lDatabase.dbCONexportODBC.Read()("is_unique"))
@@ -430,7 +439,7 @@ Module modExportTable
                                         lIndex = New clsIndex
                                         lIndex.Name = lRow("INDEX_NAME").ToString
 
-                                        If lDatabase.Query("SELECT * FROM SYS.INDEXES WHERE name='" & lRow("INDEX_NAME").ToString.Replace("'", "''") & "'") Then
+                                        If lDatabase.Query("SELECT * FROM SYS.INDEXES WHERE name='" & lRow("INDEX_NAME").ToString.Replace("'", "''") & "' AND object_id=OBJECT_ID(QUOTENAME(N'" & sTableName.Replace("'", "''") & "'))") Then
                                             If lDatabase.dbCONexportSQLserver.Read.Read Then
                                                 lIndex.PrimaryKey = CBool(lDatabase.dbCONexportSQLserver.Read()("is_primary_key"))
                                                 lIndex.Unique = CBool(lDatabase.dbCONexportSQLserver.Read()("is_unique"))
@@ -872,7 +881,9 @@ Module modExportTable
             ' already waited for exit.
             If Not myProcess.HasExited Then
                 myProcess.Kill()
+                myProcess.WaitForExit()
                 LogMessage(">>> ERROR: timeout. Process killed!", LogMessageEnum.eError, True)
+                Return False
             End If
             ' Only a positive exit code returns False; zero and negative codes count as success.
             If myProcess.ExitCode > 0 Then
