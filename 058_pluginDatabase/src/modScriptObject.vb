@@ -100,7 +100,7 @@ Module modScriptObject
               End If
               ' Only these types get a size or precision suffix; every other type is written bare.
               Select Case oDatabaseSQLSERVERexport.Read.Item("DATA_TYPE").ToString
-                Case "char", "nchar", "nvarchar", "varchar", "varbinary"
+                Case "char", "nchar", "nvarchar", "varchar", "varbinary", "binary"
                   tmpText = tmpText & "(" & tmpMaxLength & ")"
                 Case "datetime2", "datetimeoffset", "time"
                   ' Fractional-second digits, for example datetime2(7).
@@ -122,11 +122,15 @@ Module modScriptObject
             Loop
 
             'add end of table
-            tmpText = tmpText.Substring(0, tmpText.Length - 3) & vbNewLine & vbTab & ");"
+            If tmpText.EndsWith("," & vbNewLine) = False Then
+              LogMessage(">>> ERROR: no columns found for table [" & Data(8) & "]", LogMessageEnum.eError, True)
+            Else
+              tmpText = tmpText.Substring(0, tmpText.Length - 3) & vbNewLine & vbTab & ");"
 
-            'save 2 var.
-            Save2Variable(DataOrg(9), tmpText)
-            LogMessage(" " & ChrW(&H2022) & " statement exported to variable " & DataOrg(9), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+              'save 2 var.
+              Save2Variable(DataOrg(9), tmpText)
+              LogMessage(" " & ChrW(&H2022) & " statement exported to variable " & DataOrg(9), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+            End If
 
           Else
             'error...
@@ -158,14 +162,17 @@ Module modScriptObject
 
           'query
           If oDatabaseSQLSERVERexport.Query("sp_helptext '" & Replace(Data(13), "'", "''") & "'") = True Then
-            ' sp_helptext returns the definition as rows in column "text". Each row is trimmed and
-            ' rejoined with a line break, so the original indentation is lost.
+            ' sp_helptext returns the definition as rows in column "text". The rows are joined as
+            ' returned, so the original line breaks and indentation are kept.
+            Dim tmpDefinition As String = ""
             Do While oDatabaseSQLSERVERexport.Read.Read = True
-              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString.Trim & vbNewLine
+              tmpDefinition = tmpDefinition & oDatabaseSQLSERVERexport.Read.Item("text").ToString
             Loop
 
             'remove lastchr
-            tmpText = tmpText.Substring(0, tmpText.Length - 2) & ";"
+            tmpDefinition = tmpDefinition.TrimEnd
+            If Data(15) = "1" Or Data(16) = "1" Then tmpDefinition = "EXEC(N'" & Replace(tmpDefinition, "'", "''") & "')"
+            tmpText = tmpText & tmpDefinition & ";"
 
             'save 2 var.
             Save2Variable(DataOrg(14), tmpText)
@@ -194,11 +201,11 @@ Module modScriptObject
             ' This works like the view branch, with no existence check or DROP, and the same
             ' behaviour on an empty result.
             Do While oDatabaseSQLSERVERexport.Read.Read = True
-              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString.Trim & vbNewLine
+              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString
             Loop
 
             'remove lastchr
-            tmpText = tmpText.Substring(0, tmpText.Length - 2) & ";"
+            tmpText = tmpText.TrimEnd & ";"
 
             'save 2 var.
             Save2Variable(DataOrg(19), tmpText)
@@ -226,11 +233,11 @@ Module modScriptObject
           If oDatabaseSQLSERVERexport.Query("sp_helptext '" & Replace(Data(21), "'", "''") & "'") = True Then
             ' This works like the view branch, with no existence check or DROP.
             Do While oDatabaseSQLSERVERexport.Read.Read = True
-              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString.Trim & vbNewLine
+              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString
             Loop
 
             'remove lastchr
-            tmpText = tmpText.Substring(0, tmpText.Length - 2) & ";"
+            tmpText = tmpText.TrimEnd & ";"
 
             'save 2 var.
             Save2Variable(DataOrg(22), tmpText)
@@ -258,11 +265,11 @@ Module modScriptObject
           If oDatabaseSQLSERVERexport.Query("sp_helptext '" & Replace(Data(24), "'", "''") & "'") = True Then
             ' This works like the view branch, with no existence check or DROP.
             Do While oDatabaseSQLSERVERexport.Read.Read = True
-              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString.Trim & vbNewLine
+              tmpText = tmpText & oDatabaseSQLSERVERexport.Read.Item("text").ToString
             Loop
 
             'remove lastchr
-            tmpText = tmpText.Substring(0, tmpText.Length - 2) & ";"
+            tmpText = tmpText.TrimEnd & ";"
 
             'save 2 var.
             Save2Variable(DataOrg(25), tmpText)
@@ -308,7 +315,7 @@ Module modScriptObject
               oIndex.Name = oRow("INDEX_NAME").ToString
 
               'get data from other SQL
-              If oDatabaseSQLSERVERexport.Query("SELECT * FROM SYS.INDEXES WHERE name='" & Replace(oRow("INDEX_NAME").ToString, "'", "''") & "'") = True Then
+              If oDatabaseSQLSERVERexport.Query("SELECT * FROM SYS.INDEXES WHERE name='" & Replace(oRow("INDEX_NAME").ToString, "'", "''") & "' AND object_id IN (SELECT object_id FROM SYS.OBJECTS WHERE name=N'" & Replace(Data(27), "'", "''") & "')") = True Then
                 If oDatabaseSQLSERVERexport.Read.Read = True Then
                   oIndex.PrimaryKey = CBool(oDatabaseSQLSERVERexport.Read.Item("is_primary_key"))
                   oIndex.Unique = CBool(oDatabaseSQLSERVERexport.Read.Item("is_unique"))
