@@ -14,7 +14,7 @@ Module modXMLexport
             ' Default encoding when not set
             If Data(14) = "" Then Data(14) = "Default"
 
-            If Not Data(6) = "" Then xmlDatabaseID = Integer.Parse(Data(6))
+            If Not Data(6) = "" Then xmlDatabaseID = Integer.Parse(Data(6)) Else xmlDatabaseID = 0
 
             If xmlDatabaseID <= 0 Then
                 LogMessage(">>> ERROR: No valid XML Configuration selected!", LogMessageEnum.eError, True)
@@ -31,6 +31,7 @@ Module modXMLexport
             End If
             If OpenExternal(Data) = False Then
                 LogMessage(">>> ERROR opening external database: " & xmlExternal.ErrorMessage, LogMessageEnum.eError, True)
+                xmlInternal.Close()
                 Exit Sub
             End If
 
@@ -299,7 +300,7 @@ Module modXMLexport
                                     bIsEmpty = True
                                 End If
                                 If bIsEmpty Then Continue For
-                                strFieldvalue &= xmlExternal.dbCONOdbcXML.ReadIndex(intRecordsetnumber)(strFieldname).ToString.Trim
+                                strFieldvalue &= Replace(xmlExternal.dbCONOdbcXML.ReadIndex(intRecordsetnumber)(strFieldname).ToString.Trim, "'", "''")
 
                             Case DatabaseDriver.dbSQLSERVERxml
                                 If IsDBNull(xmlExternal.dbCONSqlserverXML.ReadIndex(intRecordsetnumber)(strFieldname)) Then
@@ -309,7 +310,7 @@ Module modXMLexport
                                     bIsEmpty = True
                                 End If
                                 If bIsEmpty Then Continue For
-                                strFieldvalue &= xmlExternal.dbCONSqlserverXML.ReadIndex(intRecordsetnumber)(strFieldname).ToString.Trim
+                                strFieldvalue &= Replace(xmlExternal.dbCONSqlserverXML.ReadIndex(intRecordsetnumber)(strFieldname).ToString.Trim, "'", "''")
 
                         End Select
                     Else
@@ -442,11 +443,11 @@ Module modXMLexport
                     Select Case xmlInternal.dbDriver
                         Case DatabaseDriver.dbExportODBC
                             If xmlInternal.dbCONexportODBC.Read.Read Then
-                                xmlDatabaseID = CInt(xmlInternal.dbCONexportODBC.Read.Item("DatabaseID"))
+                                xmlDatabaseID = CInt(xmlInternal.dbCONexportODBC.Read.Item("DatabaseID")) + 1
                             End If
                         Case DatabaseDriver.dbExportSQLSERVER
                             If xmlInternal.dbCONexportSQLserver.Read.Read Then
-                                xmlDatabaseID = CInt(xmlInternal.dbCONexportSQLserver.Read.Item("DatabaseID"))
+                                xmlDatabaseID = CInt(xmlInternal.dbCONexportSQLserver.Read.Item("DatabaseID")) + 1
                             End If
                     End Select
                 End If
