@@ -90,7 +90,7 @@ Friend Class frmCommandADdeleteGroup
     ContextPopupMenu(Me).Show(CType(sender, Control), e.Location)
 
   End Sub
-  Private Sub txtPasswordLogon_MouseDown(sender As Object, e As MouseEventArgs) Handles txtPasswordLogon.MouseDown
+  Private Sub picPasswordLogon_MouseDown(sender As Object, e As MouseEventArgs) Handles picPasswordLogon.MouseDown
 
     Me.txtPasswordLogon.Focus()
     ContextPopupMenu(Me).Show(CType(sender, Control), e.Location)
