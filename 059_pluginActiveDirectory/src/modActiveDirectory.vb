@@ -85,6 +85,9 @@ Module modActiveDirectory
 					LogMessage(">>> ERROR[8] in " & gCommandName & ": " & ex.Message & " (server1=" & strPath1 & ", server2=" & strPath2 & ")", LogMessageEnum.eError, True)
 				End If
 				Exit Sub
+			Finally
+				de1.Dispose()
+				de2.Dispose()
 			End Try
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
@@ -258,6 +261,7 @@ e0:
 					pc = New PrincipalContext(ContextType.Domain, lDomainOrg, lDomain2, lADUsername, lADPassword)
 				End If
 				Dim gp As New GroupPrincipal(pc)
+				Try
 				gp.SamAccountName = Data(4)
 				gp.Name = Data(4)
 				gp.Description = Data(7)
@@ -289,6 +293,11 @@ e0:
 				gp.Save()
 				LogMessage(" • group type=" & strType, LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 				LogMessage(" • created group [" & Data(4) & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
+				Finally
+					' Released through IDisposable, which the stand-in classes (stubs/) do not implement.
+					If TypeOf gp Is IDisposable Then DirectCast(gp, IDisposable).Dispose()
+					If TypeOf pc Is IDisposable Then DirectCast(pc, IDisposable).Dispose()
+				End Try
 			Else
 				' An existing group is left unchanged and reported as a warning, not an error.
 				LogMessage(" -> group already exists!", LogMessageEnum.eWarning, True)
@@ -315,7 +324,7 @@ e0:
 
 			modActiveDirectory2012.GetDomainInfo(Data(1), Data(3), Data(4))
 			LogMessage(" • Domain: " & lDomain, LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
-			If (Data(2) <> "") Then
+			If (Data(3) <> "") Then
 				LogMessage(" • Organizational Unit: " & Data(3), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 			End If
 			LogMessage(" • Group: " & Data(4), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
@@ -378,19 +387,27 @@ e0:
 				If (ix = 1) Then
 					LogMessage(" • waiting for user to become available...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 				End If
+				Dim pc As PrincipalContext
 				If (strContainer <> "") Then
 					If (lADUsername = "") Then
-						up = UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, lDomainOrg, strContainer), strIdentity)
+						pc = New PrincipalContext(ContextType.Domain, lDomainOrg, strContainer)
 					Else
-						up = UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, lDomainOrg, strContainer, lADUsername, lADPassword), strIdentity)
+						pc = New PrincipalContext(ContextType.Domain, lDomainOrg, strContainer, lADUsername, lADPassword)
 					End If
 				Else
 					If (lADUsername = "") Then
-						up = UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, lDomainOrg), strIdentity)
+						pc = New PrincipalContext(ContextType.Domain, lDomainOrg)
 					Else
-						up = UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, lDomainOrg, lADUsername, lADPassword), strIdentity)
+						pc = New PrincipalContext(ContextType.Domain, lDomainOrg, lADUsername, lADPassword)
 					End If
 				End If
+				Try
+					up = UserPrincipal.FindByIdentity(pc, strIdentity)
+				Finally
+					If (up Is Nothing) AndAlso (TypeOf pc Is IDisposable) Then
+						DirectCast(pc, IDisposable).Dispose()
+					End If
+				End Try
 				' The pause also runs after a successful lookup, so every call takes at least half
 				' a second.
 				Thread.Sleep(500)
