@@ -14,7 +14,7 @@ Module modActiveDirectory2008
 
     ''' <summary>
     ''' Data(1) is the domain, Data(3) the CN, Data(4) the OU, Data(5) the property list and Data(6)
-    ''' the groups. The contact is created under lDomainLDAP2, which is the OU, or the domain root
+    ''' the groups. The contact is created under lDomain2, which is the OU, or the Users container
     ''' when no OU is given.
     ''' </summary>
     Friend Sub RunADcreateContact(ByVal Data() As String)
@@ -34,9 +34,9 @@ Module modActiveDirectory2008
 
             Try
                 If lADUsername = "" Then
-                    myGC = New DirectoryServices.DirectoryEntry(lDomainLDAP2)
+                    myGC = New DirectoryServices.DirectoryEntry("LDAP://" & lDomain2)
                 Else
-                    myGC = New DirectoryServices.DirectoryEntry(Text.RegularExpressions.Regex.Replace(lDomainLDAP2, "(?i:ldap://(.+))", "LDAP://" & lDomainOrg & "/$1"), lADUsername, lADPassword)
+                    myGC = New DirectoryServices.DirectoryEntry(Text.RegularExpressions.Regex.Replace("LDAP://" & lDomain2, "(?i:ldap://(.+))", "LDAP://" & lDomainOrg & "/$1"), lADUsername, lADPassword)
                 End If
                 ' The constructor does not contact the server. RefreshCache forces the bind now,
                 ' so a bad path or bad credentials land in the "could not bind" catch.
@@ -206,12 +206,13 @@ Module modActiveDirectory2008
                                         End If
                                         grp.RefreshCache()
                                         Try
-                                            ' Any failure of Remove is dropped without a log line;
-                                            ' only a group that cannot be bound is reported.
+                                            ' A failure of Remove is logged here; a group that
+                                            ' cannot be bound is reported below.
                                             grp.Invoke("Remove", New Object() {myGC.Path.ToString})
                                             grp.CommitChanges()
                                             LogMessage(" • contact removed from group [" & strEntry & "," & lDomain & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                                         Catch ex As Exception
+                                            LogMessage(">>> ERROR: could not remove contact from group (" & ex.Message & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Catch ex As Exception
                                         LogMessage(">>> ERROR: group [" & strEntry & "," & lDomain & "] does not exist! (" & ex.Message & ")", LogMessageEnum.eError, True)
@@ -262,9 +263,9 @@ Module modActiveDirectory2008
                     LogMessage(" • Deleting contact [" & Data(3) & "] from domain [" & lDomain & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                     Try
                         If lADUsername = "" Then
-                            myUser = New DirectoryServices.DirectoryEntry(lDomainLDAP2)
+                            myUser = New DirectoryServices.DirectoryEntry("LDAP://" & lDomain2)
                         Else
-                            myUser = New DirectoryServices.DirectoryEntry(Text.RegularExpressions.Regex.Replace(lDomainLDAP2, "(?i:ldap://(.+))", "LDAP://" & lDomainOrg & "/$1"), lADUsername, lADPassword)
+                            myUser = New DirectoryServices.DirectoryEntry(Text.RegularExpressions.Regex.Replace("LDAP://" & lDomain2, "(?i:ldap://(.+))", "LDAP://" & lDomainOrg & "/$1"), lADUsername, lADPassword)
                         End If
                         If Not myUser Is Nothing Then
                             myUser.RefreshCache()
@@ -307,8 +308,8 @@ Module modActiveDirectory2008
         '--- get the domain name
         Try
             ' This is set before anything can fail. If a later step throws, lDomainOrg already
-            ' holds the new value while lDomain and the path fields keep those of the previous
-            ' call.
+            ' holds the new value while lDomain and the path fields are cleared in the catch
+            ' below.
             lDomainOrg = strDomain
 
             Dim myDomain As String = ""
@@ -319,9 +320,9 @@ Module modActiveDirectory2008
                 ' this query will return: "OU=DomainControllers,DC=mydomain,DC=local"
                 myDomain = DSE.Properties("DefaultNamingContext").Value.ToString
                 lDomainOrg = ""
-                Dim strDC() As String = myDomain.Split(CChar("."))
+                Dim strDC() As String = myDomain.Split(CChar(","))
                 For Each strEntry As String In strDC
-                    lDomainOrg &= strEntry & "."
+                    lDomainOrg &= strEntry.Substring(strEntry.IndexOf("=") + 1) & "."
                 Next
                 lDomainOrg = lDomainOrg.Substring(0, lDomainOrg.Length - 1)
             ElseIf strDomain.Contains(".") Then
@@ -352,6 +353,10 @@ Module modActiveDirectory2008
 
         Catch ex As Exception
             If Not ex.Message.Trim = "" Then LogMessage(">>> ERROR in GetDomainInfo: " & ex.Message, LogMessageEnum.eError, True)
+            lDomain = ""
+            lDomain2 = ""
+            lDomainLDAP = ""
+            lDomainLDAP2 = ""
             '-- Invalid domain
         Finally
         End Try
@@ -661,10 +666,9 @@ Module modActiveDirectory2008
                                 '--- use DirectoryEntry:
                                 Dim de As System.DirectoryServices.DirectoryEntry
                                 de = CType(myUser.GetUnderlyingObject(), DirectoryServices.DirectoryEntry)
-                                ' The member path is built, not read. It names the user only when
-                                ' the user's CN equals Data(3) and the user sits directly in
-                                ' lDomain2.
-                                Dim newUser As String = "LDAP://CN=" & Data(3) & "," & lDomain2
+                                ' The member path is read from the user's own entry, so it
+                                ' names the user wherever it sits and whatever its CN.
+                                Dim newUser As String = de.Path
                                 Dim bIsMember As Boolean = False
                                 For Each value As Object In de.Properties("memberOf")
                                     ' memberOf holds full DNs, so the entry plus the domain DN
@@ -691,7 +695,7 @@ Module modActiveDirectory2008
                                             myGrp.CommitChanges()
                                             myGrp.RefreshCache()
                                         Catch ex As Exception
-                                            LogMessage("ERROR: Add user to group: " & ex.Message & " (" & ex.InnerException.Message & ")", LogMessageEnum.eError, True)
+                                            LogMessage("ERROR: Add user to group: " & ex.Message & " (" & If(ex.InnerException Is Nothing, "", ex.InnerException.Message) & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Else
                                         LogMessage("ERROR: Add user to group: group not found!", LogMessageEnum.eError, True)
@@ -723,7 +727,7 @@ Module modActiveDirectory2008
                                 '--- use DirectoryEntry:
                                 Dim de As System.DirectoryServices.DirectoryEntry
                                 de = CType(myUser.GetUnderlyingObject(), DirectoryServices.DirectoryEntry)
-                                Dim newUser As String = "LDAP://CN=" & Data(3) & "," & lDomain2
+                                Dim newUser As String = de.Path
                                 Dim bIsMember As Boolean = False
                                 For Each value As Object In de.Properties("memberOf")
                                     If CType(value, String).ToUpper = (strData(intCtr).ToUpper & "," & lDomain.ToUpper) Then
@@ -746,7 +750,7 @@ Module modActiveDirectory2008
                                             myGrp.CommitChanges()
                                             myGrp.RefreshCache()
                                         Catch ex As Exception
-                                            LogMessage("ERROR: Remove user from group: " & ex.Message & " (" & ex.InnerException.Message & ")", LogMessageEnum.eError, True)
+                                            LogMessage("ERROR: Remove user from group: " & ex.Message & " (" & If(ex.InnerException Is Nothing, "", ex.InnerException.Message) & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Else
                                         LogMessage("ERROR: Remove user from group: group not found!", LogMessageEnum.eError, True)
@@ -848,7 +852,7 @@ Module modActiveDirectory2008
                 If pName.ToUpper = "JPEGPHOTO" Or pName.ToUpper = "THUMBNAILPHOTO" Then
                     If FileExists(pValue) Then
                         LogMessage(" • importing imagefile [" & pValue & "] into property [" & pName & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
-                        Using lImageIn As New IO.FileStream(pValue, System.IO.FileMode.Open)
+                        Using lImageIn As New IO.FileStream(pValue, System.IO.FileMode.Open, System.IO.FileAccess.Read)
                             Using lBinaryImage3 As New IO.BinaryReader(lImageIn)
                                 lBinaryImage3.BaseStream.Seek(0, IO.SeekOrigin.Begin)
                                 Dim lData3(CInt(lBinaryImage3.BaseStream.Length - 1)) As Byte
