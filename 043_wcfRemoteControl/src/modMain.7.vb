@@ -17,10 +17,13 @@ Partial Module modMain
                 frmWEB.intConnectionTimeout = tmpPreset.dbConnectionTimeout
                 frmWEB.intQueryTimeout = tmpPreset.dbQueryTimeout
                 If PresetOpenDatabase(tmpPreset, frmWEB) = True Then
-                    frmWEB.Query("UPDATE WEB_GROUPS SET colName='" & DR(strNewName) & "', colDescription='" & DR(strDescription) & "' WHERE colName='" & DR(strGroup) & "'")
-                    frmWEB.Query("UPDATE WEB_FLOWS SET colGroup='" & DR(strNewName) & "' WHERE colGroup='" & DR(strGroup) & "'")
-                    frmWEB.Query("UPDATE WEB_STEPS SET colGroup='" & DR(strNewName) & "' WHERE colGroup='" & DR(strGroup) & "'")
-                    strReturn = "OK"
+                    If frmWEB.Query("UPDATE WEB_GROUPS SET colName='" & DR(strNewName) & "', colDescription='" & DR(strDescription) & "' WHERE colName='" & DR(strGroup) & "'") AndAlso
+                        frmWEB.Query("UPDATE WEB_FLOWS SET colGroup='" & DR(strNewName) & "' WHERE colGroup='" & DR(strGroup) & "'") AndAlso
+                        frmWEB.Query("UPDATE WEB_STEPS SET colGroup='" & DR(strNewName) & "' WHERE colGroup='" & DR(strGroup) & "'") Then
+                        strReturn = "OK"
+                    Else
+                        strReturn = frmWEB.ErrorMessage
+                    End If
                 Else
                 End If
             Else
@@ -95,10 +98,13 @@ Partial Module modMain
                 frmWEB.intConnectionTimeout = tmpPreset.dbConnectionTimeout
                 frmWEB.intQueryTimeout = tmpPreset.dbQueryTimeout
                 If PresetOpenDatabase(tmpPreset, frmWEB) = True Then
-                    frmWEB.Query("DELETE FROM WEB_STEPS WHERE colGroup='" & DR(strGroup) & "'")
-                    frmWEB.Query("DELETE FROM WEB_FLOWS WHERE colGroup='" & DR(strGroup) & "'")
-                    frmWEB.Query("DELETE FROM WEB_GROUPS WHERE colName='" & DR(strGroup) & "'")
-                    strReturn = "OK"
+                    If frmWEB.Query("DELETE FROM WEB_STEPS WHERE colGroup='" & DR(strGroup) & "'") AndAlso
+                        frmWEB.Query("DELETE FROM WEB_FLOWS WHERE colGroup='" & DR(strGroup) & "'") AndAlso
+                        frmWEB.Query("DELETE FROM WEB_GROUPS WHERE colName='" & DR(strGroup) & "'") Then
+                        strReturn = "OK"
+                    Else
+                        strReturn = frmWEB.ErrorMessage
+                    End If
                 Else
                 End If
             Else
@@ -166,7 +172,6 @@ Partial Module modMain
                         For Each thisRow As DataRow In frmWEB.ReadDataset.Tables.Item(0).Rows
                             lstGroups.Add(If(thisRow.Item("colName").ToString(), ""))
                         Next
-                        Return lstGroups
                     Else
                     End If
                 Else
@@ -201,7 +206,6 @@ Partial Module modMain
                         For Each thisRow As DataRow In frmWEB.ReadDataset.Tables.Item(0).Rows
                             lstFlows.Add(If(thisRow.Item("colName").ToString(), ""))
                         Next
-                        Return lstFlows
                     Else
                     End If
                 Else
