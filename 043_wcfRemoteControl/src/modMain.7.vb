@@ -287,9 +287,12 @@ Partial Module modMain
                 frmWEB.intConnectionTimeout = tmpPreset.dbConnectionTimeout
                 frmWEB.intQueryTimeout = tmpPreset.dbQueryTimeout
                 If PresetOpenDatabase(tmpPreset, frmWEB) = True Then
-                    frmWEB.Query("DELETE FROM WEB_STEPS WHERE colGroup='" & DR(strGroup) & "' AND colFlow='" & DR(strFlow) & "'")
-                    frmWEB.Query("DELETE FROM WEB_FLOWS WHERE colGroup='" & DR(strGroup) & "' AND colName='" & DR(strFlow) & "'")
-                    strReturn = "OK"
+                    If frmWEB.Query("DELETE FROM WEB_STEPS WHERE colGroup='" & DR(strGroup) & "' AND colFlow='" & DR(strFlow) & "'") AndAlso
+                        frmWEB.Query("DELETE FROM WEB_FLOWS WHERE colGroup='" & DR(strGroup) & "' AND colName='" & DR(strFlow) & "'") Then
+                        strReturn = "OK"
+                    Else
+                        strReturn = frmWEB.ErrorMessage
+                    End If
                 Else
                 End If
             Else
