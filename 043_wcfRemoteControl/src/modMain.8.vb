@@ -100,7 +100,9 @@ Partial Module modMain
 	Friend Function GetAdminPassword() As String
 		Try
 			Dim objResult As Object
-			objResult = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AdminPassword")
+			Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager")
+				objResult = regKey.GetValue("AdminPassword")
+			End Using
 			If objResult IsNot Nothing Then
 				Return objResult.ToString
 			End If
@@ -114,7 +116,9 @@ Partial Module modMain
 		Try
 			Dim objResult As Object = Nothing
 			Try
-				objResult = My.Computer.Registry.LocalMachine.OpenSubKey(strKeyName, True).GetValue(strVarName)
+				Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey(strKeyName)
+					objResult = regKey.GetValue(strVarName)
+				End Using
 			Catch : End Try
 			If objResult IsNot Nothing Then
 				Return objResult.ToString
@@ -213,6 +217,7 @@ Partial Module modMain
 			End If
 		Catch ex As Exception
 			LogMessage(">>> ERROR in QueryDatabase:" & ex.Message, LogMessageEnum.eError)
+			lastQueryDatabaseMessage = ex.Message
 		Finally
 			Try
 				lDB.Close()
