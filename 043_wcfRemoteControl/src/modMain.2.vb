@@ -279,7 +279,9 @@ Partial Public Module modMain
             Dim info As New ProductInfo
             Dim strRegistry As Object = Nothing
             Try
-                strRegistry = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & info.Company & "\" & info.ProductNameShort, True).GetValue("RemoteStatusInfoLocal")
+                Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & info.Company & "\" & info.ProductNameShort)
+                    strRegistry = regKey.GetValue("RemoteStatusInfoLocal")
+                End Using
             Catch ex As Exception
 
             End Try

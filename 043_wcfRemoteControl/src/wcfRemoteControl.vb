@@ -68,7 +68,9 @@ Imports System.Windows.Forms
     Public Function CanLogon() As String Implements IwcfRemoteControl.CanLogon
         Dim res As Object = "0"
         Try
-            res = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager", True).GetValue("AccessControl")
+            Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Manager")
+                res = regKey.GetValue("AccessControl")
+            End Using
             If res IsNot Nothing Then
                 res = DecryptString128Bit(res.ToString, GetMachineID)
                 If res.ToString = "AccessControlDisabled" Then
@@ -763,7 +765,9 @@ Imports System.Windows.Forms
                         Dim mRes As String = ""
                         Dim iStatus
                         Try
-                            iStatus = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort, True).GetValue("RemoteStatusInfoLocal")
+                            Using regKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort)
+                                iStatus = regKey.GetValue("RemoteStatusInfoLocal")
+                            End Using
                         Catch ex As Exception
                         End Try
                         If iStatus IsNot Nothing Then mRes = iStatus.ToString & "]#["
