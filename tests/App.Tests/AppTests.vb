@@ -71,6 +71,16 @@ Public Class AppTests
         Assert.Equal({"File:a.txt", "SubDir:alice", "  File:b.csv"}, nodes)
     End Sub
 
+    ' Job: the file manager offers uploads only into the user's own folder, not into another whose name
+    ' merely holds the user's name.
+    <Fact>
+    Public Sub FileManagerOffersUploadsIntoTheUsersOwnFolderOnly()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "fm_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(Path.Combine(folder, "al"))
+        Directory.CreateDirectory(Path.Combine(folder, "alice"))
+        Assert.Equal({"al"}, PageDomain.Create().FileManagerUploadFolders(folder, "al"))
+    End Sub
+
     ' Job: the log viewer shows the end of a daemon log, only the lines of the chosen level, with the
     ' searched text marked; the first line cut by the 40 KB window is dropped.
     <Fact>

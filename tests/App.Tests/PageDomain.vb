@@ -61,4 +61,23 @@ Public Class PageDomain
         Return out.ToArray()
     End Function
 
+    ''' <summary>The sub folders of a folder that the file manager offers the given user to upload into, once selected.</summary>
+    Public Function FileManagerUploadFolders(ByVal folder As String, ByVal userName As String) As String()
+        Dim page As FileManager = NewPage(Of FileManager)("filemanager.aspx", New Hashtable From {{"username", userName}, {"AllowUploads", "1"}})
+        Dim tree As New ComponentArt.Web.UI.TreeView
+        SetField(page, "treeview1", tree)
+        SetField(page, "lblMessage", New UI.WebControls.Label)
+        SetField(page, "PanelUpload", New UI.WebControls.Panel)
+        SetField(page, "ibDownload", New UI.WebControls.ImageButton)
+        SetField(page, "UpdatePanelUpload", New UI.UpdatePanel With {.UpdateMode = UI.UpdatePanelUpdateMode.Conditional})
+        Invoke(page, "PopulateTreeView", New DirectoryInfo(folder), Nothing)
+        Dim out As New List(Of String)
+        For Each node As ComponentArt.Web.UI.TreeViewNode In tree.Nodes
+            If node.Target <> "SubDir" Then Continue For
+            Invoke(page, "treeview1_NodeSelected", tree, New ComponentArt.Web.UI.TreeViewNodeEventArgs(node))
+            If CType(page.GetType().GetProperty("PanelUpload", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), UI.WebControls.Panel).Visible Then out.Add(node.Text)
+        Next
+        Return out.ToArray()
+    End Function
+
 End Class
