@@ -81,6 +81,15 @@ Public Class AppTests
         Assert.Equal({"al"}, PageDomain.Create().FileManagerUploadFolders(folder, "al"))
     End Sub
 
+    ' Job: a download of a file that is gone by the time it is clicked tells the user why.
+    <Fact>
+    Public Sub FileManagerReportsADownloadThatFails()
+        Dim folder As String = Path.Combine(Path.GetTempPath(), "fm_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "a.txt"), "a")
+        Assert.Contains("Failed to download file - Could not find file", PageDomain.Create().FileManagerDownloadOfADeletedFile(folder))
+    End Sub
+
     ' Job: the log viewer shows the end of a daemon log, only the lines of the chosen level, with the
     ' searched text marked; the first line cut by the 40 KB window is dropped.
     <Fact>

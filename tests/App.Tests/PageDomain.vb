@@ -80,4 +80,26 @@ Public Class PageDomain
         Return out.ToArray()
     End Function
 
+    ''' <summary>The file manager's message after the user opens it (behind its licence check) on a folder, selects the
+    ''' folder's file and, the file being deleted meanwhile, clicks download.</summary>
+    Public Function FileManagerDownloadOfADeletedFile(ByVal folder As String) As String
+        Dim page As FileManager = NewPage(Of FileManager)("filemanager.aspx", New Hashtable From {{"DaemonLicense", True}, {"LicenseBuild", 1},
+            {"username", "alice"}, {"password", ""}, {"BaseFolder", folder}, {"AllowDownloads", "1"}})
+        HttpContext.Current.User = New System.Security.Principal.GenericPrincipal(New System.Security.Principal.GenericIdentity("alice"), New String() {})
+        Dim tree As New ComponentArt.Web.UI.TreeView
+        SetField(page, "treeview1", tree)
+        Dim message As New UI.WebControls.Label
+        SetField(page, "lblMessage", message)
+        SetField(page, "PanelUpload", New UI.WebControls.Panel)
+        SetField(page, "ibDownload", New UI.WebControls.ImageButton)
+        SetField(page, "UpdatePanelUpload", New UI.UpdatePanel With {.UpdateMode = UI.UpdatePanelUpdateMode.Conditional})
+        SetField(page, "ajaxFileUpload1", New AjaxControlToolkit.AjaxFileUpload)
+        SetField(page, "lblAllowedFiletypes", New UI.WebControls.Label)
+        page.ProcessRequest(HttpContext.Current)
+        tree.SelectedNode = CType(tree.Nodes(0).ChildNodes(0), ComponentArt.Web.UI.TreeViewNode)
+        File.Delete(tree.SelectedNode.Value)
+        Invoke(page, "ibDownload_Click", Nothing, Nothing)
+        Return message.Text
+    End Function
+
 End Class
