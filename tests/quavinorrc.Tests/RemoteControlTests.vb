@@ -147,6 +147,21 @@ Public Class RemoteControlTests
         Directory.Delete(folder, True)
     End Sub
 
+    ' Job: a search in today's logs of a daemon gives each hit with its block, from its start to its end, as the
+    ' manager shows it; a log line's text is shown as text.
+    <Fact>
+    Public Sub FindInLogsGivesEachHitWithItsBlock()
+        Dim folder As String = Path.Combine(rc.Bin, "Logging", "Daemon07", Date.Now.ToString("yyyy"), Date.Now.ToString("MM"), Date.Now.ToString("dd"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllLines(Path.Combine(folder, "WF001_1.log"), {"[Start.1] first run", "[End.1] first run", "[10:00][2][1] ERROR disk <full>",
+            "[Start.2] second run", "[10:05][2][1] ERROR disk <full>", "[10:06][0][2] cleaned up", "[End.2] second run"}, Encoding.Default)
+
+        Dim html As String = rc.Server.Task(rc.SessionID, "find", "ERROR disk", "7", "0", "01", "")
+        Assert.Contains("<td class='commanderror'>[10:05][2][1] ERROR disk &lt;full&gt;</td>", html)
+        Assert.Contains("<td class='commandok'>[10:06][0][2] cleaned up</td>", html)
+        Directory.Delete(Path.Combine(rc.Bin, "Logging", "Daemon07"), True)
+    End Sub
+
     ''' <summary>A folder holding the given schema.ini, for a TEXT preset.</summary>
     Private Function TextFolder(ByVal schema As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "quavinorrc.Tests", Guid.NewGuid().ToString("N"))
