@@ -355,7 +355,7 @@ Public Class frmSearch
                                         Continue For
                                     End If
                                     If iLine(sLine).Contains("[End.") Then
-                                        sResults.Append("<tr><td class='" & _getclass(iLine(l)) & "'>" & iLine(l) & "</td></tr>")
+                                        sResults.Append("<tr><td class='" & _getclass(iLine(l)) & "'>" & System.Net.WebUtility.HtmlEncode(iLine(l)) & "</td></tr>")
                                         foundStartEnd = True
                                         sResults.Append("<tr><td>&nbsp;</td></tr>")
                                         Exit For
@@ -365,9 +365,9 @@ Public Class frmSearch
                                         Exit For
                                     End If
                                     If iLine(sLine).Contains("[Start.") Then
-                                        sResults.Append("<tr><td class='" & _getclass(iLine(sLine)) & "'>" & iLine(sLine) & "</td></tr>")
+                                        sResults.Append("<tr><td class='" & _getclass(iLine(sLine)) & "'>" & System.Net.WebUtility.HtmlEncode(iLine(sLine)) & "</td></tr>")
                                         For k As Integer = sLine + 1 To l
-                                            sResults.Append("<tr><td class='" & _getclass(iLine(k)) & "'>" & iLine(k) & "</td></tr>")
+                                            sResults.Append("<tr><td class='" & _getclass(iLine(k)) & "'>" & System.Net.WebUtility.HtmlEncode(iLine(k)) & "</td></tr>")
                                         Next
                                         Exit For
                                     End If
@@ -379,7 +379,7 @@ Public Class frmSearch
                                     For k As Integer = l + 1 To iLine.Length - 1
                                         If iLine(k).Contains("[End.") Then
                                             For i As Integer = l + 1 To k
-                                                sResults.Append("<tr><td class='" & _getclass(iLine(i)) & "'>" & iLine(i) & "</td></tr>")
+                                                sResults.Append("<tr><td class='" & _getclass(iLine(i)) & "'>" & System.Net.WebUtility.HtmlEncode(iLine(i)) & "</td></tr>")
                                             Next
                                             Exit For
                                         End If
