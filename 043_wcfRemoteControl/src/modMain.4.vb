@@ -82,7 +82,7 @@ errorhandler:
             ' Written with Encoding.Default, the same encoding GetDecrypted reads with.
             File.WriteAllText(strFilename, newEncrypt(strInfo, GetMachineID()), System.Text.Encoding.Default)
         Catch ex As Exception
-            MessageBox.Show(ex.Message, "EncryptFile", MessageBoxButtons.OK, MessageBoxIcon.Hand)
+            LogMessage(">>> ERROR in EncryptFile: " & ex.Message, LogMessageEnum.eError, False)
         End Try
     End Sub
     ''' <summary>
