@@ -93,10 +93,10 @@ Module modCommon
 
                         'Check for "User Variables first !"
                         If IsLocalUserVar(strMatch) Then    'get local user variable
-                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariables(strMatch), clsVariable).varValue))
+                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariables(strMatch), clsVariable).varValue).Replace("$", "$$"))
                             Continue For
                         ElseIf IsSharedUserVar(strMatch) Then    'get global user variable
-                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariablesShared(strMatch), clsVariable).varValue))
+                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariablesShared(strMatch), clsVariable).varValue).Replace("$", "$$"))
                             Continue For
                         End If
 
@@ -453,7 +453,12 @@ Module modCommon
                 Dim outBuffer As Byte() = New Byte(msgLength - 1) {}
                 ms.Position = 0
                 Using zs As New GZipStream(ms, CompressionMode.Decompress)
-                    zs.Read(outBuffer, 0, outBuffer.Length)
+                    Dim total As Integer = 0
+                    Dim n As Integer
+                    Do
+                        n = zs.Read(outBuffer, total, outBuffer.Length - total)
+                        total += n
+                    Loop While n > 0 AndAlso total < outBuffer.Length
                 End Using
 
                 ' Both directions use Encoding.Default, so a round trip is exact only for text
