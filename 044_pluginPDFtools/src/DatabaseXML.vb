@@ -193,7 +193,7 @@ Class DatabaseXML
             '
             ' Record stop time
             Dim lelapsed As TimeSpan = Now.Subtract(lStartTime)
-            lLastTimeDuration = (lelapsed.Minutes * 60000) + (lelapsed.Seconds * 1000) + lelapsed.Milliseconds
+            lLastTimeDuration = CInt(lelapsed.TotalMilliseconds)
         Catch ex As Exception
             '
             ' ------------------------
@@ -349,9 +349,8 @@ Class DatabaseXML
             '
             ' Record stop time
             Dim lelapsed As TimeSpan = Now.Subtract(lStartTime)
-            ' Milliseconds come from the Minutes, Seconds and Milliseconds parts. Example: 2.25 s
-            ' gives 2000 + 250 = 2250.
-            lLastTimeDuration = (lelapsed.Minutes * 60000) + (lelapsed.Seconds * 1000) + lelapsed.Milliseconds
+            ' Milliseconds come from the total elapsed time. Example: 2.25 s gives 2250.
+            lLastTimeDuration = CInt(lelapsed.TotalMilliseconds)
             '
         Catch ex As Exception
             '
