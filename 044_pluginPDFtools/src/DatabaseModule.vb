@@ -467,9 +467,8 @@ End Class
             dbCon.Open()
 
             Dim dbDuration As TimeSpan = Now.Subtract(dbStartTime)
-            ' Whole milliseconds from the minute, second and millisecond parts of the span; an
-            ' open taking 1 min 2.5 s gives 60000 + 2000 + 500 = 62500.
-            lLastTimeDuration = (dbDuration.Minutes * 60000) + (dbDuration.Seconds * 1000) + dbDuration.Milliseconds
+            ' Whole milliseconds of the span; an open taking 1 min 2.5 s gives 62500.
+            lLastTimeDuration = CInt(dbDuration.TotalMilliseconds)
 
         Catch ex As Exception
             ' The bracketed prefix names the method that failed. ErrorMessage is never cleared, so

@@ -180,9 +180,8 @@ Class DatabaseODBCexport
             dbCon.Open()
             ' Record stop time
             Dim lelapsed As TimeSpan = Now.Subtract(lStartTime)
-            ' Elapsed milliseconds are built from only the Minutes, Seconds and Milliseconds
-            ' parts. Example: 1 min 2.5 s gives 60000 + 2000 + 500 = 62500.
-            lLastTimeDuration = (lelapsed.Minutes * 60000) + (lelapsed.Seconds * 1000) + lelapsed.Milliseconds
+            ' Elapsed milliseconds of the whole span. Example: 1 min 2.5 s gives 62500.
+            lLastTimeDuration = CInt(lelapsed.TotalMilliseconds)
         Catch ex As Exception
             '
             ' ------------------------
@@ -277,7 +276,7 @@ Class DatabaseODBCexport
             lReadOpen = True
             ' Record stop time
             Dim lelapsed As TimeSpan = Now.Subtract(lStartTime)
-            lLastTimeDuration = (lelapsed.Minutes * 60000) + (lelapsed.Seconds * 1000) + lelapsed.Milliseconds
+            lLastTimeDuration = CInt(lelapsed.TotalMilliseconds)
         Catch ex As Exception
             '
             ' ------------------------

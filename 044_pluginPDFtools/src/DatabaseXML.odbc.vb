@@ -151,8 +151,8 @@ Imports System.Text.RegularExpressions
       dbCon.ConnectionTimeout = dbConnectTimeout
       dbCon.Open()
       Dim ts As TimeSpan = Now.Subtract(nTime)
-      ' Only the minutes, seconds and milliseconds parts are summed, so 1 min 2.5 s gives 62500.
-      lLastTimeDuration = ts.Minutes * 60000 + ts.Seconds * 1000 + ts.Milliseconds
+      ' The whole span in milliseconds, so 1 min 2.5 s gives 62500.
+      lLastTimeDuration = CInt(ts.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = ex.Message
       Return False
@@ -212,7 +212,7 @@ Imports System.Text.RegularExpressions
       End If
 
       Dim ts As TimeSpan = Now.Subtract(nTime)
-      lLastTimeDuration = ts.Minutes * 60000 + ts.Seconds * 1000 + ts.Milliseconds
+      lLastTimeDuration = CInt(ts.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = ex.Message
       Return False
@@ -257,7 +257,7 @@ Imports System.Text.RegularExpressions
       End If
 
       Dim ts As TimeSpan = Now.Subtract(nTime)
-      lLastTimeDuration = ts.Minutes * 60000 + ts.Seconds * 1000 + ts.Milliseconds
+      lLastTimeDuration = CInt(ts.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = ex.Message
       Return False

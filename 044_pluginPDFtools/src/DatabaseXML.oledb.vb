@@ -242,9 +242,8 @@ Imports System.Text.RegularExpressions
       End If
 
       Dim ts As TimeSpan = Now.Subtract(nTime)
-      ' Only the minutes, seconds and milliseconds parts are summed, so 2 min 3.004 s gives
-      ' 123004.
-      lLastTimeDuration = ts.Minutes * 60000 + ts.Seconds * 1000 + ts.Milliseconds
+      ' The whole span in milliseconds, so 2 min 3.004 s gives 123004.
+      lLastTimeDuration = CInt(ts.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = ex.Message
       Return False
