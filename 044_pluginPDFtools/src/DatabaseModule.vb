@@ -148,6 +148,7 @@ Imports System.Data.SqlClient
             If lPassword <> "" Then sConnectionString += "PWD=" & lPassword & ";"
             If lDatabase <> "" Then sConnectionString += "DATABASE=" & lDatabase & ";"
 
+            Me.Close()
             dbCon = New OdbcConnection(sConnectionString)
             ' Set on the connection before Open, since the timeout only governs the Open call that
             ' follows.
@@ -463,6 +464,7 @@ End Class
                                      "Password=" & lPassword & ";"
             End If
 
+            Me.Close()
             dbCon = New SqlConnection(sConnectionString)
             dbCon.Open()
 
@@ -717,6 +719,7 @@ End Class
                 "default command timeout=" & dbQueryTimeout.ToString
 
 
+            Me.Close()
             dbCon = New MySqlConnection(sConnectionString)
             dbCon.Open()
         Catch ex As Exception
@@ -893,6 +896,7 @@ End Class
             lReadOpen = False
 
             ' DataSource is the complete OLE DB connection string and is passed through unchanged.
+            Me.Close()
             dbCon = New OleDbConnection(lDataSource)
             dbCon.Open()
         Catch ex As Exception

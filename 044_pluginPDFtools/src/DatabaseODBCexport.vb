@@ -174,6 +174,7 @@ Class DatabaseODBCexport
             If lDatabase <> "" Then
                 conStr = conStr & "DATABASE=" & lDatabase & ";"
             End If
+            Me.Close()
             dbCon = New OdbcConnection(conStr)
             ' The timeout is in seconds and is applied before Open, where it takes effect.
             dbCon.ConnectionTimeout = dbConnectTimeout

@@ -125,8 +125,8 @@ Class DatabaseORACLE
             ' Both reader flags are reset because the new connection has no reader yet.
             lReadOpen = False
             lReadOpen2 = False
-            ' Each call replaces dbCon, so Close reaches only the latest connection. Connection
-            ' Timeout is in seconds.
+            ' Each call first closes the connection it replaces. Connection Timeout is in seconds.
+            Me.Close()
             dbCon = New Oracle.DataAccess.Client.OracleConnection("Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString() & ";")
             dbCon.Open()
         Catch ex As Exception

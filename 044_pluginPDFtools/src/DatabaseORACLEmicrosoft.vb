@@ -119,13 +119,13 @@ Class DatabaseORACLEmicrosoft
     Public Function Open() As Boolean
         Try
             lReadOpen = False
-            ' Each call replaces dbCon, so Close reaches only the latest connection. Connection
-            ' Timeout is in seconds.
+            ' Each call first closes the connection it replaces. Connection Timeout is in seconds.
+            Me.Close()
             dbCon = New OleDbConnection("Provider=msdaora;Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
             dbCon.Open()
         Catch ex As Exception
             lErrorMessage = ex.Message
-            ' On failure lOpen keeps its previous value. The message stays in ErrorMessage until a
+            ' On failure lOpen is False. The message stays in ErrorMessage until a
             ' later failure overwrites it; success never clears it.
             Return False
         End Try

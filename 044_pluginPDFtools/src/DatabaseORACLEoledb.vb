@@ -142,8 +142,8 @@ Class DatabaseORACLEoledb
             dbCon.Open()
         Catch ex As Exception
             lErrorMessage = ex.Message
-            ' On failure lOpen keeps its previous value, and the message stays until a later
-            ' failure overwrites it.
+            ' On failure lOpen is False, and the message stays until a later failure overwrites it.
+            lOpen = False
             Return False
         End Try
 

@@ -125,7 +125,7 @@ Imports System.Text.RegularExpressions
 #Region "Open/close connection"
   ''' <summary>
   ''' Builds a DSN connection string and adds UID, PWD and DATABASE only when they are non-empty.
-  ''' isOpen becomes True only after the connection opens, and a failure leaves it unchanged.
+  ''' isOpen becomes True only after the connection opens, and a failure leaves it False.
   ''' </summary>
   Public Function Open() As Boolean
     Try
@@ -147,6 +147,7 @@ Imports System.Text.RegularExpressions
         sConnectionString = sConnectionString & "DATABASE=" & lDatabase & ";"
       End If
 
+      Me.Close()
       dbCon = New Odbc.OdbcConnection(sConnectionString)
       dbCon.ConnectionTimeout = dbConnectTimeout
       dbCon.Open()

@@ -146,6 +146,7 @@ Imports System.Text.RegularExpressions
         sConnectionString = sConnectionString & "User ID=" & lUsername & ";Password=" & lPassword & ";"
       End If
 
+      Me.Close()
       dbCon = New OleDbConnection(sConnectionString)
       dbCon.Open()
     Catch ex As Exception
@@ -153,7 +154,7 @@ Imports System.Text.RegularExpressions
       Return False
     End Try
 
-    ' isOpen is set only after the connection opens, and a failure leaves it as it was.
+    ' isOpen is set only after the connection opens. A failure once the old connection is closed leaves it False.
     lOpen = True
     Return True
   End Function
