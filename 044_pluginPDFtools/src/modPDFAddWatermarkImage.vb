@@ -20,7 +20,7 @@ Module modPDFAddWatermarkImage
             Dim imageID As Integer = objGdPictureImaging.CreateGdPictureImageFromFile(Data(3))
 
             Using objGdPicturePDF As New GdPicturePDF
-                objGdPicturePDF.LoadFromFile(Data(1), False)
+                If objGdPicturePDF.LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & objGdPicturePDF.GetStat.ToString)
 
                 ' The size is read once and applied to every page, so pages of a different size
                 ' get the same placement.

@@ -32,7 +32,7 @@ Module modPDFAddWatermarkText
 
             '--- Set the watermark on the source file
             Using objGdPicturePDF As New GdPicturePDF
-                objGdPicturePDF.LoadFromFile(Data(1), False)
+                If objGdPicturePDF.LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & objGdPicturePDF.GetStat.ToString)
 
                 objGdPicturePDF.SetMeasurementUnit(PdfMeasurementUnit.PdfMeasurementUnitCentimeter)
                 Dim w As Single = objGdPicturePDF.GetPageWidth

@@ -68,7 +68,8 @@ Module modPDFExtractText
                     Dim bFirstImage As Boolean = True
                     Using _GdPDF As New GdPicture14.GdPicturePDF
                         With _GdPDF
-                            .LoadFromFile(Data(1), False)
+                            Dim loadStatus As GdPictureStatus = .LoadFromFile(Data(1), False)
+                            If loadStatus <> GdPictureStatus.OK Then Throw New IOException("unable to load PDF file [" & Data(1) & "] (" & loadStatus.ToString & ")")
 
                             ' The password is applied after the file is loaded.
                             If Data(10) <> "" Then

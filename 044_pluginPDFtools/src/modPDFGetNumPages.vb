@@ -23,7 +23,7 @@ Module modPDFGetNumPages
 
             Using _GdPDF As New GdPicture14.GdPicturePDF
                 With _GdPDF
-                    .LoadFromFile(Data(1), False)
+                    If .LoadFromFile(Data(1), False) <> GdPicture14.GdPictureStatus.OK Then Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & .GetStat.ToString)
 
                     LogMessage(" • document contains [" & .GetPageCount.ToString & "] pages", eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
