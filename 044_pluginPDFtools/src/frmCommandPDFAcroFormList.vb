@@ -52,7 +52,7 @@ Public Class frmCommandPDFAcroFormList
 
             ' A path containing "<" is not used to seed the dialog, since Path.GetDirectoryName
             ' throws on invalid path characters in .NET Framework.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else

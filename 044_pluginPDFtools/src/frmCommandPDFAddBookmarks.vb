@@ -67,7 +67,7 @@ Friend Class frmCommandPDFAddBookmarks
             .Filter = "PDF files|*.pdf|All files|*.*"
 
             ' Text containing "<" is not split as a path; the dialog then opens with no file name.
-            If (txtSourcefile.Text <> "") And Not (txtSourcefile.Text.Contains("<")) Then
+            If (txtSourcefile.Text <> "") And (txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -84,7 +84,7 @@ Friend Class frmCommandPDFAddBookmarks
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
 
-            If (txtOutput.Text <> "") And Not (txtOutput.Text.Contains("<")) Then
+            If (txtOutput.Text <> "") And (txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else

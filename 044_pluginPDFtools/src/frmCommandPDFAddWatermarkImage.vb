@@ -62,7 +62,7 @@ Friend Class frmCommandPDFAddWatermarkImage
             ' Paths holding "<" are not split into folder and name, since Path.GetDirectoryName
             ' rejects that character on .NET Framework. VB's And evaluates both sides, which is
             ' harmless here.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -79,7 +79,7 @@ Friend Class frmCommandPDFAddWatermarkImage
         With SaveFileDialog1
             'Set Filter for outputfile
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else
@@ -97,7 +97,7 @@ Friend Class frmCommandPDFAddWatermarkImage
         With OpenFileDialog1
             'Set Filter for watermark image
             .Filter = "All files|*.*"
-            If txtWatermarkImage.Text <> "" And Not txtWatermarkImage.Text.Contains("<") Then
+            If txtWatermarkImage.Text <> "" And txtWatermarkImage.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtWatermarkImage.Text)
                 .FileName = IO.Path.GetFileName(txtWatermarkImage.Text)
             Else

@@ -114,7 +114,7 @@ Friend Class frmCommandPDFAddWatermarkText
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' A path containing "<" is kept out of the Path calls, which throw ArgumentException
             ' on that character in .NET Framework.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -129,7 +129,7 @@ Friend Class frmCommandPDFAddWatermarkText
     Private Sub cmdBrowseOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseOutput.Click
         With Me.SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutput.Text)
             Else

@@ -77,7 +77,7 @@ Partial Friend Class frmCommandPDFCompareFiles
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is not used to seed the dialog, because the .NET Framework path
             ' methods reject "<" as an invalid path character.
-            If txtSourcefile1.Text <> "" And txtSourcefile1.Text.Contains("<") = False Then
+            If txtSourcefile1.Text <> "" And txtSourcefile1.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile1.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile1.Text)
             Else
@@ -95,7 +95,7 @@ Partial Friend Class frmCommandPDFCompareFiles
     Private Sub cmdBrowseSource2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowseSource2.Click
         With OpenFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtSourcefile2.Text <> "" And txtSourcefile2.Text.Contains("<") = False Then
+            If txtSourcefile2.Text <> "" And txtSourcefile2.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile2.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile2.Text)
             Else
@@ -111,7 +111,7 @@ Partial Friend Class frmCommandPDFCompareFiles
     Private Sub cmdBrowseOutput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "Text files|*.txt|All files|*.*"
-            If txtOutput.Text <> "" And txtOutput.Text.Contains("<") = False Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else

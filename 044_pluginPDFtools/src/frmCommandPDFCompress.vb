@@ -171,7 +171,7 @@ Friend Class frmCommandPDFCompress
             ' Text containing "<" would make the Path methods throw on .NET Framework, so it is
             ' not used to seed the dialog. And evaluates both sides, which is harmless here
             ' because Contains on "" returns False.
-            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.Contains("<") = False Then
+            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtSourcefile.Text)
                 .FileName = Path.GetFileName(Me.txtSourcefile.Text)
             Else
@@ -189,7 +189,7 @@ Friend Class frmCommandPDFCompress
         With Me.SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' This uses the same "<" guard as the source browse.
-            If Me.txtOutput.Text <> "" And Me.txtOutput.Text.Contains("<") = False Then
+            If Me.txtOutput.Text <> "" And Me.txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtOutput.Text)
                 .FileName = Path.GetFileName(Me.txtOutput.Text)
             Else

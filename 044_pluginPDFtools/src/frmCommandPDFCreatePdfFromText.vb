@@ -147,7 +147,7 @@ Friend Class frmCommandPDFCreatePdfFromText
             .Filter = "PDF files|*.pdf|All files|*.*"
 
             ' Initialize with the current file name and directory.
-            If txtOutputfile.Text <> "" And Not txtOutputfile.Text.Contains("<") Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = Path.GetFileName(txtOutputfile.Text)
             Else
@@ -194,7 +194,7 @@ Friend Class frmCommandPDFCreatePdfFromText
             .Filter = "Text files|*.txt|All files|*.*"
 
             ' Initialize with the current file name and directory.
-            If txtSourceFile.Text <> "" And Not txtSourceFile.Text.Contains("<") Then
+            If txtSourceFile.Text <> "" And txtSourceFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourceFile.Text)
                 .FileName = Path.GetFileName(txtSourceFile.Text)
             Else

@@ -135,7 +135,7 @@ Friend Class frmCommandPDFCropPage
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is not a real path, and Path.GetDirectoryName would throw on it
             ' under .NET Framework, so the dialog starts with no file name instead.
-            If Me.txtSourcefile.Text <> "" And Not Me.txtSourcefile.Text.Contains("<") Then
+            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtSourcefile.Text)
             Else
@@ -154,7 +154,7 @@ Friend Class frmCommandPDFCropPage
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Same rule as the source browser: text containing "<" is not passed to the Path
             ' methods.
-            If Me.txtOutput.Text <> "" And Not Me.txtOutput.Text.Contains("<") Then
+            If Me.txtOutput.Text <> "" And Me.txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtOutput.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtOutput.Text)
             Else

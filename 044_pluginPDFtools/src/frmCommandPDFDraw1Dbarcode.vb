@@ -209,7 +209,7 @@ Friend Class frmCommandPDFDraw1Dbarcode
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is not treated as a path, so no start folder or file name is
             ' taken from it.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -227,7 +227,7 @@ Friend Class frmCommandPDFDraw1Dbarcode
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is not treated as a path, so no start folder or file name is
             ' taken from it.
-            If txtOutput.Text <> "" And txtOutput.Text.Contains("<") = False Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else

@@ -234,7 +234,7 @@ Friend Class frmCommandPDFDraw2Dbarcode
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' A path containing "<" is not passed to the Path methods, which reject that
             ' character. The dialog then opens with an empty file name.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else
@@ -251,7 +251,7 @@ Friend Class frmCommandPDFDraw2Dbarcode
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Same rule as the source browse: text containing "<" is not split into folder and
             ' file name.
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutput.Text)
                 .FileName = Path.GetFileName(txtOutput.Text)
             Else

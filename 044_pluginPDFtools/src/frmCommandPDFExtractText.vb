@@ -162,7 +162,7 @@ Friend Class frmCommandPDFExtractText
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is a variable reference, not a real path. GetDirectoryName would
             ' throw on that character under .NET Framework.
-            If (txtSourcefile1.Text <> "" And txtSourcefile1.Text.Contains("<") = False) Then
+            If (txtSourcefile1.Text <> "" And txtSourcefile1.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = GetDirectoryName(txtSourcefile1.Text)
                 .FileName = GetFileName(txtSourcefile1.Text)
             Else
@@ -176,7 +176,7 @@ Friend Class frmCommandPDFExtractText
     Private Sub cmdBrowseOutput_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "Text files|*.txt|All files|*.*"
-            If (txtOutput.Text <> "" And txtOutput.Text.Contains("<") = False) Then
+            If (txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = GetDirectoryName(txtOutput.Text)
                 .FileName = GetFileName(txtOutput.Text)
             Else

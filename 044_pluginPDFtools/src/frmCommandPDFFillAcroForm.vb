@@ -94,7 +94,7 @@ Partial Friend Class frmCommandPDFFillAcroForm
 
             ' The path is only used to seed the dialog when it has no "<". On .NET Framework,
             ' GetDirectoryName throws on that character.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -111,7 +111,7 @@ Partial Friend Class frmCommandPDFFillAcroForm
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
 
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else
@@ -140,7 +140,7 @@ Partial Friend Class frmCommandPDFFillAcroForm
                 With OpenFileDialog1
                     .Filter = "PDF files|*.pdf|All files|*.*"
 
-                    If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+                    If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                         .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                         .FileName = IO.Path.GetFileName(txtSourcefile.Text)
                     Else

@@ -79,7 +79,7 @@ Friend Class frmCommandPDFGetNumPages
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' A source containing "<" is a placeholder variable, not a path, so it is not split
             ' into directory and file name to seed the dialog.
-            If txtSourcefile1.Text <> "" And Not txtSourcefile1.Text.Contains("<") Then
+            If txtSourcefile1.Text <> "" And txtSourcefile1.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile1.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile1.Text)
             Else

@@ -58,7 +58,7 @@ Friend Class frmCommandPDFHtmlToPDF
 
             ' Text containing "<" is not split into folder and name, since Path.GetDirectoryName
             ' rejects that character and would throw.
-            If Me.txtSourcefile.Text <> "" And Not Me.txtSourcefile.Text.Contains("<") Then
+            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtSourcefile.Text)
             Else
@@ -92,7 +92,7 @@ Friend Class frmCommandPDFHtmlToPDF
         With Me.OpenFileDialog1
             .Filter = "HTML files|*.html;*.htm|All files|*.*"
 
-            If Me.txtURL.Text <> "" And Not Me.txtURL.Text.Contains("<") Then
+            If Me.txtURL.Text <> "" And Me.txtURL.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtURL.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtURL.Text)
             Else

@@ -55,7 +55,7 @@ Friend Class frmCommandPDFMergeFiles
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Path.GetDirectoryName throws on "<" under .NET Framework, so such text opens the
             ' dialog with no preset path or name.
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutput.Text)
             Else

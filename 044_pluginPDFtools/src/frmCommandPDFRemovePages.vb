@@ -66,7 +66,7 @@ Class frmCommandPDFRemovePages
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' A value containing "<" is not passed to Path, which rejects that character as
             ' invalid in a path.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else
@@ -85,7 +85,7 @@ Class frmCommandPDFRemovePages
         ' Browse for pdf file
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutput.Text)
                 .FileName = Path.GetFileName(txtOutput.Text)
             Else

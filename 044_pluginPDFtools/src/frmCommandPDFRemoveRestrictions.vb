@@ -50,7 +50,7 @@ Friend Class frmCommandPDFRemoveRestrictions
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Values containing "<" are not plain paths, and Path.GetDirectoryName throws on such
             ' characters, so the dialog starts without a preset file.
-            If (txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<")) Then
+            If (txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else

@@ -15,7 +15,7 @@ Friend Class frmCommandPDFReverse
 
             ' Placeholder values from the pin menu contain "<", which the Path calls reject on
             ' this framework, so only real paths seed the dialog's folder and name.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else
@@ -33,7 +33,7 @@ Friend Class frmCommandPDFReverse
             .Filter = "PDF files|*.pdf|All files|*.*"
 
             ' Same rule as the source browser: placeholders are not split into folder and name.
-            If txtOutput.Text <> "" And txtOutput.Text.Contains("<") = False Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutput.Text)
                 .FileName = Path.GetFileName(txtOutput.Text)
             Else

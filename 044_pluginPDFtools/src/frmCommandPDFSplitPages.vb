@@ -44,7 +44,7 @@ Friend Class frmCommandPDFSplitPages
             .Filter = "PDF files|*.pdf|All files|*.*"
             ' Text containing "<" is not handed to the Path methods, which reject that character,
             ' so the dialog opens without a preset folder.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -59,7 +59,7 @@ Friend Class frmCommandPDFSplitPages
     Private Sub cmdBrowseOutput_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else

@@ -412,7 +412,7 @@ Partial Class frmCommandPDFpublish
             ' Text containing "<" is not passed to Path.GetDirectoryName, because .NET Framework
             ' rejects "<" as an invalid path character and would throw. Such text opens the dialog
             ' without a preselected file.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else
@@ -442,7 +442,7 @@ Partial Class frmCommandPDFpublish
     Private Sub cmdBrowseExecutable_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseExecutable.Click
         With OpenFileDialog1
             .Filter = "Executables|*.exe|All files|*.*"
-            If txtExecutable.Text <> "" And Not txtExecutable.Text.Contains("<") Then
+            If txtExecutable.Text <> "" And txtExecutable.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtExecutable.Text)
                 .FileName = Path.GetFileName(txtExecutable.Text)
             Else
@@ -553,7 +553,7 @@ Partial Class frmCommandPDFpublish
         With OpenFileDialog1
             ' No file type is imposed for the logo; any file can be picked.
             .Filter = "All files|*.*"
-            If txtBrandingLogo.Text <> "" And Not txtBrandingLogo.Text.Contains("<") Then
+            If txtBrandingLogo.Text <> "" And txtBrandingLogo.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtBrandingLogo.Text)
                 .FileName = Path.GetFileName(txtBrandingLogo.Text)
             Else
@@ -588,7 +588,7 @@ Partial Class frmCommandPDFpublish
     Private Sub cmdBrowseIni_Click(sender As Object, e As EventArgs) Handles cmdBrowseIni.Click
         With OpenFileDialog1
             .Filter = "Configuration|*.ini|All files|*.*"
-            If txtIni.Text <> "" And Not txtIni.Text.Contains("<") Then
+            If txtIni.Text <> "" And txtIni.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtIni.Text)
                 .FileName = Path.GetFileName(txtIni.Text)
             Else
