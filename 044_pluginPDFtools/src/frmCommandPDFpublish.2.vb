@@ -174,8 +174,12 @@ Partial Friend Class frmCommandPDFpublish
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 ' Base64 keeps every byte. Every 3 input bytes become 4 characters, so a 300-byte
                 ' file gives 400 characters before CommonZip.
-                File.WriteAllText("c:\binary.txt", CommonZip(Convert.ToBase64String(System.IO.File.ReadAllBytes(.FileName))))
-                MessageBox.Show("Data saved to c:\binary.txt")
+                Try
+                    File.WriteAllText("c:\binary.txt", CommonZip(Convert.ToBase64String(System.IO.File.ReadAllBytes(.FileName))))
+                    MessageBox.Show("Data saved to c:\binary.txt")
+                Catch ex As UnauthorizedAccessException
+                    MessageBox.Show(ex.Message)
+                End Try
             End If
         End With
     End Sub
