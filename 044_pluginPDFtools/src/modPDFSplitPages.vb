@@ -63,13 +63,13 @@ Module modPDFSplitPages
                 ' Files are named from Data(2). Single-page and multi-page ranges fall back to
                 ' Data(1)'s folder and name when Data(2) is empty.
                 If (myPages(i).beginPageNumber = myPages(i).endPageNumber) AndAlso Data(2) <> "" Then
-                    myPages(i).fileName = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf"
+                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf")
                 ElseIf (myPages(i).beginPageNumber = myPages(i).endPageNumber) Then
-                    myPages(i).fileName = Path.GetDirectoryName(Data(1)) & "\" & Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf"
+                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(1)), Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf")
                 ElseIf Data(2) <> "" Then
-                    myPages(i).fileName = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf"
+                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf")
                 Else
-                    myPages(i).fileName = Path.GetDirectoryName(Data(1)) & "\" & Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf"
+                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(1)), Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf")
                 End If
                 iOutput += 1
             Next
