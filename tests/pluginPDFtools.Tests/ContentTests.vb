@@ -57,6 +57,20 @@ Public Class ContentTests
     End Sub
 
     <Fact>
+    Public Sub ExtractTextOpensAPasswordProtectedFileWithItsPassword()
+        Dim dir As String = NewDir("text-password")
+        Dim locked = PdfSharp.Pdf.IO.PdfReader.Open(MakePdf(Path.Combine(dir, "a.pdf"), {"One", "Two"}), PdfSharp.Pdf.IO.PdfDocumentOpenMode.Modify)
+        locked.SecuritySettings.UserPassword = "secret"
+        locked.Save(Path.Combine(dir, "locked.pdf"))
+        Dim source As String = Path.Combine(dir, "locked.pdf")
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_ExtractText")
+            modPDFExtractText.RunPDFExtractText(Data(source, "0", "0", "1", "", "0", "", "0", "", "secret"), Data(source, "0", "0", "1", "<Text>", "0", "", "0", "", "secret"))
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("One" & vbCrLf & "Two" & vbCrLf, Variable(plugin, "Text").Replace(vbLf, vbCrLf).Replace(vbCr & vbCr, vbCr))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExtractTextWithOcrReadsTheRenderedPage()
         Dim dir As String = NewDir("ocr")
         Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"INVOICE"})

@@ -31,6 +31,29 @@ Public Class PageTests
     End Sub
 
     <Fact>
+    Public Sub GetNumPagesOfAFileThatDoesNotLoadIsAnError()
+        Dim dir As String = NewDir("numpages-missing")
+        Dim source As String = Path.Combine(dir, "none.pdf")
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_GetNumPages")
+            modPDFGetNumPages.RunPDFGetNumPages(Data(source, ""), Data(source, "<Pages>"))
+            Assert.True(plugin.RunError)
+            Assert.Contains("FileNotFound", ErrorMessage(plugin))
+            Assert.Empty(plugin.UpdatedVariables.Rows)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ExtractPagesOfAPageBeyondTheLastIsAnError()
+        Dim dir As String = NewDir("extract-beyond")
+        Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One", "Two", "Three"})
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_ExtractPages")
+            modPDFExtractPages.RunPDFExtractPages(Data(source, Path.Combine(dir, "page.pdf"), "5"), Nothing)
+            Assert.True(plugin.RunError)
+            Assert.False(File.Exists(Path.Combine(dir, "page_5.pdf")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SplitPagesWritesFilesOfNPages()
         Dim dir As String = NewDir("split")
         Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One", "Two", "Three", "Four", "Five"})
@@ -40,6 +63,18 @@ Public Class PageTests
             Assert.Equal({"One", "Two"}, PageTexts(Path.Combine(dir, "part_1-2.pdf")))
             Assert.Equal({"Three", "Four"}, PageTexts(Path.Combine(dir, "part_3-4.pdf")))
             Assert.Equal({"Five"}, PageTexts(Path.Combine(dir, "part_5.pdf")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SplitPagesWithoutAnOutputPathWritesOnePageFilesBesideTheSource()
+        Dim dir As String = NewDir("split-nooutput")
+        Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One", "Two"})
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_SplitPages")
+            modPDFSplitPages.RunPDFSplitPages(Data(source, "", ""), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal({"One"}, PageTexts(Path.Combine(dir, "a_1.pdf")))
+            Assert.Equal({"Two"}, PageTexts(Path.Combine(dir, "a_2.pdf")))
         End Using
     End Sub
 
@@ -147,6 +182,18 @@ Public Class PageTests
             modPDFCreatePdfFromText.RunPDFCreatePdfFromText(Data(Path.Combine(dir, "u.pdf"), "A6", "PORTRAIT", "Alpha", "TEXT", "", "Helvetica", "12", "60"), Nothing)
             Assert.Contains("Area too small", ErrorMessage(plugin))
             Assert.False(File.Exists(Path.Combine(dir, "u.pdf")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CompareFilesWithAFileThatDoesNotLoadIsAnError()
+        Dim dir As String = NewDir("compare-missing")
+        Dim a As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One", "Two"})
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_CompareFiles")
+            modPDFCompareFiles.RunPDFCompareFiles(Data(a, Path.Combine(dir, "none.pdf"), Path.Combine(dir, "diff.txt"), "0", "0"), Nothing)
+            Assert.True(plugin.RunError)
+            Assert.Contains("none.pdf", ErrorMessage(plugin))
+            Assert.False(File.Exists(Path.Combine(dir, "diff.txt")))
         End Using
     End Sub
 
