@@ -145,6 +145,7 @@ Friend Class DatabaseODBC
         End Try
         ' The flag is cleared whether or not the commit succeeded.
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Public Sub RollbackTransaction()
@@ -155,6 +156,7 @@ Friend Class DatabaseODBC
             lErrorMessage = ex.Message
         End Try
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Public Function Open() As Boolean
@@ -304,11 +306,12 @@ Friend Class DatabaseODBC
                                       ByVal colValue() As String, _
                                       ByVal colDirection() As String, _
                                       ByVal colVariable() As String) As Boolean
+        Dim dbCmd As Odbc.OdbcCommand = Nothing
         Try
             lLastTimeDuration = 0
             Dim dbTime As Date = Now
 
-            Dim dbCmd As New Odbc.OdbcCommand(colSPname, dbCon)
+            dbCmd = New Odbc.OdbcCommand(colSPname, dbCon)
             dbCmd.CommandType = CommandType.StoredProcedure
             dbCmd.CommandTimeout = dbQueryTimeout
             dbCmd.Transaction = dbTrans
@@ -368,6 +371,7 @@ Friend Class DatabaseODBC
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not dbCmd Is Nothing Then dbCmd.Dispose()
         End Try
         Return True
     End Function
