@@ -162,8 +162,8 @@ Imports System.Globalization.CultureInfo
 
 
     ''' <summary>
-    ''' lTransaction is cleared even when Commit throws. dbTrans is only cleared on success, so
-    ''' later queries keep attaching it.
+    ''' lTransaction and dbTrans are cleared even when Commit throws, so later queries do not
+    ''' attach it.
     ''' </summary>
     Public Sub CommitTransaction()
         Try
@@ -172,6 +172,7 @@ Imports System.Globalization.CultureInfo
 
         Catch ex As Exception
             lErrorMessage = ex.Message
+            dbTrans = Nothing
         End Try
 
         lTransaction = False
@@ -185,6 +186,7 @@ Imports System.Globalization.CultureInfo
 
         Catch ex As Exception
             lErrorMessage = ex.Message
+            dbTrans = Nothing
         End Try
 
         lTransaction = False
@@ -205,9 +207,12 @@ Imports System.Globalization.CultureInfo
 
                 'Create a connection string
                 dbConnString = "Provider=msdaora;Connection Timeout=" + dbConnectTimeout.ToString + ";"
-                ' Values are concatenated verbatim, so a ';' inside any of them changes how the
-                ' string is parsed.
-                dbConnString &= "Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";"
+                ' Values are added through the builder, which quotes any that need it.
+                Dim csb As New OleDbConnectionStringBuilder(dbConnString)
+                csb("Data Source") = lDataSource
+                csb("User ID") = lUsername
+                csb("Password") = lPassword
+                dbConnString = csb.ConnectionString
                 'Open connection
                 dbCon = New OleDb.OleDbConnection(dbConnString)
 
@@ -287,13 +292,14 @@ Imports System.Globalization.CultureInfo
                 ' With a pending transaction on the connection, OLE DB rejects commands that have
                 ' no Transaction set.
                 dbDataAdapter.SelectCommand.Transaction = dbTrans
-                ' Fill returns the number of rows added to the dataset.
-                lAffectedRecords = dbDataAdapter.Fill(dbDataset)
-                If dbDataset.Tables.Count > 0 Then
-                    ' This gives the table the same name as the non-transaction path, so callers
-                    ' can find it either way.
-                    dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-                End If
+                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
+                ' read.
+                Dim trTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+                dbReader = dbDataAdapter.SelectCommand.ExecuteReader()
+                lAffectedRecords = dbReader.RecordsAffected
+                trTable.Load(dbReader)
+                If trTable.Rows.Count > lAffectedRecords Then lAffectedRecords = trTable.Rows.Count
+                dbDataset.Tables.Add(trTable)
             End If
 
             If lAffectedRecords < 0 Then lAffectedRecords = 0
@@ -355,7 +361,7 @@ Imports System.Globalization.CultureInfo
             ' The OLE DB provider binds parameters by position, so the arrays must follow the
             ' procedure's declared parameter order. All arrays are parallel and indexed by
             ' colName.
-            Dim dbCommand As New OleDbCommand(colSPname, dbCon)
+            Using dbCommand As New OleDbCommand(colSPname, dbCon)
 
             dbCommand.CommandType = CommandType.StoredProcedure
             dbCommand.CommandTimeout = dbQueryTimeout
@@ -421,6 +427,7 @@ Imports System.Globalization.CultureInfo
                     SetUserVar(colVariable(i), Convert.ToString(dbCommand.Parameters(colName(i)).Value))
                 End If
             Next
+            End Using
 
         Catch ex As Exception
 
