@@ -132,6 +132,7 @@ Imports System.Data.OleDb
 		End Try
 		' lTransaction is cleared even when Commit fails.
 		lTransaction = False
+		dbTrans = Nothing
 	End Sub
 	Public Sub RollbackTransaction()
 		Try
@@ -141,6 +142,7 @@ Imports System.Data.OleDb
 			lErrorMessage = ex.Message
 		End Try
 		lTransaction = False
+		dbTrans = Nothing
 	End Sub
 	Public Function Open() As Boolean
 		Try
@@ -275,12 +277,12 @@ Imports System.Data.OleDb
 	'#########################################################################################
 	Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String,
    ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
+		Dim dbCmdSP As OleDbCommand = Nothing
 		Try
 			Dim dbNow As DateTime
 			Dim dbDuration As TimeSpan
 			lLastTimeDuration = 0
 			dbNow = Now
-			Dim dbCmdSP As OleDbCommand
 			dbCmdSP = New OleDbCommand(colSPname, dbCon)
 			dbCmdSP.CommandType = CommandType.StoredProcedure
 			dbCmdSP.CommandTimeout = dbQueryTimeout
@@ -344,6 +346,9 @@ Imports System.Data.OleDb
 			Return False
 		Finally
 			gLastAffectedRecordsCount = lAffectedRecords
+			If dbCmdSP IsNot Nothing Then
+				dbCmdSP.Dispose()
+			End If
 		End Try
 		Return True
 	End Function
