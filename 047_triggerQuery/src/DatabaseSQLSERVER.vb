@@ -264,6 +264,7 @@ Friend Class DatabaseSQLSERVER
                 sqlQuery = sqlQuery.Substring(0, sqlQuery.Length - 14)
                 dbCommand = New SqlCommand(sqlQuery, dbCon)
                 dbCommand.CommandTimeout = dbQueryTimeout
+                dbCommand.Transaction = dbTrans
                 dbReader = dbCommand.ExecuteReader
                 If dbReader.HasRows Then
                     Do While dbReader.Read
@@ -345,7 +346,7 @@ Friend Class DatabaseSQLSERVER
             If bFormat Then
                 LogMessage(" • formatting XML data...", LogMessageEnum.eNormal, dbAutoLog)
                 Dim myDoc As XmlDocument = New XmlDocument
-                Using sr As StreamReader = New StreamReader(XMLtempfile, Text.Encoding.UTF8)
+                Using sr As StreamReader = New StreamReader(XMLtempfile, xmlSettings.Encoding)
                     myDoc.LoadXml(sr.ReadToEnd)
                 End Using
                 myDoc.Save(XMLfile)
