@@ -22,6 +22,11 @@ Friend Class frmSchemaProperties
     ''' while the list box shows the names sorted.
     ''' </summary>
     Dim lSchemaEntries As New Collection
+    ''' <summary>
+    ''' True while an imported file is loaded. The file was picked on this computer, so it is read
+    ''' here even when connected to a remote server.
+    ''' </summary>
+    Dim bLocalImport As Boolean
 
     <System.Runtime.InteropServices.ComVisible(False)>
     Private Class clsSchemaEntry
@@ -70,9 +75,12 @@ Friend Class frmSchemaProperties
             lSchemaEntries = New Collection
             listSchemaEntries.Items.Clear()
             cmdEntryRemove.Enabled = False
+            panelProperties.Enabled = False
+            gridColumns.Rows.Clear()
 
-            ' A "localhost" server is read straight from the file, not through the server task.
-            If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
+            ' A "localhost" server or an imported file is read straight from the file, not through
+            ' the server task.
+            If gRemoteConnected And frmMain.lRemoteServer <> "localhost" And Not bLocalImport Then
                 If RemoteAlive() Then
                     Dim sResult As String = frmMain.server.Task(frmMain.serverSessionID, "loadschema", {strFilename})
                     If sResult <> "" Then
@@ -488,7 +496,9 @@ Friend Class frmSchemaProperties
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     If .FileName <> "" Then
                         bNoSave = True
+                        bLocalImport = True
                         LoadSchema(.FileName)
+                        bLocalImport = False
                         bNoSave = False
                     End If
                 End If
