@@ -143,6 +143,7 @@ Friend Class DatabaseORACLE
         End Try
         ' The flag is cleared even when the commit throws.
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Sub RollbackTransaction()
@@ -153,6 +154,7 @@ Friend Class DatabaseORACLE
             lErrorMessage = ex.Message
         End Try
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Function Open() As Boolean

@@ -158,6 +158,7 @@ Friend Class DatabaseSQLSERVER
         ' The flag is cleared whether or not the commit succeeded; a failure is only visible in
         ' ErrorMessage.
         lTransaction = False
+        dbTrans = Nothing
 
     End Sub
     Public Sub RollbackTransaction()
@@ -169,6 +170,7 @@ Friend Class DatabaseSQLSERVER
             lErrorMessage = ex.Message
         End Try
         lTransaction = False
+        dbTrans = Nothing
 
     End Sub
     Public Function Open() As Boolean
@@ -388,11 +390,12 @@ Friend Class DatabaseSQLSERVER
     Public Function RunStoredProcedure(ByVal colSPname As String,
                                        ByVal colName() As String, ByVal colType() As String, ByVal colSize() As String, ByVal colValue() As String, ByVal colDirection() As String, ByVal colVariable() As String) As Boolean
 
+        Dim dbCommand As SqlCommand = Nothing
         Try
 
             lLastTimeDuration = 0
             Dim dStartTime As Date = Now
-            Dim dbCommand As New SqlCommand(colSPname, dbCon)
+            dbCommand = New SqlCommand(colSPname, dbCon)
             dbCommand.CommandType = CommandType.StoredProcedure
             dbCommand.CommandTimeout = dbQueryTimeout
             dbCommand.Transaction = dbTrans
@@ -460,6 +463,7 @@ Friend Class DatabaseSQLSERVER
             Return False
         Finally
             gLastAffectedRecordsCount = lAffectedRecords
+            If Not dbCommand Is Nothing Then dbCommand.Dispose()
         End Try
         Return True
 
