@@ -252,10 +252,14 @@ Friend Class DatabaseODBC
                 oda.SelectCommand = New Odbc.OdbcCommand(sqlQuery, dbCon)
                 oda.SelectCommand.CommandTimeout = dbQueryTimeout
                 oda.SelectCommand.Transaction = dbTrans
-                lAffectedRecords = oda.Fill(dbDataset)
-                ' Renames the first table to the same name the non-transaction path uses, so
-                ' callers find one table name either way.
-                If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
+                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
+                ' read.
+                Dim dt As New DataTable(gInfo.ProductNameShort & "_DataTable")
+                dataReader = oda.SelectCommand.ExecuteReader()
+                lAffectedRecords = dataReader.RecordsAffected
+                dt.Load(dataReader)
+                If dt.Rows.Count > lAffectedRecords Then lAffectedRecords = dt.Rows.Count
+                dbDataset.Tables.Add(dt)
             End If
             ' Clamp so callers never see a negative count from either path.
             If lAffectedRecords < 0 Then lAffectedRecords = 0

@@ -251,13 +251,14 @@ Friend Class DatabaseORACLE
                 dbAdapter.SelectCommand = New OracleCommand(sqlQuery, dbCon)
                 dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
                 dbAdapter.SelectCommand.Transaction = dbTrans
-                lAffectedRecords = dbAdapter.Fill(dbDataset)
-
-                ' Fill may add no table for statements that return no rows, so only an existing
-                ' first table is renamed.
-                If dbDataset.Tables.Count > 0 Then
-                    dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-                End If
+                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
+                ' read.
+                Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+                dbReader = dbAdapter.SelectCommand.ExecuteReader
+                lAffectedRecords = dbReader.RecordsAffected
+                dbTable.Load(dbReader)
+                If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
+                dbDataset.Tables.Add(dbTable)
 
             End If
 

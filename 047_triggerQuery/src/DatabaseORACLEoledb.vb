@@ -232,12 +232,14 @@ Imports System.Data.OleDb
 				dbDataAdapter.SelectCommand = New OleDbCommand(sqlQuery, dbCon)
 				dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
 				dbDataAdapter.SelectCommand.Transaction = dbTrans
-				' Fill returns the number of rows added to the dataset.
-				lAffectedRecords = dbDataAdapter.Fill(dbDataset)
-				If dbDataset.Tables.Count > 0 Then
-					' Gives the adapter's table the same name the reader path uses.
-					dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
-				End If
+				' As above, RecordsAffected gives rows changed and the row count loaded gives rows
+				' read.
+				Dim dbDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+				dbDataReader = dbDataAdapter.SelectCommand.ExecuteReader()
+				lAffectedRecords = dbDataReader.RecordsAffected
+				dbDataTable.Load(dbDataReader)
+				If dbDataTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataTable.Rows.Count
+				dbDataset.Tables.Add(dbDataTable)
 			End If
 			' Negative counts from either path are reported as 0.
 			If lAffectedRecords < 0 Then lAffectedRecords = 0

@@ -301,8 +301,14 @@ Friend Class DatabaseSQLSERVER
                 dbAdapter.SelectCommand = New SqlCommand(sqlQuery, dbCon)
                 dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
                 dbAdapter.SelectCommand.Transaction = dbTrans
-                lAffectedRecords = dbAdapter.Fill(dbDataset)
-                If dbDataset.Tables.Count > 0 Then dbDataset.Tables(0).TableName = gInfo.ProductNameShort & "_DataTable"
+                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
+                ' read.
+                Dim datTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+                dbReader = dbAdapter.SelectCommand.ExecuteReader
+                lAffectedRecords = dbReader.RecordsAffected
+                datTable.Load(dbReader)
+                If datTable.Rows.Count > lAffectedRecords Then lAffectedRecords = datTable.Rows.Count
+                dbDataset.Tables.Add(datTable)
 
             End If
             ' Negative counts from either path are reported as 0.
