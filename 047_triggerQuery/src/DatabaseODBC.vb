@@ -170,9 +170,11 @@ Friend Class DatabaseODBC
                 Dim dbTime As Date = Now
                 ' DSN is always included; user, password and database are added only when set to a
                 ' non-empty value.
-                Dim dbCS As String = "DSN=" & lDataSource & ";"
-                If lUsername <> "" Then dbCS = dbCS & "UID=" & lUsername & ";"
-                If lPassword <> "" Then dbCS = dbCS & "PWD=" & lPassword & ";"
+                ' User and password go through the builder, which braces one that holds a ';'.
+                Dim csb As New Odbc.OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
+                If lUsername <> "" Then csb("UID") = lUsername
+                If lPassword <> "" Then csb("PWD") = lPassword
+                Dim dbCS As String = csb.ConnectionString & ";"
                 If lDatabase <> "" Then dbCS = dbCS & "DATABASE=" & lDatabase & ";"
                 dbCon = New Odbc.OdbcConnection(dbCS)
                 dbCon.ConnectionTimeout = dbConnectTimeout

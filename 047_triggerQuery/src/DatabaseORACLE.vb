@@ -165,10 +165,12 @@ Friend Class DatabaseORACLE
                 lLastTimeDuration = 0
                 Dim dtmStartTime As Date = Now
 
-                dbCon = New OracleConnection("Data Source=" & lDataSource & _
-                ";User ID=" & lUsername & _
-                ";Password=" & lPassword & _
+                ' User and password go through the builder, which quotes a value that holds a ';'.
+                Dim csb As New OracleConnectionStringBuilder("Data Source=" & lDataSource & _
                 ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+                csb("User ID") = lUsername
+                csb("Password") = lPassword
+                dbCon = New OracleConnection(csb.ConnectionString)
 
                 dbCon.Open()
                 ' A new connection starts with no transaction, so Query uses the reader path until

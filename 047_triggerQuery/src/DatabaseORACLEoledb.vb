@@ -160,7 +160,11 @@ Imports System.Data.OleDb
 					' Password are not sent.
 					dbConStr &= "OSAuthent=1;"
 				Else
-					dbConStr &= "User ID=" & lUsername & ";" & "Password=" & lPassword & ";"
+					' Added through the builder, which quotes a value that holds a ';' or a quote.
+					Dim csb As New OleDbConnectionStringBuilder(dbConStr)
+					csb("User ID") = lUsername
+					csb("Password") = lPassword
+					dbConStr = csb.ConnectionString
 				End If
 				dbCon = New OleDbConnection(dbConStr)
 				dbCon.Open()

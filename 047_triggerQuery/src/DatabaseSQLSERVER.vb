@@ -194,8 +194,11 @@ Friend Class DatabaseSQLSERVER
                 If dbUseLogonIdentity Then
                     strConnection = strConnection & "Integrated Security=True;"
                 Else
-                    strConnection = strConnection & "User ID=" & lUsername & ";" &
-                                                                        "Password=" & lPassword & ";"
+                    ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                    Dim csb As New SqlConnectionStringBuilder(strConnection)
+                    csb.UserID = lUsername
+                    csb.Password = lPassword
+                    strConnection = csb.ConnectionString
                 End If
                 dbCon = New SqlConnection(strConnection)
                 dbCon.Open()

@@ -69,6 +69,15 @@ Namespace Oracle.DataAccess.Client
         End Sub
     End Class
 
+    Public Class OracleConnectionStringBuilder
+        Inherits DbConnectionStringBuilder
+        Public Sub New()
+        End Sub
+        Public Sub New(connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+    End Class
+
     Public Class OracleTransaction
         Implements IDisposable
         Public Sub Commit()
