@@ -120,7 +120,9 @@ Module modRunProgram
 					myProcess.CancelOutputRead()
 					myProcess.CancelErrorRead()
 				End If
-				If Data(8) = "1" Then
+				If myProcess.HasExited = False Then
+					' No exit code exists while the process is still running.
+				ElseIf Data(8) = "1" Then
 					' Negative exit codes are logged as normal.
 					If myProcess.ExitCode > 0 Then
 						LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
