@@ -62,7 +62,7 @@ Friend Class frmCommandBackupEventLog
             .Filter = "Eventlog files|*.evt|Text files|*.txt"
             ' Path parsing is skipped for text containing "<", since the Path methods reject that
             ' character.
-            If Me.txtOutputfile.Text <> "" And Not Me.txtOutputfile.Text.Contains("<") Then
+            If Me.txtOutputfile.Text <> "" And Not Me.txtOutputfile.Text.Contains("<") And Me.txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtOutputfile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtOutputfile.Text)
             Else

@@ -77,7 +77,7 @@ Friend Class frmCommandCopyFile
         With OpenFileDialog
             ' "<" is an invalid path character, so Path.GetDirectoryName would throw
             ' ArgumentException on .NET Framework.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -93,7 +93,7 @@ Friend Class frmCommandCopyFile
         With SaveFileDialog1
             .Filter = "All files|*.*"
 
-            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") Then
+            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") And txtDestinationfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtDestinationfile.Text)
             Else

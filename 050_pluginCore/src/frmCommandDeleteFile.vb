@@ -46,7 +46,7 @@ Friend Class frmCommandDeleteFile
         With OpenFileDialog
             ' Text holding "<" is not used as a path, since the Path calls throw on that
             ' character. The dialog then opens with no file name.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else

@@ -94,7 +94,7 @@ Friend Class frmCommandLogMessage
         With SaveFileDialog
             ' Text containing "<" is not passed to Path, because "<" is an invalid path character
             ' and Path.GetDirectoryName throws ArgumentException on it.
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = Path.GetFileName(txtOutputfile.Text)
             Else

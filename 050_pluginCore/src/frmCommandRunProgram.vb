@@ -125,7 +125,7 @@ Friend Class frmCommandRunProgram
         With OpenFileDialog1
             ' A "<" marks a variable placeholder rather than a real path, and the Path methods
             ' would throw on that character.
-            If txtCommandline.Text <> "" And Not txtCommandline.Text.Contains("<") Then
+            If txtCommandline.Text <> "" And Not txtCommandline.Text.Contains("<") And txtCommandline.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtCommandline.Text)
                 .FileName = IO.Path.GetFileName(txtCommandline.Text)
             Else

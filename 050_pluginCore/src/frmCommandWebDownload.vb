@@ -66,7 +66,7 @@ Friend Class frmCommandWebDownload
     Private Sub cmdBrowseDestination_Click(sender As Object, e As EventArgs) Handles cmdBrowseDestination.Click
 
         With FolderBrowserDialog1
-            If txtOutputDir.Text <> "" And Not txtOutputDir.Text.Contains("<") Then
+            If txtOutputDir.Text <> "" And Not txtOutputDir.Text.Contains("<") And txtOutputDir.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName yields the parent, so "C:\Out\Files" opens the browser at
                 ' "C:\Out".
                 .SelectedPath = Path.GetDirectoryName(txtOutputDir.Text)

@@ -64,7 +64,7 @@ Friend Class frmCommandWebUpload
 
             ' A "<" is not a legal path character, so the Path calls below would throw; such text
             ' skips presetting the dialog.
-            If txtSourceFile.Text <> "" And txtSourceFile.Text.Contains("<") = False Then
+            If txtSourceFile.Text <> "" And txtSourceFile.Text.Contains("<") = False And txtSourceFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourceFile.Text)
                 .FileName = Path.GetFileName(txtSourceFile.Text)
             Else

@@ -83,7 +83,7 @@ Friend Class frmCommandWrite2File
                 .Filter = "Text files|*.txt|All files|*.*"
                 ' "<" is an invalid path character in .NET Framework, so the Path calls would
                 ' throw on such names; the dialog then opens without a preset file.
-                If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+                If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = IO.Path.GetDirectoryName(txtOutputfile.Text)
                     .FileName = IO.Path.GetFileName(txtOutputfile.Text)
                 Else
