@@ -222,6 +222,10 @@ Public Class CommandTests
             Assert.InRange(watch.ElapsedMilliseconds, 500, 10000)
             Assert.True(plugin.RunError)
             Assert.Contains("timeout: terminating process", ErrorMessage(plugin))
+            ' without kill on timeout it is left running: no exit code is read, and that is no error
+            pluginCore.modCommon.gError = False
+            pluginCore.modRunProgram.RunRunProgram(Data("/bin/sleep", "Hidden", "1", "0", "1", "0", "0", "0", "3", "0", ""), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
         End Using
     End Sub
 
@@ -242,8 +246,34 @@ Public Class CommandTests
             Dim args As String() = Data("(sleep 0.3; seq 1 40) &", "Hidden", "10", "0", "1", "1", "1", "0", "1", "<ShellOut>")
             pluginCore.modShell.RunShell(args, args)
             Assert.Equal(String.Join(vbNewLine, Enumerable.Range(1, 40)), plugin.UpdatedVariables.Rows(0)("varValue").ToString().Trim())
+            ' left running past its timeout without kill: no exit code is read, and that is no error
+            pluginCore.modCommon.gError = False
+            pluginCore.modShell.RunShell(Data("sleep 3", "Hidden", "1", "0", "1", "0", "0", "0", "0", ""), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
         End Using
     End Sub
+
+    ''' <summary>The engine's variable tables hold a name twice: the first is kept, and none after it is lost.</summary>
+    <Fact>
+    Public Sub AVariableNameGivenTwiceLosesNoLaterVariable()
+        Using plugin As pluginCore.comClass = NewPlugin("")
+            plugin.SetVariables(Variables("A", "one", "A", "two", "B", "three"))
+            plugin.SetVariablesShared(Variables("S", "four", "S", "five", "T", "six"))
+            Assert.Equal("one/three/four/six", pluginCore.modCommon.CommandInterpreter("<A>/<B>/<S>/<T>"))
+        End Using
+    End Sub
+
+    Private Shared Function Variables(ParamArray nameValue() As String) As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"varName", "varGroup", "varValue"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        t.Columns.Add("varReadOnly", GetType(Boolean)) : t.Columns.Add("varHidden", GetType(Boolean))
+        For i As Integer = 0 To nameValue.Length - 1 Step 2
+            t.Rows.Add(nameValue(i), "", nameValue(i + 1), False, False)
+        Next
+        Return t
+    End Function
 
     <Fact>
     Public Sub Write2FileWritesAndAppendsText()

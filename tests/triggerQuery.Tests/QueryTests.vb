@@ -123,6 +123,28 @@ Public Class QueryTests
         End Using
     End Sub
 
+    ''' <summary>The engine's variable tables hold a name twice: the first is kept, and none after it is lost.</summary>
+    <Fact>
+    Public Sub AVariableNameGivenTwiceLosesNoLaterVariable()
+        Using trigger As triggerQuery.comClass = NewTrigger()
+            trigger.SetVariables(Variables("A", "one", "A", "two", "B", "three"))
+            trigger.SetVariablesShared(Variables("S", "four", "S", "five", "T", "six"))
+            Assert.Equal("one/three/four/six", triggerQuery.modCommon.CommandInterpreter("<A>/<B>/<S>/<T>"))
+        End Using
+    End Sub
+
+    Private Shared Function Variables(ParamArray nameValue() As String) As DataTable
+        Dim t As New DataTable
+        For Each c As String In {"varName", "varGroup", "varValue"}
+            t.Columns.Add(c, GetType(String))
+        Next
+        t.Columns.Add("varReadOnly", GetType(Boolean)) : t.Columns.Add("varHidden", GetType(Boolean))
+        For i As Integer = 0 To nameValue.Length - 1 Step 2
+            t.Rows.Add(nameValue(i), "", nameValue(i + 1), False, False)
+        Next
+        Return t
+    End Function
+
     Private Const LexerMissing As String = ">>> ERROR in GetQueries: Lexer.SQL.xml not found!"
 
 End Class
