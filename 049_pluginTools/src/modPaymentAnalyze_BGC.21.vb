@@ -118,8 +118,8 @@ Partial Module modPaymentAnalyze_BGC
         ''' with a literal zero time and then parsed with the invariant culture to drop the time of
         ''' day. A field keeps this value until a parsed date is assigned.
         ''' </summary>
-        Public FirstReimbursementDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
-        Public LastReimbursementDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public FirstReimbursementDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public LastReimbursementDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public SendersBankgiroNumber As String = ""
         Public Sub Adjust()
             ' Leading zeros are removed before surrounding spaces, so a field such as " 0012"
@@ -132,8 +132,8 @@ Partial Module modPaymentAnalyze_BGC
         Public MoneyOrderSerialNumber As String = ""
         Public ReturnCode As String = ""
         Public SenderInformation As String = ""
-        Public ReimbursementDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
-        Public IssueDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public ReimbursementDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public IssueDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public Amount As String = ""
         Public RemittID As String = ""
         Public Sub Adjust()
@@ -151,7 +151,7 @@ Partial Module modPaymentAnalyze_BGC
     End Class
 
     Private Class clsBGC_TK3
-        Public ReimbursementDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public ReimbursementDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public TotalAmountOnReimbursementDate As String = ""
         Public Sub Adjust()
             TotalAmountOnReimbursementDate = TotalAmountOnReimbursementDate.TrimStart("0").Trim
@@ -164,9 +164,9 @@ Partial Module modPaymentAnalyze_BGC
 
     Private Class clsBGC_TK11
         Public SendersGiroNumber As String = ""
-        Public SendersCreationDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public SendersCreationDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public Product As String = ""
-        Public PaymentDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public PaymentDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public CurrencyCode As String = ""
 
         Public Sub Adjust()
@@ -177,7 +177,7 @@ Partial Module modPaymentAnalyze_BGC
 
     Private Class clsBGCSP_TK11
         Public SendersGiroNumber As String = ""
-        Public BankgiroCreationDate As Date = Date.ParseExact(VB.Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BankgiroCreationDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public Product As String = ""
         Public ReportCode As String = ""
         Public CurrencyCode As String = ""

@@ -164,7 +164,7 @@ Partial Module modPaymentAnalyze_BGC
         ''' never filled from the record therefore stays far in the past. It is computed for each
         ''' instance at construction, not once for the class.
         ''' </summary>
-        Public DateOfPaymentDeduction As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '200      DDMMYY
+        Public DateOfPaymentDeduction As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '200      DDMMYY
         Public AmountOfInvoicesAndDeductions As String = ""  '200      N. number  mask ║000000000000000║
         Public MinusSign1 As String = ""  '1      N. sign
         Public AmountOfCreditInvoices As String = ""  '200      N. number   mask ║000000000000000║
@@ -281,8 +281,8 @@ Partial Module modPaymentAnalyze_BGC
         Public SendersCustomerNumber As String = ""  '3      N.
         Public SendersBankgiroNumber As String = ""  '10     N.
         Public PayeeBankNumber As String = ""  '19     AN.
-        Public SpecifiedDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
-        Public NewDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
+        Public SpecifiedDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
+        Public NewDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
         Public Amount As String = ""  '13     N. number pos 10-11 = Kr, pos 12-13 = Öre	mask ║0000000000,00║
         Public CodeForPlusGiroNumber As String = ""  '1, Code for Plusgiro-nummer on TK20 -- rule: 8 = plusgiro account
         Public Currency As String = ""  '2      AN.
@@ -305,10 +305,10 @@ Partial Module modPaymentAnalyze_BGC
 
     Private Class clsBGCIP_TK0
         Public SendersBankgiroNumber As String = "" '10     N. Must start with '008' otherwise section is ignored
-        Public SendersCreationDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6 D.
+        Public SendersCreationDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6 D.
         Public SendersName As String = ""   '30 AN.
         Public SendersAddress As String = ""    '30 AN.
-        Public PaymentDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public PaymentDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public LayoutCode As String = ""    '1 N. = "1" = Mer betalinfo
         Public Sub Adjust()
             ' Leading zeros are stripped here. Any check on the leading digits of the bankgiro
@@ -397,7 +397,7 @@ Partial Module modPaymentAnalyze_BGC
         Public CustomerAmount As String = "" '15     N.   The amount the customer has in the currency specified, in the bank sent with an error-free in the supplier system.  
         Public ForexAccount As String = ""  '35     AN.   Foreign Supplier Account
         Public CurrencyCode As String = ""  '3      N.    Each bank specifies the code, for SWIFT is recommended
-        Public FinalMonitoringDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo) 'Final monitoring of how many days? Today + 30, 60, 90 et c
+        Public FinalMonitoringDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo) 'Final monitoring of how many days? Today + 30, 60, 90 et c
         Public Code As String = "" '1      N.    0, 1, 2, 3  0 not having posting and without monitoring
         Public InvoiceAmount As String = "" '11     N.     The invoice amount is shown in accounting currency
         Public RiksbanksIdentificationCode As String = "" '2      N.    Comes by bank (conversion codes for currency conversion)
@@ -447,7 +447,7 @@ Partial Module modPaymentAnalyze_BGC
         Public CustomerAmount As String = "" '15     N.   The amount the customer has in the currency specified, in the bank sent with an error-free in the supplier system.  
         Public ForexAccount As String = ""  '35     AN.   Foreign Supplier Account
         Public CurrencyCode As String = ""  '3      N.    Each bank specifies the code, for SWIFT is recommended
-        Public PaymentDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo) 'If post date is entered in the invoicing system, the payment date must be entered in the SWIFT occurred-recording payment. After the post date is entered in this field is carried over to subsequent SWIFT trans-actions.
+        Public PaymentDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo) 'If post date is entered in the invoicing system, the payment date must be entered in the SWIFT occurred-recording payment. After the post date is entered in this field is carried over to subsequent SWIFT trans-actions.
         Public Code As String = "" '1      N.    0, 1, 2, 3  0 not having posting and without monitoring
         Public InvoiceAmount As String = "" '11     N.     The invoice amount is shown in accounting currency
         Public RiksbanksIdentificationCode As String = "" '2      N.    Comes by bank (conversion codes for currency conversion)
@@ -555,7 +555,7 @@ Partial Module modPaymentAnalyze_BGC
         ''' <summary>
         ''' SendersCreationDate keeps its default until it is assigned; Adjust does not touch it.
         ''' </summary>
-        Public SendersCreationDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
+        Public SendersCreationDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)  '6      DDMMYY
         Public Product As String = ""  '40     AN.
         Public CurrencyCode As String = ""  '3      N., ISO currency code
         Public SendersCustomerNumber As String = ""  '9      AN., SendersCustomerNumber should begin with 0400 to be able to pay BGC.
@@ -597,7 +597,7 @@ Partial Module modPaymentAnalyze_BGC
     End Class
 
     Private Class clsBGC_TK09
-        Public SendersCreationDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public SendersCreationDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public TotalAmount As String = "" '13 N.
         Public NumberOfPaymentRecords As String = "" '6  n
         Public Sub Adjust()

@@ -801,7 +801,7 @@ Module modPaymentAnalyze_BGMAX
         ''' parsing it again. Both reports print a blank date for anything 50 or more years old, so
         ''' this value stands for "no date". A parsed date replaces it in the import loop.
         ''' </summary>
-        Public WriteDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public WriteDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public TestMarker As String = ""
 
         Public Sub Adjust()
@@ -825,7 +825,7 @@ Module modPaymentAnalyze_BGMAX
     End Class
     Private Class clsBGMAX_15
         Public RecipientBankAccountNumber As String = ""
-        Public PaymentDay As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public PaymentDay As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public DepositSerialNumber As String = ""
         Public DepositAmount As String = ""
         Public Currency As String = ""

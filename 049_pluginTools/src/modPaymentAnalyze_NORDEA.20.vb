@@ -205,7 +205,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' date. It is evaluated per instance, so it follows the clock. Format drops the time part
         ''' before the parse.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public CurrencyOrderedAmount As String = ""
         Public CurrencyPocketSendersAccount As String = ""
 
@@ -225,7 +225,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' <summary>
         ''' Same century-back default as clsNORDEA_MH01.BookingDate.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
 
         Public Sub Adjust()
             SendersCorporateIdNumber = SendersCorporateIdNumber.Trim
@@ -556,7 +556,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' <summary>
         ''' Same century-back default as clsNORDEA_MH01.BookingDate.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public MessageToBeneficiary As String = ""
 
@@ -581,7 +581,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' <summary>
         ''' Same century-back default as clsNORDEA_MH01.BookingDate.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public BlankOrReturnAccount As String = ""
 
@@ -605,7 +605,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' <summary>
         ''' Same century-back default as clsNORDEA_MH01.BookingDate.
         ''' </summary>
-        Public BookingDate As Date = DateTime.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public BookingDate As Date = DateTime.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public TransferPurpose As String = ""
         Public PaymentMethod As String = ""

@@ -46,7 +46,7 @@ Partial Module modPaymentAnalyze_NORDEA
         ''' never set therefore lies far before any real booking. It is worked out again for each
         ''' new instance.
         ''' </summary>
-        Public BookingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss",
+        Public BookingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss",
                                      System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public MessageToBeneficiary As String = "" ' detta kan också vara KOD = 09 Bankavgift. Men vi tar ändå inte med dessa i MT940 
@@ -71,7 +71,7 @@ Partial Module modPaymentAnalyze_NORDEA
         Public PaymentType As String = ""
         Public ClearingNumber As String = ""
         Public BeneficiaryAccountNumber As String = ""
-        Public BookingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss",
+        Public BookingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss",
                                      System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
 
@@ -92,7 +92,7 @@ Partial Module modPaymentAnalyze_NORDEA
         Public PaymentType As String = ""
         Public ClearingNumber As String = ""
         Public BeneficiaryAccountNumber As String = ""
-        Public BookingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss",
+        Public BookingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss",
                                      System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
 
@@ -113,7 +113,7 @@ Partial Module modPaymentAnalyze_NORDEA
         Public PaymentType As String = ""
         Public ClearingNumber As String = ""
         Public BeneficiaryAccountNumber As String = ""
-        Public BookingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss",
+        Public BookingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss",
                                      System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public MessageToBeneficiary As String = ""
@@ -133,7 +133,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
     Private Class clsNORDEA_PI00_POR
         Public PaymentType As String = ""
-        Public BookingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss",
+        Public BookingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss",
                                      System.Globalization.DateTimeFormatInfo.InvariantInfo)
         Public OrderedAmount As String = ""
         Public TransferPurpose As String = "" ' "Utlandsbetalning"       , Leverantörsbetalning

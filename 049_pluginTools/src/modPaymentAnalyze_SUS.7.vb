@@ -274,8 +274,8 @@ Partial Module modPaymentAnalyze_SUS
         ''' The default is midnight a hundred years before now, so a date never read from the file
         ''' can be told apart from real run and payment dates.
         ''' </summary>
-        Public DateRun As DateTime = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
-        Public DatePayment As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DateRun As DateTime = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DatePayment As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
         Public NameClient As String = ""
         Public ClientNumber As String = ""
         Public CodeCause As String = ""
@@ -318,8 +318,8 @@ Partial Module modPaymentAnalyze_SUS
         Public IDpayment As String = ""
         Public AmountPaid As String = ""
 
-        Public DateRun As DateTime = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
-        Public DatePayment As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DateRun As DateTime = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DatePayment As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
         Public PaymentMethod As String = ""
         Public ClearNo As String = ""
         Public CodeAccount As String = ""
@@ -328,7 +328,7 @@ Partial Module modPaymentAnalyze_SUS
         ''' <summary>
         ''' DateStop uses the same hundred-years-back default as the other dates.
         ''' </summary>
-        Public DateStop As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DateStop As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
         Public NameClient As String = ""
         Public ClientNumber As String = ""
         Public AmountDeduction As String = ""
@@ -385,8 +385,8 @@ Partial Module modPaymentAnalyze_SUS
         Public IDpayment As String = ""
         Public AmountPaid As String = ""
 
-        Public DateRun As DateTime = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
-        Public DatePayment As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DateRun As DateTime = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public DatePayment As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
         Public PaymentMethod As String = ""
         Public ClearNo As String = ""
         Public AccountNumber As String = ""
@@ -469,7 +469,7 @@ Partial Module modPaymentAnalyze_SUS
     Private Class clsSUS_05
 
         Public AgreementNo As String = ""
-        Public PaymentDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
+        Public PaymentDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", DateTimeFormatInfo.InvariantInfo)
         Public AgreementNoFeedback As String = ""
         Public CorporateIdNo As String = ""
 

@@ -36,7 +36,7 @@ Module modPaymentAnalyze_TOTALIN
         ''' real timestamp. Both reports print a blank timestamp for any date 50 or more calendar
         ''' years old, which keeps this placeholder out of the output.
         ''' </summary>
-        Public Timestamp As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public Timestamp As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
         Public FileSendingDelivery As String = ""
         Public FileType As String = ""
         Public FileTypeName As String = ""
@@ -51,7 +51,7 @@ Module modPaymentAnalyze_TOTALIN
     Private Class cls10
         Public ReceivingAccount As String = ""
         Public Currency As String = ""
-        Public PostingDate As Date = Date.ParseExact(Format(Now.AddYears(-100), "dd-MM-yyyy 00:00:00"), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
+        Public PostingDate As Date = Date.ParseExact(Now.AddYears(-100).ToString("dd-MM-yyyy 00:00:00", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy HH:mm:ss", Globalization.DateTimeFormatInfo.InvariantInfo)
 
         Public Sub Adjust()
             ' This removes the leading zeros that pad the 36-character field. An all-zero account
