@@ -141,8 +141,8 @@ Partial Module modPaymentAnalyze_BGC
             ' "1234" and then "12,34".
             Amount = Amount.TrimStart("0").Trim
             ' "000" makes the length check below insert a comma, so an all-zero amount reads
-            ' "0,00". Results of one or two digits get no comma, so "0000005" becomes "5".
-            If Amount = "" Then Amount = "000"
+            ' "0,00". Results of one or two digits are padded first, so "0000005" becomes "0,05".
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -155,7 +155,7 @@ Partial Module modPaymentAnalyze_BGC
         Public TotalAmountOnReimbursementDate As String = ""
         Public Sub Adjust()
             TotalAmountOnReimbursementDate = TotalAmountOnReimbursementDate.TrimStart("0").Trim
-            If TotalAmountOnReimbursementDate = "" Then TotalAmountOnReimbursementDate = "000"
+            TotalAmountOnReimbursementDate = TotalAmountOnReimbursementDate.PadLeft(3, "0"c)
             If TotalAmountOnReimbursementDate.Length > 2 Then
                 TotalAmountOnReimbursementDate = TotalAmountOnReimbursementDate.Insert(TotalAmountOnReimbursementDate.Length - 2, ",")
             End If
@@ -220,7 +220,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             Amount = Amount.TrimStart("0").Trim
-            If Amount = "" Then Amount = "000"
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -241,7 +241,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             Amount = Amount.TrimStart("0").Trim
-            If Amount = "" Then Amount = "000"
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -263,7 +263,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             DeductionAmount = DeductionAmount.TrimStart("0").Trim
-            If DeductionAmount = "" Then DeductionAmount = "000"
+            DeductionAmount = DeductionAmount.PadLeft(3, "0"c)
             If DeductionAmount.Length > 2 Then
                 DeductionAmount = DeductionAmount.Insert(DeductionAmount.Length - 2, ",")
             End If
@@ -283,7 +283,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             DeductionAmount = DeductionAmount.TrimStart("0").Trim
-            If DeductionAmount = "" Then DeductionAmount = "000"
+            DeductionAmount = DeductionAmount.PadLeft(3, "0"c)
             If DeductionAmount.Length > 2 Then
                 DeductionAmount = DeductionAmount.Insert(DeductionAmount.Length - 2, ",")
             End If
@@ -304,7 +304,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             Amount = Amount.TrimStart("0").Trim
-            If Amount = "" Then Amount = "000"
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -323,7 +323,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             Amount = Amount.TrimStart("0").Trim
-            If Amount = "" Then Amount = "000"
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -340,7 +340,7 @@ Partial Module modPaymentAnalyze_BGC
         Public Sub Adjust()
             PayeeCreditTransferNumber = PayeeCreditTransferNumber.TrimStart("0").Trim
             OriginalAmount = OriginalAmount.TrimStart("0").Trim
-            If OriginalAmount = "" Then OriginalAmount = "000"
+            OriginalAmount = OriginalAmount.PadLeft(3, "0"c)
             If OriginalAmount.Length > 2 Then
                 OriginalAmount = OriginalAmount.Insert(OriginalAmount.Length - 2, ",")
             End If
@@ -418,7 +418,7 @@ Partial Module modPaymentAnalyze_BGC
             SendersBankgiroNumber = SendersBankgiroNumber.TrimStart("0").Trim
 
             TotalAmount = TotalAmount.TrimStart("0").Trim
-            If TotalAmount = "" Then TotalAmount = "000"
+            TotalAmount = TotalAmount.PadLeft(3, "0"c)
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
             End If
@@ -426,7 +426,7 @@ Partial Module modPaymentAnalyze_BGC
             ' This is formatted like TotalAmount and carries no sign. Any minus is left for
             ' whatever reads the record.
             NegativeTotalAmount = NegativeTotalAmount.TrimStart("0").Trim
-            If NegativeTotalAmount = "" Then NegativeTotalAmount = "000"
+            NegativeTotalAmount = NegativeTotalAmount.PadLeft(3, "0"c)
             If NegativeTotalAmount.Length > 2 Then
                 NegativeTotalAmount = NegativeTotalAmount.Insert(NegativeTotalAmount.Length - 2, ",")
             End If

@@ -841,8 +841,8 @@ Module modPaymentAnalyze_BGMAX
             DepositAmount = DepositAmount.Trim.TrimStart(CChar("0"))
             ' An all-zero amount strips to an empty string. "000" restores it so the comma step
             ' gives "0,00".
-            If DepositAmount = "" Then
-                DepositAmount = "000"
+            If DepositAmount.Length < 3 Then
+                DepositAmount = DepositAmount.PadLeft(3, "0"c)
             End If
             If DepositAmount.Length > 2 Then
                 ' Amounts arrive as 18 digits in the smallest currency unit, with no separator.
@@ -874,8 +874,8 @@ Module modPaymentAnalyze_BGMAX
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
             ' An all-zero payment amount becomes "000" here, so the next step gives "0,00".
-            If PaymentAmount = "" Then
-                PaymentAmount = "000"
+            If PaymentAmount.Length < 3 Then
+                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             End If
             If PaymentAmount.Length > 2 Then
                 ' Same rule as the deposit amount: "000000000000004711" becomes "4711" and then
@@ -902,8 +902,8 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount = "" Then
-                PaymentAmount = "000"
+            If PaymentAmount.Length < 3 Then
+                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             End If
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")
@@ -928,8 +928,8 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount = "" Then
-                PaymentAmount = "000"
+            If PaymentAmount.Length < 3 Then
+                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             End If
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")
@@ -953,8 +953,8 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount = "" Then
-                PaymentAmount = "000"
+            If PaymentAmount.Length < 3 Then
+                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             End If
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")

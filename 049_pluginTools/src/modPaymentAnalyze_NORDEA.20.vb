@@ -138,8 +138,8 @@ Partial Module modPaymentAnalyze_NORDEA
             End If
 
             AmountPaid = AmountPaid.TrimStart("0").Trim
-            If AmountPaid = "" Then
-                AmountPaid = "000"
+            If AmountPaid.Length < 3 Then
+                AmountPaid = AmountPaid.PadLeft(3, "0"c)
             End If
             If AmountPaid.Length > 2 Then
                 AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
@@ -252,8 +252,8 @@ Partial Module modPaymentAnalyze_NORDEA
             ' Same zero-stripping and comma rule as clsNORDEA_L10.Adjust, e.g. "000099900" gives
             ' "999,00".
             DebitedAmount = DebitedAmount.TrimStart("0").Trim
-            If DebitedAmount = "" Then
-                DebitedAmount = "000"
+            If DebitedAmount.Length < 3 Then
+                DebitedAmount = DebitedAmount.PadLeft(3, "0"c)
             End If
             If DebitedAmount.Length > 2 Then
                 DebitedAmount = DebitedAmount.Insert(DebitedAmount.Length - 2, ",")
@@ -288,8 +288,8 @@ Partial Module modPaymentAnalyze_NORDEA
 
         Public Sub Adjust()
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount = "" Then
-                OrderedAmount = "000"
+            If OrderedAmount.Length < 3 Then
+                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             End If
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
@@ -473,8 +473,8 @@ Partial Module modPaymentAnalyze_NORDEA
             ' fallback.
             NumberOfPayments = NumberOfPayments.TrimStart("0").Trim
             TotalAmount = TotalAmount.TrimStart("0").Trim
-            If TotalAmount = "" Then
-                TotalAmount = "000"
+            If TotalAmount.Length < 3 Then
+                TotalAmount = TotalAmount.PadLeft(3, "0"c)
             End If
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
@@ -521,8 +521,8 @@ Partial Module modPaymentAnalyze_NORDEA
         Public Sub Adjust()
             NumberOfPayments = NumberOfPayments.TrimStart("0").Trim
             TotalAmount = TotalAmount.TrimStart("0").Trim
-            If TotalAmount = "" Then
-                TotalAmount = "000"
+            If TotalAmount.Length < 3 Then
+                TotalAmount = TotalAmount.PadLeft(3, "0"c)
             End If
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
@@ -565,8 +565,8 @@ Partial Module modPaymentAnalyze_NORDEA
             BeneficiaryPlusGiroAccount = BeneficiaryPlusGiroAccount.Trim
             MessageToBeneficiary = MessageToBeneficiary.Trim
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount = "" Then
-                OrderedAmount = "000"
+            If OrderedAmount.Length < 3 Then
+                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             End If
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
@@ -590,8 +590,8 @@ Partial Module modPaymentAnalyze_NORDEA
             PaymentType = PaymentType.Trim
             BlankOrReturnAccount = BlankOrReturnAccount.Trim
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount = "" Then
-                OrderedAmount = "000"
+            If OrderedAmount.Length < 3 Then
+                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             End If
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
@@ -617,8 +617,8 @@ Partial Module modPaymentAnalyze_NORDEA
             PaymentType = PaymentType.Trim
             ' Same zero-stripping and comma rule as clsNORDEA_L10.Adjust.
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount = "" Then
-                OrderedAmount = "000"
+            If OrderedAmount.Length < 3 Then
+                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             End If
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")

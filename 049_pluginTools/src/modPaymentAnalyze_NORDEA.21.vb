@@ -12,9 +12,8 @@ Partial Module modPaymentAnalyze_NORDEA
             ' "12345" here and then "123,45" below.
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
             ' An all-zero or blank amount becomes "000", which the next line turns into "0,00".
-            If OrderedAmount = "" Then OrderedAmount = "000"
-            ' The comma is inserted only when there are at least three digits, so a stripped value
-            ' such as "5" or "50" is left without one.
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
+            ' The value has at least three digits now, so "5" or "50" become "0,05" or "0,50".
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             TransferPurpose = TransferPurpose.Trim()
             PaymentUrgency = PaymentUrgency.Trim()
@@ -57,7 +56,7 @@ Partial Module modPaymentAnalyze_NORDEA
             ' This follows the same amount rules as the CBP record: strip zeros, use "000" when
             ' empty, then put a comma before the last two digits.
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
-            If OrderedAmount = "" Then OrderedAmount = "000"
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             MessageToBeneficiary = MessageToBeneficiary.Trim()
         End Sub
@@ -80,7 +79,7 @@ Partial Module modPaymentAnalyze_NORDEA
             ClearingNumber = ClearingNumber.Trim()
             BeneficiaryAccountNumber = BeneficiaryAccountNumber.Trim()
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
-            If OrderedAmount = "" Then OrderedAmount = "000"
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
         End Sub
     End Class
@@ -101,7 +100,7 @@ Partial Module modPaymentAnalyze_NORDEA
             ClearingNumber = ClearingNumber.Trim()
             BeneficiaryAccountNumber = BeneficiaryAccountNumber.Trim()
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
-            If OrderedAmount = "" Then OrderedAmount = "000"
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
         End Sub
     End Class
@@ -124,7 +123,7 @@ Partial Module modPaymentAnalyze_NORDEA
             BeneficiaryAccountNumber = BeneficiaryAccountNumber.Trim()
 
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
-            If OrderedAmount = "" Then OrderedAmount = "000"
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             MessageToBeneficiary = MessageToBeneficiary.Trim()
         End Sub
@@ -146,7 +145,7 @@ Partial Module modPaymentAnalyze_NORDEA
         Public Sub Adjust()
             PaymentType = PaymentType.Trim()
             OrderedAmount = OrderedAmount.TrimStart(New Char() {"0"c}).Trim()
-            If OrderedAmount = "" Then OrderedAmount = "000"
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             TransferPurpose = TransferPurpose.Trim()
             PaymentMethod = PaymentMethod.Trim()

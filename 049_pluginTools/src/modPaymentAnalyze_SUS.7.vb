@@ -341,14 +341,14 @@ Partial Module modPaymentAnalyze_SUS
             BankName = BankName.Trim
             IDpayment = IDpayment.Trim
             AmountPaid = AmountPaid.Trim.TrimStart("0"c)
-            If AmountPaid = "" Then AmountPaid = "000"
+            AmountPaid = AmountPaid.PadLeft(3, "0"c)
             If AmountPaid.Length > 2 Then
                 AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
             End If
             ' The deduction uses the same implied two-decimal format as AmountPaid. For example,
             ' "000250" becomes "2,50".
             AmountDeduction = AmountDeduction.Trim.TrimStart("0"c)
-            If AmountDeduction = "" Then AmountDeduction = "000"
+            AmountDeduction = AmountDeduction.PadLeft(3, "0"c)
             If AmountDeduction.Length > 2 Then
                 AmountDeduction = AmountDeduction.Insert(AmountDeduction.Length - 2, ",")
             End If
@@ -410,12 +410,12 @@ Partial Module modPaymentAnalyze_SUS
             NameClient = NameClient.Trim
             IDpayment = IDpayment.Trim
             AmountPaid = AmountPaid.Trim.TrimStart("0"c)
-            If AmountPaid = "" Then AmountPaid = "000"
+            AmountPaid = AmountPaid.PadLeft(3, "0"c)
             If AmountPaid.Length > 2 Then
                 AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
             End If
             AmountDeduction = AmountDeduction.Trim.TrimStart("0"c)
-            If AmountDeduction = "" Then AmountDeduction = "000"
+            AmountDeduction = AmountDeduction.PadLeft(3, "0"c)
             If AmountDeduction.Length > 2 Then
                 AmountDeduction = AmountDeduction.Insert(AmountDeduction.Length - 2, ",")
             End If
@@ -452,13 +452,13 @@ Partial Module modPaymentAnalyze_SUS
             ' The totals follow the same implied two-decimal rule. For example, "0000150000"
             ' becomes "1500,00".
             TotalPaid = TotalPaid.Trim.TrimStart("0"c)
-            If TotalPaid = "" Then TotalPaid = "000"
+            TotalPaid = TotalPaid.PadLeft(3, "0"c)
             If TotalPaid.Length > 2 Then
                 TotalPaid = TotalPaid.Insert(TotalPaid.Length - 2, ",")
             End If
 
             TotalReceived = TotalReceived.Trim.TrimStart("0"c)
-            If TotalReceived = "" Then TotalReceived = "000"
+            TotalReceived = TotalReceived.PadLeft(3, "0"c)
             If TotalReceived.Length > 2 Then
                 TotalReceived = TotalReceived.Insert(TotalReceived.Length - 2, ",")
             End If
