@@ -40,16 +40,16 @@ Partial Module modPaymentAnalyze_BGC
           objTable.Rows.Add(ReportTableAddRow(intTotalCols, 2, "Name Record", "pa_report_section"))
           objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "Payee Or Supplier Number: " & CType(cel, clsBGCIP_TK2).PayeeOrSupplierNumber, "pa_report_entry"))
           If Not strPayeeNameAlreadySeen.Contains("::" & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName1) & "::") Then
-            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "<a name='" & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName1) & "'></a>Payee's Name: " & CType(cel, clsBGCIP_TK2).PayeeName1, "pa_report_entry"))
+            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(cel, clsBGCIP_TK2).PayeeName1)) & "'></a>Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(cel, clsBGCIP_TK2).PayeeName1), "pa_report_entry"))
             strPayeeNameAlreadySeen = strPayeeNameAlreadySeen & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName1) & "::"
           Else
-            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "Payee's Name: " & CType(cel, clsBGCIP_TK2).PayeeName1, "pa_report_entry"))
+            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(cel, clsBGCIP_TK2).PayeeName1), "pa_report_entry"))
           End If
           If Not strPayeeNameAlreadySeen.Contains("::" & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName2) & "::") Then
-            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "<a name='" & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName2) & "'></a>Payee's Name: " & CType(cel, clsBGCIP_TK2).PayeeName2, "pa_report_entry"))
+            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(cel, clsBGCIP_TK2).PayeeName2)) & "'></a>Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(cel, clsBGCIP_TK2).PayeeName2), "pa_report_entry"))
             strPayeeNameAlreadySeen = strPayeeNameAlreadySeen & StringReverse(CType(cel, clsBGCIP_TK2).PayeeName2) & "::"
           Else
-            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "Payee's Name: " & CType(cel, clsBGCIP_TK2).PayeeName2, "pa_report_entry"))
+            objTable.Rows.Add(ReportTableAddRow(intTotalCols, 3, "Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(cel, clsBGCIP_TK2).PayeeName2), "pa_report_entry"))
           End If
 
         ElseIf TypeOf cel Is clsBGCIP_TK3 Then

@@ -94,10 +94,10 @@ Partial Module modPaymentAnalyze_BGC
           oTable.Rows.Add(ReportTableAddRow(cnNumberOfColumnsInTable, 2, "Name record", "pa_report_section"))
           ' 20140318 PayeeNames
           If Not sPayeeNamesListReversed.Contains("::" & StringReverse(CType(bgcObject, clsBGC_TK26).PayeeName) & "::") Then
-            oTable.Rows.Add(ReportTableAddRow(cnNumberOfColumnsInTable, 3, "<a name='" & StringReverse(CType(bgcObject, clsBGC_TK26).PayeeName) & "'></a>Payee's Name: " & CType(bgcObject, clsBGC_TK26).PayeeName, "pa_report_entry"))
+            oTable.Rows.Add(ReportTableAddRow(cnNumberOfColumnsInTable, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(bgcObject, clsBGC_TK26).PayeeName)) & "'></a>Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(bgcObject, clsBGC_TK26).PayeeName), "pa_report_entry"))
             sPayeeNamesListReversed = sPayeeNamesListReversed & StringReverse(CType(bgcObject, clsBGC_TK26).PayeeName) & "::"
           Else
-            oTable.Rows.Add(ReportTableAddRow(cnNumberOfColumnsInTable, 3, "Payee's Name: " & CType(bgcObject, clsBGC_TK26).PayeeName, "pa_report_entry"))
+            oTable.Rows.Add(ReportTableAddRow(cnNumberOfColumnsInTable, 3, "Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(bgcObject, clsBGC_TK26).PayeeName), "pa_report_entry"))
           End If
 
           nBGNumber = CType(bgcObject, clsBGC_TK26).PayeeCreditTransferNumber.PadLeft(10, "0")

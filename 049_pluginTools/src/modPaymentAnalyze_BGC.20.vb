@@ -92,10 +92,10 @@ Partial Module modPaymentAnalyze_BGC
 
                 ElseIf TypeOf o Is clsBGC_TK26 Then
                     If strPGNames.Contains("::" & StringReverse(CType(o, clsBGC_TK26).PayeeName) & "::") = False Then
-                        t.Rows.Add(ReportTableAddRow(tCol, 3, "<" & "a name='" & StringReverse(CType(o, clsBGC_TK26).PayeeName) & "'></a>Payee's Name: " & CType(o, clsBGC_TK26).PayeeName, "pa_report_entry"))
+                        t.Rows.Add(ReportTableAddRow(tCol, 3, "<" & "a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(o, clsBGC_TK26).PayeeName)) & "'></a>Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsBGC_TK26).PayeeName), "pa_report_entry"))
                         strPGNames &= StringReverse(CType(o, clsBGC_TK26).PayeeName) & "::"
                     Else
-                        t.Rows.Add(ReportTableAddRow(tCol, 3, "Payee's Name: " & CType(o, clsBGC_TK26).PayeeName, "pa_report_entry"))
+                        t.Rows.Add(ReportTableAddRow(tCol, 3, "Payee's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsBGC_TK26).PayeeName), "pa_report_entry"))
                     End If
                     strPG = CType(o, clsBGC_TK26).PayeeCreditTransferNumber.PadLeft(10, "0"c)
                     If CType(o, clsBGC_TK26).ExtraInformation.Trim <> "" Then

@@ -73,10 +73,10 @@ Partial Module modPaymentAnalyze_NORDEA
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Beneficiary", "pa_report_section"))
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Beneficiary's Account: " & CType(o, clsNORDEA_BE01).BeneficiaryAccount, "pa_report_entry"))
                     If Not sNames.Contains("::" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::") Then
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName)) & "'></a>Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                         sNames = sNames & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                     End If
 
                     myTable.Rows.Add(ReportTableAddRow(iColspan, 4, "Country Code: " & CType(o, clsNORDEA_BE01).CountryCode, "pa_report_entry"))
@@ -192,10 +192,10 @@ Partial Module modPaymentAnalyze_NORDEA
 
                 ElseIf TypeOf o Is clsNORDEA_BE01 Then
                     If Not sNames.Contains("::" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::") Then
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "<a name='" & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "'></a>Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName)) & "'></a>Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                         sNames = sNames & StringReverse(CType(o, clsNORDEA_BE01).BeneficiaryName) & "::"
                     Else
-                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Beneficiary's Name: " & CType(o, clsNORDEA_BE01).BeneficiaryName, "pa_report_entry"))
+                        myTable.Rows.Add(ReportTableAddRow(iColspan, 3, "Beneficiary's Name: " & System.Web.HttpUtility.HtmlEncode(CType(o, clsNORDEA_BE01).BeneficiaryName), "pa_report_entry"))
                     End If
 
                     If CType(o, clsNORDEA_BE01).CountryCode <> "" Then

@@ -60,10 +60,10 @@ Partial Module modPaymentAnalyze_SUS
                         HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Bank name: " & CType(FeedbackObject, clsSUS_02).BankName, "pa_report_entry"))
                         If DateDiff(DateInterval.Year, CType(FeedbackObject, clsSUS_02).DateStop, Now) < 50 Then HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Date stop: " & CType(FeedbackObject, clsSUS_02).DateStop.ToString("yyyy-MM-dd"), "pa_report_entry"))
                         If Not ClientList.Contains("::" & StringReverse(CType(FeedbackObject, clsSUS_02).NameClient) & "::") Then
-                            HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & StringReverse(CType(FeedbackObject, clsSUS_02).NameClient) & "'></a>" & "Name client: " & CType(FeedbackObject, clsSUS_02).NameClient, "pa_report_entry"))
+                            HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(FeedbackObject, clsSUS_02).NameClient)) & "'></a>" & "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_02).NameClient), "pa_report_entry"))
                             ClientList = ClientList & StringReverse(CType(FeedbackObject, clsSUS_02).NameClient) & "::"
                         Else
-                            HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & CType(FeedbackObject, clsSUS_02).NameClient, "pa_report_entry"))
+                            HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_02).NameClient), "pa_report_entry"))
                         End If
                         HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Client number: " & CType(FeedbackObject, clsSUS_02).ClientNumber, "pa_report_entry"))
                         If CType(FeedbackObject, clsSUS_02).AmountDeduction <> "" Then HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Amount deduction: " & CType(FeedbackObject, clsSUS_02).AmountDeduction, "pa_report_entry"))
@@ -86,10 +86,10 @@ Partial Module modPaymentAnalyze_SUS
                             HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Total received: " & CType(FeedbackObject, clsSUS_03).TotalReceived, "pa_report_entry"))
                             HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Total paid: " & CType(FeedbackObject, clsSUS_03).TotalPaid, "pa_report_entry"))
                             If Not ClientList.Contains("::" & StringReverse(CType(FeedbackObject, clsSUS_03).NameClient) & "::") Then
-                                HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & StringReverse(CType(FeedbackObject, clsSUS_03).NameClient) & "'></a>" & "Name client: " & CType(FeedbackObject, clsSUS_03).NameClient, "pa_report_entry"))
+                                HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(FeedbackObject, clsSUS_03).NameClient)) & "'></a>" & "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_03).NameClient), "pa_report_entry"))
                                 ClientList = ClientList & StringReverse(CType(FeedbackObject, clsSUS_03).NameClient) & "::"
                             Else
-                                HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & CType(FeedbackObject, clsSUS_03).NameClient, "pa_report_entry"))
+                                HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Name client: " & System.Web.HttpUtility.HtmlEncode(CType(FeedbackObject, clsSUS_03).NameClient), "pa_report_entry"))
                             End If
                             HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Client number: " & CType(FeedbackObject, clsSUS_03).ClientNumber, "pa_report_entry"))
                             If CType(FeedbackObject, clsSUS_03).AmountDeduction <> "" Then HTML.Rows.Add(ReportTableAddRow(num_cols, 2, "Amount deduction: " & CType(FeedbackObject, clsSUS_03).AmountDeduction, "pa_report_entry"))

@@ -88,10 +88,10 @@ Partial Module modPaymentAnalyze_SUS
 
                     If CType(obj, clsSUS_22).Name <> "" Then
                         If Not n.Contains("::" & StringReverse(CType(obj, clsSUS_22).Name) & "::") Then
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & StringReverse(CType(obj, clsSUS_22).Name) & "'></a>Name: " & CType(obj, clsSUS_22).Name, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(obj, clsSUS_22).Name)) & "'></a>Name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_22).Name), "pa_report_entry"))
                             n &= StringReverse(CType(obj, clsSUS_22).Name) & "::"
                         Else
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Name: " & CType(obj, clsSUS_22).Name, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_22).Name), "pa_report_entry"))
                         End If
                     End If
 
@@ -130,10 +130,10 @@ Partial Module modPaymentAnalyze_SUS
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client number: " & CType(obj, clsSUS_30).ClientNumber, "pa_report_entry"))
                     If CType(obj, clsSUS_30).ClientName <> "" Then
                         If Not n.Contains("::" & StringReverse(CType(obj, clsSUS_30).ClientName) & "::") Then
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & StringReverse(CType(obj, clsSUS_30).ClientName) & "'></a>Client name: " & CType(obj, clsSUS_30).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(obj, clsSUS_30).ClientName)) & "'></a>Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_30).ClientName), "pa_report_entry"))
                             n &= StringReverse(CType(obj, clsSUS_30).ClientName) & "::"
                         Else
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & CType(obj, clsSUS_30).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_30).ClientName), "pa_report_entry"))
                         End If
                     End If
 
@@ -183,10 +183,10 @@ Partial Module modPaymentAnalyze_SUS
                     End If
                     If CType(obj, clsSUS_31).ClientName <> "" Then
                         If Not n.Contains("::" & StringReverse(CType(obj, clsSUS_31).ClientName) & "::") Then
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & StringReverse(CType(obj, clsSUS_31).ClientName) & "'></a>Client name: " & CType(obj, clsSUS_31).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(obj, clsSUS_31).ClientName)) & "'></a>Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_31).ClientName), "pa_report_entry"))
                             n &= StringReverse(CType(obj, clsSUS_31).ClientName) & "::"
                         Else
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & CType(obj, clsSUS_31).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_31).ClientName), "pa_report_entry"))
                         End If
                     End If
                     If CType(obj, clsSUS_31).TypeAccount <> "" Then
@@ -415,10 +415,10 @@ Partial Module modPaymentAnalyze_SUS
                     End If
                     If CType(obj, clsSUS_73).ClientName <> "" Then
                         If Not n.Contains("::" & StringReverse(CType(obj, clsSUS_73).ClientName) & "::") Then
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & StringReverse(CType(obj, clsSUS_73).ClientName) & "'></a>Client name: " & CType(obj, clsSUS_73).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "<a name='" & System.Web.HttpUtility.HtmlEncode(StringReverse(CType(obj, clsSUS_73).ClientName)) & "'></a>Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_73).ClientName), "pa_report_entry"))
                             n &= StringReverse(CType(obj, clsSUS_73).ClientName) & "::"
                         Else
-                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & CType(obj, clsSUS_73).ClientName, "pa_report_entry"))
+                            lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Client name: " & System.Web.HttpUtility.HtmlEncode(CType(obj, clsSUS_73).ClientName), "pa_report_entry"))
                         End If
                     End If
 
