@@ -25,10 +25,11 @@ Partial Module modPaymentAnalyze_BGC
             ' A Data(7) value that is not "True", "False" or numeric raises an exception here, so
             ' control jumps to the Catch and nothing is parsed or posted.
             bIncludeRemittId = CBool(Data(7))
-            ' Only the exact string "1" turns debug on. This line never sets the flag back to
-            ' False.
+            ' Only the exact string "1" turns debug on; any other value turns it off for this run.
             If Data(8) = "1" Then
                 MAINDEBUG = True
+            Else
+                MAINDEBUG = False
             End If
             ' Only mode "0" does any work. Any other value leaves the method without logging
             ' anything.
@@ -135,6 +136,8 @@ Partial Module modPaymentAnalyze_BGC
             bIncludeRemittId = CBool(Data(7))
             If Data(8) = "1" Then
                 MAINDEBUG = True
+            Else
+                MAINDEBUG = False
             End If
             Select Case Data(1)
                 Case "0"

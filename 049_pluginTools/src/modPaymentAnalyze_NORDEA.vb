@@ -31,9 +31,8 @@ Partial Module modPaymentAnalyze_NORDEA
             'Data(8) = testmode
 
             bIncludeRemittId = Data(7)
-            ' This can only turn debug on. Any value other than "1" leaves MAINDEBUG as an earlier
-            ' call set it.
-            If Data(8) = "1" Then MAINDEBUG = True
+            ' Each run sets MAINDEBUG from its own Data(8).
+            MAINDEBUG = (Data(8) = "1")
 
             Select Case Data(1)
                 Case "0"
@@ -120,8 +119,8 @@ Partial Module modPaymentAnalyze_NORDEA
             'Data(8) = testmode
 
             bIncludeRemittId = Data(7)
-            ' This can only turn debug on. It never turns it off.
-            If Data(8) = "1" Then MAINDEBUG = True
+            ' Each run sets MAINDEBUG from its own Data(8).
+            MAINDEBUG = (Data(8) = "1")
 
             Select Case Data(1)
                 Case "0"

@@ -10,11 +10,13 @@ Module modPaymentAnalyze_SUS
     ''' </summary>
     Friend Function TO_SUS_Proces(ByVal Data() As String) As Boolean
         Try
-            ' Only the exact string "1" turns debug mode on. MAINDEBUG is a module field that is
-            ' only ever set to True here, so it stays on for later calls in the same process.
+            ' Only the exact string "1" turns debug mode on; any other value turns it off for
+            ' this run.
             If Data(8) = "1" Then
                 'global debug-mode
                 MAINDEBUG = True
+            Else
+                MAINDEBUG = False
             End If
 
             'initialize tables

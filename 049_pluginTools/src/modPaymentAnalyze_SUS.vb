@@ -28,7 +28,7 @@ Partial Module modPaymentAnalyze_SUS
     Friend Function FROM_SUS_Proces(Data() As String) As Boolean
 
         Try
-            If Data(8) = "1" Then MAINDEBUG = True
+            MAINDEBUG = (Data(8) = "1")
 
             modCommon.LogMessage(" • initializing tables ...", modCommon.LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
             SUS_InitTables(Data(3))
