@@ -218,6 +218,7 @@ Partial Module modPaymentAnalyze_NORDEA
                         End If
 
                     ElseIf TypeOf oNORDEA Is clsNORDEA_MT00 Then
+                        iRowExcel = iRowExcel + 1
                         xlsWorksheet.Cells(iRowExcel, 1).Value = "Trailer"
                         xlsWorksheet.Cells(iRowExcel, 1).Style.Font.Bold = True
                         For iColumn As Integer = 1 To intNumberOfSheets

@@ -360,9 +360,9 @@ Partial Module modPaymentAnalyze_NORDEA
                             oEPPPlusSheet.Cells(r, 3).Value = "Error Message: " & CType(o, clsNORDEA_FE00).ErrorMessage
                         End If
                     ElseIf TypeOf o Is clsNORDEA_MT00 Then
-                        ' Writes on the current row without advancing first. Where the trailer
-                        ' label lands therefore depends on where the preceding record left r. The
-                        ' grey fill then covers columns 1 to intLastColumn of that row.
+                        ' Starts on the row after the preceding record's last row. The grey fill
+                        ' then covers columns 1 to intLastColumn of that row.
+                        r = r + 1
                         oEPPPlusSheet.Cells(r, 1).Value = "Trailer"
                         oEPPPlusSheet.Cells(r, 1).Style.Font.Bold = True
                         For i = 1 To intLastColumn
