@@ -72,7 +72,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "00"
                                     Dim O As clsNORDEA_PI00_00 = New clsNORDEA_PI00_00
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.BeneficiaryPlusGiroAccount = myLine.Substring(11, 10)
                                     ' ParseExact throws on any date that is not exactly yyyyMMdd.
@@ -94,7 +94,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "02"
                                     Dim O As clsNORDEA_PI00_02 = New clsNORDEA_PI00_02
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.BookingDate = DateTime.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", DateTimeFormatInfo.InvariantInfo)
                                     O.OrderedAmount = myLine.Substring(32, 13)
@@ -110,7 +110,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "05"
                                     Dim O As clsNORDEA_PI00_05 = New clsNORDEA_PI00_05
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.BeneficiaryBankgiroNumber = myLine.Substring(11, 11)
                                     O.BookingDate = DateTime.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", DateTimeFormatInfo.InvariantInfo)
@@ -126,7 +126,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "06"
                                     Dim O As clsNORDEA_PI00_06 = New clsNORDEA_PI00_06
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.ClearingNumber = myLine.Substring(6, 5)
                                     O.BeneficiaryAccountNumber = myLine.Substring(11, 11)
@@ -142,7 +142,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "08"
                                     Dim O As clsNORDEA_PI00_08 = New clsNORDEA_PI00_08
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.ClearingNumber = myLine.Substring(6, 5)
                                     O.BeneficiaryAccountNumber = myLine.Substring(11, 11)
@@ -158,7 +158,7 @@ Partial Module modPaymentAnalyze_NORDEA
                                 Case "09"
                                     Dim O As clsNORDEA_PI00_09 = New clsNORDEA_PI00_09
 
-                                    O.PaymentType = myLine.Substring(2, 2)
+                                    O.PaymentType = myLine.Substring(4, 2)
 
                                     O.ClearingNumber = myLine.Substring(6, 5)
                                     O.BeneficiaryAccountNumber = myLine.Substring(11, 11)

@@ -82,7 +82,7 @@ Module modPaymentAnalyze_NORDEA
                             Select Case myLine.Substring(4, 2)
                                 Case "00"
                                     Dim PI00_00 As New clsNORDEA_PI00_00
-                                    PI00_00.PaymentType = myLine.Substring(2, 2)
+                                    PI00_00.PaymentType = myLine.Substring(4, 2)
                                     PI00_00.BeneficiaryPlusGiroAccount = myLine.Substring(11, 10)
                                     ' ParseExact throws on anything but eight digits forming a
                                     ' valid yyyyMMdd date. That aborts the whole file through the
@@ -97,7 +97,7 @@ Module modPaymentAnalyze_NORDEA
 
                                 Case "02"
                                     Dim PI00_02 As New clsNORDEA_PI00_02
-                                    PI00_02.PaymentType = myLine.Substring(2, 2)
+                                    PI00_02.PaymentType = myLine.Substring(4, 2)
                                     PI00_02.BookingDate = Date.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", System.Globalization.DateTimeFormatInfo.InvariantInfo)
                                     PI00_02.OrderedAmount = myLine.Substring(32, 13)
                                     PI00_02.BlankOrReturnAccount = myLine.Substring(56, 10)
@@ -107,7 +107,7 @@ Module modPaymentAnalyze_NORDEA
 
                                 Case "05"
                                     Dim PI00_05 As New clsNORDEA_PI00_05
-                                    PI00_05.PaymentType = myLine.Substring(2, 2)
+                                    PI00_05.PaymentType = myLine.Substring(4, 2)
                                     PI00_05.BeneficiaryBankgiroNumber = myLine.Substring(11, 11)
                                     PI00_05.BookingDate = Date.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", System.Globalization.DateTimeFormatInfo.InvariantInfo)
                                     PI00_05.OrderedAmount = myLine.Substring(32, 13)
@@ -118,7 +118,7 @@ Module modPaymentAnalyze_NORDEA
 
                                 Case "06"
                                     Dim PI00_06 As New clsNORDEA_PI00_06
-                                    PI00_06.PaymentType = myLine.Substring(2, 2)
+                                    PI00_06.PaymentType = myLine.Substring(4, 2)
                                     PI00_06.ClearingNumber = myLine.Substring(6, 5)
                                     PI00_06.BeneficiaryAccountNumber = myLine.Substring(11, 11)
                                     PI00_06.BookingDate = Date.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", System.Globalization.DateTimeFormatInfo.InvariantInfo)
@@ -129,7 +129,7 @@ Module modPaymentAnalyze_NORDEA
 
                                 Case "08"
                                     Dim PI00_08 As New clsNORDEA_PI00_08
-                                    PI00_08.PaymentType = myLine.Substring(2, 2)
+                                    PI00_08.PaymentType = myLine.Substring(4, 2)
                                     PI00_08.ClearingNumber = myLine.Substring(6, 5)
                                     PI00_08.BeneficiaryAccountNumber = myLine.Substring(11, 11)
                                     PI00_08.BookingDate = Date.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", System.Globalization.DateTimeFormatInfo.InvariantInfo)
@@ -140,7 +140,7 @@ Module modPaymentAnalyze_NORDEA
 
                                 Case "09"
                                     Dim PI00_09 As New clsNORDEA_PI00_09
-                                    PI00_09.PaymentType = myLine.Substring(2, 2)
+                                    PI00_09.PaymentType = myLine.Substring(4, 2)
                                     PI00_09.ClearingNumber = myLine.Substring(6, 5)
                                     PI00_09.BeneficiaryAccountNumber = myLine.Substring(11, 11)
                                     PI00_09.BookingDate = Date.ParseExact(myLine.Substring(24, 8), "yyyyMMdd", System.Globalization.DateTimeFormatInfo.InvariantInfo)
