@@ -84,9 +84,9 @@ Friend Class frmCommandDecodeXML
             ' throws on that character.
             If Me.txtXMLfile.Text <> "" And Not Me.txtXMLfile.Text.Contains("<") Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtXMLfile.Text)
-                ' Only the name without its extension is filled in. The folder comes from
+                ' Only the name with its extension is filled in. The folder comes from
                 ' InitialDirectory.
-                .FileName = System.IO.Path.GetFileNameWithoutExtension(Me.txtXMLfile.Text)
+                .FileName = System.IO.Path.GetFileName(Me.txtXMLfile.Text)
             End If
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.txtXMLfile.Text = .FileName

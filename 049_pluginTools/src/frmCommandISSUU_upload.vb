@@ -75,7 +75,7 @@ Friend Class frmCommandISSUU_upload
             ' opens with no starting folder or name.
             If txtPublication.Text <> "" And Not txtPublication.Text.Contains("<") Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPublication.Text)
-                .FileName = IO.Path.GetFileNameWithoutExtension(txtPublication.Text)
+                .FileName = IO.Path.GetFileName(txtPublication.Text)
             End If
 
             If .ShowDialog() = DialogResult.OK Then

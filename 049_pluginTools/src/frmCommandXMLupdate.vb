@@ -304,7 +304,7 @@ Friend Class frmCommandXMLupdate
             ' so the dialog is not seeded from it.
             If Me.txtXMLinput.Text <> "" And Not Me.txtXMLinput.Text.Contains("<") Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtXMLinput.Text)
-                .FileName = Path.GetFileNameWithoutExtension(Me.txtXMLinput.Text)
+                .FileName = Path.GetFileName(Me.txtXMLinput.Text)
             End If
 
             If .ShowDialog = Windows.Forms.DialogResult.OK Then

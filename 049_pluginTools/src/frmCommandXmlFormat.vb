@@ -132,8 +132,8 @@ Friend Class frmCommandXMLformat
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
             If txtXMLfile.Text <> "" And txtXMLfile.Text.Contains("<") = False Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLfile.Text)
-                ' Seeds the name without its extension.
-                .FileName = IO.Path.GetFileNameWithoutExtension(txtXMLfile.Text)
+                ' Seeds the name with its extension.
+                .FileName = IO.Path.GetFileName(txtXMLfile.Text)
             End If
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtXMLfile.Text = .FileName

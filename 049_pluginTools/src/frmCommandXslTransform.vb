@@ -151,9 +151,8 @@ Friend Class frmCommandXslTransform
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
             If txtXMLinput.Text <> "" And Not txtXMLinput.Text.Contains("<") Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLinput.Text)
-                ' Only the name without its extension is preset, and the dialog's filter supplies
-                ' the extension.
-                .FileName = IO.Path.GetFileNameWithoutExtension(txtXMLinput.Text)
+                ' The name is preset with its extension.
+                .FileName = IO.Path.GetFileName(txtXMLinput.Text)
             End If
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtXMLinput.Text = .FileName
@@ -166,7 +165,7 @@ Friend Class frmCommandXslTransform
             .Filter = "XSL files (*.xsl)|*.xsl|All files (*.*)|*.*"
             If txtStylesheet.Text <> "" And Not txtStylesheet.Text.Contains("<") Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtStylesheet.Text)
-                .FileName = IO.Path.GetFileNameWithoutExtension(txtStylesheet.Text)
+                .FileName = IO.Path.GetFileName(txtStylesheet.Text)
             End If
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtStylesheet.Text = .FileName
