@@ -29,11 +29,10 @@ Module modRunScript
                         Dim rProcess As System.Diagnostics.Process = System.Diagnostics.Process.Start(Application.StartupPath & "\Tools\runScript.exe", "-RunCSharp " & Data(3) & " " & gSettings.Rows(0).Item("Instance").ToString)
                         ' Blocks with no timeout until the helper ends.
                         rProcess.WaitForExit()
-                        ' Exit code 1 is the only one logged; any other non-zero code passes
-                        ' silently.
+                        ' Any non-zero exit code is logged as an error.
                         Select Case rProcess.ExitCode
                             Case 0
-                            Case 1
+                            Case Else
                                 LogMessage(">>> ERROR in runScript", LogMessageEnum.eError, True)
                         End Select
                         rProcess.Dispose()
@@ -59,7 +58,7 @@ Module modRunScript
                         rProcess.WaitForExit()
                         Select Case rProcess.ExitCode
                             Case 0
-                            Case 1
+                            Case Else
                                 LogMessage(">>> ERROR in runScript", LogMessageEnum.eError, True)
                         End Select
                         rProcess.Dispose()

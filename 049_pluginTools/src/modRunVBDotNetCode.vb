@@ -24,7 +24,7 @@ Module modRunVBDotNetCode
             rProcess.WaitForExit()
             Select Case rProcess.ExitCode
                 Case 0
-                Case 1
+                Case Else
                     LogMessage(">>> ERROR in runScript", LogMessageEnum.eError, True)
             End Select
             rProcess.Dispose()
