@@ -203,6 +203,7 @@ Module modXMLupdate
                                 encoding = GetEncoding(Data(5), "")
                             End If
                             xmlDectag = reader.Value
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
                     End Select
                 Loop
                 reader.Close()
@@ -334,11 +335,11 @@ Module modXMLupdate
             If recs > 0 Then
                 nav.MoveToRoot()
                 If Data(2) = "1" Then
-                    IO.File.WriteAllText(strOutputFile, "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                    IO.File.WriteAllText(strOutputFile, If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                     modCommon._FileCopy(strOutputFile, Data(1), True)
                     LogMessage(" • updated inputfile", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                 Else
-                    IO.File.WriteAllText(Data(3), "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                    IO.File.WriteAllText(Data(3), If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                     LogMessage(" • output written to [" & Data(3) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
                 End If
             Else
@@ -409,6 +410,7 @@ Module modXMLupdate
                                 encoding = GetEncoding(Data(5), "")
                             End If
                             xmlDectag = reader.Value
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
                     End Select
                 Loop
                 reader.Close()
@@ -439,11 +441,11 @@ Module modXMLupdate
             nav.MoveToRoot()
 
             If Data(2) = "1" Then
-                IO.File.WriteAllText(strOutputFile, "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                IO.File.WriteAllText(strOutputFile, If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                 modCommon._FileCopy(strOutputFile, Data(1), True)
                 LogMessage(" • updated inputfile", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
             Else
-                IO.File.WriteAllText(Data(3), "<?xml " & xmlDectag & "?>" & vbNewLine & nav.OuterXml, encoding)
+                IO.File.WriteAllText(Data(3), If(xmlDectag = "", "", "<?xml " & xmlDectag & "?>" & vbNewLine) & nav.OuterXml, encoding)
                 LogMessage(" • output written to [" & Data(3) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
             End If
 
