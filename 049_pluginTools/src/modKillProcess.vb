@@ -33,7 +33,11 @@ Module modKillProcess
                 For Each myProcessName As Process In myProcessNames
                     ' Data(1) is an unanchored regular expression, so "note" also matches
                     ' "notepad". Every matching process is handled.
-                    If Regex.IsMatch(myProcessName.ProcessName, Data(1)) Then KillProces(myProcessName.Id, myProcessName.ProcessName, bTimestamp, Integer.Parse(Data(2)))
+                    Try
+                        If Regex.IsMatch(myProcessName.ProcessName, Data(1)) Then KillProces(myProcessName.Id, myProcessName.ProcessName, bTimestamp, Integer.Parse(Data(2)))
+                    Catch ex As InvalidOperationException
+                        ' The process ended after the listing, so its name can no longer be read.
+                    End Try
                 Next
             Else
                 '---get process ID
