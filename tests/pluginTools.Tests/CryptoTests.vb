@@ -56,6 +56,12 @@ Public Class CryptoTests
             pluginTools.modBase64Decode.RunBase64Decode(args, args)
             Assert.True(plugin.RunError)
             Assert.Contains("Base64DecodeData", ErrorMessage(plugin))
+            ' Base64 text with overwrite off: the existing file stays too
+            pluginTools.modCommon.gSettingsRuntime.Rows(0)("ErrorMessage") = ""
+            args = Data("QUJD", target, "0", "0", "")
+            pluginTools.modBase64Decode.RunBase64Decode(args, args)
+            Assert.Contains("OVERWRITE=OFF", ErrorMessage(plugin))
+            Assert.Equal("keep", File.ReadAllText(target))
         End Using
     End Sub
 
@@ -128,6 +134,27 @@ Public Class CryptoTests
             args = Data(Path.Combine(dir, "plain.pgp"), Path.Combine(dir, "out.txt"), sec, "pass phrase")
             pluginTools.modPgpDecrypt.RunPgpDecrypt(args, args)
             Assert.Equal("payment batch 42", File.ReadAllText(Path.Combine(dir, "out.txt")))
+            ' a key ring with two recipients: the key ID picked in the setup (as its list shows it) decides who can open it
+            Dim pub2 As String = Path.Combine(dir, "pub2.asc"), sec2 As String = Path.Combine(dir, "sec2.asc"), ring As String = Path.Combine(dir, "ring.pgp")
+            MakePgpKeys(pub2, sec2, "second phrase")
+            Dim keyIds As New List(Of Long)
+            Using fs As Stream = File.Create(ring)
+                For Each f As String In {pub, pub2}
+                    Using s As Stream = File.OpenRead(f)
+                        Dim keyRing As New PgpPublicKeyRing(PgpUtilities.GetDecoderStream(s))
+                        keyRing.Encode(fs)
+                        keyIds.Add(keyRing.GetPublicKey().KeyId)
+                    End Using
+                Next
+            End Using
+            For Each recipient In {(keyIds(0), sec, "pass phrase"), (keyIds(1), sec2, "second phrase")}
+                args = Data(plain, Path.Combine(dir, "ring.pgp.out"), ring, "Zip", "Aes256", "Binary", "0", "1", Hex(recipient.Item1) & " (masterkey)")
+                pluginTools.modPgpEncrypt.RunPgpEncrypt(args, args)
+                File.Delete(Path.Combine(dir, "out4.txt"))
+                args = Data(Path.Combine(dir, "ring.pgp.out"), Path.Combine(dir, "out4.txt"), recipient.Item2, recipient.Item3)
+                pluginTools.modPgpDecrypt.RunPgpDecrypt(args, args)
+                Assert.Equal("payment batch 42", File.ReadAllText(Path.Combine(dir, "out4.txt")))
+            Next
 
             pluginTools.modCommon.gCommandName = "PgpSignAndEncrypt"
             args = Data(plain, Path.Combine(dir, "signed.pgp"), pub, "Zip", "Aes256", "Binary", sec, "Sha256", "pass phrase", "1")

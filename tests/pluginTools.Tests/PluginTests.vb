@@ -64,4 +64,24 @@ Public Class PluginTests
             Assert.Equal(String.Join(sep, "/in/old.b64", "/out/new.bin", "1", "1", "ASCII"), plugin.SettingsRuntime.Rows(0)("SetupData").ToString())
         End Using
     End Sub
+
+    ''' <summary>The RsaDecryptAndVerify dialog hands back the verify flag and the signer's certificate with the other fields.</summary>
+    <Fact>
+    Public Sub RsaDecryptAndVerifySetupReturnsTheSignerCheck()
+        Using plugin As pluginTools.comClass = NewPlugin("")
+            Dim sep As String = pluginTools.modEncryption.MASTER_SEP_5
+            Dim timer As New Timer With {.Interval = 200}
+            AddHandler timer.Tick, Sub()
+                                       Dim frm = TryCast(pluginTools.modCommon.myActiveForm, pluginTools.frmCommandRsaDecryptAndVerify)
+                                       If frm Is Nothing OrElse Not frm.Visible Then Return
+                                       timer.Stop()
+                                       frm.cmdOk.PerformClick()
+                                   End Sub
+            timer.Start()
+            plugin.Properties("RsaDecryptAndVerify", String.Join(sep, "/in/msg.p7m", "/out/msg.txt", "/keys/me.pfx", "pw", "1", "/keys/partner.cer"), Nothing, False)
+            timer.Dispose()
+            Assert.False(CBool(plugin.SettingsRuntime.Rows(0)("SetupCanceled")))
+            Assert.Equal(String.Join(sep, "/in/msg.p7m", "/out/msg.txt", "/keys/me.pfx", "pw_$PW$_", "1", "/keys/partner.cer"), plugin.SettingsRuntime.Rows(0)("SetupData").ToString())
+        End Using
+    End Sub
 End Class

@@ -22,6 +22,14 @@ Public Class XmlTests
             args = Data("", "", "0", out, Path.Combine(dir, "renamed.xml"), "b", "c", "2", "")
             pluginTools.modXMLformat.RunXMLformat(args, args)
             Assert.Equal({"b", "c", "b"}, XDocument.Load(Path.Combine(dir, "renamed.xml")).Root.Elements().Select(Function(e) e.Name.LocalName).ToArray())
+            ' an empty element keeps its siblings beside it; CDATA and comments are copied
+            File.WriteAllText(Path.Combine(dir, "mixed.xml"), "<a><b/><b><![CDATA[x < y]]></b><!--note--><d/></a>")
+            args = Data("", "", "0", Path.Combine(dir, "mixed.xml"), Path.Combine(dir, "mixed2.xml"), "b", "c", "2", "")
+            pluginTools.modXMLformat.RunXMLformat(args, args)
+            Dim mixed As XElement = XDocument.Load(Path.Combine(dir, "mixed2.xml")).Root
+            Assert.Equal({"b", "c", "d"}, mixed.Elements().Select(Function(e) e.Name.LocalName).ToArray())
+            Assert.Equal("x < y", mixed.Element("c").Value)
+            Assert.Equal("note", mixed.Nodes().OfType(Of XComment)().Single().Value)
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             ' text that is no XML is an error, the file stays
             args = Data("<a><b></a>", out, "0", "", "", "", "", "", "")
@@ -48,6 +56,11 @@ Public Class XmlTests
             Dim items = XDocument.Load(source).Descendants(ns + "Item").ToArray()
             Assert.All(items, Sub(i) Assert.Equal({"Currency", "Price"}, i.Elements().Select(Function(e) e.Name.LocalName).ToArray()))
             Assert.Equal("SEK", items(0).Element(ns + "Currency").Value)
+            ' an input without a declaration gets none in the output
+            File.WriteAllText(Path.Combine(dir, "plain.xml"), "<Doc><Price>1</Price></Doc>")
+            args = Data(Path.Combine(dir, "plain.xml"), "0", Path.Combine(dir, "plain2.xml"), "", "UTF8", "2", "", "", "", "", "//Price", "Currency", "SEK", "")
+            pluginTools.modXMLupdate.RunXMLupdate(args, args)
+            Assert.Equal({"Currency", "Price"}, XDocument.Load(Path.Combine(dir, "plain2.xml")).Root.Elements().Select(Function(e) e.Name.LocalName).ToArray())
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             ' a missing input file is an error
             args = Data(Path.Combine(dir, "none.xml"), "0", Path.Combine(dir, "x.xml"), "//a" & Sep8 & "1" & Sep8, "UTF8", "0", "", "", "", "", "", "", "", "")
@@ -69,11 +82,20 @@ Public Class XmlTests
             Dim total = XDocument.Load(Path.Combine(dir, "out.xml")).Root
             Assert.Equal("2", total.Attribute("count").Value)
             Assert.Equal("42", total.Value)
+            ' the script option left empty, as the other options may be
+            args = Data(Path.Combine(dir, "in.xml"), Path.Combine(dir, "t.xsl"), Path.Combine(dir, "out3.xml"), "", "", "", "", "", "", "", "", "", "")
+            pluginTools.modXslTransform.RunXslTransform(args, args)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("42", XDocument.Load(Path.Combine(dir, "out3.xml")).Root.Value)
             ' a broken stylesheet is an error
             File.WriteAllText(Path.Combine(dir, "bad.xsl"), "<xsl:stylesheet version=""1.0"" xmlns:xsl=""http://www.w3.org/1999/XSL/Transform""><xsl:template match=""[""/></xsl:stylesheet>")
             args = Data(Path.Combine(dir, "in.xml"), Path.Combine(dir, "bad.xsl"), Path.Combine(dir, "out2.xml"), "0", "", "", "", "", "", "", "", "", "")
             pluginTools.modXslTransform.RunXslTransform(args, args)
             Assert.True(plugin.RunError)
+            ' and leaves an earlier output as it was
+            args = Data(Path.Combine(dir, "in.xml"), Path.Combine(dir, "bad.xsl"), Path.Combine(dir, "out.xml"), "0", "", "", "", "", "", "", "", "", "")
+            pluginTools.modXslTransform.RunXslTransform(args, args)
+            Assert.Equal("42", XDocument.Load(Path.Combine(dir, "out.xml")).Root.Value)
         End Using
     End Sub
 
