@@ -118,6 +118,14 @@ Public Class ImagingTests
             Assert.True(plugin.RunError)
             Assert.Contains("OVERWRITE=Off", ErrorMessage(plugin))
             Assert.Equal(before, File.ReadAllBytes(target))
+            ' a file type picked without opening its options comes as "BMP:", and is saved with the defaults
+            pluginTools.modCommon.gError = False
+            args = Data(source, Path.Combine(dir, "out.bmp"), "0", "BMP:", "Pixels", "0" & sep4 & "" & sep4 & "" & sep4 & "", "")
+            pluginTools.modPhotoshopAutomation.RunPhotoshopAutomation(args, args)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Using img As Image = Image.FromFile(Path.Combine(dir, "out.bmp"))
+                Assert.Equal(Imaging.ImageFormat.Bmp.Guid, img.RawFormat.Guid)
+            End Using
         End Using
     End Sub
 
