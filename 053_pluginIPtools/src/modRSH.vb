@@ -58,8 +58,10 @@ Module modRSH
                 .Execute(Data(5))
 
                 ' Waits, polling every 25 ms, until OnDisconnected fires, so lStdOut and lStdErr
-                ' are complete before they are saved.
+                ' are complete before they are saved, or until the Timeout setting (if above 0) runs out.
+                Dim waitDeadline As DateTime = DateTime.Now.AddSeconds(.Timeout)
                 While Not bDisconnected
+                    If .Timeout > 0 AndAlso DateTime.Now > waitDeadline Then Throw New TimeoutException("RSH command did not finish within the timeout.")
                     Threading.Thread.Sleep(25)
                 End While
 
