@@ -44,6 +44,18 @@ Public Class RemoteTests
     End Sub
 
     <Fact>
+    Public Sub RshSecondRunSavesOnlyItsOwnOutput()
+        Using plugin As pluginIPtools.comClass = NewPlugin("RSH")
+            Dim first As String() = Data(RshServer, "20", User, "", "echo one", "<Out>", "<Err>", "0", "fwNone", "", "", "", "", "1", "0")
+            pluginIPtools.modRSH.RunRSH(first, first)
+            Dim second As String() = Data(RshServer, "20", User, "", "echo two", "<Out>", "<Err>", "0", "fwNone", "", "", "", "", "1", "0")
+            pluginIPtools.modRSH.RunRSH(second, second)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("two" & vbCrLf, Variable(plugin, "<Out>"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub RshAsAnUntrustedUserIsRefused()
         Using plugin As pluginIPtools.comClass = NewPlugin("RSH")
             Dim args As String() = Data(RshServer, "20", "daemon", "", "whoami", "<Out>", "<Err>", "0", "fwNone", "", "", "", "", "1", "1")

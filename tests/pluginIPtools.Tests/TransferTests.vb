@@ -107,6 +107,32 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub JsonPathQueryWithTwoResultsOfOneShapeFillsOneColumnSet()
+        Dim dir As String = NewDir("jsontwo")
+        Dim file As String = Path.Combine(dir, "shops.json")
+        IO.File.WriteAllText(file, "{""shops"": [{""items"": [{""id"": 1}]}, {""items"": [{""id"": 2}, {""id"": 3}]}]}")
+        Using plugin As pluginIPtools.comClass = NewPlugin("JSON")
+            pluginIPtools.modJSON.RunJSON(Data("NEW", file, "", "$.shops[*].items", "Items", "", ""))
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal({"1", "2", "3"}, plugin.RecordData.Rows.Cast(Of DataRow)().Select(Function(r) r("shops_items_id").ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub JsonLegacyImportOfRecordsAfterAFlatRecordGivesOneRowEach()
+        Dim dir As String = NewDir("jsonflat")
+        Dim flat As String = Path.Combine(dir, "person.json")
+        IO.File.WriteAllText(flat, "{""person"": {""name"": ""Ann"", ""age"": 5}}")
+        Using plugin As pluginIPtools.comClass = NewPlugin("JSON")
+            pluginIPtools.modJSON.RunJSON(Data("LEGACY", flat, "", "/json/person", "Person", "", ""))
+            Assert.Equal(1, plugin.RecordData.Rows.Count)
+            pluginIPtools.modJSON.RunJSON(Data("LEGACY", JsonFile(dir), "", "/json/events/event", "Events", "", ""))
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal({"first", "second"}, plugin.RecordData.Rows.Cast(Of DataRow)().Select(Function(r) r("name").ToString()).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub JsonFromAMissingFileIsAnError()
         Dim dir As String = NewDir("jsonmissing")
         Using plugin As pluginIPtools.comClass = NewPlugin("JSON")
