@@ -43,15 +43,20 @@ Public Class PluginTests
                                        Assert.Equal("SendMail Properties", frm.Text)
                                        frm.txtRecipientAddress.Text = "someone@example.test"
                                        frm.cmdOk.PerformClick()
+                                       If frm.DialogResult <> DialogResult.OK Then frm.DialogResult = DialogResult.Cancel
                                    End Sub
             timer.Start()
             plugin.Properties("SendMail", "mail.example.test|-5-|Robot|-5-|robot@example.test", Nothing, False)
-            timer.Dispose()
             Dim fields As String() = Split(plugin.SettingsRuntime.Rows(0)("SetupData").ToString(), "|-5-|")
             Assert.Equal("", fields(0))
             Assert.Equal("robot@example.test", fields(2))
             Assert.Equal("someone@example.test", fields(4))
             Assert.Equal({"", "", "", "", ""}, fields.Skip(11).Take(5).ToArray())
+            ' As SendMail's own setup saved it, with no server in slot 0, the command confirms with Ok too.
+            timer.Start()
+            plugin.Properties("SendMail", "|-5-|Robot|-5-|robot@example.test", Nothing, False)
+            timer.Dispose()
+            Assert.False(CBool(plugin.SettingsRuntime.Rows(0)("SetupCanceled")))
         End Using
     End Sub
 
