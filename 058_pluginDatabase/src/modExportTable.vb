@@ -885,8 +885,8 @@ Module modExportTable
                 LogMessage(">>> ERROR: timeout. Process killed!", LogMessageEnum.eError, True)
                 Return False
             End If
-            ' Only a positive exit code returns False; zero and negative codes count as success.
-            If myProcess.ExitCode > 0 Then
+            ' Any non-zero exit code returns False; only 0 counts as success.
+            If myProcess.ExitCode <> 0 Then
                 LogMessage(" • exitcode=" & myProcess.ExitCode.ToString, LogMessageEnum.eError, True)
                 Return False
             Else
