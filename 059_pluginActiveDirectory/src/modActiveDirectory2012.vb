@@ -250,6 +250,7 @@ Module modActiveDirectory2012
                                             deGroup.CommitChanges()
                                             LogMessage(" • contact removed from group [" & strGroup & "," & lDomain & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
                                         Catch ex As Exception
+                                            LogMessage(">>> ERROR: could not remove contact from group (" & ex.Message & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Catch ex As Exception
                                         LogMessage(">>> ERROR: group [" & strGroup & "," & lDomain & "] does not exist! (" & ex.Message & ")", LogMessageEnum.eError, True)
@@ -351,7 +352,7 @@ Module modActiveDirectory2012
     ''' before them. lDomain is the domain DN. lDomain2 is the DN of the target container (CN=Users,
     ''' or the OU). lDomainLDAP2 is the LDAP path of that container, or of the domain root when a
     ''' group is given without an OU. lDomainOrg is the server used for binds with credentials. If
-    ''' this fails, the error is only logged and the values from an earlier call remain.
+    ''' this fails, the error is logged and the domain and path values are cleared.
     ''' </summary>
     Friend Sub GetDomainInfo(ByVal strDomain As String, ByVal strOU As String, ByVal strGroup As String)
         'get domain info required
@@ -373,9 +374,9 @@ Module modActiveDirectory2012
                 strDomainServer = objADroot.Properties("DefaultNamingContext").Value.ToString
                 lDomainOrg = ""
 
-                Dim strOrgItems() As String = strDomainServer.Split(".")
+                Dim strOrgItems() As String = strDomainServer.Split(",")
                 For Each strItem In strOrgItems
-                    lDomainOrg = lDomainOrg & strItem & "."
+                    lDomainOrg = lDomainOrg & strItem.Substring(strItem.IndexOf("=") + 1) & "."
                 Next
                 lDomainOrg = lDomainOrg.Substring(0, lDomainOrg.Length - 1)
             Else
@@ -436,6 +437,10 @@ Module modActiveDirectory2012
             If ex.Message.Trim <> "" Then
                 LogMessage(">>> ERROR in GetDomainInfo: " & ex.Message, LogMessageEnum.eError, True)
             End If
+            lDomain = ""
+            lDomain2 = ""
+            lDomainLDAP = ""
+            lDomainLDAP2 = ""
         Finally
         End Try
     End Sub
@@ -840,7 +845,7 @@ Module modActiveDirectory2012
                                 LogMessage(" • adding to group: " & arrGroups(i), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 
                                 'get user distinguished name
-                                Dim userDistinguishedName As String = "LDAP://CN=" & Data(3) & "," & lDomain2
+                                Dim userDistinguishedName As String = dirEntry.Path
 
                                 'check if user is already in the group
                                 Dim bUserIsMember As Boolean = False
@@ -873,7 +878,7 @@ Module modActiveDirectory2012
                                             deGroup.CommitChanges()
                                             deGroup.RefreshCache()
                                         Catch ex As Exception
-                                            LogMessage("ERROR: Add user to group: " & ex.Message & " (" & ex.InnerException.Message & ")", LogMessageEnum.eError, True)
+                                            LogMessage("ERROR: Add user to group: " & ex.Message & " (" & If(ex.InnerException Is Nothing, "", ex.InnerException.Message) & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Else
                                         LogMessage("ERROR: Add user to group: group not found!", LogMessageEnum.eError, True)
@@ -895,7 +900,7 @@ Module modActiveDirectory2012
                                 LogMessage(" • removing from group: " & arrGroups(i), LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 
                                 'get user distinguished name
-                                Dim userDistinguishedName As String = "LDAP://CN=" & Data(3) & "," & lDomain2
+                                Dim userDistinguishedName As String = dirEntry.Path
 
                                 'check if user is already in the group
                                 Dim bUserIsMember As Boolean = False
@@ -924,7 +929,7 @@ Module modActiveDirectory2012
                                             deGroup.CommitChanges()
                                             deGroup.RefreshCache()
                                         Catch ex As Exception
-                                            LogMessage("ERROR: Remove user from group: " & ex.Message & " (" & ex.InnerException.Message & ")", LogMessageEnum.eError, True)
+                                            LogMessage("ERROR: Remove user from group: " & ex.Message & " (" & If(ex.InnerException Is Nothing, "", ex.InnerException.Message) & ")", LogMessageEnum.eError, True)
                                         End Try
                                     Else
                                         LogMessage("ERROR: Remove user from group: group not found!", LogMessageEnum.eError, True)
@@ -1026,7 +1031,7 @@ Module modActiveDirectory2012
                 If pName.ToUpper = "JPEGPHOTO" Or pName.ToUpper = "THUMBNAILPHOTO" Then
                     If FileExists(pValue) Then
                         LogMessage(" • importing imagefile [" & pValue & "] into property [" & pName & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
-                        Using stream As New FileStream(pValue, FileMode.Open)
+                        Using stream As New FileStream(pValue, FileMode.Open, FileAccess.Read)
                             Using binReader As BinaryReader = New BinaryReader(stream)
                                 binReader.BaseStream.Seek(0, SeekOrigin.Begin)
 
