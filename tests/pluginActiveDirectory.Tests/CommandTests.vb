@@ -87,6 +87,26 @@ Public Class CommandTests
         Assert.Equal(&H200 Or &H2 Or &H10000, CInt(Attr(dn, "userAccountControl")))
     End Sub
 
+    ''' <summary>
+    ''' A group change that fails (under Mono DirectoryEntry.Invoke throws, with no inner exception) is
+    ''' logged, and the password step after it still runs.
+    ''' </summary>
+    <Fact>
+    Public Sub ADmodifyUserStillChangesThePasswordWhenJoiningAGroupFails()
+        Dim dn As String = "CN=pwd059," & Staff
+        Add(Staff, "CN=Club059", "group", "sAMAccountName", "Club059")
+        Using plugin As pluginActiveDirectory.comClass = NewPlugin("ADcreateUser")
+            CreateUser("pwd059")
+        End Using
+        Dim args As String() = UserData("pwd059", "OU=Staff059", "ENABLE", "")
+        args(7) = "Changed059"
+        args(14) = "CN=Club059,OU=Staff059"
+        Using plugin As pluginActiveDirectory.comClass = NewPlugin("ADmodifyUser")
+            pluginActiveDirectory.modActiveDirectory.RunADmodifyUser(args)
+        End Using
+        Assert.Equal("Changed059", Attr(dn, "userPassword"))
+    End Sub
+
     <Fact>
     Public Sub ADdeleteUserRemovesTheAccount()
         Using plugin As pluginActiveDirectory.comClass = NewPlugin("ADcreateUser")
