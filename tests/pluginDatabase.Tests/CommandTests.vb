@@ -59,6 +59,18 @@ Public Class CommandTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub ExportTableScriptsTheLengthOfABinaryColumn()
+        Sql("DROP TABLE IF EXISTS keys058; CREATE TABLE keys058 (id INT NOT NULL, hash BINARY(16) NOT NULL);")
+        Using plugin As pluginDatabase.comClass = NewPlugin("ExportTable")
+            Dim args As String() = Data(16, "sql", 17, Dsn, 19, DbUser, 20, DbPassword, 22, "1", 23, "<ddl>", 27, "ODBC", 29, "keys058")
+            pluginDatabase.modExportTable.RunExportTable(args, args)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+        End Using
+        Dim ddl As String = pluginDatabase.modCommon.gUpdatedVariables.Select("varName = '<ddl>'")(0)("varValue").ToString()
+        Assert.Contains("[hash] [binary](16) NOT NULL", ddl)
+    End Sub
+
     ''' <summary>
     ''' Configuration 58 in the store of the shipped schema (XMLEXPORT.sql): one customer element per row of
     ''' recordset 1, with an empty field written as an empty element.
