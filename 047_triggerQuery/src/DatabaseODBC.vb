@@ -183,9 +183,8 @@ Friend Class DatabaseODBC
                 ' from binding commands to it.
                 dbTrans = Nothing
                 Dim dbTimeSpan As TimeSpan = Now.Subtract(dbTime)
-                ' Only minutes, seconds and milliseconds of the span are counted; for example 1
-                ' min 2.5 s gives 60000 + 2000 + 500 = 62500 ms.
-                lLastTimeDuration = dbTimeSpan.Minutes * 60000 + dbTimeSpan.Seconds * 1000 + dbTimeSpan.Milliseconds
+                ' The whole span is counted; for example 1 min 2.5 s gives 62500 ms.
+                lLastTimeDuration = CInt(dbTimeSpan.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
@@ -267,7 +266,7 @@ Friend Class DatabaseODBC
             If lAffectedRecords < 0 Then lAffectedRecords = 0
 
             Dim dbTimeSpan As TimeSpan = Now.Subtract(dbTime)
-            lLastTimeDuration = dbTimeSpan.Minutes * 60000 + dbTimeSpan.Seconds * 1000 + dbTimeSpan.Milliseconds
+            lLastTimeDuration = CInt(dbTimeSpan.TotalMilliseconds)
 
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
@@ -361,7 +360,7 @@ Friend Class DatabaseODBC
             lIsNonquery = True
             lAffectedRecords = dbCmd.ExecuteNonQuery()
             Dim dbTimeSpan As TimeSpan = Now.Subtract(dbTime)
-            lLastTimeDuration = dbTimeSpan.Minutes * 60000 + dbTimeSpan.Seconds * 1000 + dbTimeSpan.Milliseconds
+            lLastTimeDuration = CInt(dbTimeSpan.TotalMilliseconds)
 
             ' Output values are read only after execution; colVariable(i) names the user variable
             ' that receives parameter i.

@@ -178,9 +178,8 @@ Friend Class DatabaseORACLE
                 dbTrans = Nothing
 
                 Dim lTimeDuration As TimeSpan = Now.Subtract(dtmStartTime)
-                ' Duration is built from the minute, second and millisecond parts only. Example: 1
-                ' min 2 s 500 ms gives 60000 + 2000 + 500 = 62500.
-                lLastTimeDuration = lTimeDuration.Minutes * 60000 + lTimeDuration.Seconds * 1000 + lTimeDuration.Milliseconds
+                ' Duration is the whole span in milliseconds. Example: 1 min 2 s 500 ms gives 62500.
+                lLastTimeDuration = CInt(lTimeDuration.TotalMilliseconds)
 
             End If
         Catch ex As Exception
@@ -267,7 +266,7 @@ Friend Class DatabaseORACLE
             ' From here the count is never negative, so an unknown count is reported as 0.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim lTimeDuration As TimeSpan = Now.Subtract(dtmStartTime)
-            lLastTimeDuration = lTimeDuration.Minutes * 60000 + lTimeDuration.Seconds * 1000 + lTimeDuration.Milliseconds
+            lLastTimeDuration = CInt(lTimeDuration.TotalMilliseconds)
 
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
@@ -377,7 +376,7 @@ Friend Class DatabaseORACLE
             lAffectedRecords = dbCmd.ExecuteNonQuery
 
             Dim lTimeDuration As TimeSpan = Now.Subtract(dtmStartTime)
-            lLastTimeDuration = lTimeDuration.Minutes * 60000 + lTimeDuration.Seconds * 1000 + lTimeDuration.Milliseconds
+            lLastTimeDuration = CInt(lTimeDuration.TotalMilliseconds)
 
             ' This loop runs over colDirection's length, so colName and colVariable must be at
             ' least that long.

@@ -224,7 +224,7 @@ Imports System.Globalization.CultureInfo
 
                 aElapsed = Now.Subtract(aNow)
                 'compute duration in milliseconds
-                lLastTimeDuration = aElapsed.Minutes * 60000 + aElapsed.Seconds * 1000 + aElapsed.Milliseconds
+                lLastTimeDuration = CInt(aElapsed.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
@@ -307,7 +307,7 @@ Imports System.Globalization.CultureInfo
 
             aElapsed = Now.Subtract(aNow)
             'compute duration in milliseconds
-            lLastTimeDuration = aElapsed.Minutes * 60000 + aElapsed.Seconds * 1000 + aElapsed.Milliseconds
+            lLastTimeDuration = CInt(aElapsed.TotalMilliseconds)
 
 
         Catch ex As Exception
@@ -417,7 +417,7 @@ Imports System.Globalization.CultureInfo
 
             aElapsed = Now.Subtract(aNow)
             'compute duration in milliseconds
-            lLastTimeDuration = aElapsed.Minutes * 60000 + aElapsed.Seconds * 1000 + aElapsed.Milliseconds
+            lLastTimeDuration = CInt(aElapsed.TotalMilliseconds)
 
             ' Only "Output" parameters are copied back into user variables. InputOutput and
             ' ReturnValue values are not read.

@@ -172,9 +172,8 @@ Imports System.Data.OleDb
 				' called.
 				dbTrans = Nothing
 				dbDuration = Now.Subtract(dbNow)
-				' Elapsed milliseconds from the minute, second and millisecond parts, e.g. 2 min
-				' 3.5 s gives 120000 + 3000 + 500 = 123500.
-				lLastTimeDuration = (dbDuration.Minutes * 60000) + (dbDuration.Seconds * 1000) + dbDuration.Milliseconds
+				' Elapsed milliseconds of the whole span, e.g. 2 min 3.5 s gives 123500.
+				lLastTimeDuration = CInt(dbDuration.TotalMilliseconds)
 			End If
 		Catch ex As Exception
 			lErrorMessage = "[Open] " & ex.Message
@@ -248,7 +247,7 @@ Imports System.Data.OleDb
 			' Negative counts from either path are reported as 0.
 			If lAffectedRecords < 0 Then lAffectedRecords = 0
 			dbDuration = Now.Subtract(dbNow)
-			lLastTimeDuration = (dbDuration.Minutes * 60000) + (dbDuration.Seconds * 1000) + dbDuration.Milliseconds
+			lLastTimeDuration = CInt(dbDuration.TotalMilliseconds)
 		Catch ex As Exception
 			lErrorMessage = "[Query] " & ex.Message
 			Return False
@@ -337,7 +336,7 @@ Imports System.Data.OleDb
 			lIsNonquery = True
 			lAffectedRecords = dbCmdSP.ExecuteNonQuery()
 			dbDuration = Now.Subtract(dbNow)
-			lLastTimeDuration = (dbDuration.Minutes * 60000) + (dbDuration.Seconds * 1000) + dbDuration.Milliseconds
+			lLastTimeDuration = CInt(dbDuration.TotalMilliseconds)
 
 			' colName and colVariable must be at least as long as colDirection.
 			For i As Integer = 0 To colDirection.Length - 1

@@ -206,9 +206,8 @@ Friend Class DatabaseSQLSERVER
                 ' plain reader path.
                 dbTrans = Nothing
                 Dim tsDiff As TimeSpan = Now.Subtract(dStartTime)
-                ' Elapsed time in milliseconds, for example 1 min 2.5 s gives 60000 + 2000 + 500 =
-                ' 62500.
-                lLastTimeDuration = tsDiff.Minutes * 60000 + tsDiff.Seconds * 1000 + tsDiff.Milliseconds
+                ' Elapsed time in milliseconds, for example 1 min 2.5 s gives 62500.
+                lLastTimeDuration = CInt(tsDiff.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
@@ -317,7 +316,7 @@ Friend Class DatabaseSQLSERVER
             ' Negative counts from either path are reported as 0.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim tsDiff As TimeSpan = Now.Subtract(dStartTime)
-            lLastTimeDuration = tsDiff.Minutes * 60000 + tsDiff.Seconds * 1000 + tsDiff.Milliseconds
+            lLastTimeDuration = CInt(tsDiff.TotalMilliseconds)
 
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
@@ -457,7 +456,7 @@ Friend Class DatabaseSQLSERVER
             ' ExecuteNonQuery can return -1, and unlike Query this is not clamped.
             lAffectedRecords = dbCommand.ExecuteNonQuery
             Dim tsDiff As TimeSpan = Now.Subtract(dStartTime)
-            lLastTimeDuration = tsDiff.Minutes * 60000 + tsDiff.Seconds * 1000 + tsDiff.Milliseconds
+            lLastTimeDuration = CInt(tsDiff.TotalMilliseconds)
             For p As Integer = 0 To colDirection.Length - 1
                 ' Only Output parameters are copied back, into the user variable named at the same
                 ' index.
