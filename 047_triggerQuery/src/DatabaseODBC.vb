@@ -250,7 +250,8 @@ Friend Class DatabaseODBC
             Else
                 'create dataset with dbTrans scope
                 oda = New Odbc.OdbcDataAdapter
-                oda.SelectCommand = New Odbc.OdbcCommand(sqlQuery, dbCon)
+                cmd = New Odbc.OdbcCommand(sqlQuery, dbCon)
+                oda.SelectCommand = cmd
                 oda.SelectCommand.CommandTimeout = dbQueryTimeout
                 oda.SelectCommand.Transaction = dbTrans
                 ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
