@@ -141,11 +141,13 @@ Imports System.Data.SqlClient
             lReadOpen2 = False
 
             ' Only the DSN is always written. User, password and database are added only when not
-            ' empty, so omitted values fall back to whatever the DSN itself holds.
-            Dim sConnectionString As String = "DSN=" & lDataSource & ";"
+            ' empty, so omitted values fall back to whatever the DSN itself holds. User and password
+            ' go through the builder, which braces one that holds a ';'.
+            Dim csb As New OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
 
-            If lUsername <> "" Then sConnectionString += "UID=" & lUsername & ";"
-            If lPassword <> "" Then sConnectionString += "PWD=" & lPassword & ";"
+            If lUsername <> "" Then csb("UID") = lUsername
+            If lPassword <> "" Then csb("PWD") = lPassword
+            Dim sConnectionString As String = csb.ConnectionString & ";"
             If lDatabase <> "" Then sConnectionString += "DATABASE=" & lDatabase & ";"
 
             Me.Close()
@@ -460,8 +462,11 @@ End Class
             If dbUseLogonIdentity Then
                 sConnectionString += "Integrated Security=True;"
             Else
-                sConnectionString += "User ID=" & lUsername & ";" & _
-                                     "Password=" & lPassword & ";"
+                ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                Dim csb As New SqlConnectionStringBuilder(sConnectionString)
+                csb.UserID = lUsername
+                csb.Password = lPassword
+                sConnectionString = csb.ConnectionString
             End If
 
             Me.Close()
@@ -709,7 +714,7 @@ End Class
 
             ' With pooling off, each Open makes its own physical connection and Close ends it
             ' rather than returning it to a pool.
-            sConnectionString = "server=" & sServer & "; user id=" & lUsername & "; password=" & lPassword & "; database=" & lDatabase & "; " & _
+            sConnectionString = "server=" & sServer & "; database=" & lDatabase & "; " & _
                 "pooling=false; "
             If sPort <> "" Then sConnectionString += "port=" & sPort & "; "
             ' The query timeout is written into the connection string here as well as onto each
@@ -717,7 +722,12 @@ End Class
             sConnectionString += "allow zero datetime=true; " & _
                 "Connection Timeout=" & dbConnectTimeout.ToString & "; " & _
                 "default command timeout=" & dbQueryTimeout.ToString
-
+            ' User and password go through the builder, which quotes a value that holds a ';' or a
+            ' quote.
+            Dim csb As New MySqlConnectionStringBuilder(sConnectionString)
+            csb.UserID = lUsername
+            csb.Password = lPassword
+            sConnectionString = csb.ConnectionString
 
             Me.Close()
             dbCon = New MySqlConnection(sConnectionString)

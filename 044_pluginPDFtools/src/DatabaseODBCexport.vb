@@ -164,13 +164,15 @@ Class DatabaseODBCexport
             lLastTimeDuration = 0
             lStartTime = Now
             ' Open connection
-            Dim conStr As String = "DSN=" & lDataSource & ";"
+            ' User and password go through the builder, which braces one that holds a ';'.
+            Dim csb As New OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
             If lUsername <> "" Then
-                conStr = conStr & "UID=" & lUsername & ";"
+                csb("UID") = lUsername
             End If
             If lPassword <> "" Then
-                conStr = conStr & "PWD=" & lPassword & ";"
+                csb("PWD") = lPassword
             End If
+            Dim conStr As String = csb.ConnectionString & ";"
             If lDatabase <> "" Then
                 conStr = conStr & "DATABASE=" & lDatabase & ";"
             End If

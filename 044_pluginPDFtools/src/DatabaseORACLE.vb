@@ -127,7 +127,11 @@ Class DatabaseORACLE
             lReadOpen2 = False
             ' Each call first closes the connection it replaces. Connection Timeout is in seconds.
             Me.Close()
-            dbCon = New Oracle.DataAccess.Client.OracleConnection("Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString() & ";")
+            ' User and password go through the builder, which quotes a value that holds a ';'.
+            Dim csb As New Oracle.DataAccess.Client.OracleConnectionStringBuilder("Data Source=" & lDataSource & ";Connection Timeout=" & dbConnectTimeout.ToString() & ";")
+            csb("User ID") = lUsername
+            csb("Password") = lPassword
+            dbCon = New Oracle.DataAccess.Client.OracleConnection(csb.ConnectionString)
             dbCon.Open()
         Catch ex As Exception
             ' The "[Open] " prefix sets connection failures apart from query failures, which carry

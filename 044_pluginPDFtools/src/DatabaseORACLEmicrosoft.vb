@@ -121,7 +121,12 @@ Class DatabaseORACLEmicrosoft
             lReadOpen = False
             ' Each call first closes the connection it replaces. Connection Timeout is in seconds.
             Me.Close()
-            dbCon = New OleDbConnection("Provider=msdaora;Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+            ' User and password go through the builder, which quotes a value that holds a ';' or a
+            ' quote.
+            Dim csb As New OleDbConnectionStringBuilder("Provider=msdaora;Data Source=" & lDataSource & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+            csb("User ID") = lUsername
+            csb("Password") = lPassword
+            dbCon = New OleDbConnection(csb.ConnectionString)
             dbCon.Open()
         Catch ex As Exception
             lErrorMessage = ex.Message

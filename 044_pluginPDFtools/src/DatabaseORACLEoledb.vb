@@ -132,7 +132,11 @@ Class DatabaseORACLEoledb
                 ' instead of a database user.
                 strOpen &= "OSAuthent=1;"
             Else
-                strOpen &= "User ID=" & lUsername & ";Password=" & lPassword & ";"
+                ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                Dim csb As New OleDbConnectionStringBuilder(strOpen)
+                csb("User ID") = lUsername
+                csb("Password") = lPassword
+                strOpen = csb.ConnectionString
             End If
             ' Each call replaces dbCon, so the previous connection is disposed first.
             If (Not dbCon Is Nothing) Then

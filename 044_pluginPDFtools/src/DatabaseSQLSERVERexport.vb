@@ -175,7 +175,11 @@ Class DatabaseSQLSERVERexport
                 sqlStr = sqlStr & "Integrated Security=SSPI;"
             Else
                 ' Open using simple user id and password
-                sqlStr = sqlStr & "User ID=" & lUsername & ";Password=" & lPassword & ";"
+                ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                Dim csb As New OleDbConnectionStringBuilder(sqlStr)
+                csb("User ID") = lUsername
+                csb("Password") = lPassword
+                sqlStr = csb.ConnectionString
             End If
             ' Release any earlier connection and its reader before opening a new one
             Me.Close()

@@ -135,14 +135,16 @@ Imports System.Text.RegularExpressions
       Dim nTime As DateTime = Now
       Dim sConnectionString As String
 
-      sConnectionString = "DSN=" & lDataSource & ";"
+      ' User and password go through the builder, which braces one that holds a ';'.
+      Dim csb As New Odbc.OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
 
       If lUsername <> "" Then
-        sConnectionString = sConnectionString & "UID=" & lUsername & ";"
+        csb("UID") = lUsername
       End If
       If lPassword <> "" Then
-        sConnectionString = sConnectionString & "PWD=" & lPassword & ";"
+        csb("PWD") = lPassword
       End If
+      sConnectionString = csb.ConnectionString & ";"
       If lDatabase <> "" Then
         sConnectionString = sConnectionString & "DATABASE=" & lDatabase & ";"
       End If

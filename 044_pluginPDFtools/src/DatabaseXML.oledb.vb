@@ -143,7 +143,11 @@ Imports System.Text.RegularExpressions
         sConnectionString = sConnectionString & "Integrated Security=SSPI;"
       Else
         'SQL security.
-        sConnectionString = sConnectionString & "User ID=" & lUsername & ";Password=" & lPassword & ";"
+        ' Added through the builder, which quotes a value that holds a ';' or a quote.
+        Dim csb As New OleDbConnectionStringBuilder(sConnectionString)
+        csb("User ID") = lUsername
+        csb("Password") = lPassword
+        sConnectionString = csb.ConnectionString
       End If
 
       Me.Close()
