@@ -92,7 +92,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = strConfig(13)
                 End If
             Catch ex As Exception
-
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
         Get
@@ -230,10 +230,10 @@ Public Class comClass
                 objVar.varReadOnly = dr("varReadOnly")
                 objVar.varHidden = dr("varHidden")
                 objVar.varValue = dr("varValue").ToString
-                gVariables.Add(objVar, objVar.varName)
+                If Not gVariables.Contains(objVar.varName) Then gVariables.Add(objVar, objVar.varName)
             Next
         Catch ex As Exception
-
+            LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
         End Try
     End Sub
     Public Sub SetVariablesShared(ByVal dVariables As System.Data.DataTable)
@@ -247,10 +247,10 @@ Public Class comClass
                 objVar.varReadOnly = dr("varReadOnly")
                 objVar.varHidden = dr("varHidden")
                 objVar.varValue = dr("varValue").ToString
-                gVariablesShared.Add(objVar, objVar.varName)
+                If Not gVariablesShared.Contains(objVar.varName) Then gVariablesShared.Add(objVar, objVar.varName)
             Next
         Catch ex As Exception
-
+            LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)
         End Try
     End Sub
     Public Sub SetVariableGroups(ByVal dGroups As System.Data.DataTable)

@@ -76,7 +76,7 @@ Imports System.Runtime.InteropServices
                 End If
 
             Catch ex As Exception
-
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -159,9 +159,9 @@ Imports System.Runtime.InteropServices
                 sVar.varReadOnly = CBool(sRow("varReadOnly"))
                 sVar.varHidden = CBool(sRow("varHidden"))
                 sVar.varValue = sRow("varValue").ToString()
-                ' The Collection is keyed by varName, so a duplicate name throws. The catch then
-                ' stops the loop: rows before it stay and later rows are not added.
-                gVariables.Add(sVar, sVar.varName)
+                ' The Collection is keyed by varName, so a row with a duplicate name is skipped and
+                ' the first one is kept.
+                If Not gVariables.Contains(sVar.varName) Then gVariables.Add(sVar, sVar.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -178,7 +178,7 @@ Imports System.Runtime.InteropServices
                 sVar.varReadOnly = CBool(sRow("varReadOnly"))
                 sVar.varHidden = CBool(sRow("varHidden"))
                 sVar.varValue = sRow("varValue").ToString()
-                gVariablesShared.Add(sVar, sVar.varName)
+                If Not gVariablesShared.Contains(sVar.varName) Then gVariablesShared.Add(sVar, sVar.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)

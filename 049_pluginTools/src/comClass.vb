@@ -317,11 +317,11 @@ Public Class comClass
                 oVar.varHidden = row("varHidden")
                 oVar.varValue = row("varValue").ToString
                 ' The Collection is keyed on varName, and Visual Basic Collection keys are
-                ' case-insensitive. A duplicate name, including one differing only in case,
-                ' throws. The Catch only logs it, so gVariables keeps the variables added before
-                ' the duplicate. A DBNull in varReadOnly or varHidden fails the Boolean conversion
-                ' in the same way.
-                gVariables.Add(oVar, oVar.varName)
+                ' case-insensitive. A duplicate name, including one differing only in case, is
+                ' skipped and the first one is kept. A DBNull in varReadOnly or varHidden fails
+                ' the Boolean conversion; the Catch only logs it, so gVariables keeps the
+                ' variables added before it.
+                If Not gVariables.Contains(oVar.varName) Then gVariables.Add(oVar, oVar.varName)
             Next
 
         Catch ex As Exception
@@ -344,7 +344,7 @@ Public Class comClass
                 oVar.varReadOnly = row("varReadOnly")
                 oVar.varHidden = row("varHidden")
                 oVar.varValue = row("varValue").ToString
-                gVariablesShared.Add(oVar, oVar.varName)
+                If Not gVariablesShared.Contains(oVar.varName) Then gVariablesShared.Add(oVar, oVar.varName)
             Next
 
         Catch ex As Exception

@@ -141,6 +141,7 @@ Public Class comClass
                 End If
             Catch ex As Exception
                 'ignore exceptions, means DBlogconfig could not be found because not set by the core at all (upgrade)
+                If gSettingsDB.Columns.Contains("DBlogConfig") Then LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -211,8 +212,7 @@ Public Class comClass
     Public Sub SetVariables(dVariables As DataTable)
         Try
             ' Each call replaces the previous set. Items are keyed by varName, and Collection keys
-            ' ignore case. A duplicate name throws on Add, which is caught, leaving only the
-            ' variables read before it.
+            ' ignore case. A row with a duplicate name is skipped and the first one is kept.
             gVariables = New Collection
             For Each dr As DataRow In dVariables.Rows
                 Dim myVariable As New clsVariable
@@ -221,7 +221,7 @@ Public Class comClass
                 myVariable.varReadOnly = dr.Item("varReadOnly")
                 myVariable.varHidden = dr.Item("varHidden")
                 myVariable.varValue = dr.Item("varValue").ToString()
-                gVariables.Add(myVariable, myVariable.varName)
+                If Not gVariables.Contains(myVariable.varName) Then gVariables.Add(myVariable, myVariable.varName)
             Next dr
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -230,8 +230,8 @@ Public Class comClass
     ' --------------------------------
     Public Sub SetVariablesShared(dVariables As DataTable)
         Try
-            ' Same rules as SetVariables: a duplicate name, even differing only in case, stops the
-            ' load at that row.
+            ' Same rules as SetVariables: a duplicate name, even differing only in case, is skipped
+            ' and the first one is kept.
             gVariablesShared = New Collection
             For Each dr As DataRow In dVariables.Rows
                 Dim myVariable As New clsVariable
@@ -240,7 +240,7 @@ Public Class comClass
                 myVariable.varReadOnly = dr.Item("varReadOnly")
                 myVariable.varHidden = dr.Item("varHidden")
                 myVariable.varValue = dr.Item("varValue").ToString()
-                gVariablesShared.Add(myVariable, myVariable.varName)
+                If Not gVariablesShared.Contains(myVariable.varName) Then gVariablesShared.Add(myVariable, myVariable.varName)
             Next dr
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)

@@ -59,7 +59,7 @@ Public Class comClass
         Set(value As DataTable)
 
             gSettingsDB = value
-            ' Any parse failure is swallowed and gDBlog is left partly assigned. Fields are
+            ' Any parse failure is logged and gDBlog is left partly assigned. Fields are
             ' written in order, so a bad value at index 8 leaves indexes 0 to 7 set and 8 to 13
             ' unchanged. The config needs at least 14 MASTER_SEP_5 fields, or the index reads
             ' throw.
@@ -84,6 +84,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13))
                 End If
             Catch ex As Exception 'could be during upgrade
+                If gSettingsDB.Columns.Contains("DBlogConfig") Then LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
 
         End Set
@@ -213,9 +214,10 @@ Public Class comClass
     Public Sub SetVariables(dVariables As DataTable)
 
         Try
-            ' The collection is replaced before the loop. A failing row, such as a duplicate
-            ' varName key (keys are compared case-insensitively) or a non-boolean varReadOnly,
-            ' stops loading and leaves only the rows before it. The previous list is not kept.
+            ' The collection is replaced before the loop. A row with a duplicate varName key (keys
+            ' are compared case-insensitively) is skipped and the first one kept. A failing row, such
+            ' as a non-boolean varReadOnly, stops loading and leaves only the rows before it. The
+            ' previous list is not kept.
             gVariables = New Collection
             For Each dRow As DataRow In dVariables.Rows
                 Dim cVar As New clsVariable
@@ -224,7 +226,7 @@ Public Class comClass
                 cVar.varReadOnly = CBool(dRow.Item("varReadOnly"))
                 cVar.varHidden = CBool(dRow.Item("varHidden"))
                 cVar.varValue = dRow.Item("varValue").ToString
-                gVariables.Add(cVar, cVar.varName)
+                If Not gVariables.Contains(cVar.varName) Then gVariables.Add(cVar, cVar.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -240,8 +242,8 @@ Public Class comClass
     Public Sub SetVariablesShared(dVariables As DataTable)
 
         Try
-            ' Same rules as SetVariables: a duplicate or bad row leaves only the rows loaded
-            ' before it.
+            ' Same rules as SetVariables: a duplicate name is skipped, a bad row leaves only the rows
+            ' loaded before it.
             gVariablesShared = New Collection
             For Each dRow As DataRow In dVariables.Rows
                 Dim cVar As New clsVariable
@@ -250,7 +252,7 @@ Public Class comClass
                 cVar.varReadOnly = CBool(dRow.Item("varReadOnly"))
                 cVar.varHidden = CBool(dRow.Item("varHidden"))
                 cVar.varValue = dRow.Item("varValue").ToString
-                gVariablesShared.Add(cVar, cVar.varName)
+                If Not gVariablesShared.Contains(cVar.varName) Then gVariablesShared.Add(cVar, cVar.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)

@@ -76,7 +76,7 @@ Public Class comClass
             gSettingsDB = value
 
             ' DBlogConfig must hold at least 14 MASTER_SEP_5 fields in this fixed order. Any
-            ' parse or index failure is swallowed, and fields assigned before it keep their
+            ' parse or index failure is logged, and fields assigned before it keep their
             ' new values, so gDBlog can end up partly updated.
             Try
                 If gSettingsDB.Rows(0).Item("DBlogConfig").ToString <> "" Then
@@ -100,7 +100,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13))
                 End If
             Catch ex As Exception
-
+                Call LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -189,11 +189,10 @@ Public Class comClass
                 v.varReadOnly = CBool(r.Item("varReadOnly"))
                 v.varHidden = CBool(r.Item("varHidden"))
                 v.varValue = r.Item("varValue").ToString
-                ' The Collection key is varName, so a duplicate name throws. The catch then
-                ' logs it, and the remaining rows are skipped, leaving only the variables
-                ' added so far. Collection keys compare case-insensitively, so names differing
-                ' only in case also collide.
-                gVariables.Add(v, v.varName)
+                ' The Collection key is varName, so a row with a duplicate name is skipped and
+                ' the first one is kept. Collection keys compare case-insensitively, so names
+                ' differing only in case also collide.
+                If Not gVariables.Contains(v.varName) Then gVariables.Add(v, v.varName)
             Next
         Catch ex As Exception
             Call LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -212,9 +211,9 @@ Public Class comClass
                 v.varReadOnly = CBool(r.Item("varReadOnly"))
                 v.varHidden = CBool(r.Item("varHidden"))
                 v.varValue = r.Item("varValue").ToString
-                ' Same rule as SetVariables: a duplicate varName stops the load and leaves
-                ' only the earlier rows in gVariablesShared.
-                gVariablesShared.Add(v, v.varName)
+                ' Same rule as SetVariables: a duplicate varName is skipped and the first one
+                ' is kept in gVariablesShared.
+                If Not gVariablesShared.Contains(v.varName) Then gVariablesShared.Add(v, v.varName)
             Next
         Catch ex As Exception
             Call LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)

@@ -52,8 +52,8 @@ Public Class comClass
                 If Not gSettingsDB.Rows(0).Item("DBlogConfig").ToString = "" Then
                     ' DBlogConfig must hold at least 14 MASTER_SEP_5 fields in this fixed order.
                     ' The fields are assigned one by one, so a parse error at field N leaves
-                    ' fields 0 to N-1 already set in gDBlog. The exception is then caught with no
-                    ' log entry.
+                    ' fields 0 to N-1 already set in gDBlog. The exception is then caught and
+                    ' logged.
                     gDBlog.dbConnectionTimeout = Integer.Parse(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(0))
                     gDBlog.dbDB = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(1)
                     ' Field 2 must match a DatabaseDriver member name exactly, because Enum.Parse
@@ -72,6 +72,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13))
                 End If
             Catch ex As Exception
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -148,9 +149,8 @@ Public Class comClass
                 newVariable.varHidden = CBool(row("varHidden"))
                 newVariable.varValue = row("varValue").ToString
                 ' The Collection key is the variable name, and keys compare without case. "Var"
-                ' and "var" therefore collide and throw. The catch then logs the error, and
-                ' gVariables keeps only the rows added before the duplicate.
-                gVariables.Add(newVariable, newVariable.varName)
+                ' and "var" therefore collide, so the later row is skipped and the first one kept.
+                If Not gVariables.Contains(newVariable.varName) Then gVariables.Add(newVariable, newVariable.varName)
             Next row
 
         Catch ex As Exception
@@ -169,8 +169,8 @@ Public Class comClass
                 newVariable.varReadOnly = CBool(row("varReadOnly"))
                 newVariable.varHidden = CBool(row("varHidden"))
                 newVariable.varValue = row("varValue").ToString
-                ' Same keying rule as SetVariables. A duplicate name stops the load at that row.
-                gVariablesShared.Add(newVariable, newVariable.varName)
+                ' Same keying rule as SetVariables. A duplicate name is skipped, the first one kept.
+                If Not gVariablesShared.Contains(newVariable.varName) Then gVariablesShared.Add(newVariable, newVariable.varName)
             Next row
 
         Catch ex As Exception

@@ -64,7 +64,7 @@ Public Class comClass
             Try
                 ' DBlogConfig holds fourteen positional fields, 0 to 13, in the order assigned
                 ' below. If a field is missing or fails to parse, the remaining assignments stop,
-                ' fields already set keep their new values, and nothing is reported.
+                ' fields already set keep their new values, and the error is logged.
                 If gSettingsDB.Rows(0).Item("DBlogConfig").ToString <> "" Then
                     gDBlog.dbConnectionTimeout = Integer.Parse(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, , CompareMethod.Text)(0))
                     gDBlog.dbDB = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, , CompareMethod.Text)(1)
@@ -85,7 +85,7 @@ Public Class comClass
 
                 End If
             Catch ex As Exception
-
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, Diagnostics.EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -181,9 +181,8 @@ Public Class comClass
                 _var.varValue = _dVariable.Item("varValue").ToString
                 ' varName is the collection key. Microsoft.VisualBasic.Collection keys are
                 ' case-insensitive, so names differing only in case count as duplicates. A
-                ' duplicate raises an error, which is logged, and the collection keeps only the
-                ' variables added before it.
-                gVariables.Add(_var, _var.varName)
+                ' duplicate is skipped and the first one is kept.
+                If Not gVariables.Contains(_var.varName) Then gVariables.Add(_var, _var.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, Diagnostics.EventLogEntryType.Error)
@@ -200,9 +199,9 @@ Public Class comClass
                 _var.varReadOnly = _dVariable.Item("varReadOnly")
                 _var.varHidden = _dVariable.Item("varHidden")
                 _var.varValue = _dVariable.Item("varValue").ToString
-                ' The same key rule applies to shared variables. A duplicate name ends loading at
-                ' that row.
-                gVariablesShared.Add(_var, _var.varName)
+                ' The same key rule applies to shared variables. A duplicate name is skipped and
+                ' the first one is kept.
+                If Not gVariablesShared.Contains(_var.varName) Then gVariablesShared.Add(_var, _var.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, Diagnostics.EventLogEntryType.Error)

@@ -189,7 +189,7 @@ Public Class comClass : Implements IDisposable
         Set(value As DataTable)
             gSettingsTriggersDB = value
 
-            ' Any parse failure is swallowed here. gDBlog then keeps the fields assigned before
+            ' Any parse failure is logged here. gDBlog then keeps the fields assigned before
             ' the failing one, and the rest keep their earlier values.
             Try
                 'Fill DBlog for later use even if preset is in use
@@ -217,6 +217,7 @@ Public Class comClass : Implements IDisposable
 
                 End With
             Catch ex As Exception
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -368,13 +369,13 @@ Public Class comClass : Implements IDisposable
                     myVariable.varValue = row("varValue").ToString
                 End With
                 ' The varName is the Collection key, and these keys are case-insensitive. A
-                ' duplicate name throws, and the empty Catch then stops loading, so only the
-                ' variables before it are kept.
-                gVariables.Add(myVariable, myVariable.varName)
+                ' duplicate name is skipped and the first one is kept.
+                If Not gVariables.Contains(myVariable.varName) Then gVariables.Add(myVariable, myVariable.varName)
             Next
 
             'BUG: Notifier sometimes does not fill this DataTable properly 
         Catch ex As Exception
+            LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
         End Try
     End Sub
 
@@ -390,12 +391,13 @@ Public Class comClass : Implements IDisposable
                     .varHidden = row("varHidden")
                     .varValue = row("varValue").ToString
                 End With
-                ' Same rule as SetVariables: a duplicate varName ends the load silently and keeps
-                ' the earlier entries.
-                gVariablesShared.Add(myVariable, myVariable.varName)
+                ' Same rule as SetVariables: a duplicate varName is skipped and the first one is
+                ' kept.
+                If Not gVariablesShared.Contains(myVariable.varName) Then gVariablesShared.Add(myVariable, myVariable.varName)
             Next
 
         Catch ex As Exception
+            LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)
         End Try
     End Sub
 

@@ -70,8 +70,8 @@ Public Class comClass
             Try
                 ' DBlogConfig is a fixed list of 14 fields, indexed 0 to 13, in the order assigned
                 ' below. A missing field or a bad integer, enum or boolean throws part way
-                ' through. The empty Catch then leaves gDBlog with only the fields before the
-                ' failing one updated.
+                ' through. The Catch then logs it and leaves gDBlog with only the fields before
+                ' the failing one updated.
                 If gSettingsDB.Rows(0).Item("DBlogConfig").ToString <> "" Then
                     gDBlog.dbConnectionTimeout = Integer.Parse(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(0))
                     gDBlog.dbDB = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(1)
@@ -91,7 +91,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13))
                 End If
             Catch ex As Exception
-
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -186,10 +186,10 @@ Public Class comClass
                 nVariable.varHidden = CBool(oDR.Item("varHidden"))
                 nVariable.varValue = oDR.Item("varValue").ToString
                 ' The variable name is the Collection key, and Collection keys compare
-                ' case-insensitively. A duplicate name throws and is logged by the Catch, leaving
-                ' only the variables added before it. A DBNull in varReadOnly or varHidden fails
-                ' CBool in the same way.
-                gVariables.Add(nVariable, nVariable.varName)
+                ' case-insensitively. A duplicate name is skipped and the first one is kept. A
+                ' DBNull in varReadOnly or varHidden fails CBool, is logged by the Catch and
+                ' leaves only the variables added before it.
+                If Not gVariables.Contains(nVariable.varName) Then gVariables.Add(nVariable, nVariable.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -210,8 +210,8 @@ Public Class comClass
                 nVariable.varReadOnly = CBool(oDR.Item("varReadOnly"))
                 nVariable.varHidden = CBool(oDR.Item("varHidden"))
                 nVariable.varValue = oDR.Item("varValue").ToString
-                ' Same keying rule as SetVariables: a duplicate name stops the load at that row.
-                gVariablesShared.Add(nVariable, nVariable.varName)
+                ' Same keying rule as SetVariables: a duplicate name is skipped, the first one kept.
+                If Not gVariablesShared.Contains(nVariable.varName) Then gVariablesShared.Add(nVariable, nVariable.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)

@@ -122,7 +122,7 @@ Public Class comClass
             ' DBlogConfig is one string of 14 fields split on MASTER_SEP_5, in this order:
             ' connection timeout, DB, driver enum name, DSN, MDB, name, persist-security flag,
             ' password, query timeout, server, trusted flag, type, UID, logon-identity flag. A
-            ' missing field or a failed parse is swallowed here, and any gDBlog fields assigned
+            ' missing field or a failed parse is logged here, and any gDBlog fields assigned
             ' before the failure keep their new values.
             Try
                 ' DB-log activity:
@@ -143,7 +143,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsTriggersDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, , CompareMethod.Text)(13))
                 End If
             Catch ex As Exception
-                'NOP
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property ' SettingsDB
@@ -330,9 +330,8 @@ Public Class comClass
         ' v4.9.4 Add global collection used by UI
         Try
             ' The collection is rebuilt on every call. Variables are keyed by varName, and
-            ' Collection keys ignore case, so a duplicate name makes Add throw. The empty Catch
-            ' then ends the loop silently and keeps only the rows before it. A DBNull in a CBool
-            ' column has the same effect.
+            ' Collection keys ignore case, so a duplicate name is skipped and the first one kept.
+            ' A DBNull in a CBool column is logged and keeps only the rows before it.
             gVariables = New Collection
             For Each rowVar As DataRow In dVariables.Rows
                 Dim varObj As New clsVariable
@@ -344,9 +343,9 @@ Public Class comClass
                 varObj.varValue = rowVar("varValue").ToString
 
                 ' Add object to global collection
-                gVariables.Add(varObj, varObj.varName)
+                If Not gVariables.Contains(varObj.varName) Then gVariables.Add(varObj, varObj.varName)
             Next
-        Catch : End Try
+        Catch ex As Exception : LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error) : End Try
     End Sub ' SetVariables
 
     ''' <summary>
@@ -357,7 +356,7 @@ Public Class comClass
     Public Sub SetVariablesShared(ByVal dVariables As DataTable)
         Try
             ' Follows the same rules as SetVariables: a fresh collection on every call, keyed by
-            ' varName, and a silent stop at the first duplicate or failed conversion.
+            ' varName, a duplicate skipped, and a logged stop at the first failed conversion.
             gVariablesShared = New Collection
             For Each rowVar As DataRow In dVariables.Rows
                 Dim varObj As New clsVariable
@@ -369,9 +368,9 @@ Public Class comClass
                 varObj.varValue = rowVar("varValue").ToString
 
                 ' Add object to global collection
-                gVariablesShared.Add(varObj, varObj.varName)
+                If Not gVariablesShared.Contains(varObj.varName) Then gVariablesShared.Add(varObj, varObj.varName)
             Next
-        Catch : End Try
+        Catch ex As Exception : LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error) : End Try
     End Sub ' SetVariablesShared
 
     ''' <summary>

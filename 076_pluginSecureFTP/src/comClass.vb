@@ -44,7 +44,7 @@ Public Class comClass
         Set(value As DataTable)
             ' DBlogConfig must hold at least 14 MASTER_SEP_5 fields in this fixed order, with
             ' fields 0 and 8 as integers and field 2 as a DatabaseDriver name. Any failure is
-            ' swallowed, and the fields assigned before it keep their new values.
+            ' logged, and the fields assigned before it keep their new values.
             gSettingsDB = value
             Try
                 If gSettingsDB.Rows(0).Item("DBlogConfig").ToString <> "" Then
@@ -64,6 +64,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13)
                 End If
             Catch ex As Exception
+                LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set
     End Property
@@ -150,9 +151,9 @@ Public Class comClass
                 o.varHidden = dr.Item("varHidden")
                 o.varValue = dr.Item("varValue").ToString
 
-                ' The Collection is keyed by varName, so a duplicate name throws. The catch then
-                ' logs it and stops loading, leaving only the rows read before the duplicate.
-                gVariables.Add(o, o.varName)
+                ' The Collection is keyed by varName, so a row with a duplicate name is skipped and
+                ' the first one is kept.
+                If Not gVariables.Contains(o.varName) Then gVariables.Add(o, o.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariables: " & ex.Message, EventLogEntryType.Error)
@@ -170,7 +171,7 @@ Public Class comClass
                 o.varHidden = dr.Item("varHidden")
                 o.varValue = dr.Item("varValue").ToString
 
-                gVariablesShared.Add(o, o.varName)
+                If Not gVariablesShared.Contains(o.varName) Then gVariablesShared.Add(o, o.varName)
             Next
         Catch ex As Exception
             LogEvent(">>> ERROR in SetVariablesShared: " & ex.Message, EventLogEntryType.Error)
