@@ -178,7 +178,7 @@ Public Class frmCommandExcel2DB
             End If
             ' Path.GetDirectoryName throws on "<", an invalid path character, so such text is not
             ' used to start the browse.
-            If txtExcelfile.Text <> "" And Not txtExcelfile.Text.Contains("<") Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = Path.GetFileName(txtExcelfile.Text)
             Else

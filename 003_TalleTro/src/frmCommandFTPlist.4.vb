@@ -135,7 +135,7 @@ Partial Public Class frmCommandFTPlist
 
     Private Sub cmdBrowsePrivateKeyFile_Click(sender As Object, e As EventArgs) Handles cmdBrowsePrivateKeyFile.Click
         With OpenFileDialog1
-            If txtPrivateKeyFile.Text <> "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If txtPrivateKeyFile.Text <> "" And txtPrivateKeyFile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = Path.GetFileName(txtPrivateKeyFile.Text)
             Else

@@ -340,7 +340,7 @@ Public Class frmCommandForEach
 
         With OpenFileDialog1
             If txtWorkbook.Text <> "" Then
-                If txtWorkbook.Text.Contains("<") = False Then
+                If txtWorkbook.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                     .FileName = txtWorkbook.Text
                     ' The dialog opens in the folder of the current workbook path.
                     .InitialDirectory = Path.GetDirectoryName(txtWorkbook.Text)
@@ -392,7 +392,7 @@ Public Class frmCommandForEach
     Private Sub KryptonButton1_Click(sender As Object, e As EventArgs) Handles KryptonButton1.Click
 
         With FolderBrowserDialog1
-            If txtFileInDirectoryDirectory.Text <> "" And txtFileInDirectoryDirectory.Text.Contains("<") = False Then
+            If txtFileInDirectoryDirectory.Text <> "" And txtFileInDirectoryDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName returns the parent of the stored folder, so the browser starts
                 ' one level up. For example, "C:\data\in" starts at "C:\data".
                 .SelectedPath = Path.GetDirectoryName(txtFileInDirectoryDirectory.Text)
@@ -410,7 +410,7 @@ Public Class frmCommandForEach
     Private Sub KryptonButton2_Click(sender As Object, e As EventArgs) Handles KryptonButton2.Click
 
         With FolderBrowserDialog1
-            If txtDirectoryInDirectoryDirectory.Text <> "" And txtDirectoryInDirectoryDirectory.Text.Contains("<") = False Then
+            If txtDirectoryInDirectoryDirectory.Text <> "" And txtDirectoryInDirectoryDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = Path.GetDirectoryName(txtDirectoryInDirectoryDirectory.Text)
             Else
                 .SelectedPath = ""

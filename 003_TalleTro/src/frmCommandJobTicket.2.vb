@@ -257,7 +257,7 @@ Partial Public Class frmCommandJobTicket
 		With OpenFileDialog
 			' A name containing "<" is not treated as a path, because GetDirectoryName would throw
 			' on a character that is invalid in a Windows path.
-			If txtJobTicket.Text <> "" And Not txtJobTicket.Text.Contains("<") Then
+			If txtJobTicket.Text <> "" And txtJobTicket.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = IO.Path.GetDirectoryName(txtJobTicket.Text)
 				.FileName = IO.Path.GetFileName(txtJobTicket.Text)
 			Else

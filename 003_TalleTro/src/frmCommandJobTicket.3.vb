@@ -532,8 +532,8 @@ Partial Public Class frmCommandJobTicket
         With Me.OpenFileDialog
             ' A path holding "<" is not opened in the dialog, because "<" is an invalid path
             ' character and Path.GetDirectoryName throws on it under .NET Framework. Note that And
-            ' evaluates both sides, so Contains runs even on empty text.
-            If Me.txtWEBfile.Text <> "" And Not Me.txtWEBfile.Text.Contains("<") Then
+            ' evaluates both sides, so IndexOfAny runs even on empty text.
+            If Me.txtWEBfile.Text <> "" And Me.txtWEBfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtWEBfile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtWEBfile.Text)
             Else

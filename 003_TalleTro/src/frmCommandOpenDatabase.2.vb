@@ -34,8 +34,8 @@ Partial Public Class frmCommandOpenDatabase
         With Me.FolderBrowserDialog
             ' Path.GetDirectoryName throws on invalid path characters such as '<', so text
             ' containing one falls back to an empty starting path. Because And does not
-            ' short-circuit, Contains runs even on empty text.
-            If Me.txtSchemaFolder.Text <> "" And Me.txtSchemaFolder.Text.Contains("<") = False Then
+            ' short-circuit, IndexOfAny runs even on empty text.
+            If Me.txtSchemaFolder.Text <> "" And Me.txtSchemaFolder.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName returns the parent, so for "C:\Data\Schemas" the dialog opens
                 ' at "C:\Data" rather than inside the current folder.
                 .SelectedPath = IO.Path.GetDirectoryName(Me.txtSchemaFolder.Text)

@@ -418,7 +418,7 @@ Partial Public Class frmCommandOpenDatabase
 
         ' Text containing "<" is not used as a path, because Path.GetDirectoryName throws on that
         ' character in .NET Framework.
-        If Me.txtMDB.Text <> "" And Not Me.txtMDB.Text.Contains("<") Then
+        If Me.txtMDB.Text <> "" And Me.txtMDB.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
             objDLG.InitialDirectory = IO.Path.GetDirectoryName(Me.txtMDB.Text)
             objDLG.FileName = IO.Path.GetFileName(Me.txtMDB.Text)
         Else

@@ -67,7 +67,7 @@ Public Class frmCommandPDFGetPDFsummary
 
             ' Text containing "<" is not a usable path, and Path.GetDirectoryName throws on it
             ' under .NET Framework, so the dialog starts with an empty file name instead.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
 
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)

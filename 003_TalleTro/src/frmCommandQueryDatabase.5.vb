@@ -299,7 +299,7 @@ Partial Public Class frmCommandQueryDatabase
             .Filter = "All Files (*.*)|*.*|SQL Files (*.sql)|*.sql"
             ' A path containing "<" is not used to seed the dialog, because the .NET Framework
             ' Path methods throw on invalid path characters.
-            If txtSQLscript.Text <> "" And Not txtSQLscript.Text.Contains("<") Then
+            If txtSQLscript.Text <> "" And txtSQLscript.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSQLscript.Text)
                 .FileName = IO.Path.GetFileName(txtSQLscript.Text)
             Else

@@ -181,7 +181,7 @@ Public Class frmCommandReadRSS
 
             ' In .NET Framework '<' is an invalid path character and the Path calls would throw,
             ' so such text opens the dialog with no file name.
-            If txtRSSoutput.Text <> "" And Not txtRSSoutput.Text.Contains("<") Then
+            If txtRSSoutput.Text <> "" And txtRSSoutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtRSSoutput.Text)
                 .FileName = Path.GetFileName(txtRSSoutput.Text)
             Else

@@ -91,7 +91,7 @@ Public Class frmCommandSecureFileDownload
 
             ' Path.GetDirectoryName throws on characters such as "<", so text containing one is
             ' not used to seed the dialog.
-            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtDestinationfile.Text)
             Else

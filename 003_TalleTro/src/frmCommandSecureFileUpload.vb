@@ -84,7 +84,7 @@ Public Class frmCommandSecureFileUpload
         With OpenFileDialog
             ' GetDirectoryName throws on "<" under .NET Framework, so such text is not used as the
             ' start path.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else

@@ -78,7 +78,7 @@ Public Class frmCommandWriteBlob2File
         With SaveFileDialog1
             ' Paths containing "<" are not split into folder and name, because GetDirectoryName
             ' throws on that character, so the dialog then opens with an empty file name.
-            If txtOutputFile.Text <> "" And txtOutputFile.Text.Contains("<") = False Then
+            If txtOutputFile.Text <> "" And txtOutputFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputFile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputFile.Text)
             Else

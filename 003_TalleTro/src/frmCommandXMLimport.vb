@@ -121,7 +121,7 @@ Public Class frmCommandXMLimport
         With Me.OpenFileDialog1
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
             ' Text containing "<" is not split into a folder and a file name.
-            If Me.txtXMLfile.Text <> "" And Not Me.txtXMLfile.Text.Contains("<") Then
+            If Me.txtXMLfile.Text <> "" And Me.txtXMLfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtXMLfile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtXMLfile.Text)
             Else
@@ -154,7 +154,7 @@ Public Class frmCommandXMLimport
 
     Private Sub cmdBrowseRelationsInfo_Click(sender As Object, e As EventArgs) Handles cmdBrowseRelationsInfo.Click
         With Me.SaveFileDialog1
-            If Me.txtRelationsInfo.Text <> "" And Not Me.txtRelationsInfo.Text.Contains("<") Then
+            If Me.txtRelationsInfo.Text <> "" And Me.txtRelationsInfo.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtRelationsInfo.Text)
                 .FileName = IO.Path.GetFileName(Me.txtRelationsInfo.Text)
             Else
@@ -206,7 +206,7 @@ Public Class frmCommandXMLimport
     Private Sub cmdImportTables_Click(sender As Object, e As EventArgs) Handles cmdImportTables.Click
         With Me.OpenFileDialog1
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
-            If Me.txtXMLfile.Text <> "" And Not Me.txtXMLfile.Text.Contains("<") Then
+            If Me.txtXMLfile.Text <> "" And Me.txtXMLfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtXMLfile.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtXMLfile.Text)
             Else

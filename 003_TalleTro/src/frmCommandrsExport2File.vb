@@ -99,7 +99,7 @@ Public Class frmCommandrsExport2File
         With SaveFileDialog1
             ' Text containing "<" is not split into folder and file name. In that case the dialog
             ' opens with an empty name and the previous InitialDirectory.
-            If txtOutputfile.Text <> "" And Not txtOutputfile.Text.Contains("<") Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputfile.Text)
             Else

@@ -432,7 +432,7 @@ Public Class frmCommandrsOutput2Database
         With Me.SaveFileDialog1
             ' A path containing "<" is not used to seed the dialog, which then opens with an empty
             ' file name. A bare file name gives an empty directory.
-            If Me.txtQueryFile.Text <> "" And Not Me.txtQueryFile.Text.Contains("<") Then
+            If Me.txtQueryFile.Text <> "" And Me.txtQueryFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtQueryFile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtQueryFile.Text)
             Else

@@ -159,7 +159,7 @@ Partial Public Class frmCommandrsOutput2File
         With SaveFileDialog1
             ' Text containing "<" is not passed to IO.Path. In .NET Framework, GetDirectoryName
             ' throws ArgumentException on invalid path characters such as "<".
-            If txtTextfile.Text <> "" And Not txtTextfile.Text.Contains("<") Then
+            If txtTextfile.Text <> "" And txtTextfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtTextfile.Text)
                 .FileName = IO.Path.GetFileName(txtTextfile.Text)
             Else
@@ -247,7 +247,7 @@ Partial Public Class frmCommandrsOutput2File
 
     Private Sub cmdBrowseWord_Click(sender As Object, e As EventArgs) Handles cmdBrowseWord.Click
         With SaveFileDialog1
-            If txtWordFile.Text <> "" And Not txtWordFile.Text.Contains("<") Then
+            If txtWordFile.Text <> "" And txtWordFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtWordFile.Text)
                 .FileName = IO.Path.GetFileName(txtWordFile.Text)
             Else
@@ -293,7 +293,7 @@ Partial Public Class frmCommandrsOutput2File
     Private Sub cmdBrowseExcelFile_Click(sender As Object, e As EventArgs) Handles cmdBrowseExcelFile.Click
         With SaveFileDialog1
             .Filter = "Excel workbook|*.xls|Excel workbook|*.xlsx|Excel workbook|*.xlsm|All files (*.*)|*.*"
-            If txtExcelFile.Text <> "" And Not txtExcelFile.Text.Contains("<") Then
+            If txtExcelFile.Text <> "" And txtExcelFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtExcelFile.Text)
                 .FileName = IO.Path.GetFileName(txtExcelFile.Text)
             Else
@@ -364,7 +364,7 @@ Partial Public Class frmCommandrsOutput2File
 
     Private Sub KryptonButton1_Click(sender As Object, e As EventArgs) Handles KryptonButton1.Click
         With SaveFileDialog1
-            If txtExcelInternal.Text <> "" And Not txtExcelInternal.Text.Contains("<") Then
+            If txtExcelInternal.Text <> "" And txtExcelInternal.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtExcelInternal.Text)
                 .FileName = IO.Path.GetFileName(txtExcelInternal.Text)
             Else
@@ -389,7 +389,7 @@ Partial Public Class frmCommandrsOutput2File
 
     Private Sub cmdBrowseXML_Click(sender As Object, e As EventArgs) Handles cmdBrowseXML.Click
         With SaveFileDialog1
-            If txtXMLfile.Text <> "" And Not txtXMLfile.Text.Contains("<") Then
+            If txtXMLfile.Text <> "" And txtXMLfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLfile.Text)
                 .FileName = IO.Path.GetFileName(txtXMLfile.Text)
             Else
@@ -413,7 +413,7 @@ Partial Public Class frmCommandrsOutput2File
 
     Private Sub cmdBrowseSchema_Click(sender As Object, e As EventArgs) Handles cmdBrowseSchema.Click
         With SaveFileDialog1
-            If txtXMLschema.Text <> "" And Not txtXMLschema.Text.Contains("<") Then
+            If txtXMLschema.Text <> "" And txtXMLschema.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLschema.Text)
                 .FileName = IO.Path.GetFileName(txtXMLschema.Text)
             Else

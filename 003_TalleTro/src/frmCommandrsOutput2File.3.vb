@@ -10,7 +10,7 @@ Partial Public Class frmCommandrsOutput2File
     Private Sub cmdBrowseJSONoutput_Click(sender As Object, e As EventArgs) Handles cmdBrowseJSONoutput.Click
         With SaveFileDialog1
             'Set the initial directory
-            If txtJSONoutput.Text <> "" And Not txtJSONoutput.Text.Contains("<") Then
+            If txtJSONoutput.Text <> "" And txtJSONoutput.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName throws ArgumentException on .NET Framework for a path with
                 ' invalid characters such as "<", so text containing "<" is never parsed as a path
                 ' here.
@@ -73,7 +73,7 @@ Partial Public Class frmCommandrsOutput2File
     Private Sub cmdBrowsePDF_Click(sender As Object, e As EventArgs) Handles cmdBrowsePDF.Click
         With SaveFileDialog1
             'Set the initial directory
-            If txtPDFfile.Text <> "" And Not txtPDFfile.Text.Contains("<") Then
+            If txtPDFfile.Text <> "" And txtPDFfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtPDFfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtPDFfile.Text)
             Else

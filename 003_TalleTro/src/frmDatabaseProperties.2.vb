@@ -423,7 +423,7 @@ Partial Public Class frmDatabaseProperties
         With Me.OpenFileDialog
             ' Text containing "<" is not passed to the Path methods, and the dialog opens with no
             ' file name.
-            If Me.txtMDB.Text <> "" And Me.txtMDB.Text.Contains("<") = False Then
+            If Me.txtMDB.Text <> "" And Me.txtMDB.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtMDB.Text)
                 .FileName = Path.GetFileName(Me.txtMDB.Text)
             Else
@@ -474,7 +474,7 @@ Partial Public Class frmDatabaseProperties
     Private Sub cmdBrowseTextfile_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowseTextfile.Click
         With Me.FolderBrowserDialog
             ' Text containing "<" is not used as a start path.
-            If Me.txtSchemaFolder.Text <> "" And Me.txtSchemaFolder.Text.Contains("<") = False Then
+            If Me.txtSchemaFolder.Text <> "" And Me.txtSchemaFolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' The browser starts at the folder's parent. For example, "C:\data\schemas" opens
                 ' at "C:\data".
                 .SelectedPath = Path.GetDirectoryName(Me.txtSchemaFolder.Text)

@@ -220,7 +220,7 @@ Public Class frmTriggerJobTicket
         With OpenFileDialog
             ' Text containing "<" is a variable placeholder, not a path, so the dialog is not
             ' seeded from it.
-            If cmbJobTicket.Text <> "" And Not cmbJobTicket.Text.Contains("<") Then
+            If cmbJobTicket.Text <> "" And cmbJobTicket.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(cmbJobTicket.Text)
                 .FileName = Path.GetFileName(cmbJobTicket.Text)
             Else

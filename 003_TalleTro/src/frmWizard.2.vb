@@ -627,7 +627,7 @@ Partial Public Class frmWizard
         With FolderBrowserDialog1
             ' Text containing "<" is not used as a start path. GetDirectoryName gives the parent
             ' folder, so "C:\In\Scan" opens the dialog at "C:\In".
-            If txtHotfolder.Text <> "" And Not txtHotfolder.Text.Contains("<") Then
+            If txtHotfolder.Text <> "" And txtHotfolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = Path.GetDirectoryName(txtHotfolder.Text)
             Else
                 .SelectedPath = ""

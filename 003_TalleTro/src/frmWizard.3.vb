@@ -32,7 +32,7 @@ Partial Public Class frmWizard
         With FolderBrowserDialog1
             ' A value containing "<" holds placeholder tokens, so the dialog starts empty rather
             ' than at a path that does not exist.
-            If txtDestination.Text <> "" And txtDestination.Text.Contains("<") = False Then
+            If txtDestination.Text <> "" And txtDestination.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' The text holds a file path, so the browser opens at its parent folder.
                 .SelectedPath = Path.GetDirectoryName(txtDestination.Text)
             Else
@@ -51,7 +51,7 @@ Partial Public Class frmWizard
 
     Private Sub cmdBrowseMoveDest_Click(sender As Object, e As EventArgs) Handles cmdBrowseMoveDest.Click
         With FolderBrowserDialog1
-            If txtMoveDest.Text <> "" And txtMoveDest.Text.Contains("<") = False Then
+            If txtMoveDest.Text <> "" And txtMoveDest.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = Path.GetDirectoryName(txtMoveDest.Text)
             Else
                 .SelectedPath = ""
