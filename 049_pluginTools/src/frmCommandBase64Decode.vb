@@ -73,7 +73,7 @@ Public Class frmCommandBase64Decode
 
     Private Sub cmdBrowseSource_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseSource.Click
         With OpenFileDialog1
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -89,7 +89,7 @@ Public Class frmCommandBase64Decode
     Private Sub cmdBrowseDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With SaveFileDialog1
             .Filter = "All files|*.*"
-            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = IO.Path.GetFileName(txtDestinationfile.Text)
             Else

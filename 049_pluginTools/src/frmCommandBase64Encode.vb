@@ -126,7 +126,7 @@ Public Class frmCommandBase64Encode
         With OpenFileDialog1
             ' Text containing "<" holds a variable reference rather than a real path, so it is not
             ' split into a folder and file name.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -142,7 +142,7 @@ Public Class frmCommandBase64Encode
     Private Sub cmdBrowseDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With SaveFileDialog1
             .Filter = "All files|*.*"
-            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = IO.Path.GetFileName(txtDestinationfile.Text)
             Else

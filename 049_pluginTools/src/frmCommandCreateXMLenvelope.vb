@@ -88,7 +88,7 @@ Public Class frmCommandCreateXMLenvelope
             .Filter = "All files (*.*)|*.*"
             ' '<' is an invalid path character in .NET Framework, so Path.GetDirectoryName would
             ' throw; such text opens the dialog with an empty name instead.
-            If txtXMLfile.Text <> "" And Not txtXMLfile.Text.Contains("<") Then
+            If txtXMLfile.Text <> "" And txtXMLfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtXMLfile.Text)
                 .FileName = Path.GetFileName(txtXMLfile.Text)
             Else
@@ -103,7 +103,7 @@ Public Class frmCommandCreateXMLenvelope
     Private Sub cmdBrowseOutputfile_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutputfile.Click
         With SaveFileDialog1
             .Filter = "XML files (*.xml)|*.xml"
-            If txtXMLenvelope.Text <> "" And Not txtXMLenvelope.Text.Contains("<") Then
+            If txtXMLenvelope.Text <> "" And txtXMLenvelope.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtXMLenvelope.Text)
                 .FileName = Path.GetFileName(txtXMLenvelope.Text)
             Else

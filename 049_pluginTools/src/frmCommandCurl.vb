@@ -164,7 +164,7 @@ Friend Class frmCommandCurl
             .Filter = "Executables (*.exe)|*.exe|All files (*.*)|*.*"
             ' Text holding a "<variable>" placeholder is not a usable path. Path.GetDirectoryName
             ' throws on "<" on this framework, so the dialog is not seeded with it.
-            If txtCurlExe.Text <> "" And txtCurlExe.Text.Contains("<") = False Then
+            If txtCurlExe.Text <> "" And txtCurlExe.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtCurlExe.Text)
                 .FileName = System.IO.Path.GetFileName(txtCurlExe.Text)
             Else
@@ -243,7 +243,7 @@ Friend Class frmCommandCurl
         With SaveFileDialog1
             .Filter = "All files (*.*)|*.*"
             ' Same rule as for the executable: a placeholder path is not passed to Path.
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputfile.Text)
             Else

@@ -82,7 +82,7 @@ Friend Class frmCommandDecodeXML
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
             ' Text containing "<" is not used to seed the dialog, because Path.GetDirectoryName
             ' throws on that character.
-            If Me.txtXMLfile.Text <> "" And Not Me.txtXMLfile.Text.Contains("<") Then
+            If Me.txtXMLfile.Text <> "" And Me.txtXMLfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtXMLfile.Text)
                 ' Only the name with its extension is filled in. The folder comes from
                 ' InitialDirectory.

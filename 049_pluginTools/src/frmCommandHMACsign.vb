@@ -166,7 +166,7 @@ Partial Class frmCommandHMACsign
             .Filter = "All files (*.*)|*.*"
 
             'If txtSourceFile.Text empty don't set initialdirectory and filename
-            If txtSourcefile.Text <> "" And (Not txtSourcefile.Text.Contains("<")) Then
+            If txtSourcefile.Text <> "" And (txtSourcefile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else : .FileName = ""
@@ -183,7 +183,7 @@ Partial Class frmCommandHMACsign
             .Filter = "All files (*.*)|*.*"
 
             'If txtDestinationfile.Text empty don't set initialdirectory and filename
-            If txtDestinationfile.Text <> "" And (Not txtDestinationfile.Text.Contains("<")) Then
+            If txtDestinationfile.Text <> "" And (txtDestinationfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = Path.GetFileName(txtDestinationfile.Text)
             Else : .FileName = ""

@@ -73,7 +73,7 @@ Friend Class frmCommandISSUU_upload
 
             ' A path containing "<" would make the Path calls throw, so in that case the dialog
             ' opens with no starting folder or name.
-            If txtPublication.Text <> "" And Not txtPublication.Text.Contains("<") Then
+            If txtPublication.Text <> "" And txtPublication.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPublication.Text)
                 .FileName = IO.Path.GetFileName(txtPublication.Text)
             End If

@@ -133,7 +133,7 @@ Friend Class frmCommandInDesignAutomation
 
 	Private Sub cmdBrowseJobticket_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseJobticket.Click
 		With OpenFileDialog1
-			If txtDocument.Text <> "" And txtDocument.Text.Contains("<") = False Then
+			If txtDocument.Text <> "" And txtDocument.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = Path.GetDirectoryName(txtDocument.Text)
 				.FileName = Path.GetFileName(txtDocument.Text)
 			Else
@@ -153,7 +153,7 @@ Friend Class frmCommandInDesignAutomation
 	Private Sub cmdBrowsePDFoutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowsePDFoutput.Click
 		With SaveFileDialog1
 			.Filter = "PDF files (*.pdf)|*.pdf|All files (*.*)|*.*"
-			If txtPDFoutput.Text <> "" And txtPDFoutput.Text.Contains("<") = False Then
+			If txtPDFoutput.Text <> "" And txtPDFoutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = Path.GetDirectoryName(txtPDFoutput.Text)
 				.FileName = Path.GetFileName(txtPDFoutput.Text)
 			Else
@@ -177,7 +177,7 @@ Friend Class frmCommandInDesignAutomation
 		With SaveFileDialog1
 			.Filter = "EPS files (*.eps)|*.eps|All files (*.*)|*.*"
 			' Text containing "<" is not used as a path, so the dialog opens with no file name.
-			If txtEPSoutput.Text <> "" And txtEPSoutput.Text.Contains("<") = False Then
+			If txtEPSoutput.Text <> "" And txtEPSoutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = Path.GetDirectoryName(txtEPSoutput.Text)
 				.FileName = Path.GetFileName(txtEPSoutput.Text)
 			Else
@@ -191,7 +191,7 @@ Friend Class frmCommandInDesignAutomation
 
 	Private Sub cmdBrowseDir_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDir.Click
 		With FolderBrowserDialog1
-			If txtOutputDirectory.Text <> "" And txtOutputDirectory.Text.Contains("<") = False Then
+			If txtOutputDirectory.Text <> "" And txtOutputDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 				' GetDirectoryName of a folder path gives its parent. For example, "C:\out\pdf"
 				' opens the browser at "C:\out".
 				.SelectedPath = Path.GetDirectoryName(txtOutputDirectory.Text)
@@ -281,7 +281,7 @@ Friend Class frmCommandInDesignAutomation
 
 	Private Sub cmdBrowseIndesign_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseIndesign.Click
 		With OpenFileDialog1
-			If txtIndesign.Text <> "" And txtIndesign.Text.Contains("<") = False Then
+			If txtIndesign.Text <> "" And txtIndesign.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = Path.GetDirectoryName(txtIndesign.Text)
 				.FileName = Path.GetFileName(txtIndesign.Text)
 			Else

@@ -156,7 +156,7 @@ Friend Class frmCommandMSreport
 
             ' Text containing "<" is not split into folder and name, and the dialog opens with an
             ' empty file name.
-            If txtOutputFile.Text <> "" And txtOutputFile.Text.Contains("<") = False Then
+            If txtOutputFile.Text <> "" And txtOutputFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputFile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputFile.Text)
             Else

@@ -76,7 +76,7 @@ Public Class frmCommandPaymentAnalyze
             ' Text containing "<" is not treated as a path, because GetDirectoryName would throw
             ' on that character. For example, "C:\in\pay.txt" opens in "C:\in" with the name
             ' "pay".
-            If txtInputfile.Text <> "" And Not txtInputfile.Text.Contains("<") Then
+            If txtInputfile.Text <> "" And txtInputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtInputfile.Text)
                 .FileName = System.IO.Path.GetFileNameWithoutExtension(txtInputfile.Text)
             End If
@@ -104,7 +104,7 @@ Public Class frmCommandPaymentAnalyze
     Private Sub cmdBrowseSpreadsheetReport_Click(sender As Object, e As EventArgs) Handles cmdBrowseSpreadsheetReport.Click
         With SaveFileDialog1
             .Filter = "Spreadsheet files (*.xlsx)|*.xlsx"
-            If txtSpreadsheetReport.Text <> "" And Not txtSpreadsheetReport.Text.Contains("<") Then
+            If txtSpreadsheetReport.Text <> "" And txtSpreadsheetReport.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSpreadsheetReport.Text)
                 .FileName = System.IO.Path.GetFileName(txtSpreadsheetReport.Text)
             Else

@@ -56,7 +56,7 @@ Public Class frmCommandPgpDecrypt
 		With OpenFileDialog1
 			' A value containing "<" is not split into folder and name, because .NET Framework
 			' path methods throw on that character.
-			If txtDatafile.Text <> "" And txtDatafile.Text.Contains("<") = False Then
+			If txtDatafile.Text <> "" And txtDatafile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = IO.Path.GetDirectoryName(txtDatafile.Text)
 				.FileName = IO.Path.GetFileName(txtDatafile.Text)
 			Else
@@ -72,7 +72,7 @@ Public Class frmCommandPgpDecrypt
     Private Sub cmdBrowseOutputfile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdBrowseOutputfile.Click
 		With SaveFileDialog1
 			.Filter = "All files|*.*"
-			If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+			If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = IO.Path.GetDirectoryName(txtOutputfile.Text)
 				.FileName = IO.Path.GetFileName(txtOutputfile.Text)
 			Else

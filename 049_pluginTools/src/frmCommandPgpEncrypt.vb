@@ -117,7 +117,7 @@ Public Class frmCommandPgpEncrypt
             ' Text with "<" is kept away from the Path calls, which throw ArgumentException on
             ' invalid path characters. In the Else branch InitialDirectory is not reset, so the
             ' last folder used by the shared OpenFileDialog1 carries over.
-            If txtDatafile.Text <> "" And txtDatafile.Text.Contains("<") = False Then
+            If txtDatafile.Text <> "" And txtDatafile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtDatafile.Text)
                 .FileName = IO.Path.GetFileName(txtDatafile.Text)
             Else
@@ -133,7 +133,7 @@ Public Class frmCommandPgpEncrypt
     Private Sub cmdBrowseOutputfile_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutputfile.Click
         With SaveFileDialog1
             .Filter = "All files|*.*"
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = IO.Path.GetFileName(txtOutputfile.Text)
             Else
@@ -147,7 +147,7 @@ Public Class frmCommandPgpEncrypt
 
     Private Sub cmdBrowsePublicKeyfile_Click(sender As Object, e As EventArgs) Handles cmdBrowsePublicKeyfile.Click
         With OpenFileDialog1
-            If txtPublicKeyFile.Text <> "" And txtPublicKeyFile.Text.Contains("<") = False Then
+            If txtPublicKeyFile.Text <> "" And txtPublicKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPublicKeyFile.Text)
                 .FileName = IO.Path.GetFileName(txtPublicKeyFile.Text)
             Else
@@ -212,7 +212,7 @@ Public Class frmCommandPgpEncrypt
 
     Private Sub cmdGetKeyIds_Click(sender As Object, e As EventArgs) Handles cmdGetKeyIds.Click
         With OpenFileDialog1
-            If txtPublicKeyFile.Text <> "" And txtPublicKeyFile.Text.Contains("<") = False Then
+            If txtPublicKeyFile.Text <> "" And txtPublicKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPublicKeyFile.Text)
                 .FileName = IO.Path.GetFileName(txtPublicKeyFile.Text)
             Else

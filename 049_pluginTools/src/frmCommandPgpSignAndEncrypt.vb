@@ -124,7 +124,7 @@ Public Class frmCommandPgpSignAndEncrypt
             ' ArgumentException on that character in .NET Framework. The dialog is shared by three
             ' buttons, so in the Else branch InitialDirectory keeps whatever the previous browse
             ' set.
-            If Me.txtPublicKeyFile.Text <> "" And Not Me.txtPublicKeyFile.Text.Contains("<") Then
+            If Me.txtPublicKeyFile.Text <> "" And Me.txtPublicKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtPublicKeyFile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtPublicKeyFile.Text)
             Else
@@ -139,7 +139,7 @@ Public Class frmCommandPgpSignAndEncrypt
 
     Private Sub cmdBrowseDatafile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDatafile.Click
         With OpenFileDialog1
-            If Me.txtDatafile.Text <> "" And Not Me.txtDatafile.Text.Contains("<") Then
+            If Me.txtDatafile.Text <> "" And Me.txtDatafile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtDatafile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtDatafile.Text)
             Else
@@ -156,7 +156,7 @@ Public Class frmCommandPgpSignAndEncrypt
         With SaveFileDialog1
             .Filter = "All files|*.*"
             ' The same "<" rule applies to the save dialog.
-            If Me.txtOutputfile.Text <> "" And Not Me.txtOutputfile.Text.Contains("<") Then
+            If Me.txtOutputfile.Text <> "" And Me.txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtOutputfile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtOutputfile.Text)
             Else
@@ -170,7 +170,7 @@ Public Class frmCommandPgpSignAndEncrypt
 
     Private Sub cmdBrowsePrivateKeyfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowsePrivateKeyfile.Click
         With OpenFileDialog1
-            If Me.txtPrivatekeyFile.Text <> "" And Not Me.txtPrivatekeyFile.Text.Contains("<") Then
+            If Me.txtPrivatekeyFile.Text <> "" And Me.txtPrivatekeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtPrivatekeyFile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtPrivatekeyFile.Text)
             Else

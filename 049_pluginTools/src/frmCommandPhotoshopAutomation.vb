@@ -94,7 +94,7 @@ Friend Class frmCommandPhotoshopAutomation
         With OpenFileDialog1
             ' Text containing "<" is not passed to the Path methods, and the dialog opens with an
             ' empty file name.
-            If txtDocumentIn.Text <> "" And Not txtDocumentIn.Text.Contains("<") Then
+            If txtDocumentIn.Text <> "" And txtDocumentIn.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtDocumentIn.Text)
                 .FileName = Path.GetFileName(txtDocumentIn.Text)
             Else
@@ -110,7 +110,7 @@ Friend Class frmCommandPhotoshopAutomation
     Private Sub cmdBrowseDocumentOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDocumentOut.Click
         With SaveFileDialog1
             .Filter = "All files (*.*)|*.*"
-            If txtDocumentOut.Text <> "" And Not txtDocumentOut.Text.Contains("<") Then
+            If txtDocumentOut.Text <> "" And txtDocumentOut.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtDocumentOut.Text)
                 .FileName = Path.GetFileName(txtDocumentOut.Text)
             Else

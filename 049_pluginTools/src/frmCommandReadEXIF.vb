@@ -117,7 +117,7 @@ Friend Class frmCommandReadEXIF
 
             ' Text containing "<" holds a variable reference rather than a path, so it is not
             ' split into folder and file name.
-            If txtImagefile.Text <> "" And Not txtImagefile.Text.Contains("<") Then
+            If txtImagefile.Text <> "" And txtImagefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtImagefile.Text)
                 .FileName = IO.Path.GetFileName(txtImagefile.Text)
             Else

@@ -74,7 +74,7 @@ Friend Class frmCommandRsaDecryptAndVerify
             ' Text containing "<" is not passed to the Path methods, which throw on that
             ' character. OpenFileDialog1 is shared by three buttons, so InitialDirectory can still
             ' hold the last browsed folder.
-            If Not txtDatafile.Text = "" And Not txtDatafile.Text.Contains("<") Then
+            If Not txtDatafile.Text = "" And txtDatafile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtDatafile.Text)
                 .FileName = IO.Path.GetFileName(txtDatafile.Text)
             Else : .FileName = ""
@@ -95,7 +95,7 @@ Friend Class frmCommandRsaDecryptAndVerify
 
             .Filter = "All files|*.*"
 
-            If Not txtOutputfile.Text = "" And Not txtOutputfile.Text.Contains("<") Then
+            If Not txtOutputfile.Text = "" And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = IO.Path.GetFileName(txtOutputfile.Text)
             Else : .FileName = ""
@@ -112,7 +112,7 @@ Friend Class frmCommandRsaDecryptAndVerify
 
         With OpenFileDialog1
 
-            If Not txtPrivateKeyFile.Text = "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If Not txtPrivateKeyFile.Text = "" And txtPrivateKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = IO.Path.GetFileName(txtPrivateKeyFile.Text)
             Else : .FileName = ""
@@ -131,7 +131,7 @@ Friend Class frmCommandRsaDecryptAndVerify
 
         With OpenFileDialog1
 
-            If Not txtSignerCertificate.Text = "" And Not txtSignerCertificate.Text.Contains("<") Then
+            If Not txtSignerCertificate.Text = "" And txtSignerCertificate.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSignerCertificate.Text)
                 .FileName = IO.Path.GetFileName(txtSignerCertificate.Text)
             Else : .FileName = ""

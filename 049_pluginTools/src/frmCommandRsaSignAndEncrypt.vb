@@ -102,7 +102,7 @@ Friend Class frmCommandRsaSignAndEncrypt
 
             ' Text containing "<" is not parsed as a path, because Path.GetDirectoryName throws on
             ' that character. "And" evaluates both sides, which is harmless here.
-            If txtDatafile.Text <> "" And Not txtDatafile.Text.Contains("<") Then
+            If txtDatafile.Text <> "" And txtDatafile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDatafile.Text)
                 .FileName = System.IO.Path.GetFileName(txtDatafile.Text)
             Else
@@ -127,7 +127,7 @@ Friend Class frmCommandRsaSignAndEncrypt
 
             .Filter = "All files|*.*"
 
-            If txtOutputfile.Text <> "" And Not txtOutputfile.Text.Contains("<") Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputfile.Text)
             Else
@@ -146,7 +146,7 @@ Friend Class frmCommandRsaSignAndEncrypt
 
         With OpenFileDialog1
 
-            If txtPrivateKeyFile.Text <> "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If txtPrivateKeyFile.Text <> "" And txtPrivateKeyFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = System.IO.Path.GetFileName(txtPrivateKeyFile.Text)
             Else
@@ -166,7 +166,7 @@ Friend Class frmCommandRsaSignAndEncrypt
 
         With OpenFileDialog1
 
-            If txtRecipientCertificate.Text <> "" And Not txtRecipientCertificate.Text.Contains("<") Then
+            If txtRecipientCertificate.Text <> "" And txtRecipientCertificate.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtRecipientCertificate.Text)
                 .FileName = System.IO.Path.GetFileName(txtRecipientCertificate.Text)
             Else

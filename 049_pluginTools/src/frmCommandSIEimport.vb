@@ -89,7 +89,7 @@ Friend Class frmCommandSIEimport
             .Filter = "Sie files (*.si;*.sie;*.se)|*.si;*.sie;*.se|All files (*.*)|*.*"
             ' In .NET Framework the Path methods reject '<' as an invalid path character, so text
             ' holding one, such as a variable placeholder, does not seed the dialog.
-            If txtSIEfile.Text <> "" And txtSIEfile.Text.Contains("<") = False Then
+            If txtSIEfile.Text <> "" And txtSIEfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSIEfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSIEfile.Text)
             End If
@@ -115,7 +115,7 @@ Friend Class frmCommandSIEimport
     Private Sub cmdBrowseOutput_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "All files|*.*"
-            If txtOutputFile.Text <> "" And txtOutputFile.Text.Contains("<") = False Then
+            If txtOutputFile.Text <> "" And txtOutputFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputFile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputFile.Text)
             Else

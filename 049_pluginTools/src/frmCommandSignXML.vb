@@ -68,7 +68,7 @@ Public Class frmCommandSignXML
             .Filter = "XML files (*.xml)|*.xml"
 
             'Make sure is a file...
-            If txtXMLinput.Text <> "" And Not txtXMLinput.Text.Contains("<") Then
+            If txtXMLinput.Text <> "" And txtXMLinput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' Only a non-empty value without "<" seeds the dialog. Otherwise it opens with a
                 ' blank name and keeps its last directory.
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLinput.Text)
@@ -88,7 +88,7 @@ Public Class frmCommandSignXML
             .Filter = "XML files (*.xml)|*.xml"
 
             'Make sure is a file...
-            If txtXMLout.Text <> "" And Not txtXMLout.Text.Contains("<") Then
+            If txtXMLout.Text <> "" And txtXMLout.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLout.Text)
                 .FileName = IO.Path.GetFileName(txtXMLout.Text)
             Else
@@ -105,7 +105,7 @@ Public Class frmCommandSignXML
         ' OpenFileDialog1 is shared with the source browse, so the filter must be set again here.
         With OpenFileDialog1
             'Make sure is a file...
-            If txtPrivateKeyFile.Text <> "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If txtPrivateKeyFile.Text <> "" And txtPrivateKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = IO.Path.GetFileName(txtPrivateKeyFile.Text)
             Else

@@ -302,7 +302,7 @@ Friend Class frmCommandXMLupdate
 
             ' Text containing "<" is not treated as a path. Path methods throw on that character,
             ' so the dialog is not seeded from it.
-            If Me.txtXMLinput.Text <> "" And Not Me.txtXMLinput.Text.Contains("<") Then
+            If Me.txtXMLinput.Text <> "" And Me.txtXMLinput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtXMLinput.Text)
                 .FileName = Path.GetFileName(Me.txtXMLinput.Text)
             End If
@@ -322,7 +322,7 @@ Friend Class frmCommandXMLupdate
 
             .Filter = "XML files|*.xml|All files|*.*"
 
-            If Me.txtXMLoutput.Text <> "" And Not Me.txtXMLoutput.Text.Contains("<") Then
+            If Me.txtXMLoutput.Text <> "" And Me.txtXMLoutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtXMLoutput.Text)
                 .FileName = Path.GetFileName(Me.txtXMLoutput.Text)
 
@@ -400,7 +400,7 @@ Friend Class frmCommandXMLupdate
             ' If the box is empty, its previous InitialDirectory and FileName stay in place.
             .Filter = "All files (*.*)|*.*"
 
-            If Me.txtRemoveConfigFile.Text <> "" And Not Me.txtRemoveConfigFile.Text.Contains("<") Then
+            If Me.txtRemoveConfigFile.Text <> "" And Me.txtRemoveConfigFile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtRemoveConfigFile.Text)
                 .FileName = Path.GetFileName(Me.txtRemoveConfigFile.Text)
             End If

@@ -72,7 +72,7 @@ Friend Class frmCommandXMLformat
             .Filter = "XML files|*.xml|All files|*.*"
             ' The dialog is seeded only from a non-empty path without "<"; otherwise it opens with
             ' no file name.
-            If txtXMLoutput.Text <> "" And txtXMLoutput.Text.Contains("<") = False Then
+            If txtXMLoutput.Text <> "" And txtXMLoutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLoutput.Text)
                 .FileName = IO.Path.GetFileName(txtXMLoutput.Text)
             Else
@@ -114,7 +114,7 @@ Friend Class frmCommandXMLformat
     Private Sub cmdBrowseXMLoutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseXMLoutput.Click
         With SaveFileDialog1
             .Filter = "XML files|*.xml|All files|*.*"
-            If txtXMLoutputFile.Text <> "" And txtXMLoutputFile.Text.Contains("<") = False Then
+            If txtXMLoutputFile.Text <> "" And txtXMLoutputFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLoutputFile.Text)
                 .FileName = IO.Path.GetFileName(txtXMLoutputFile.Text)
             Else
@@ -130,7 +130,7 @@ Friend Class frmCommandXMLformat
     Private Sub cmdBrowseXMLfile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseXMLfile.Click
         With OpenFileDialog1
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
-            If txtXMLfile.Text <> "" And txtXMLfile.Text.Contains("<") = False Then
+            If txtXMLfile.Text <> "" And txtXMLfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLfile.Text)
                 ' Seeds the name with its extension.
                 .FileName = IO.Path.GetFileName(txtXMLfile.Text)

@@ -130,7 +130,7 @@ Friend Class frmCommandXslTransform
             .Filter = "XML files|*.xml|HTML files|*.html|All files|*.*"
             ' Text containing "<" is not treated as a path, because the .NET Framework Path
             ' methods throw on that character.
-            If txtXMLoutput.Text <> "" And Not txtXMLoutput.Text.Contains("<") Then
+            If txtXMLoutput.Text <> "" And txtXMLoutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLoutput.Text)
                 .FileName = IO.Path.GetFileName(txtXMLoutput.Text)
             Else
@@ -149,7 +149,7 @@ Friend Class frmCommandXslTransform
         ' empty, so it keeps the last folder and name used.
         With OpenFileDialog1
             .Filter = "XML files (*.xml)|*.xml|All files (*.*)|*.*"
-            If txtXMLinput.Text <> "" And Not txtXMLinput.Text.Contains("<") Then
+            If txtXMLinput.Text <> "" And txtXMLinput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLinput.Text)
                 ' The name is preset with its extension.
                 .FileName = IO.Path.GetFileName(txtXMLinput.Text)
@@ -163,7 +163,7 @@ Friend Class frmCommandXslTransform
     Private Sub cmdBrowseStylesheet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseStylesheet.Click
         With OpenFileDialog1
             .Filter = "XSL files (*.xsl)|*.xsl|All files (*.*)|*.*"
-            If txtStylesheet.Text <> "" And Not txtStylesheet.Text.Contains("<") Then
+            If txtStylesheet.Text <> "" And txtStylesheet.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtStylesheet.Text)
                 .FileName = IO.Path.GetFileName(txtStylesheet.Text)
             End If
