@@ -75,10 +75,10 @@ Public Class frmCommandPaymentAnalyze
             .Filter = "All files (*.*)|*.*"
             ' Text containing "<" is not treated as a path, because GetDirectoryName would throw
             ' on that character. For example, "C:\in\pay.txt" opens in "C:\in" with the name
-            ' "pay".
+            ' "pay.txt".
             If txtInputfile.Text <> "" And txtInputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtInputfile.Text)
-                .FileName = System.IO.Path.GetFileNameWithoutExtension(txtInputfile.Text)
+                .FileName = System.IO.Path.GetFileName(txtInputfile.Text)
             End If
             If .ShowDialog = System.Windows.Forms.DialogResult.OK Then
                 txtInputfile.Text = .FileName
