@@ -174,7 +174,7 @@ Friend Class frmCommandGetURL
 
             ' Text containing "<" is not split into a folder and file name. Variable names in this
             ' dialog use that form.
-            If txtFilename.Text <> "" And txtFilename.Text.Contains("<") = False Then
+            If txtFilename.Text <> "" And txtFilename.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtFilename.Text)
                 .FileName = IO.Path.GetFileName(txtFilename.Text)
             Else

@@ -130,7 +130,7 @@ Friend Class frmCommandIMAPreceiveMail
         With FolderBrowserDialog1
             ' GetDirectoryName throws on characters such as "<", so such text is not used as a
             ' start path. It also yields the parent, e.g. "C:\Out\Mail" gives "C:\Out".
-            If txtDirectory.Text <> "" And Not txtDirectory.Text.Contains("<") Then
+            If txtDirectory.Text <> "" And txtDirectory.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDirectory.Text)
             Else
                 .SelectedPath = ""

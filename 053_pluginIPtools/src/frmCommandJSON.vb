@@ -103,7 +103,7 @@ Public Class frmCommandJSON
 
             ' Path.GetDirectoryName throws on "<", an invalid path character, so such text is not
             ' used to seed the dialog.
-            If txtJSONfile.Text <> "" And Not txtJSONfile.Text.Contains("<") Then
+            If txtJSONfile.Text <> "" And txtJSONfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
 
                 .InitialDirectory = Path.GetDirectoryName(txtJSONfile.Text)
                 .FileName = Path.GetFileName(txtJSONfile.Text)

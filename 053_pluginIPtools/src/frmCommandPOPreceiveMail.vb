@@ -73,7 +73,7 @@ Friend Class frmCommandPOPreceiveMail
             ' GetDirectoryName yields the parent, so "C:\Out\Mail" opens the dialog at "C:\Out".
             ' Text with "<" is skipped because on .NET Framework that call throws on invalid path
             ' characters.
-            If (txtDirectory.Text <> "") And (txtDirectory.Text.Contains("<") = False) Then
+            If (txtDirectory.Text <> "") And (txtDirectory.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0) Then
                 .SelectedPath = IO.Path.GetDirectoryName(txtDirectory.Text)
             Else
                 .SelectedPath = ""

@@ -146,7 +146,7 @@ Friend Class frmCommandRCP
                 .Filter = "All files|*.*"
                 ' Text containing "<" is not split into folder and name, so the dialog opens with
                 ' no file name.
-                If txtLocalFile.Text <> "" And txtLocalFile.Text.Contains("<") = False Then
+                If txtLocalFile.Text <> "" And txtLocalFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = System.IO.Path.GetDirectoryName(txtLocalFile.Text)
                     .FileName = System.IO.Path.GetFileName(txtLocalFile.Text)
                 Else
@@ -159,7 +159,7 @@ Friend Class frmCommandRCP
             End With
         Else
             With OpenFileDialog1
-                If txtLocalFile.Text <> "" And txtLocalFile.Text.Contains("<") = False Then
+                If txtLocalFile.Text <> "" And txtLocalFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = System.IO.Path.GetDirectoryName(txtLocalFile.Text)
                     .FileName = System.IO.Path.GetFileName(txtLocalFile.Text)
                 Else

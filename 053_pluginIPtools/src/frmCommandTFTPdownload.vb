@@ -59,7 +59,7 @@ Friend Class frmCommandTFTPdownload
             .Filter = "All files|*.*"
             ' A path containing "<" is not used to preset the dialog, because
             ' Path.GetDirectoryName and GetFileName throw on such characters in .NET Framework.
-            If txtLocalFile.Text <> "" And Not txtLocalFile.Text.Contains("<") Then
+            If txtLocalFile.Text <> "" And txtLocalFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtLocalFile.Text)
                 .FileName = IO.Path.GetFileName(txtLocalFile.Text)
             Else
