@@ -157,7 +157,7 @@ Friend Class frmCommandOutlookSendMail
     Private Sub cmdBrowseAttachments_Click(sender As System.Object, e As EventArgs) Handles cmdBrowseAttachments.Click
         With OpenFileDialog1
             ' Text containing "<" is not treated as a path, so it is not used to seed the dialog.
-            If txtAttachments.Text <> "" And Not txtAttachments.Text.Contains("<") Then
+            If txtAttachments.Text <> "" And txtAttachments.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtAttachments.Text)
                 .FileName = System.IO.Path.GetFileName(txtAttachments.Text)
             Else

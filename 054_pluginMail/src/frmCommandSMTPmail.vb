@@ -134,7 +134,7 @@ Friend Class frmCommandSMTPmail
         With OpenFileDialog
             ' Text containing "<" is not treated as a file path, so the dialog opens without a
             ' preset folder or name.
-            If txtAttachments.Text <> "" And Not txtAttachments.Text.Contains("<") Then
+            If txtAttachments.Text <> "" And txtAttachments.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtAttachments.Text)
                 .FileName = IO.Path.GetFileName(txtAttachments.Text)
             Else
