@@ -109,7 +109,7 @@ Friend Class frmCommandBulkImport
         With OpenFileDialog1
 
             ' Text with "<" is not split as a path, since the path helpers reject that character.
-            If Me.txtInputFile.Text <> "" And Not Me.txtInputFile.Text.Contains("<") Then
+            If Me.txtInputFile.Text <> "" And Me.txtInputFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtInputFile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtInputFile.Text)
             Else

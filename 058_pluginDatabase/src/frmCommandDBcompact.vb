@@ -98,7 +98,7 @@ Friend Class frmCommandDBcompact
 
             ' Paths containing "<" are skipped because .NET Framework Path methods throw on that
             ' character.
-            If Me.txtSourcefile.Text <> "" And Not Me.txtSourcefile.Text.Contains("<") Then
+            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtSourcefile.Text)
             Else

@@ -193,7 +193,7 @@ Partial Friend Class frmCommandExportTable
 			.Filter = "Text files|*.txt|BCP files|*.bcp|Backup files|*.bak|All files|*.*"
 			' A path containing "<" is passed over rather than split. That character is invalid in
 			' a .NET Framework path, and the Path methods reject it.
-			If (txtOutputFile.Text <> "") And (txtOutputFile.Text.Contains("<") = False) Then
+			If (txtOutputFile.Text <> "") And (txtOutputFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0) Then
 				.InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputFile.Text)
 				.FileName = System.IO.Path.GetFileName(txtOutputFile.Text)
 			Else

@@ -451,7 +451,7 @@ Friend Class frmCommandXMLexport
             .Filter = "XML files|*.xml|All files|*.*"
             ' Text containing "<" is not treated as a path, because Path.GetDirectoryName rejects
             ' that character.
-            If txtXMLOutputFile.Text <> "" And Not txtXMLOutputFile.Text.Contains("<") Then
+            If txtXMLOutputFile.Text <> "" And txtXMLOutputFile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtXMLOutputFile.Text)
                 .FileName = Path.GetFileName(txtXMLOutputFile.Text)
             Else
