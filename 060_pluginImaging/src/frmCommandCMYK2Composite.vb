@@ -117,7 +117,7 @@ Friend Class frmCommandCMYK2Composite
             ' Text containing "<" is not split into folder and name, because Path rejects that
             ' character under .NET Framework. All four plate buttons share this dialog, so on the
             ' Else branch InitialDirectory keeps whatever the last browse set.
-            If txtCyan.Text <> "" And Not txtCyan.Text.Contains("<") Then
+            If txtCyan.Text <> "" And txtCyan.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtCyan.Text)
                 .FileName = Path.GetFileName(txtCyan.Text)
             Else
@@ -134,7 +134,7 @@ Friend Class frmCommandCMYK2Composite
     Private Sub cmdBrowseMagenta_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseMagenta.Click
 
         With OpenFileDialog
-            If txtMagenta.Text <> "" And Not txtMagenta.Text.Contains("<") Then
+            If txtMagenta.Text <> "" And txtMagenta.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtMagenta.Text)
                 .FileName = Path.GetFileName(txtMagenta.Text)
             Else
@@ -151,7 +151,7 @@ Friend Class frmCommandCMYK2Composite
     Private Sub cmdBrowseYellow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseYellow.Click
 
         With OpenFileDialog
-            If txtYellow.Text <> "" And Not txtYellow.Text.Contains("<") Then
+            If txtYellow.Text <> "" And txtYellow.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtYellow.Text)
                 .FileName = Path.GetFileName(txtYellow.Text)
             Else
@@ -168,7 +168,7 @@ Friend Class frmCommandCMYK2Composite
     Private Sub cmdBrowseBlack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseBlack.Click
 
         With OpenFileDialog
-            If txtBlack.Text <> "" And Not txtBlack.Text.Contains("<") Then
+            If txtBlack.Text <> "" And txtBlack.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtBlack.Text)
                 .FileName = Path.GetFileName(txtBlack.Text)
             Else
@@ -188,7 +188,7 @@ Friend Class frmCommandCMYK2Composite
             .Filter = "JPEG Image Files (*.jpg)|*.jpg|PNG Image Files (*.png)|*.png|BMP Image Files (*.bmp)|*.bmp|GIF Image Files (*.gif)|*.gif|TIFF Image Files (*.tif)|*.tif"
             ' Same "<" rule as the plate buttons. This save dialog is a separate instance, so its
             ' starting folder is not shared with them.
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutput.Text)
                 .FileName = Path.GetFileName(txtOutput.Text)
             Else

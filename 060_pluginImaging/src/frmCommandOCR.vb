@@ -152,7 +152,7 @@ Friend Class frmCommandOCR
             .Filter = "All Files (*.*)|*.*"
 
             'set initial filename if exists
-            If txtSource.Text <> "" And Not txtSource.Text.Contains("<") Then
+            If txtSource.Text <> "" And txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSource.Text)
                 .FileName = Path.GetFileName(txtSource.Text)
             Else
@@ -174,7 +174,7 @@ Friend Class frmCommandOCR
             .Filter = "Text Files (*.txt)|*.txt|All Files (*.*)|*.*"
 
             'set initial filename if exists
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutput.Text)
                 .FileName = Path.GetFileName(txtOutput.Text)
             Else

@@ -129,7 +129,7 @@ Partial Friend Class frmCommandReadIPTC
 
             ' Text containing "<" holds a variable reference, not a path, so it is not used to
             ' seed the dialog.
-            If txtImagefile.Text <> "" And Not txtImagefile.Text.Contains("<") Then
+            If txtImagefile.Text <> "" And txtImagefile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtImagefile.Text)
                 .FileName = Path.GetFileName(txtImagefile.Text)
             Else

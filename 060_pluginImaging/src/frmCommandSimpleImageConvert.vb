@@ -140,7 +140,7 @@ Friend Class frmCommandSimpleImageConvert
                 .Filter = "All Files (*.*)|*.*"
 
                 ' Text containing "<" is not used to seed the dialog's folder and name.
-                If Not (txtSource.Text = "") And Not txtSource.Text.Contains("<") Then
+                If Not (txtSource.Text = "") And txtSource.Text.IndexOfAny(GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = GetDirectoryName(txtSource.Text)
                     .FileName = GetFileName(txtSource.Text)
                 Else
@@ -162,7 +162,7 @@ Friend Class frmCommandSimpleImageConvert
         With SaveFileDialog1
             .Filter = "BMP Files (*.bmp)|*.bmp|GIF Files (*.gif)|*.gif|JPEG Files (*.jpg)|*.jpg|JPEG2000 Files (*.jp2,*.j2c,*.j2k,*.jpc,*.jpx)|*.jp2|PNG Files (*.png)|*.png|Targa Files (*.tga)|*.tga|TIFF Files (*.tif)|*.tif|WMF Files (*.wmf)|*.wmf|XPM Files (*.xpm)|*.xpm|ICO Files (*.ico)|*.ico|PDF Files (*.pdf)|*.pdf"
 
-            If Not (txtDestination.Text = "") And Not txtDestination.Text.Contains("<") Then
+            If Not (txtDestination.Text = "") And txtDestination.Text.IndexOfAny(GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = GetDirectoryName(txtDestination.Text)
                 .FileName = GetFileName(txtDestination.Text)
             Else
@@ -404,7 +404,7 @@ Friend Class frmCommandSimpleImageConvert
             With OpenFileDialog
                 .Filter = "All Files (*.*)|*.*"
 
-                If Not (txtSource.Text = "") And Not txtSource.Text.Contains("<") Then
+                If Not (txtSource.Text = "") And txtSource.Text.IndexOfAny(GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = GetDirectoryName(txtSource.Text)
                     .FileName = GetFileName(txtSource.Text)
                 Else

@@ -93,7 +93,7 @@ Class frmCommandWriteIPTC
             .Filter = "Image files (*.jpg;*.tif;*.tiff)" & "|*.jpg;*.tif;*.tiff|Adobe Photoshop files (*.psd)|*.psd|All files (*.*)|*.*"
             ' Text containing "<" is not passed to Path. On .NET Framework, GetDirectoryName
             ' throws on invalid path characters.
-            If txtImagefile.Text <> "" And txtImagefile.Text.Contains("<") = False Then
+            If txtImagefile.Text <> "" And txtImagefile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtImagefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtImagefile.Text)
             Else
@@ -173,7 +173,7 @@ Class frmCommandWriteIPTC
     Private Sub cmdBrowseOutput_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseOutput.Click
         With SaveFileDialog1
             .Filter = "JPEG Files (*.jpg)|*.jpg|TIFF Files (*.tif)|*.tif"
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputfile.Text)
             Else
