@@ -335,7 +335,7 @@ Partial Friend Class frmCommandFTP
             ' In .NET Framework, Path.GetDirectoryName throws ArgumentException on invalid path
             ' characters such as "<", so text containing it is not passed in. For a folder it
             ' returns the parent: "C:\Data\In" gives "C:\Data".
-            If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.Contains("<") = False Then
+            If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = IO.Path.GetDirectoryName(txtDestinationFolder.Text)
             Else
                 .SelectedPath = ""
@@ -544,7 +544,7 @@ Partial Friend Class frmCommandFTP
         With SaveFileDialog1
             ' "<" is an invalid path character, and GetDirectoryName or GetFileName would throw on
             ' it.
-            If txtLogfile.Text <> "" And txtLogfile.Text.Contains("<") = False Then
+            If txtLogfile.Text <> "" And txtLogfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtLogfile.Text)
                 .FileName = IO.Path.GetFileName(txtLogfile.Text)
             Else
@@ -582,7 +582,7 @@ Partial Friend Class frmCommandFTP
         With OpenFileDialog
             ' Same guard as the log file browse: text containing "<" never reaches the Path
             ' methods.
-            If txtSourceUpload.Text <> "" And txtSourceUpload.Text.Contains("<") = False Then
+            If txtSourceUpload.Text <> "" And txtSourceUpload.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourceUpload.Text)
                 .FileName = IO.Path.GetFileName(txtSourceUpload.Text)
             Else
