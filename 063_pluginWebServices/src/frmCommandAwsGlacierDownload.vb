@@ -97,7 +97,7 @@ Public Class frmCommandAwsGlacierDownload
             .Filter = "All files|*.*"
             ' A path containing "<" is not split into folder and name, so the dialog opens with an
             ' empty file name.
-            If Me.txtFilename.Text <> "" And Not (Me.txtFilename.Text.Contains("<")) Then
+            If Me.txtFilename.Text <> "" And (Me.txtFilename.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0) Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(Me.txtFilename.Text)
                 .FileName = System.IO.Path.GetFileName(Me.txtFilename.Text)
             Else

@@ -252,7 +252,7 @@ Public Class frmCommandAwsGlacierJobRequest
 
             ' A name containing "<" holds a variable placeholder, not a real path, so it is not
             ' split into folder and file.
-            If str <> "" And Not str.Contains("<") Then
+            If str <> "" And str.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(str)
                 .FileName = Path.GetFileName(str)
             Else

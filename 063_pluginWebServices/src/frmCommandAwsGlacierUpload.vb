@@ -86,7 +86,7 @@ Public Class frmCommandAwsGlacierUpload
         With OpenFileDialog1
             ' Text containing "<" is treated as a variable reference, not a path, so it is never
             ' split into a folder and file name.
-            If Me.txtFilename.Text <> "" And Not Me.txtFilename.Text.Contains("<") Then
+            If Me.txtFilename.Text <> "" And Me.txtFilename.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(Me.txtFilename.Text)
                 .FileName = Path.GetFileName(Me.txtFilename.Text)
             Else

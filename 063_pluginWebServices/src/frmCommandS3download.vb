@@ -224,7 +224,7 @@ Friend Class frmCommandS3download
         With Me.SaveFileDialog1
 
             'Imposta il cftName di default
-            If txtDestinationFilename.Text <> "" And Not txtDestinationFilename.Text.Contains("<") Then
+            If txtDestinationFilename.Text <> "" And txtDestinationFilename.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 'carica il cftFilename
                 .FileName = System.IO.Path.GetFileName(txtDestinationFilename.Text)
                 'imposta la directory

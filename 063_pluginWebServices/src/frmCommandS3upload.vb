@@ -150,7 +150,7 @@ Friend Class frmCommandS3upload
 
             ' Path.GetFileName throws on "<" in .NET Framework, so such values open the dialog
             ' without a pre-filled path.
-            If txtFilename.Text <> "" And txtFilename.Text.Contains("<") = False Then
+            If txtFilename.Text <> "" And txtFilename.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .FileName = System.IO.Path.GetFileName(txtFilename.Text)
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtFilename.Text)
             End If

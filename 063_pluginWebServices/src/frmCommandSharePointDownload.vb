@@ -91,7 +91,7 @@ Friend Class frmCommandSharePointDownload
 
             ' A value containing "<" is not split as a path, because Path.GetDirectoryName throws
             ' on that character under .NET Framework.
-            If txtOutputFile.Text <> "" And txtOutputFile.Text.Contains("<") = False Then
+            If txtOutputFile.Text <> "" And txtOutputFile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtOutputFile.Text)
                 .FileName = System.IO.Path.GetFileName(txtOutputFile.Text)
             Else

@@ -271,7 +271,7 @@ Friend Class frmCommandSharePointUpload
             .Filter = "All files (*.*)|*.*"
 
             'Set filenames
-            If txtDocument.Text <> "" And txtDocument.Text.Contains("<") = False Then
+            If txtDocument.Text <> "" And txtDocument.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 ' Paths containing "<" are not split here. On this framework GetDirectoryName
                 ' throws on characters that are invalid in a path.
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDocument.Text)

@@ -204,7 +204,7 @@ Friend Class frmCommandWebRequest
             .Filter = "All files (*.*)|*.*"
             ' Text containing "<", the form variable names take here, is not used to seed the
             ' dialog's folder or name.
-            If Not txtBodyFile.Text = "" And Not txtBodyFile.Text.Contains("<") Then
+            If Not txtBodyFile.Text = "" And txtBodyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtBodyFile.Text)
                 .FileName = IO.Path.GetFileNameWithoutExtension(txtBodyFile.Text)
             End If
@@ -253,7 +253,7 @@ Friend Class frmCommandWebRequest
     Private Sub cmdBrowseOutputFile_Click(sender As Object, e As EventArgs) Handles cmdBrowseOutputFile.Click
         With SaveFileDialog1
             .Filter = "All files|*.*"
-            If Not txtOutputFile.Text = "" And Not txtOutputFile.Text.Contains("<") Then
+            If Not txtOutputFile.Text = "" And txtOutputFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutputFile.Text)
                 .FileName = IO.Path.GetFileName(txtOutputFile.Text)
             Else
