@@ -206,7 +206,7 @@ Friend Class frmCommandWebRequest
             ' dialog's folder or name.
             If Not txtBodyFile.Text = "" And txtBodyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtBodyFile.Text)
-                .FileName = IO.Path.GetFileNameWithoutExtension(txtBodyFile.Text)
+                .FileName = IO.Path.GetFileName(txtBodyFile.Text)
             End If
             If .ShowDialog = DialogResult.OK Then txtBodyFile.Text = .FileName
         End With
