@@ -7,7 +7,7 @@ Partial Friend Class frmTriggerSetup
             ' A "<" marks a placeholder rather than a path. In .NET Framework, IO.Path throws
             ' ArgumentException on that character, so the dialog only opens at the current file
             ' when the text is a real path.
-            If txtLogfile.Text <> "" And Not txtLogfile.Text.Contains("<") Then
+            If txtLogfile.Text <> "" And txtLogfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' set location of file open dialog box
                 .InitialDirectory = IO.Path.GetDirectoryName(txtLogfile.Text)
                 .FileName = IO.Path.GetFileName(txtLogfile.Text)
@@ -84,7 +84,7 @@ Partial Friend Class frmTriggerSetup
 
     Private Sub cmdBrowsePrivateKeyFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowsePrivateKeyFile.Click
         With OpenFileDialog1()
-            If txtPrivateKeyFile.Text <> "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If txtPrivateKeyFile.Text <> "" And txtPrivateKeyFile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' set location of file open dialog box
                 .InitialDirectory = IO.Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = IO.Path.GetFileName(txtPrivateKeyFile.Text)
