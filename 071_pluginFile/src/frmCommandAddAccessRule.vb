@@ -134,7 +134,7 @@ Public Class frmCommandAddAccessRule
             With FolderBrowserDialog
                 ' Text containing "<" is not split into parts, because Path.GetDirectoryName
                 ' throws on that character in .NET Framework.
-                If txtSource.Text <> "" And txtSource.Text.Contains("<") = False Then
+                If txtSource.Text <> "" And txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                     ' For a folder path this gives the parent, so the browser opens one level up.
                     .SelectedPath = Path.GetDirectoryName(txtSource.Text)
                 Else
@@ -146,7 +146,7 @@ Public Class frmCommandAddAccessRule
             End With
         Else
             With OpenFileDialog1
-                If txtSource.Text <> "" And txtSource.Text.Contains("<") = False Then
+                If txtSource.Text <> "" And txtSource.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = System.IO.Path.GetDirectoryName(txtSource.Text)
                     .FileName = System.IO.Path.GetFileName(txtSource.Text)
                 Else

@@ -87,7 +87,7 @@ Friend Class frmCommandAppendFile
             .Filter = "Text files|*.txt|All files|*.*"
             ' A path containing "<" is not split into folder and name, because the Path calls
             ' reject that character on .NET Framework.
-            If txtDestinationfile.Text <> "" And Not txtDestinationfile.Text.Contains("<") Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtDestinationfile.Text)
             Else

@@ -116,7 +116,7 @@ Friend Class frmCommandCompressFile
                 With OpenFileDialog
                     ' "<" is not a valid path character, and Path.GetDirectoryName throws on it,
                     ' so such text opens the dialog without a preset.
-                    If txtSource.Text <> "" And Not txtSource.Text.Contains("<") Then
+                    If txtSource.Text <> "" And txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                         .InitialDirectory = Path.GetDirectoryName(txtSource.Text)
                         .FileName = Path.GetFileName(txtSource.Text)
                     Else
@@ -131,7 +131,7 @@ Friend Class frmCommandCompressFile
                 With FolderBrowserDialog
                     ' The folder dialog starts at the parent of the current source, not at the
                     ' source folder itself.
-                    If txtSource.Text <> "" And Not txtSource.Text.Contains("<") Then .SelectedPath = Path.GetDirectoryName(txtSource.Text) Else .SelectedPath = ""
+                    If txtSource.Text <> "" And txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then .SelectedPath = Path.GetDirectoryName(txtSource.Text) Else .SelectedPath = ""
                     If .ShowDialog = Windows.Forms.DialogResult.OK Then
                         txtSource.Text = .SelectedPath
                     End If
@@ -140,7 +140,7 @@ Friend Class frmCommandCompressFile
     End Sub
     Private Sub cmdBrowseDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With SaveFileDialog1
-            If txtDestination.Text <> "" And Not txtDestination.Text.Contains("<") Then
+            If txtDestination.Text <> "" And txtDestination.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtDestination.Text)
                 .FileName = Path.GetFileName(txtDestination.Text)
             Else
@@ -185,7 +185,7 @@ Friend Class frmCommandCompressFile
 
     Private Sub cmdBrowseTempdir_Click(sender As Object, e As EventArgs) Handles cmdBrowseTempdir.Click
         With FolderBrowserDialog
-            If txtTempdir.Text <> "" And Not txtTempdir.Text.Contains("<") Then .SelectedPath = Path.GetDirectoryName(txtTempdir.Text) Else .SelectedPath = ""
+            If txtTempdir.Text <> "" And txtTempdir.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then .SelectedPath = Path.GetDirectoryName(txtTempdir.Text) Else .SelectedPath = ""
             If .ShowDialog = Windows.Forms.DialogResult.OK Then
                 txtTempdir.Text = .SelectedPath
             End If

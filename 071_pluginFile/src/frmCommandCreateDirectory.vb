@@ -28,7 +28,7 @@ Friend Class frmCommandCreateDirectory
         With FolderBrowserDialog
             ' Starts the browser at the parent of the typed path; text containing "<" is not used
             ' as a start folder.
-            If txtDirectory.Text <> "" And txtDirectory.Text.Contains("<") = False Then .SelectedPath = IO.Path.GetDirectoryName(txtDirectory.Text) Else .SelectedPath = ""
+            If txtDirectory.Text <> "" And txtDirectory.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then .SelectedPath = IO.Path.GetDirectoryName(txtDirectory.Text) Else .SelectedPath = ""
             If .ShowDialog() = DialogResult.OK Then
                 txtDirectory.Text = .SelectedPath
             End If

@@ -100,7 +100,7 @@ Friend Class frmCommandDecompressFile
         With OpenFileDialog
             ' Text containing "<" is kept away from Path, which throws on that character under
             ' .NET Framework; the dialog then opens with no file name.
-            If txtSource.Text <> Nothing And Not txtSource.Text.Contains("<") Then
+            If txtSource.Text <> Nothing And txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSource.Text)
                 .FileName = Path.GetFileName(txtSource.Text)
             Else
@@ -117,7 +117,7 @@ Friend Class frmCommandDecompressFile
     Private Sub cmdBrowseOutputDir_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowseOutputDir.Click
 
         With FolderBrowserDialog
-            If txtOutputDirectory.Text <> Nothing And Not txtOutputDirectory.Text.Contains("<") Then
+            If txtOutputDirectory.Text <> Nothing And txtOutputDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' Opens at the parent of the typed folder, e.g. "C:\out\zips" gives "C:\out".
                 .SelectedPath = Path.GetDirectoryName(txtOutputDirectory.Text)
             Else

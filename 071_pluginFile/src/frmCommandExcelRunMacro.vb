@@ -61,7 +61,7 @@ Friend Class frmCommandExcelRunMacro
             .Filter = "Excel workbook|*.xls;*.xlsx;*.xlsm|All files|*.*"
             ' Text containing "<" is not handed to Path, because GetDirectoryName throws on that
             ' character under .NET Framework.
-            If txtExcelfile.Text <> "" And txtExcelfile.Text.Contains("<") = False Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = Path.GetFileName(txtExcelfile.Text)
             Else
@@ -76,7 +76,7 @@ Friend Class frmCommandExcelRunMacro
     Private Sub cmdBrowseCSV_Click(sender As Object, e As EventArgs) Handles cmdBrowseCSV.Click
         With SaveFileDialog1
             .Filter = "Default Excel Workbook|*.xlsx|Excel 97-2003 Workbook|*.xls|Excel Workbook With Macro's|*.xlsm|All files|*.*"
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = Path.GetFileName(txtOutputfile.Text)
             Else

@@ -169,7 +169,7 @@ Friend Class frmCommandExportDOC2PDF
             .Filter = "Word files|*.doc;*.docx|All files|*.*"
             ' Text containing "<" is not split into a folder and file name, which keeps it away
             ' from Path.GetDirectoryName.
-            If txtWordfile.Text <> "" And Not txtWordfile.Text.Contains("<") Then
+            If txtWordfile.Text <> "" And txtWordfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtWordfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtWordfile.Text)
             Else
@@ -186,7 +186,7 @@ Friend Class frmCommandExportDOC2PDF
 
         With SaveFileDialog1
             .Filter = "PDF files|*.pdf|All files|*.*"
-            If txtPDFoutput.Text <> "" And Not txtPDFoutput.Text.Contains("<") Then
+            If txtPDFoutput.Text <> "" And txtPDFoutput.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtPDFoutput.Text)
                 .FileName = System.IO.Path.GetFileName(txtPDFoutput.Text)
             Else

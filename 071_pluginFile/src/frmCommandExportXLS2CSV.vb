@@ -140,7 +140,7 @@ Friend Class frmCommandExportXLS2CSV
             .Filter = "Excel workbook|*.xlsx;*.xlsm;*.xls|All files|*.*"
             ' A path containing "<" is not passed to Path, which throws on that character in .NET
             ' Framework; the dialog then opens with no file name.
-            If txtExcelfile.Text <> "" And txtExcelfile.Text.Contains("<") = False Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = IO.Path.GetFileName(txtExcelfile.Text)
             Else
@@ -155,7 +155,7 @@ Friend Class frmCommandExportXLS2CSV
     Private Sub cmdBrowseCSV_Click(sender As Object, e As EventArgs) Handles cmdBrowseCSV.Click
         With SaveFileDialog1
             .Filter = "CSV files|*.csv|All files|*.*"
-            If txtCSVoutput.Text <> "" And txtCSVoutput.Text.Contains("<") = False Then
+            If txtCSVoutput.Text <> "" And txtCSVoutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtCSVoutput.Text)
                 .FileName = IO.Path.GetFileName(txtCSVoutput.Text)
             Else

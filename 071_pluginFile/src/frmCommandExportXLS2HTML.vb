@@ -76,7 +76,7 @@ Public Class frmCommandExportXLS2HTML
 
             ' Text containing "<" is never passed to the Path methods, which on .NET Framework
             ' throw ArgumentException for that character.
-            If txtExcelfile.Text <> "" And Not txtExcelfile.Text.Contains("<") Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 'Get the folder name
                 .InitialDirectory = Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = Path.GetFileName(txtExcelfile.Text)
@@ -99,7 +99,7 @@ Public Class frmCommandExportXLS2HTML
         With SaveFileDialog1
             .Filter = "HTML files|*.HTML|All files|*.*"
 
-            If txtHTMLoutput.Text <> "" And Not txtHTMLoutput.Text.Contains("<") Then
+            If txtHTMLoutput.Text <> "" And txtHTMLoutput.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 'Get the folder name
                 .InitialDirectory = Path.GetDirectoryName(txtHTMLoutput.Text)
                 .FileName = Path.GetFileName(txtHTMLoutput.Text)

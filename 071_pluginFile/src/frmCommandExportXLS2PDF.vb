@@ -73,7 +73,7 @@ Friend Class frmCommandExportXLS2PDF
 			.Filter = "Excel workbook|*.xls;*.xlsx|All files|*.*"
 			' Text containing "<" is not split into folder and name, since GetDirectoryName throws
 			' on that character under .NET Framework.
-			If Me.txtExcelfile.Text <> "" And Not Me.txtExcelfile.Text.Contains("<") Then
+			If Me.txtExcelfile.Text <> "" And Me.txtExcelfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = IO.Path.GetDirectoryName(Me.txtExcelfile.Text)
 				.FileName = IO.Path.GetFileName(Me.txtExcelfile.Text)
 			Else
@@ -89,7 +89,7 @@ Friend Class frmCommandExportXLS2PDF
 	Private Sub cmdBrowsePDF_Click(sender As Object, e As EventArgs) Handles cmdBrowsePDF.Click
 		With Me.SaveFileDialog1
 			.Filter = "PDF files|*.pdf|All files|*.*"
-			If Me.txtPDFoutput.Text <> "" And Not Me.txtPDFoutput.Text.Contains("<") Then
+			If Me.txtPDFoutput.Text <> "" And Me.txtPDFoutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 				.InitialDirectory = IO.Path.GetDirectoryName(Me.txtPDFoutput.Text)
 				.FileName = IO.Path.GetFileName(Me.txtPDFoutput.Text)
 			Else

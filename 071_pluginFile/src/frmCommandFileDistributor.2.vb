@@ -232,7 +232,7 @@ Partial Class frmCommandFileDistributor
             ' "<" is one of the characters GetDirectoryName rejects with an ArgumentException
             ' under .NET Framework 4.7.2, so a path holding it is never passed in; like an empty
             ' box, it opens the dialog with no preset path.
-            If txtDir1.Text <> "" And txtDir1.Text.Contains("<") = False Then
+            If txtDir1.Text <> "" And txtDir1.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName gives the parent of the stored folder, so the dialog starts one
                 ' level up: "D:\Out\Daily" opens the browser at "D:\Out".
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir1.Text)
@@ -255,7 +255,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse2_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse2.Click
         With FolderBrowserDialog1
-            If txtDir2.Text <> "" And txtDir2.Text.Contains("<") = False Then
+            If txtDir2.Text <> "" And txtDir2.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir2.Text)
             Else
                 .SelectedPath = ""
@@ -272,7 +272,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse3_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse3.Click
         With FolderBrowserDialog1
-            If txtDir3.Text <> "" And txtDir3.Text.Contains("<") = False Then
+            If txtDir3.Text <> "" And txtDir3.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir3.Text)
             Else
                 .SelectedPath = ""
@@ -289,7 +289,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse4_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse4.Click
         With FolderBrowserDialog1
-            If txtDir4.Text <> "" And txtDir4.Text.Contains("<") = False Then
+            If txtDir4.Text <> "" And txtDir4.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir4.Text)
             Else
                 .SelectedPath = ""
@@ -306,7 +306,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse5_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse5.Click
         With FolderBrowserDialog1
-            If txtDir5.Text <> "" And txtDir5.Text.Contains("<") = False Then
+            If txtDir5.Text <> "" And txtDir5.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir5.Text)
             Else
                 .SelectedPath = ""
@@ -323,7 +323,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse6_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse6.Click
         With FolderBrowserDialog1
-            If txtDir6.Text <> "" And txtDir6.Text.Contains("<") = False Then
+            If txtDir6.Text <> "" And txtDir6.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir6.Text)
             Else
                 .SelectedPath = ""
@@ -340,7 +340,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse7_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse7.Click
         With FolderBrowserDialog1
-            If txtDir7.Text <> "" And txtDir7.Text.Contains("<") = False Then
+            If txtDir7.Text <> "" And txtDir7.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir7.Text)
             Else
                 .SelectedPath = ""
@@ -357,7 +357,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse8_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse8.Click
         With FolderBrowserDialog1
-            If txtDir8.Text <> "" And txtDir8.Text.Contains("<") = False Then
+            If txtDir8.Text <> "" And txtDir8.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir8.Text)
             Else
                 .SelectedPath = ""
@@ -374,7 +374,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse9_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse9.Click
         With FolderBrowserDialog1
-            If txtDir9.Text <> "" And txtDir9.Text.Contains("<") = False Then
+            If txtDir9.Text <> "" And txtDir9.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir9.Text)
             Else
                 .SelectedPath = ""
@@ -391,7 +391,7 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse10_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse10.Click
         With FolderBrowserDialog1
-            If txtDir10.Text <> "" And txtDir10.Text.Contains("<") = False Then
+            If txtDir10.Text <> "" And txtDir10.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDir10.Text)
             Else
                 .SelectedPath = ""

@@ -82,7 +82,7 @@ Friend Class frmCommandFilterLog
             .Filter = "Logfiles (*.log)|*.log|All files (*.*)|*.*"
             ' Text containing "<" is not treated as a path, because Path.GetDirectoryName throws
             ' on that character.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else
@@ -102,7 +102,7 @@ Friend Class frmCommandFilterLog
 
         With SaveFileDialog1
             .Filter = "All files (*.*)|*.*|Log files (*.log)|*.log"
-            If txtOutputfile.Text <> "" And txtOutputfile.Text.Contains("<") = False Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = Path.GetFileName(txtOutputfile.Text)
             Else

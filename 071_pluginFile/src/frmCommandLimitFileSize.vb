@@ -57,7 +57,7 @@ Friend Class frmCommandLimitFileSize
         With OpenFileDialog1
             ' Text containing "<" is never passed to the Path methods, which reject invalid path
             ' characters in .NET Framework.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)
             Else

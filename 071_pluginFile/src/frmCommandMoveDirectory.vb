@@ -51,7 +51,7 @@ Friend Class frmCommandMoveDirectory
 
             ' Show the FolderBrowserDialog.
 
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then .SelectedPath = IO.Path.GetDirectoryName(txtSourcefile.Text) Else .SelectedPath = ""
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then .SelectedPath = IO.Path.GetDirectoryName(txtSourcefile.Text) Else .SelectedPath = ""
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.txtSourcefile.Text = .SelectedPath
             End If
@@ -63,7 +63,7 @@ Friend Class frmCommandMoveDirectory
 
             ' Show the FolderBrowserDialog.
 
-            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.Contains("<") = False Then .SelectedPath = IO.Path.GetDirectoryName(txtDestinationfile.Text) Else .SelectedPath = ""
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then .SelectedPath = IO.Path.GetDirectoryName(txtDestinationfile.Text) Else .SelectedPath = ""
             If .ShowDialog() = Windows.Forms.DialogResult.OK Then
                 Me.txtDestinationfile.Text = .SelectedPath
             End If

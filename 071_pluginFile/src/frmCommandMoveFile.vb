@@ -77,7 +77,7 @@ Friend Class frmCommandMoveFile
         With Me.OpenFileDialog1
             ' Text containing "<" skips the Path calls. "<" is an invalid path character, and
             ' GetDirectoryName throws on it.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -92,7 +92,7 @@ Friend Class frmCommandMoveFile
     Private Sub cmdBrowseDestination_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With Me.SaveFileDialog1
             .Filter = "All files|*.*"
-            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.Contains("<") = False Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = System.IO.Path.GetFileName(txtDestinationfile.Text)
             Else

@@ -134,7 +134,7 @@ Friend Class frmCommandPS2PDF
     Private Sub cmdBrowseSource_Click(sender As Object, e As EventArgs) Handles cmdBrowseSource.Click
         With OpenFileDialog1
             ' Set the starting folder and filename to selected source file
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 ' Text containing "<" is skipped because GetDirectoryName throws on that character
                 ' in .NET Framework. The Else branch clears only FileName, so InitialDirectory
                 ' keeps its last value.
@@ -157,7 +157,7 @@ Friend Class frmCommandPS2PDF
             .Filter = "PDF files|*.pdf|All files|*.*"
 
             ' Set the starting folder and filename to selected output file
-            If txtOutputfile.Text <> "" And Not txtOutputfile.Text.Contains("<") Then
+            If txtOutputfile.Text <> "" And txtOutputfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutputfile.Text)
                 .FileName = IO.Path.GetFileName(txtOutputfile.Text)
             Else

@@ -65,7 +65,7 @@ Friend Class frmCommandPrintFile
         With OpenFileDialog1
             ' Path.GetDirectoryName throws on "<" in this framework, so such text is not split
             ' into a folder and a file name.
-            If Not txtSourcefile.Text = "" And Not txtSourcefile.Text.Contains("<") Then
+            If Not txtSourcefile.Text = "" And txtSourcefile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = Path.GetFileName(txtSourcefile.Text)
             Else

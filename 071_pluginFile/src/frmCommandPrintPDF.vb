@@ -133,7 +133,7 @@ Friend Class frmCommandPrintPDF
         With OpenFileDialog1
             ' Text containing "<" is not read as a path, since GetDirectoryName throws on that
             ' character.
-            If Me.txtSourcefile.Text <> "" And Not Me.txtSourcefile.Text.Contains("<") Then
+            If Me.txtSourcefile.Text <> "" And Me.txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(Me.txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(Me.txtSourcefile.Text)
             Else

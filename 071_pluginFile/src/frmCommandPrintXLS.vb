@@ -56,7 +56,7 @@ Public Class frmCommandPrintXLS
 
             ' Paths containing "<" are kept away from the Path methods, which reject that
             ' character on .NET Framework.
-            If txtExcelfile.Text <> "" And Not txtExcelfile.Text.Contains("<") Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = IO.Path.GetFileName(txtExcelfile.Text)
             Else

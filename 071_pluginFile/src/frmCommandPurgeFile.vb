@@ -135,7 +135,7 @@ Friend Class frmCommandPurgeFile
             With OpenFileDialog1
                 ' Text containing "<" is kept away from the Path calls, which throw on that
                 ' character on .NET Framework.
-                If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+                If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                     .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                     .FileName = IO.Path.GetFileName(txtSourcefile.Text)
                 Else
@@ -147,7 +147,7 @@ Friend Class frmCommandPurgeFile
             End With
         Else
             With FolderBrowserDialog1
-                If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+                If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                     ' For a folder this starts one level up, e.g. C:\Logs\Old opens at C:\Logs.
                     .SelectedPath = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 Else
@@ -164,7 +164,7 @@ Friend Class frmCommandPurgeFile
     Private Sub KryptonButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KryptonButton1.Click
         With FolderBrowserDialog1
 
-            If txtDestination.Text <> "" And txtDestination.Text.Contains("<") = False Then
+            If txtDestination.Text <> "" And txtDestination.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = IO.Path.GetDirectoryName(txtDestination.Text)
             Else
                 .SelectedPath = ""

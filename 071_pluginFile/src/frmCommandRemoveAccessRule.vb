@@ -149,7 +149,7 @@ Public Class frmCommandRemoveAccessRule
             With FolderBrowserDialog
                 ' Paths containing "<" are not passed to Path. In .NET Framework, GetDirectoryName
                 ' throws on that character.
-                If (txtSource.Text <> "") And (Not txtSource.Text.Contains("<")) Then
+                If (txtSource.Text <> "") And (txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0) Then
                     .SelectedPath = Path.GetDirectoryName(txtSource.Text)
                 Else
                     .SelectedPath = ""
@@ -160,7 +160,7 @@ Public Class frmCommandRemoveAccessRule
             End With
         Else
             With OpenFileDialog1
-                If (txtSource.Text <> "") And (Not txtSource.Text.Contains("<")) Then
+                If (txtSource.Text <> "") And (txtSource.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0) Then
                     .InitialDirectory = Path.GetDirectoryName(txtSource.Text)
                     .FileName = Path.GetFileName(txtSource.Text)
                 Else

@@ -57,7 +57,7 @@ Friend Class frmCommandRemoveDirectory
 
             ' Starts the browser at the parent folder, e.g. "C:\a\b" opens at "C:\a". Text
             ' containing "<" is not used.
-            If txtDirectory.Text <> "" And txtDirectory.Text.Contains("<") = False Then
+            If txtDirectory.Text <> "" And txtDirectory.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = System.IO.Path.GetDirectoryName(txtDirectory.Text)
             Else
                 .SelectedPath = ""

@@ -269,7 +269,7 @@ Friend Class frmCommandReplaceText
             ' Paths containing "<" are not passed to the Path methods, because '<' is an invalid
             ' path character and GetDirectoryName throws on it. The And evaluates both sides,
             ' which is harmless since Text is never Nothing.
-            If txtSourcefile.Text <> "" And txtSourcefile.Text.Contains("<") = False Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)
             Else
@@ -287,7 +287,7 @@ Friend Class frmCommandReplaceText
         With SaveFileDialog1
             ' Only the save dialog sets a filter. The open dialog keeps its designer settings.
             .Filter = "Text files|*.txt|All files|*.*"
-            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.Contains("<") = False Then
+            If txtDestinationfile.Text <> "" And txtDestinationfile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtDestinationfile.Text)
                 .FileName = IO.Path.GetFileName(txtDestinationfile.Text)
             Else

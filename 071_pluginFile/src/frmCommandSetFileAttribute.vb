@@ -275,7 +275,7 @@ Friend Class frmCommandSetFileAttribute
 
             ' On .NET Framework, Path.GetDirectoryName throws on '<', so such text skips the
             ' preset folder.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
 
                 .InitialDirectory = IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = IO.Path.GetFileName(txtSourcefile.Text)

@@ -106,7 +106,7 @@ Friend Class frmCommandSplitXLS
         With OpenFileDialog1
             .Filter = "Excel workbook|*.xlsx;*.xlsm;*.xls|All files|*.*"
             ' Text containing "<" is never used to seed the file dialog.
-            If txtExcelfile.Text <> "" And Not txtExcelfile.Text.Contains("<") Then
+            If txtExcelfile.Text <> "" And txtExcelfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtExcelfile.Text)
                 .FileName = Path.GetFileName(txtExcelfile.Text)
             Else

@@ -151,7 +151,7 @@ Friend Class frmCommandSyncDirectories
 
             ' Text containing "<" is kept away from Path.GetDirectoryName, which rejects that
             ' character. The dialog opens at the parent, so C:\Data\Out starts at C:\Data.
-            If txtMasterDirectory.Text <> "" And Not txtMasterDirectory.Text.Contains("<") Then
+            If txtMasterDirectory.Text <> "" And txtMasterDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = Path.GetDirectoryName(txtMasterDirectory.Text)
             Else
                 .SelectedPath = ""
@@ -170,7 +170,7 @@ Friend Class frmCommandSyncDirectories
         With FolderBrowserDialog1
 
             ' Same rule as the master browse button.
-            If txtSlaveDirectory.Text <> "" And Not txtSlaveDirectory.Text.Contains("<") Then
+            If txtSlaveDirectory.Text <> "" And txtSlaveDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .SelectedPath = Path.GetDirectoryName(txtSlaveDirectory.Text)
             Else
                 .SelectedPath = ""

@@ -63,7 +63,7 @@ Public Class frmCommandWordContentControlList
             .Filter = "Word files|*.docx|All files|*.*"
             ' Text containing "<" is not split into folder and file name, because
             ' Path.GetDirectoryName throws on that character under .NET Framework.
-            If txtSourcefile.Text <> "" And Not txtSourcefile.Text.Contains("<") Then
+            If txtSourcefile.Text <> "" And txtSourcefile.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = System.IO.Path.GetDirectoryName(txtSourcefile.Text)
                 .FileName = System.IO.Path.GetFileName(txtSourcefile.Text)
             Else

@@ -115,7 +115,7 @@ Public Class frmCommandXmlCombine
 
             ' Text containing "<" is not split into folder and name, and the dialog then opens
             ' with an empty file name.
-            If txtOutput.Text <> "" And Not txtOutput.Text.Contains("<") Then
+            If txtOutput.Text <> "" And txtOutput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtOutput.Text)
                 .FileName = IO.Path.GetFileName(txtOutput.Text)
             Else
@@ -166,7 +166,7 @@ Public Class frmCommandXmlCombine
             .Filter = "XML files|*.xml|All files|*.*"
 
             ' Same rule as the output browse: no folder or name is taken from text containing "<".
-            If txtXMLinput.Text <> "" And Not txtXMLinput.Text.Contains("<") Then
+            If txtXMLinput.Text <> "" And txtXMLinput.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = IO.Path.GetDirectoryName(txtXMLinput.Text)
                 .FileName = IO.Path.GetFileName(txtXMLinput.Text)
             Else
