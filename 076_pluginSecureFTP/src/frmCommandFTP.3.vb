@@ -255,7 +255,7 @@ Partial Friend Class frmCommandFTP
         ' A value containing "<" is kept away from Path.GetDirectoryName, which in .NET Framework
         ' throws on that invalid path character. For a folder path it returns the parent, so
         ' "C:\Data\In" opens the browser at "C:\Data".
-        If txtDestinationFolder.Text <> "" And Not txtDestinationFolder.Text.Contains("<") Then
+        If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
             fld.SelectedPath = Path.GetDirectoryName(txtDestinationFolder.Text)
         Else
             fld.SelectedPath = ""
@@ -439,7 +439,7 @@ Partial Friend Class frmCommandFTP
         ' Same "<" guard as for the destination folder. For "C:\Logs\ftp.log" the dialog opens in
         ' "C:\Logs" with "ftp.log" filled in. On the Else path InitialDirectory keeps whatever the
         ' previous browse left there.
-        If txtLogfile.Text <> "" And Not txtLogfile.Text.Contains("<") Then
+        If txtLogfile.Text <> "" And txtLogfile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
             fld.InitialDirectory = Path.GetDirectoryName(txtLogfile.Text)
             fld.FileName = Path.GetFileName(txtLogfile.Text)
         Else
@@ -497,7 +497,7 @@ Partial Friend Class frmCommandFTP
 
         ' Same guard and split as for the log file. The chosen full path replaces the text only
         ' when the dialog returns OK.
-        If txtSourceUpload.Text <> "" And Not txtSourceUpload.Text.Contains("<") Then
+        If txtSourceUpload.Text <> "" And txtSourceUpload.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
             fld.InitialDirectory = Path.GetDirectoryName(txtSourceUpload.Text)
             fld.FileName = Path.GetFileName(txtSourceUpload.Text)
         Else

@@ -59,7 +59,7 @@ Partial Friend Class frmCommandsFTP
             ' Text containing "<" is not used to seed the dialog, because on .NET Framework
             ' Path.GetDirectoryName and Path.GetFileName throw ArgumentException for "<", an
             ' invalid path character. Empty text also skips the seeding.
-            If txtSourceUpload.Text <> "" And Not txtSourceUpload.Text.Contains("<") Then
+            If txtSourceUpload.Text <> "" And txtSourceUpload.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtSourceUpload.Text)
                 .FileName = Path.GetFileName(txtSourceUpload.Text)
             Else
@@ -76,7 +76,7 @@ Partial Friend Class frmCommandsFTP
 
     Private Sub cmdBrowseDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With FolderBrowserDialog1
-            If txtDestinationFolder.Text <> "" And Not txtDestinationFolder.Text.Contains("<") Then
+            If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' GetDirectoryName returns the parent of the typed folder, so "C:\Data\Out" opens
                 ' the dialog at "C:\Data" rather than at Out itself.
                 .SelectedPath = Path.GetDirectoryName(txtDestinationFolder.Text)
@@ -100,7 +100,7 @@ Partial Friend Class frmCommandsFTP
         With OpenFileDialog1
             ' Same "<" guard as the upload file browse. This handler shares OpenFileDialog1, so
             ' the folder chosen here can become the starting folder of the next upload browse.
-            If txtPrivateKeyFile.Text <> "" And Not txtPrivateKeyFile.Text.Contains("<") Then
+            If txtPrivateKeyFile.Text <> "" And txtPrivateKeyFile.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 .InitialDirectory = Path.GetDirectoryName(txtPrivateKeyFile.Text)
                 .FileName = Path.GetFileName(txtPrivateKeyFile.Text)
             Else
@@ -174,7 +174,7 @@ Partial Friend Class frmCommandsFTP
 
     Private Sub cmdBrowseDirUpload_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdBrowseDirUpload.Click
         With FolderBrowserDialog1
-            If txtSourceUpload.Text <> "" And Not txtSourceUpload.Text.Contains("<") Then
+            If txtSourceUpload.Text <> "" And txtSourceUpload.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
                 ' In single-file mode the field holds a file path, so "C:\In\a.txt" opens the
                 ' dialog at "C:\In". In multi mode the field holds a folder, and the dialog opens
                 ' at that folder's parent.
