@@ -158,7 +158,7 @@ Imports quavinor.modDatabaseObjects
                 '-----------</connect>-----------------------------
                 'stop timer
                 tDuration = Now.Subtract(dStartTime)
-                lLastTimeDuration = tDuration.Minutes * (60 * 1000) + tDuration.Seconds * 1000 + tDuration.Milliseconds
+                lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
@@ -215,7 +215,7 @@ Imports quavinor.modDatabaseObjects
 
             'stop timer
             tDuration = Now.Subtract(dStartTime)
-            lLastTimeDuration = tDuration.Minutes * (60 * 1000) + tDuration.Seconds * 1000 + tDuration.Milliseconds
+            lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
@@ -290,7 +290,7 @@ Imports quavinor.modDatabaseObjects
             lAffectedRecords = dbCommandSP.ExecuteNonQuery()
             'stop timer
             tDuration = Now.Subtract(dStartTime)
-            lLastTimeDuration = tDuration.Minutes * (60 * 1000) + tDuration.Seconds * 1000 + tDuration.Milliseconds
+            lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
             'write output parameters in user variables if any
             For i = 0 To colDirection.Length - 1
                 If colDirection(i) = "Output" Then

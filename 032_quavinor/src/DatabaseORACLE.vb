@@ -198,9 +198,9 @@ Class DatabaseORACLE
 				dbTrans = Nothing
 				' END the TRANSACTION key container
 				dateLast = Now.Subtract(dateFirst)
-				' Hours are dropped from the total, so a run of 1:02:03.500 reports 123500 ms.
-				' The same sum is used in Query and RunStoredProcedure.
-				lLastTimeDuration = dateLast.Minutes * 60000 + dateLast.Seconds * 1000 + dateLast.Milliseconds
+				' The whole span in milliseconds, so a run of 1:02:03.500 reports 3723500 ms.
+				' Query and RunStoredProcedure measure the same way.
+				lLastTimeDuration = CInt(dateLast.TotalMilliseconds)
 			End If
 
 		Catch eox As Exception
@@ -262,7 +262,7 @@ Class DatabaseORACLE
 			If lAffectedRecords < 0 Then lAffectedRecords = 0
 			' END the TRANSACTION key container
 			dateLast = Now.Subtract(dateFirst)
-			lLastTimeDuration = dateLast.Minutes * 60000 + dateLast.Seconds * 1000 + dateLast.Milliseconds
+			lLastTimeDuration = CInt(dateLast.TotalMilliseconds)
 		Catch eox As Exception
 			lErrorMessage = "[Query] " & eox.Message
 			Return False
@@ -359,7 +359,7 @@ Class DatabaseORACLE
 			lAffectedRecords = dbCmd.ExecuteNonQuery()
 			' END the TRANSACTION key container
 			dateLast = Now.Subtract(dateFirst)
-			lLastTimeDuration = dateLast.Minutes * 60000 + dateLast.Seconds * 1000 + dateLast.Milliseconds
+			lLastTimeDuration = CInt(dateLast.TotalMilliseconds)
 			' read parameters
 			For i As Integer = 0 To (colDirection.Length - 1)
 				If colDirection(i) = "Output" Then

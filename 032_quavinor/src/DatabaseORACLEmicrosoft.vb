@@ -206,8 +206,8 @@ Friend Class DatabaseORACLEmicrosoft
             ' stop timer
             Dim lDateTimeInterval As TimeSpan
             lDateTimeInterval = Now().Subtract(lDateTimeBegin)
-            ' For example, 1 min 2.345 s gives 60000 + 2000 + 345 = 62345 ms.
-            lLastTimeDuration = (lDateTimeInterval.Minutes * 60000) + (lDateTimeInterval.Seconds * 1000) + lDateTimeInterval.Milliseconds
+            ' For example, 1 min 2.345 s gives 62345 ms.
+            lLastTimeDuration = CInt(lDateTimeInterval.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
 
@@ -290,7 +290,7 @@ Friend Class DatabaseORACLEmicrosoft
             ' stop timer
             Dim lDateTimeInterval As TimeSpan
             lDateTimeInterval = Now().Subtract(lDateTimeBegin)
-            lLastTimeDuration = (lDateTimeInterval.Minutes * 60000) + (lDateTimeInterval.Seconds * 1000) + lDateTimeInterval.Milliseconds
+            lLastTimeDuration = CInt(lDateTimeInterval.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
 
@@ -404,7 +404,7 @@ Friend Class DatabaseORACLEmicrosoft
             ' stop timer
             Dim lDateTimeInterval As TimeSpan
             lDateTimeInterval = Now().Subtract(lDateTimeBegin)
-            lLastTimeDuration = (lDateTimeInterval.Minutes * 60000) + (lDateTimeInterval.Seconds * 1000) + lDateTimeInterval.Milliseconds
+            lLastTimeDuration = CInt(lDateTimeInterval.TotalMilliseconds)
 
             ' Only an exact "Output" is copied back. A DBNull value gives an empty text.
             For nI = 0 To colDirection.Length - 1

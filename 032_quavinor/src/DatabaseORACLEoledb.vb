@@ -184,8 +184,8 @@ Imports System.Data.OleDb
                 dbCon.Open()
                 dbTrans = Nothing
                 timeDone = Now.Subtract(timeStart)
-                ' Example: 1 min 2.5 s gives 60000 + 2000 + 500 = 62500 ms.
-                lLastTimeDuration = (timeDone.Minutes * 60000) + (timeDone.Seconds * 1000) + timeDone.Milliseconds
+                ' Example: 1 min 2.5 s gives 62500 ms.
+                lLastTimeDuration = CInt(timeDone.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
@@ -245,7 +245,7 @@ Imports System.Data.OleDb
             ' Never reports a negative count, so -1 becomes 0.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             timeDone = Now.Subtract(timeStart)
-            lLastTimeDuration = (timeDone.Minutes * 60000) + (timeDone.Seconds * 1000) + timeDone.Milliseconds
+            lLastTimeDuration = CInt(timeDone.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
@@ -343,7 +343,7 @@ Imports System.Data.OleDb
             lIsNonquery = True
             lAffectedRecords = oCommand.ExecuteNonQuery()
             timeDone = Now.Subtract(timeStart)
-            lLastTimeDuration = (timeDone.Minutes * 60000) + (timeDone.Seconds * 1000) + timeDone.Milliseconds
+            lLastTimeDuration = CInt(timeDone.TotalMilliseconds)
             ' Loops over colDirection, so colName and colVariable must cover the same indexes.
             For index = 0 To colDirection.Length - 1
                 If colDirection(index) = "Output" Then

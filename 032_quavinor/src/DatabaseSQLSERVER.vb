@@ -227,8 +227,8 @@ Imports System.IO
                 'END MEASURING last query execution time
                 Dim lDt As New TimeSpan
                 lDt = Now.Subtract(lStartTime)
-                ' Worked example: 1 min 2.5 s gives 1*60000 + 2*1000 + 500 = 62500 ms.
-                lLastTimeDuration = lDt.Minutes * 60000 + lDt.Seconds * 1000 + lDt.Milliseconds
+                ' Worked example: 1 min 2.5 s gives 62500 ms.
+                lLastTimeDuration = CInt(lDt.TotalMilliseconds)
 
             End If
         Catch ex As Exception
@@ -359,7 +359,7 @@ Imports System.IO
             'END MEASURING last query execution time
             Dim lDt As New TimeSpan
             lDt = Now.Subtract(lStartTime)
-            lLastTimeDuration = lDt.Minutes * 60000 + lDt.Seconds * 1000 + lDt.Milliseconds
+            lLastTimeDuration = CInt(lDt.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = String.Concat("[Query] ", ex.Message)
             Return False
@@ -541,7 +541,7 @@ Imports System.IO
             'END MEASURING last query execution time
             Dim lDt As New TimeSpan
             lDt = Now.Subtract(lStartTime)
-            lLastTimeDuration = lDt.Minutes * 60000 + lDt.Seconds * 1000 + lDt.Milliseconds
+            lLastTimeDuration = CInt(lDt.TotalMilliseconds)
 
             'read back any output parameter values
             For i = 0 To colDirection.Length - 1

@@ -756,8 +756,8 @@ Imports System.Text.RegularExpressions
                     If lAffectedRecords < 0 Then lAffectedRecords = 0
 
                     Dim dtTimeSpan As TimeSpan = Now.Subtract(_ft)
-                    ' Minutes, seconds and milliseconds only. 1 min 2.345 s gives 62345.
-                    lLastTimeDuration = (dtTimeSpan.Minutes * 60000) + (dtTimeSpan.Seconds * 1000) + (dtTimeSpan.Milliseconds)
+                    ' The whole span. 1 min 2.345 s gives 62345.
+                    lLastTimeDuration = CInt(dtTimeSpan.TotalMilliseconds)
 
                     Return True
 

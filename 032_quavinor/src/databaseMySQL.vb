@@ -201,9 +201,8 @@ Public Function Open() As Boolean
 
             'set duration
             tDuration = Now.Subtract(tNow)
-            ' Elapsed milliseconds from the minute, second and millisecond parts, e.g. 1 min 2.5 s
-            ' gives 60000 + 2000 + 500 = 62500.
-            lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
+            ' Elapsed milliseconds of the whole span, e.g. 1 min 2.5 s gives 62500.
+            lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
         End If
     Catch ex As Exception
         lErrorMessage = "[Open] " & ex.Message 'return error
@@ -265,7 +264,7 @@ Public Function Query(ByVal sqlQuery As String) As Boolean
 
         'set duration
         Dim tDuration As TimeSpan = Now.Subtract(tNow)
-        lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
+        lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
     Catch ex As Exception
         lErrorMessage = "[Query] " & ex.Message 'return error
         Return False
@@ -369,7 +368,7 @@ Public Function RunStoredProcedure(ByVal colSPname As String, ByVal colName() As
         lAffectedRecords = dbCMD.ExecuteNonQuery
         'set duration
         tDuration = Now.Subtract(tNow)
-        lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
+        lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
 
         For x = 0 To colDirection.Length - 1
             ' Output values are copied into the user variable named at the same index.

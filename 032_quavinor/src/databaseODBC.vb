@@ -211,9 +211,8 @@ Friend Class DatabaseODBC
                 dbTrans = Nothing
                 sFinish = DateAndTime.Now
                 sDuration = sFinish.Subtract(sStart)
-                ' Elapsed time in milliseconds, e.g. 1 min 2 s 500 ms gives 60000 + 2000 + 500 =
-                ' 62500.
-                lLastTimeDuration = sDuration.Minutes * 60000 + sDuration.Seconds * 1000 + sDuration.Milliseconds 'ms
+                ' Elapsed time in milliseconds, e.g. 1 min 2 s 500 ms gives 62500.
+                lLastTimeDuration = CInt(sDuration.TotalMilliseconds) 'ms
             Else
             End If
         Catch ex As Exception
@@ -277,7 +276,7 @@ Friend Class DatabaseODBC
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             sFinish = DateAndTime.Now
             sDuration = sFinish.Subtract(sStart)
-            lLastTimeDuration = sDuration.Minutes * 60000 + sDuration.Seconds * 1000 + sDuration.Milliseconds 'ms
+            lLastTimeDuration = CInt(sDuration.TotalMilliseconds) 'ms
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
@@ -360,7 +359,7 @@ Friend Class DatabaseODBC
             lAffectedRecords = dbCmd.ExecuteNonQuery()
             sFinish = DateAndTime.Now
             sDuration = sFinish.Subtract(sStart)
-            lLastTimeDuration = sDuration.Minutes * 60000 + sDuration.Seconds * 1000 + sDuration.Milliseconds 'ms
+            lLastTimeDuration = CInt(sDuration.TotalMilliseconds) 'ms
             ' Loops over colDirection, not colName; each "Output" value is logged and copied into
             ' the user variable named at the same index.
             For i As Integer = 0 To colDirection.Length - 1

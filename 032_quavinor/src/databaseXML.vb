@@ -152,7 +152,7 @@ Class DatabaseXML
 
                 'set duration
                 tDuration = Now.Subtract(tNow)
-                lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
+                lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
             End If
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message 'return error
@@ -287,7 +287,7 @@ Class DatabaseXML
 
             'set duration
             tDuration = Now.Subtract(tNow)
-            lLastTimeDuration = tDuration.Minutes * 60000 + tDuration.Seconds * 1000 + tDuration.Milliseconds
+            lLastTimeDuration = CInt(tDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message 'return error
             Return False
