@@ -123,23 +123,23 @@ Imports quavinor.modDatabaseObjects
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
             Throw
         Finally
             lTransaction = False
+            dbTrans = Nothing
         End Try
     End Sub
 
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally
             lTransaction = False
+            dbTrans = Nothing
         End Try
     End Sub
 

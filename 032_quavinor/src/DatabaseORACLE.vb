@@ -159,9 +159,10 @@ Class DatabaseORACLE
 			lErrorMessage = eox.Message
 			Throw
 		Finally
-			' The flag is cleared even when the commit throws. The message is also left in
-			' ErrorMessage.
+			' The flag and the transaction are cleared even when the commit throws. The message
+			' is also left in ErrorMessage.
 			lTransaction = False
+			dbTrans = Nothing
 		End Try
 	End Sub
 

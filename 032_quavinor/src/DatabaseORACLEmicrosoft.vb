@@ -154,26 +154,26 @@ Friend Class DatabaseORACLEmicrosoft
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
             Throw
         Finally
             ' reset transaction flag
             lTransaction = False
+            dbTrans = Nothing
         End Try
     End Sub
 
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
 
         ' reset transaction flag
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Public Function Open() As Boolean

@@ -139,27 +139,27 @@ Imports System.Data.OleDb
 
     Sub CommitTransaction()
         Try
-            ' If Commit fails, dbTrans stays set and later queries keep taking the transaction
-            ' path, although lTransaction is cleared. The error reaches the caller.
+            ' If Commit fails, dbTrans and lTransaction are cleared all the same. The error
+            ' reaches the caller.
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
             Throw
         Finally
             lTransaction = False
+            dbTrans = Nothing
         End Try
     End Sub
 
     Sub RollbackTransaction()
         Try
-            ' If Rollback fails, dbTrans stays set while lTransaction is cleared.
+            ' If Rollback fails, dbTrans and lTransaction are cleared all the same.
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     Public Function Open() As Boolean

@@ -161,13 +161,13 @@ Imports System.IO
             ' sets ErrorMessage and reaches the caller; the transaction flag is reset in every
             ' case.
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
             Throw
         Finally
             'reset transaction state
             lTransaction = False
+            dbTrans = Nothing
         End Try
 
     End Sub
@@ -175,12 +175,12 @@ Imports System.IO
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         Finally
             'reset transaction state
             lTransaction = False
+            dbTrans = Nothing
         End Try
 
     End Sub

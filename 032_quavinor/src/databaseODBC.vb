@@ -162,26 +162,26 @@ Friend Class DatabaseODBC
 
 	Public Sub CommitTransaction()
 		Try
-			' lTransaction is cleared even when Commit throws; the error is kept in ErrorMessage
-			' and reaches the caller.
+			' lTransaction and dbTrans are cleared even when Commit throws; the error is kept in
+			' ErrorMessage and reaches the caller.
 			dbTrans.Commit()
-			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 			Throw
 		Finally
 			lTransaction = False
+			dbTrans = Nothing
         End Try
 	End Sub
 
 	Public Sub RollbackTransaction()
 		Try
 			dbTrans.Rollback()
-			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
         End Try
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
     ''' <summary>
