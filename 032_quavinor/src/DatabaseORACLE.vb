@@ -189,10 +189,12 @@ Class DatabaseORACLE
 				Dim dateFirst As Date = Now
 				Dim dateLast As TimeSpan
 				' set database objects
-				dbCon = New OracleConnection("Data Source=" & lDataSource &
-											";User ID=" & lUsername &
-											";Password=" & lPassword &
+				' User and password go through the builder, which quotes a value that holds a ';'.
+				Dim csb As New OracleConnectionStringBuilder("Data Source=" & lDataSource &
 											";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+				csb("User ID") = lUsername
+				csb("Password") = lPassword
+				dbCon = New OracleConnection(csb.ConnectionString)
 				' open the connection
 				dbCon.Open()
 				' With no transaction, Query takes the reader path.

@@ -194,7 +194,11 @@ Friend Class DatabaseORACLEmicrosoft
             lSTMT = "Provider=msdaora;"
             lSTMT &= "Connection Timeout=" & dbConnectTimeout.ToString & ";"
             lSTMT &= "Data Source=" & lDataSource & ";"
-            lSTMT &= "User ID=" & lUsername & ";Password=" & lPassword & ";"
+            ' Added through the builder, which quotes a value that holds a ';' or a quote.
+            Dim csb As New OleDb.OleDbConnectionStringBuilder(lSTMT)
+            csb("User ID") = lUsername
+            csb("Password") = lPassword
+            lSTMT = csb.ConnectionString
 
             ' Every successful Open builds a new connection. Connection Timeout is given in
             ' seconds.

@@ -178,7 +178,11 @@ Imports System.Data.OleDb
                     ' Uses OS authentication, so Username and Password are not sent.
                     connectionString += "OSAuthent=1;"
                 Else
-                    connectionString += "User ID=" + lUsername + ";" + "Password=" + lPassword + ";"
+                    ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                    Dim csb As New OleDbConnectionStringBuilder(connectionString)
+                    csb("User ID") = lUsername
+                    csb("Password") = lPassword
+                    connectionString = csb.ConnectionString
                 End If
                 dbCon = New OleDbConnection(connectionString)
                 dbCon.Open()

@@ -215,7 +215,11 @@ Imports System.IO
                 If dbUseLogonIdentity Then
                     XAssemble = XAssemble + "Integrated Security=True;"
                 Else
-                    XAssemble = XAssemble & "User ID=" & lUsername & ";Password=" & lPassword & ";"
+                    ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                    Dim csb As New SqlConnectionStringBuilder(XAssemble)
+                    csb.UserID = lUsername
+                    csb.Password = lPassword
+                    XAssemble = csb.ConnectionString
                 End If
 
                 dbCon = New SqlConnection(XAssemble)

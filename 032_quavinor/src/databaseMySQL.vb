@@ -184,7 +184,7 @@ Public Function Open() As Boolean
             End If
 
             Dim mySettings As String
-            mySettings = "server=" & dbServer & "; user id=" & lUsername & "; password=" & lPassword & "; database=" & lDatabase
+            mySettings = "server=" & dbServer & "; database=" & lDatabase
             ' With pooling off, Close ends the physical connection instead of returning it to a
             ' pool.
             mySettings &= "; pooling=false; "
@@ -192,7 +192,11 @@ Public Function Open() As Boolean
                 mySettings &= "port=" & dbPort & "; "
             End If
             mySettings &= "allow zero datetime=true; Connection Timeout=" & Me.dbConnectTimeout.ToString & "; default command timeout=" & Me.dbQueryTimeout.ToString
-            dbCon = New MySqlConnection(mySettings)
+            ' User and password go through the builder, which quotes a value that holds a ';'.
+            Dim csb As New MySqlConnectionStringBuilder(mySettings)
+            csb.UserID = lUsername
+            csb.Password = lPassword
+            dbCon = New MySqlConnection(csb.ConnectionString)
             dbCon.Open()
 
             ' A fresh connection starts without a transaction, so Query takes the reader path

@@ -199,9 +199,11 @@ Friend Class DatabaseODBC
                 sStart = DateAndTime.Now
                 ' Only the DSN is required; empty username, password or database are left out of
                 ' the connection string so the DSN's own settings apply.
-                Dim connStr As String = ("DSN=" & lDataSource & ";")
-                If lUsername <> "" Then connStr = (connStr & "UID=" & lUsername & ";")
-                If lPassword <> "" Then connStr = (connStr & "PWD=" & lPassword & ";")
+                ' User and password go through the builder, which braces a value that holds a ';'.
+                Dim csb As New OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
+                If lUsername <> "" Then csb("UID") = lUsername
+                If lPassword <> "" Then csb("PWD") = lPassword
+                Dim connStr As String = (csb.ConnectionString & ";")
                 If lDatabase <> "" Then connStr = (connStr & "DATABASE=" & lDatabase & ";")
                 dbCon = New OdbcConnection(connStr)
                 dbCon.ConnectionTimeout = dbConnectTimeout
