@@ -315,6 +315,7 @@ Imports System.IO
 
                 currCmd = New SqlCommand(sqlQuery, dbCon)
                 currCmd.CommandTimeout = dbQueryTimeout
+                currCmd.Transaction = dbTrans
                 currReader = currCmd.ExecuteReader
 
                 ' With no rows, "[]" is stored so JSONoutput writes an empty array rather than an
@@ -415,7 +416,7 @@ Imports System.IO
                 Dim xDoc As New XmlDocument
 
                 'read temp XML file contents
-                Using fReader As New StreamReader(sTempFile, System.Text.Encoding.UTF8)
+                Using fReader As New StreamReader(sTempFile, sSettings.Encoding)
                     xDoc.LoadXml(fReader.ReadToEnd)
                 End Using
 
