@@ -158,9 +158,8 @@ Friend Class DatabaseMYSQL
             dbCon = New MySqlConnection(sConnection)
             dbCon.Open()
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
-            ' Counts only the minutes, seconds and milliseconds parts, so 1 min 2.345 s gives
-            ' 62345.
-            lLastTimeDuration = lDuration.Minutes * 60000 + lDuration.Seconds * 1000 + lDuration.Milliseconds
+            ' Counts the whole span, so 1 min 2.345 s gives 62345.
+            lLastTimeDuration = CInt(lDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
             Return False
@@ -203,7 +202,7 @@ Friend Class DatabaseMYSQL
             End If
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
-            lLastTimeDuration = lDuration.Minutes * 60000 + lDuration.Seconds * 1000 + lDuration.Milliseconds
+            lLastTimeDuration = CInt(lDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
@@ -281,7 +280,7 @@ Friend Class DatabaseMYSQL
             ' read after it.
             lAffectedRecords = sqlCmd.ExecuteNonQuery
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
-            lLastTimeDuration = lDuration.Minutes * 60000 + lDuration.Seconds * 1000 + lDuration.Milliseconds
+            lLastTimeDuration = CInt(lDuration.TotalMilliseconds)
             ' Loops over colDirection, so colName and colVariable need an entry for every
             ' direction given. Each output value goes to the user variable named at the same
             ' index.

@@ -155,9 +155,8 @@ Imports System.Data.Odbc
             dbCon.ConnectionTimeout = dbConnectTimeout
             dbCon.Open()
             Dim tsDuration As TimeSpan = Now.Subtract(dtNow)
-            ' Only the Minutes, Seconds and Milliseconds parts of the span are summed, so 1 min
-            ' 2.345 s gives 62345 ms.
-            lLastTimeDuration = tsDuration.Minutes * 60000 + tsDuration.Seconds * 1000 + tsDuration.Milliseconds
+            ' The whole span is counted, so 1 min 2.345 s gives 62345 ms.
+            lLastTimeDuration = CInt(tsDuration.TotalMilliseconds)
 
         Catch e As Exception
             lErrorMessage = "[Open] " & e.Message
@@ -205,7 +204,7 @@ Imports System.Data.Odbc
             ' The row count is kept at zero or above.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim tsDuration As TimeSpan = Now.Subtract(dtNow)
-            lLastTimeDuration = tsDuration.Minutes * 60000 + tsDuration.Seconds * 1000 + tsDuration.Milliseconds
+            lLastTimeDuration = CInt(tsDuration.TotalMilliseconds)
 
         Catch e As Exception
             lErrorMessage = "[Query] " & e.Message
@@ -280,7 +279,7 @@ Imports System.Data.Odbc
             lIsNonquery = True
             lAffectedRecords = cmd.ExecuteNonQuery()
             Dim tsDuration As TimeSpan = Now.Subtract(dtNow)
-            lLastTimeDuration = tsDuration.Minutes * 60000 + tsDuration.Seconds * 1000 + tsDuration.Milliseconds
+            lLastTimeDuration = CInt(tsDuration.TotalMilliseconds)
             ' Output values exist only after execution, so they are copied into the named user
             ' variables here, after ExecuteNonQuery.
             For c As Integer = 0 To colDirection.Length - 1

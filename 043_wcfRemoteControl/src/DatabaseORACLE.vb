@@ -167,8 +167,8 @@ Imports System.ComponentModel
       dbCon.Open()
 
       Dim dt As TimeSpan = Now().Subtract(lDtStart)
-      ' Only minutes, seconds and milliseconds are summed; a run of 1 min 2.5 s gives 62500.
-      lLastTimeDuration = (dt.Minutes * 60000) + (dt.Seconds * 1000) + dt.Milliseconds
+      ' The whole span is counted; a run of 1 min 2.5 s gives 62500.
+      lLastTimeDuration = CInt(dt.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = "[Open] " & ex.Message
       Return False
@@ -223,7 +223,7 @@ Imports System.ComponentModel
       End If
 
       Dim dt As TimeSpan = Now().Subtract(lDtStart)
-      lLastTimeDuration = (dt.Minutes * 60000) + (dt.Seconds * 1000) + dt.Milliseconds
+      lLastTimeDuration = CInt(dt.TotalMilliseconds)
     Catch ex As Exception
       lErrorMessage = "[Query] " & ex.Message
       Return False
@@ -312,7 +312,7 @@ Imports System.ComponentModel
 
 
       Dim dt As TimeSpan = Now().Subtract(lDtStart)
-      lLastTimeDuration = (dt.Minutes() * 60000) + (dt.Seconds() * 1000) + (dt.Milliseconds())
+      lLastTimeDuration = CInt(dt.TotalMilliseconds)
 
       'get output parameters
       For i = 0 To colDirection.Length - 1

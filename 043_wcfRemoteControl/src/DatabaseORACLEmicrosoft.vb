@@ -184,9 +184,8 @@ Imports System.Data.OleDb
 			
 			logTime2 = Now
 			logDuration = logTime2.Subtract(logTime1)
-			' Hours are not counted. For example, 1 h 2 min 3.004 s gives 2*60000 + 3*1000 + 4 =
-			' 123004 ms.
-			lLastTimeDuration = (logDuration.Minutes * 60000) + (logDuration.Seconds * 1000) + logDuration.Milliseconds
+			' Hours are counted too. For example, 1 h 2 min 3.004 s gives 3723004 ms.
+			lLastTimeDuration = CInt(logDuration.TotalMilliseconds)
 			
 		Catch ex As Exception
 			lErrorMessage = "[Open] " & ex.Message
@@ -245,7 +244,7 @@ Imports System.Data.OleDb
 			
 			logTime2 = Now
 			logDuration = logTime2.Subtract(logTime1)
-			lLastTimeDuration = (logDuration.Minutes * 60000) + (logDuration.Seconds * 1000) + logDuration.Milliseconds
+			lLastTimeDuration = CInt(logDuration.TotalMilliseconds)
 			
 		Catch ex As Exception
 			lErrorMessage = "[Query] " & ex.Message
@@ -332,7 +331,7 @@ Imports System.Data.OleDb
 			
 			logTime2 = Now
 			logDuration = logTime2.Subtract(logTime1)
-			lLastTimeDuration = (logDuration.Minutes * 60000) + (logDuration.Seconds * 1000) + logDuration.Milliseconds
+			lLastTimeDuration = CInt(logDuration.TotalMilliseconds)
 			
 			Dim Param1 As Integer
 			For Param1 = 0 To colDirection.Length - 1

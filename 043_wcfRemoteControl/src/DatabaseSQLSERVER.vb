@@ -327,8 +327,8 @@ Class DatabaseSQLSERVER
             dbCon.Open()
 
             Dim diff As TimeSpan = DateAndTime.Now.Subtract(StartDate)
-            ' Worked example: 2 seconds and 345 ms gives 0*60000 + 2*1000 + 345 = 2345 ms.
-            lLastTimeDuration = (diff.Minutes * 60000) + (diff.Seconds * 1000) + diff.Milliseconds
+            ' Worked example: 2 seconds and 345 ms gives 2345 ms.
+            lLastTimeDuration = CInt(diff.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
             Return False
@@ -393,7 +393,7 @@ Class DatabaseSQLSERVER
             End If
 
             Dim diff As TimeSpan = DateAndTime.Now.Subtract(StartDate)
-            lLastTimeDuration = (diff.Minutes * 60000) + (diff.Seconds * 1000) + diff.Milliseconds
+            lLastTimeDuration = CInt(diff.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
@@ -526,7 +526,7 @@ Class DatabaseSQLSERVER
             ' Returns -1 when the procedure sets NOCOUNT ON.
             lAffectedRecords = cmd.ExecuteNonQuery
             Dim diff As TimeSpan = DateAndTime.Now.Subtract(startDate)
-            lLastTimeDuration = (diff.Minutes * 60000) + (diff.Seconds * 1000) + diff.Milliseconds
+            lLastTimeDuration = CInt(diff.TotalMilliseconds)
 
             'Manage Output-values
             For i As Integer = 0 To colDirection.Length - 1

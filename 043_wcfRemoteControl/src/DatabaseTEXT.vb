@@ -676,8 +676,8 @@ Friend Class DatabaseTEXT
                     dsCreateTables.Dispose()
 
                     Dim span As TimeSpan = Now.Subtract(dtQueryStart)
-                    ' Hours are not counted. A run of 1 min 2.5 s gives 62500 ms.
-                    lLastTimeDuration = (CInt(span.Minutes) * 60000) + (CInt(span.Seconds) * 1000) + CInt(span.Milliseconds)
+                    ' The whole span is counted. A run of 1 min 2.5 s gives 62500 ms.
+                    lLastTimeDuration = CInt(span.TotalMilliseconds)
                     Return True
                 Else
                     lErrorMessage = "[Query] Could not resolve any tables from query!"

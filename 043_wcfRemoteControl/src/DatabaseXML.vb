@@ -118,7 +118,7 @@ Friend Class DatabaseXML
                 End If
             Next
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
-            lLastTimeDuration = lDuration.Minutes * 60000 + lDuration.Seconds * 1000 + lDuration.Milliseconds
+            lLastTimeDuration = CInt(lDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Open] " & ex.Message
             ' The path is cleared on failure, so XMLfile must be set again before retrying.
@@ -232,7 +232,7 @@ Friend Class DatabaseXML
             lAffectedRecords = lDataTable.Rows.Count
             If lAffectedRecords < 0 Then lAffectedRecords = 0
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
-            lLastTimeDuration = lDuration.Minutes * 60000 + lDuration.Seconds * 1000 + lDuration.Milliseconds
+            lLastTimeDuration = CInt(lDuration.TotalMilliseconds)
         Catch ex As Exception
             lErrorMessage = "[Query] " & ex.Message
             Return False
