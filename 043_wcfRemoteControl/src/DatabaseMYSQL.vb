@@ -148,14 +148,18 @@ Friend Class DatabaseMYSQL
             End If
             ' Pooling is off, so each Open builds a new physical connection and Close really ends
             ' it.
-            Dim sConnection As String = "server=" & dServer & "; user id=" & lUsername & "; password=" & lPassword & "; database=" & lDatabase & "; pooling=false; "
+            Dim sConnection As String = "server=" & dServer & "; database=" & lDatabase & "; pooling=false; "
             If dPort <> "" Then
                 sConnection = sConnection & "port=" & dPort & "; "
             End If
             ' Zero dates are allowed so rows holding all-zero date values can be read without a
             ' conversion error.
             sConnection = sConnection & "allow zero datetime=true; Connection Timeout=" & dbConnectTimeout.ToString & "; default command timeout=" & dbQueryTimeout.ToString()
-            dbCon = New MySqlConnection(sConnection)
+            ' User and password go through the builder, which quotes a value that holds a ';'.
+            Dim csb As New MySqlConnectionStringBuilder(sConnection)
+            csb.UserID = lUsername
+            csb.Password = lPassword
+            dbCon = New MySqlConnection(csb.ConnectionString)
             dbCon.Open()
             Dim lDuration As TimeSpan = Now.Subtract(lTime)
             ' Counts the whole span, so 1 min 2.345 s gives 62345.

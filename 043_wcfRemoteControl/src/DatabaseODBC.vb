@@ -144,13 +144,15 @@ Imports System.Data.Odbc
             dtNow = Now
             ' The connection goes through a named DSN; user, password and database are appended
             ' only when they are non-empty.
-            Dim lDBconnect As String = "DSN=" & lDataSource & ";"
-            If lUsername <> "" Then lDBconnect &= "UID=" & lUsername & ";"
-            If lPassword <> "" Then lDBconnect &= "PWD=" & lPassword & ";"
+            ' User and password go through the builder, which braces a value that holds a ';'.
+            Dim csb As New OdbcConnectionStringBuilder("DSN=" & lDataSource & ";")
+            If lUsername <> "" Then csb("UID") = lUsername
+            If lPassword <> "" Then csb("PWD") = lPassword
+            Dim lDBconnect As String = csb.ConnectionString & ";"
             If lDatabase <> "" Then lDBconnect &= "DATABASE=" & lDatabase & ";"
-            ' The exact PWD segment is masked before logging, so the password never reaches the
-            ' log in this message.
-            LogMessage("ConnectString:" & lDBconnect.Replace("PWD=" & lPassword & ";", "PWD=*****;"), LogMessageEnum.eNormal, True)
+            ' The PWD segment, braced or not, is masked before logging, so the password never
+            ' reaches the log in this message.
+            LogMessage("ConnectString:" & System.Text.RegularExpressions.Regex.Replace(lDBconnect, "PWD=(\{(\}\}|[^}])*\}|[^;]*)", "PWD=*****"), LogMessageEnum.eNormal, True)
             dbCon = New OdbcConnection(lDBconnect)
             dbCon.ConnectionTimeout = dbConnectTimeout
             dbCon.Open()

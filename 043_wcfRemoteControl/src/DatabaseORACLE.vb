@@ -161,7 +161,11 @@ Imports System.ComponentModel
       If dbCon IsNot Nothing Then dbCon.Dispose()
 
       ' There is no operating system logon here, so Username and Password are always sent.
-      dbCon = New OracleConnection("Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+      ' User and password go through the builder, which quotes a value that holds a ';'.
+      Dim csb As New OracleConnectionStringBuilder("Data Source=" & lDataSource & ";Connection Timeout=" & dbConnectTimeout.ToString & ";")
+      csb("User ID") = lUsername
+      csb("Password") = lPassword
+      dbCon = New OracleConnection(csb.ConnectionString)
       ' dbCon is declared WithEvents, so the InfoMessage handler follows each newly assigned
       ' connection.
       dbCon.Open()

@@ -177,7 +177,12 @@ Imports System.Data.OleDb
             ' The timeout goes into the connection string because
             ' OleDbConnection.ConnectionTimeout is read-only.
             cnStr = "Provider=msdaora;Connection Timeout=" & dbConnectTimeout.ToString & ";"
-			cnStr = cnStr & "Data Source=" & lDataSource & ";User ID=" & lUsername & ";Password=" & lPassword & ";"
+			cnStr = cnStr & "Data Source=" & lDataSource & ";"
+			' Added through the builder, which quotes a value that holds a ';' or a quote.
+			Dim csb As New OleDbConnectionStringBuilder(cnStr)
+			csb("User ID") = lUsername
+			csb("Password") = lPassword
+			cnStr = csb.ConnectionString
 			' Assigning the WithEvents field moves the InfoMessage handler to the new connection.
 			dbCon = New System.Data.OleDb.OleDbConnection(cnStr)
 			dbCon.Open()

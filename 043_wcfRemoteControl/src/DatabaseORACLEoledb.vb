@@ -160,7 +160,11 @@ Imports System.ComponentModel
       If lTrusted Then
         p_connectionString &= "OSAuthent=1;"
       Else
-        p_connectionString &= "User ID=" & lUsername & ";Password=" & lPassword & ";"
+        ' Added through the builder, which quotes a value that holds a ';' or a quote.
+        Dim csb As New OleDbConnectionStringBuilder(p_connectionString)
+        csb("User ID") = lUsername
+        csb("Password") = lPassword
+        p_connectionString = csb.ConnectionString
       End If
       ' dbCon is declared WithEvents, so assigning a new connection moves the InfoMessage handler
       ' onto it.

@@ -320,7 +320,11 @@ Class DatabaseSQLSERVER
                 ' connection string.
                 strNewConnection &= "Integrated Security=True;"
             Else
-                strNewConnection &= "User ID=" & lUsername & ";" & "Password=" & lPassword & ";"
+                ' Added through the builder, which quotes a value that holds a ';' or a quote.
+                Dim csb As New SqlConnectionStringBuilder(strNewConnection)
+                csb.UserID = lUsername
+                csb.Password = lPassword
+                strNewConnection = csb.ConnectionString
             End If
 
             dbCon = New SqlConnection(strNewConnection)
