@@ -46,9 +46,9 @@ Class clsDatabase
                     Return dbCONTEXT.SchemaTables
                 Case DatabaseDriver.dbOracleMS
                     Return dbCONoraclems.SchemaTables
-                Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb.SchemaTables
                 Case DatabaseDriver.dbOracleOLEDB
+                    Return dbCONoracleoledb.SchemaTables
+                Case DatabaseDriver.dbOracle
                     Return dbCONoracle.SchemaTables
                 Case DatabaseDriver.dbODBC
                     Return dbCONodbc.SchemaTables
@@ -75,9 +75,9 @@ Class clsDatabase
                     Return dbCONtext.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOracleMS
                     Return dbCONoraclems.SchemaColumns(strTable)
-                Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb.SchemaColumns(strTable)
                 Case DatabaseDriver.dbOracleOLEDB
+                    Return dbCONoracleoledb.SchemaColumns(strTable)
+                Case DatabaseDriver.dbOracle
                     Return dbCONoracle.SchemaColumns(strTable)
                 Case DatabaseDriver.dbODBC
                     Return dbCONodbc.SchemaColumns(strTable)
@@ -102,9 +102,9 @@ Class clsDatabase
                     Return dbCONTEXT.ErrorMessage
                 Case DatabaseDriver.dbOracleMS
                     Return dbCONoraclems.ErrorMessage
-                Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb.ErrorMessage
                 Case DatabaseDriver.dbOracleOLEDB
+                    Return dbCONoracleoledb.ErrorMessage
+                Case DatabaseDriver.dbOracle
                     Return dbCONoracle.ErrorMessage
                 Case DatabaseDriver.dbODBC
                     Return dbCONodbc.ErrorMessage
@@ -129,9 +129,9 @@ Class clsDatabase
                     Return dbCONtext.LastDuration
                 Case DatabaseDriver.dbOracleMS
                     Return dbCONoraclems.LastDuration
-                Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb.LastDuration
                 Case DatabaseDriver.dbOracleOLEDB
+                    Return dbCONoracleoledb.LastDuration
+                Case DatabaseDriver.dbOracle
                     Return dbCONoracle.LastDuration
                 Case DatabaseDriver.dbODBC
                     Return dbCONodbc.LastDuration
@@ -155,9 +155,9 @@ Class clsDatabase
                     Return dbCONtext.ReadDataset
                 Case DatabaseDriver.dbOracleMS
                     Return dbCONoraclems.ReadDataset
-                Case DatabaseDriver.dbOracle
-                    Return dbCONoracleoledb.ReadDataset
                 Case DatabaseDriver.dbOracleOLEDB
+                    Return dbCONoracleoledb.ReadDataset
+                Case DatabaseDriver.dbOracle
                     Return dbCONoracle.ReadDataset
                 Case DatabaseDriver.dbODBC
                     Return dbCONodbc.ReadDataset
@@ -181,9 +181,9 @@ Class clsDatabase
                     dbCONtext.ReadDataset = value
                 Case DatabaseDriver.dbOracleMS
                     dbCONoraclems.ReadDataset = value
-                Case DatabaseDriver.dbOracle
-                    dbCONoracleoledb.ReadDataset = value
                 Case DatabaseDriver.dbOracleOLEDB
+                    dbCONoracleoledb.ReadDataset = value
+                Case DatabaseDriver.dbOracle
                     dbCONoracle.ReadDataset = value
                 Case DatabaseDriver.dbODBC
                     dbCONodbc.ReadDataset = value
@@ -208,9 +208,9 @@ Class clsDatabase
                 Return dbCONtext.Query(strQuery)
             Case DatabaseDriver.dbOracleMS
                 Return dbCONoraclems.Query(strQuery)
-            Case DatabaseDriver.dbOracle
-                Return dbCONoracleoledb.Query(strQuery)
             Case DatabaseDriver.dbOracleOLEDB
+                Return dbCONoracleoledb.Query(strQuery)
+            Case DatabaseDriver.dbOracle
                 Return dbCONoracle.Query(strQuery)
             Case DatabaseDriver.dbODBC
                 Return dbCONodbc.Query(strQuery)
@@ -272,9 +272,9 @@ Class clsDatabase
                 dbCONtext.ErrorMessage = ""
             Case DatabaseDriver.dbOracleMS
                 dbCONoraclems.ErrorMessage = ""
-            Case DatabaseDriver.dbOracle
-                dbCONoracleoledb.ErrorMessage = ""
             Case DatabaseDriver.dbOracleOLEDB
+                dbCONoracleoledb.ErrorMessage = ""
+            Case DatabaseDriver.dbOracle
                 dbCONoracle.ErrorMessage = ""
             Case DatabaseDriver.dbODBC
                 dbCONodbc.ErrorMessage = ""
@@ -294,9 +294,9 @@ Class clsDatabase
                     mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONTEXT.ReadDataset)
                 Case DatabaseDriver.dbOracleMS
                     mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONoraclems.ReadDataset)
-                Case DatabaseDriver.dbOracle
-                    mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONoracleoledb.ReadDataset)
                 Case DatabaseDriver.dbOracleOLEDB
+                    mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONoracleoledb.ReadDataset)
+                Case DatabaseDriver.dbOracle
                     mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONoracle.ReadDataset)
                 Case DatabaseDriver.dbODBC
                     mSet = DsCommand.ExecuteToTable(sqlQuery, dbCONodbc.ReadDataset)
@@ -330,9 +330,9 @@ Class clsDatabase
                     dbCONtext.ErrorMessage = ex.Message
                 Case DatabaseDriver.dbOracleMS
                     dbCONoraclems.ErrorMessage = ex.Message
-                Case DatabaseDriver.dbOracle
-                    dbCONoracleoledb.ErrorMessage = ex.Message
                 Case DatabaseDriver.dbOracleOLEDB
+                    dbCONoracleoledb.ErrorMessage = ex.Message
+                Case DatabaseDriver.dbOracle
                     dbCONoracle.ErrorMessage = ex.Message
                 Case DatabaseDriver.dbODBC
                     dbCONodbc.ErrorMessage = ex.Message
@@ -366,11 +366,11 @@ Class clsDatabase
                     If dbCONoraclems IsNot Nothing Then
                         dbCONoraclems.Close()
                     End If
-                Case DatabaseDriver.dbOracle
+                Case DatabaseDriver.dbOracleOLEDB
                     If dbCONoracleoledb IsNot Nothing Then
                         dbCONoracleoledb.Close()
                     End If
-                Case DatabaseDriver.dbOracleOLEDB
+                Case DatabaseDriver.dbOracle
                     If dbCONoracle IsNot Nothing Then
                         dbCONoracle.Close()
                     End If
