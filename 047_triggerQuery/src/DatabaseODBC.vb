@@ -220,7 +220,6 @@ Friend Class DatabaseODBC
     Public Function Query(ByVal sqlQuery As String) As Boolean
         'query database (non-thread safe just for read-only)
 
-        Dim oda As New Odbc.OdbcDataAdapter
         Dim cmd As Odbc.OdbcCommand = Nothing
         Dim dataReader As Odbc.OdbcDataReader = Nothing
         Try
@@ -232,38 +231,21 @@ Friend Class DatabaseODBC
             ' Each call replaces the dataset that ReadDataset returns.
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 
-            ' While a transaction is open, every command on this connection must carry it, so that
-            ' path goes through an adapter with Transaction set.
-            If dbTrans Is Nothing Then
-                'create dataset with no transaction scope
-                Dim dt As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                cmd = New Odbc.OdbcCommand(sqlQuery, dbCon)
-                cmd.CommandTimeout = dbQueryTimeout
-                dataReader = cmd.ExecuteReader()
-                lAffectedRecords = dataReader.RecordsAffected
-                dt.Load(dataReader)
+            ' While a transaction is open, every command on this connection must carry it, so the
+            ' command carries dbTrans, which is Nothing outside a transaction.
+            Dim dt As New DataTable(gInfo.ProductNameShort & "_DataTable")
+            cmd = New Odbc.OdbcCommand(sqlQuery, dbCon)
+            cmd.CommandTimeout = dbQueryTimeout
+            cmd.Transaction = dbTrans
+            dataReader = cmd.ExecuteReader()
+            lAffectedRecords = dataReader.RecordsAffected
+            dt.Load(dataReader)
 
-                ' For a SELECT, RecordsAffected is usually -1, so the loaded row count is taken
-                ' when larger; for example -1 with 12 rows loaded reports 12.
-                If dt.Rows.Count > lAffectedRecords Then lAffectedRecords = dt.Rows.Count
-                dbDataset.Tables.Add(dt)
-            Else
-                'create dataset with dbTrans scope
-                oda = New Odbc.OdbcDataAdapter
-                cmd = New Odbc.OdbcCommand(sqlQuery, dbCon)
-                oda.SelectCommand = cmd
-                oda.SelectCommand.CommandTimeout = dbQueryTimeout
-                oda.SelectCommand.Transaction = dbTrans
-                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
-                ' read.
-                Dim dt As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                dataReader = oda.SelectCommand.ExecuteReader()
-                lAffectedRecords = dataReader.RecordsAffected
-                dt.Load(dataReader)
-                If dt.Rows.Count > lAffectedRecords Then lAffectedRecords = dt.Rows.Count
-                dbDataset.Tables.Add(dt)
-            End If
-            ' Clamp so callers never see a negative count from either path.
+            ' For a SELECT, RecordsAffected is usually -1, so the loaded row count is taken
+            ' when larger; for example -1 with 12 rows loaded reports 12.
+            If dt.Rows.Count > lAffectedRecords Then lAffectedRecords = dt.Rows.Count
+            dbDataset.Tables.Add(dt)
+            ' Clamp so callers never see a negative count.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
 
             Dim dbTimeSpan As TimeSpan = Now.Subtract(dbTime)
@@ -282,7 +264,6 @@ Friend Class DatabaseODBC
                 dataReader = Nothing
             End If
             If Not cmd Is Nothing Then cmd.Dispose()
-            oda.Dispose()
         End Try
 
         Query = True

@@ -212,8 +212,6 @@ Friend Class DatabaseORACLE
     End Sub
 
     Function Query(ByVal sqlQuery As String) As Boolean
-        Dim dbAdapter As New OracleDataAdapter
-
         Dim dbCmd As OracleCommand = Nothing
         Dim dbReader As OracleDataReader = Nothing
 
@@ -227,41 +225,23 @@ Friend Class DatabaseORACLE
             ' Each call replaces the dataset that ReadDataset returns.
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 
-            ' With no transaction a data reader fills one table. With a transaction the adapter is
-            ' used so the command can be enlisted in dbTrans.
-            If dbTrans Is Nothing Then
+            ' A data reader fills one table. The command is enlisted in dbTrans, which is Nothing
+            ' outside a transaction.
+            Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
 
-                Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+            dbCmd = New OracleCommand(sqlQuery, dbCon)
+            dbCmd.CommandTimeout = dbQueryTimeout
+            dbCmd.Transaction = dbTrans
 
-                dbCmd = New OracleCommand(sqlQuery, dbCon)
-                dbCmd.CommandTimeout = dbQueryTimeout
+            dbReader = dbCmd.ExecuteReader
+            lAffectedRecords = dbReader.RecordsAffected
+            dbTable.Load(dbReader)
 
-                dbReader = dbCmd.ExecuteReader
-                lAffectedRecords = dbReader.RecordsAffected
-                dbTable.Load(dbReader)
+            ' A SELECT reports RecordsAffected as -1, so the loaded row count replaces it
+            ' whenever it is larger.
+            If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
 
-                ' A SELECT reports RecordsAffected as -1, so the loaded row count replaces it
-                ' whenever it is larger.
-                If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
-
-                dbDataset.Tables.Add(dbTable)
-
-            Else
-
-                dbAdapter = New OracleDataAdapter
-                dbAdapter.SelectCommand = New OracleCommand(sqlQuery, dbCon)
-                dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                dbAdapter.SelectCommand.Transaction = dbTrans
-                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
-                ' read.
-                Dim dbTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                dbReader = dbAdapter.SelectCommand.ExecuteReader
-                lAffectedRecords = dbReader.RecordsAffected
-                dbTable.Load(dbReader)
-                If dbTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbTable.Rows.Count
-                dbDataset.Tables.Add(dbTable)
-
-            End If
+            dbDataset.Tables.Add(dbTable)
 
             ' From here the count is never negative, so an unknown count is reported as 0.
             If lAffectedRecords < 0 Then lAffectedRecords = 0
@@ -283,7 +263,6 @@ Friend Class DatabaseORACLE
             If Not dbCmd Is Nothing Then
                 dbCmd.Dispose()
             End If
-            dbAdapter.Dispose()
         End Try
 
         Query = True

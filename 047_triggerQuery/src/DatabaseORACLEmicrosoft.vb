@@ -256,7 +256,6 @@ Imports System.Globalization.CultureInfo
     End Sub
 
     Public Function Query(ByVal sqlQuery As String) As Boolean
-        Dim dbDataAdapter As New OleDbDataAdapter
         Dim dbCommand As OleDbCommand = Nothing
         Dim dbReader As OleDbDataReader = Nothing
 
@@ -272,35 +271,20 @@ Imports System.Globalization.CultureInfo
 
             lIsNonquery = False
             dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
-            If dbTrans Is Nothing Then
-                Dim dsTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+            Dim dsTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
 
-                dbCommand = New OleDbCommand(sqlQuery, dbCon)
-                dbCommand.CommandTimeout = dbQueryTimeout
-                ' For a SELECT, RecordsAffected is -1. The row count loaded below then replaces
-                ' it, so this number means rows read or rows changed.
-                dbReader = dbCommand.ExecuteReader()
-                lAffectedRecords = dbReader.RecordsAffected
-                dsTable.Load(dbReader)
-                If dsTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dsTable.Rows.Count
-                dbDataset.Tables.Add(dsTable)
-
-            Else
-                dbDataAdapter = New OleDbDataAdapter
-                dbDataAdapter.SelectCommand = New OleDbCommand(sqlQuery, dbCon)
-                dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                ' With a pending transaction on the connection, OLE DB rejects commands that have
-                ' no Transaction set.
-                dbDataAdapter.SelectCommand.Transaction = dbTrans
-                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
-                ' read.
-                Dim trTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                dbReader = dbDataAdapter.SelectCommand.ExecuteReader()
-                lAffectedRecords = dbReader.RecordsAffected
-                trTable.Load(dbReader)
-                If trTable.Rows.Count > lAffectedRecords Then lAffectedRecords = trTable.Rows.Count
-                dbDataset.Tables.Add(trTable)
-            End If
+            dbCommand = New OleDbCommand(sqlQuery, dbCon)
+            dbCommand.CommandTimeout = dbQueryTimeout
+            ' With a pending transaction on the connection, OLE DB rejects commands that have
+            ' no Transaction set, so the command carries dbTrans, which is Nothing outside one.
+            dbCommand.Transaction = dbTrans
+            ' For a SELECT, RecordsAffected is -1. The row count loaded below then replaces
+            ' it, so this number means rows read or rows changed.
+            dbReader = dbCommand.ExecuteReader()
+            lAffectedRecords = dbReader.RecordsAffected
+            dsTable.Load(dbReader)
+            If dsTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dsTable.Rows.Count
+            dbDataset.Tables.Add(dsTable)
 
             If lAffectedRecords < 0 Then lAffectedRecords = 0
 
@@ -326,7 +310,6 @@ Imports System.Globalization.CultureInfo
             If Not (dbCommand Is Nothing) Then
                 dbCommand.Dispose()
             End If
-            dbDataAdapter.Dispose()
         End Try
 
         Return True

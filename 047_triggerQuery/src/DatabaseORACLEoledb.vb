@@ -203,7 +203,6 @@ Imports System.Data.OleDb
 	End Sub
 	'#########################################################################################
 	Public Function Query(ByVal sqlQuery As String) As Boolean
-		Dim dbDataAdapter As New OleDbDataAdapter
 		Dim dbCmd As OleDbCommand = Nothing
 		Dim dbDataReader As OleDbDataReader = Nothing
 		Try
@@ -215,36 +214,21 @@ Imports System.Data.OleDb
 			lIsNonquery = False
 			dbDataset = New DataSet(gInfo.ProductNameShort & "_DataSet")
 			' A command on a connection with a pending OLE DB transaction must carry that
-			' transaction, so that case goes through the adapter with SelectCommand.Transaction
-			' set.
-			If dbTrans Is Nothing Then
-				Dim dbDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-				dbCmd = New OleDbCommand(sqlQuery, dbCon)
-				dbCmd.CommandTimeout = dbQueryTimeout
-				dbDataReader = dbCmd.ExecuteReader()
-				' RecordsAffected is meaningful for DML; for a SELECT it is -1 and the row count
-				' below replaces it.
-				lAffectedRecords = dbDataReader.RecordsAffected
-				dbDataTable.Load(dbDataReader)
-				If dbDataTable.Rows.Count > lAffectedRecords Then
-					lAffectedRecords = dbDataTable.Rows.Count
-				End If
-				dbDataset.Tables.Add(dbDataTable)
-			Else
-				dbDataAdapter = New OleDbDataAdapter
-				dbDataAdapter.SelectCommand = New OleDbCommand(sqlQuery, dbCon)
-				dbDataAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-				dbDataAdapter.SelectCommand.Transaction = dbTrans
-				' As above, RecordsAffected gives rows changed and the row count loaded gives rows
-				' read.
-				Dim dbDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-				dbDataReader = dbDataAdapter.SelectCommand.ExecuteReader()
-				lAffectedRecords = dbDataReader.RecordsAffected
-				dbDataTable.Load(dbDataReader)
-				If dbDataTable.Rows.Count > lAffectedRecords Then lAffectedRecords = dbDataTable.Rows.Count
-				dbDataset.Tables.Add(dbDataTable)
+			' transaction, so the command carries dbTrans, which is Nothing outside one.
+			Dim dbDataTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
+			dbCmd = New OleDbCommand(sqlQuery, dbCon)
+			dbCmd.CommandTimeout = dbQueryTimeout
+			dbCmd.Transaction = dbTrans
+			dbDataReader = dbCmd.ExecuteReader()
+			' RecordsAffected is meaningful for DML; for a SELECT it is -1 and the row count
+			' below replaces it.
+			lAffectedRecords = dbDataReader.RecordsAffected
+			dbDataTable.Load(dbDataReader)
+			If dbDataTable.Rows.Count > lAffectedRecords Then
+				lAffectedRecords = dbDataTable.Rows.Count
 			End If
-			' Negative counts from either path are reported as 0.
+			dbDataset.Tables.Add(dbDataTable)
+			' Negative counts are reported as 0.
 			If lAffectedRecords < 0 Then lAffectedRecords = 0
 			dbDuration = Now.Subtract(dbNow)
 			lLastTimeDuration = CInt(dbDuration.TotalMilliseconds)
@@ -262,8 +246,6 @@ Imports System.Data.OleDb
 			If dbCmd IsNot Nothing Then
 				dbCmd.Dispose()
 			End If
-			' Always created at declaration, so it is never Nothing here.
-			dbDataAdapter.Dispose()
 		End Try
 		Return True
 	End Function

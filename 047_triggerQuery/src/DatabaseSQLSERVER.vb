@@ -284,29 +284,16 @@ Friend Class DatabaseSQLSERVER
                 End If
                 lAffectedRecords = 1
 
-            ElseIf dbTrans Is Nothing Then
+            Else
 
                 Dim datTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
                 dbCommand = New SqlCommand(sqlQuery, dbCon)
                 dbCommand.CommandTimeout = dbQueryTimeout
+                ' The command carries dbTrans, which is Nothing outside a transaction.
+                dbCommand.Transaction = dbTrans
                 dbReader = dbCommand.ExecuteReader
                 ' RecordsAffected is -1 for a plain SELECT. The row count replaces it when larger,
                 ' so a SELECT reports its rows and an UPDATE reports its changed rows.
-                lAffectedRecords = dbReader.RecordsAffected
-                datTable.Load(dbReader)
-                If datTable.Rows.Count > lAffectedRecords Then lAffectedRecords = datTable.Rows.Count
-                dbDataset.Tables.Add(datTable)
-
-            Else
-
-                dbAdapter = New SqlDataAdapter
-                dbAdapter.SelectCommand = New SqlCommand(sqlQuery, dbCon)
-                dbAdapter.SelectCommand.CommandTimeout = dbQueryTimeout
-                dbAdapter.SelectCommand.Transaction = dbTrans
-                ' As above, RecordsAffected gives rows changed and the row count loaded gives rows
-                ' read.
-                Dim datTable As New DataTable(gInfo.ProductNameShort & "_DataTable")
-                dbReader = dbAdapter.SelectCommand.ExecuteReader
                 lAffectedRecords = dbReader.RecordsAffected
                 datTable.Load(dbReader)
                 If datTable.Rows.Count > lAffectedRecords Then lAffectedRecords = datTable.Rows.Count
