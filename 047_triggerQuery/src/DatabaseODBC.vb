@@ -139,7 +139,6 @@ Friend Class DatabaseODBC
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -151,7 +150,6 @@ Friend Class DatabaseODBC
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try

@@ -137,7 +137,6 @@ Friend Class DatabaseORACLE
     Sub CommitTransaction()
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -149,7 +148,6 @@ Friend Class DatabaseORACLE
     Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try

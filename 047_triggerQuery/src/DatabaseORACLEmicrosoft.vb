@@ -168,28 +168,26 @@ Imports System.Globalization.CultureInfo
     Public Sub CommitTransaction()
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
 
         Catch ex As Exception
             lErrorMessage = ex.Message
-            dbTrans = Nothing
         End Try
 
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
 
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
 
         Catch ex As Exception
             lErrorMessage = ex.Message
-            dbTrans = Nothing
         End Try
 
         lTransaction = False
+        dbTrans = Nothing
     End Sub
 
 

@@ -126,7 +126,6 @@ Imports System.Data.OleDb
 	Public Sub CommitTransaction()
 		Try
 			dbTrans.Commit()
-			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 		End Try
@@ -137,7 +136,6 @@ Imports System.Data.OleDb
 	Public Sub RollbackTransaction()
 		Try
 			dbTrans.Rollback()
-			dbTrans = Nothing
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 		End Try

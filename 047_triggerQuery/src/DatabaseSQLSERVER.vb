@@ -151,7 +151,6 @@ Friend Class DatabaseSQLSERVER
 
         Try
             dbTrans.Commit()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
@@ -165,7 +164,6 @@ Friend Class DatabaseSQLSERVER
 
         Try
             dbTrans.Rollback()
-            dbTrans = Nothing
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
