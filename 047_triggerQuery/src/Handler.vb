@@ -35,10 +35,6 @@ Module Handler
                 ' caller.
                 list.Add(classID, mo)
             Loop
-            dr.Close()
-            Return list
-        Catch ex As Exception
-            Throw
         Finally
             If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
