@@ -51,14 +51,12 @@ Friend Class frmSchemaProperties
     Private Sub frmSchemaProperties_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.Text = "Edit Schema on " + frmMain.lRemoteServer
 
-        panelProperties.Enabled = False
         bNoSave = True
 
         LoadEncoding()
 
         ' An empty folder falls back to gSchemaFolder.
         If lSchemaFolder = "" Then lSchemaFolder = gSchemaFolder
-        gridColumns.Rows.Clear()
         LoadSchema(lSchemaFolder + "\schema.ini")
 
         bNoSave = False
