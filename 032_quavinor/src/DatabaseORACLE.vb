@@ -153,8 +153,6 @@ Class DatabaseORACLE
 	Public Sub CommitTransaction()
 		Try
 			dbTrans.Commit()
-			dbTrans.Dispose()
-			dbTrans = Nothing
 		Catch eox As Exception
 			lErrorMessage = eox.Message
 			Throw
@@ -162,7 +160,10 @@ Class DatabaseORACLE
 			' The flag and the transaction are cleared even when the commit throws. The message
 			' is also left in ErrorMessage.
 			lTransaction = False
-			dbTrans = Nothing
+			If Not dbTrans Is Nothing Then
+				dbTrans.Dispose()
+				dbTrans = Nothing
+			End If
 		End Try
 	End Sub
 
