@@ -20,7 +20,6 @@ Module modXMLexport
                 LogMessage(">>> ERROR: No valid XML Configuration selected!", LogMessageEnum.eError, True)
                 Exit Sub
             End If
-            xmlDatabaseID = Integer.Parse(Data(6))
             xmlDatabaseDESC = ""
             xmlIsRunning = False
 
