@@ -45,8 +45,6 @@ Module modDBcompact
                 Next
                 ' The connection is closed before compacting because compaction needs the file
                 ' free of open connections.
-                oCon.Close()
-                oCon.Dispose()
                 End Using
             End If
             'purge table(s)
