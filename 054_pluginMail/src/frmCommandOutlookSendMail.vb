@@ -104,29 +104,27 @@ Friend Class frmCommandOutlookSendMail
             ' Any version text not listed here returns an empty collection.
             Select Case strVersion
                 Case "Outlook 2010 or earlier"
-                    If Not RegistryKeyExists("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles") Then
-                    Else
-                        Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles")
+                    Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows NT\CurrentVersion\Windows Messaging Subsystem\Profiles")
+                        If profiles IsNot Nothing Then
                             Dim subKeyNames As Array = profiles.GetSubKeyNames()
                             For Each strProfileName In subKeyNames
                                 colProfiles.Add(strProfileName)
                             Next
-                        End Using
-                    End If
+                        End If
+                    End Using
 
                 Case "Outlook 2013", "Outlook 2016"
                     ' Outlook 2013 reads the 15.0 key and Outlook 2016 reads the 16.0 key.
                     Dim outlookVersion = "15.0"
                     If strVersion = "Outlook 2016" Then outlookVersion = "16.0"
-                    If Not RegistryKeyExists("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles") Then
-                    Else
-                        Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles")
+                    Using profiles As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Office\" & outlookVersion & "\Outlook\Profiles")
+                        If profiles IsNot Nothing Then
                             Dim subKeyNames As Array = profiles.GetSubKeyNames()
                             For Each strProfileName In subKeyNames
                                 colProfiles.Add(strProfileName)
                             Next
-                        End Using
-                    End If
+                        End If
+                    End Using
             End Select
 
         Catch ex As Exception
@@ -138,12 +136,6 @@ Friend Class frmCommandOutlookSendMail
         End Try
 
         Return colProfiles
-    End Function
-
-    Private Function RegistryKeyExists(ByVal strPath As String) As Boolean
-        Using key As Microsoft.Win32.RegistryKey = My.Computer.Registry.CurrentUser.OpenSubKey(strPath)
-            Return key IsNot Nothing
-        End Using
     End Function
 
     Private Sub chkWait4Outlook_CheckedChanged(sender As System.Object, e As EventArgs) Handles chkWait4Outlook.CheckedChanged
