@@ -138,10 +138,8 @@ Class DatabaseORACLEoledb
                 csb("Password") = lPassword
                 strOpen = csb.ConnectionString
             End If
-            ' Each call replaces dbCon, so the previous connection is disposed first.
-            If (Not dbCon Is Nothing) Then
-                dbCon.Dispose()
-            End If
+            ' Each call replaces dbCon, so the previous connection is closed first.
+            Me.Close()
             dbCon = New OleDbConnection(strOpen)
             dbCon.Open()
         Catch ex As Exception
