@@ -60,17 +60,12 @@ Module modPDFSplitPages
                 myPages(i) = New PDFTech.SplitFileInfo
                 myPages(i).beginPageNumber = b
                 myPages(i).endPageNumber = e
-                ' Files are named from Data(2). Single-page and multi-page ranges fall back to
-                ' Data(1)'s folder and name when Data(2) is empty.
-                If (myPages(i).beginPageNumber = myPages(i).endPageNumber) AndAlso Data(2) <> "" Then
-                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf")
-                ElseIf (myPages(i).beginPageNumber = myPages(i).endPageNumber) Then
-                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(1)), Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & ".pdf")
-                ElseIf Data(2) <> "" Then
-                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf")
-                Else
-                    myPages(i).fileName = Path.Combine(Path.GetDirectoryName(Data(1)), Path.GetFileNameWithoutExtension(Data(1)) & "_" & myPages(i).beginPageNumber.ToString() & "-" & myPages(i).endPageNumber.ToString() & ".pdf")
-                End If
+                ' Files are named from Data(2), or from Data(1)'s folder and name when Data(2) is
+                ' empty. A single-page range is named by its one page number.
+                Dim strBase As String = If(Data(2) <> "", Data(2), Data(1))
+                Dim strRange As String = myPages(i).beginPageNumber.ToString()
+                If myPages(i).endPageNumber <> myPages(i).beginPageNumber Then strRange &= "-" & myPages(i).endPageNumber.ToString()
+                myPages(i).fileName = Path.Combine(Path.GetDirectoryName(strBase), Path.GetFileNameWithoutExtension(strBase) & "_" & strRange & ".pdf")
                 iOutput += 1
             Next
 
