@@ -37,13 +37,14 @@ Module modPDFExtractPages
                 If Data(3).Contains(",") Then
                     For p = 0 To Data(3).Split(",").Length - 1
                         If Data(3).Split(",")(p) <> "" Then
-                            LogMessage(" • extracting page " & Int32.Parse(Data(3).Split(",")(p)).ToString & " to [" & System.IO.Path.GetDirectoryName(Data(2)) & "\" & System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Int32.Parse(Data(3).Split(",")(p)).ToString & ".pdf] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                            Dim strOutput As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Int32.Parse(Data(3).Split(",")(p)).ToString & ".pdf")
+                            LogMessage(" • extracting page " & Int32.Parse(Data(3).Split(",")(p)).ToString & " to [" & strOutput & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                             Dim m_newPDF = New GdPicturePDF()
                             m_newPDF.NewPDF()
                             m_status = m_newPDF.ClonePage(m_PDF, Int32.Parse(Data(3).Split(",")(p)))
                             ' The extension of OutputFilePath is replaced. For example,
                             ' C:\out\doc.pdf with page 3 gives C:\out\doc_3.pdf.
-                            If m_status = GdPictureStatus.OK Then m_status = m_newPDF.SaveToFile(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Int32.Parse(Data(3).Split(",")(p)).ToString & ".pdf"))
+                            If m_status = GdPictureStatus.OK Then m_status = m_newPDF.SaveToFile(strOutput)
                             m_newPDF.CloseDocument()
                             m_newPDF.Dispose()
                             If m_status <> GdPictureStatus.OK Then
@@ -55,24 +56,26 @@ Module modPDFExtractPages
                 ElseIf Data(3) = "all" Then
                     Dim pageCount = m_PDF.GetPageCount()
                     For p = 1 To pageCount
-                        LogMessage(" • extracting page " & p.ToString & " to [" & System.IO.Path.GetDirectoryName(Data(2)) & "\" & System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & p.ToString & ".pdf] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                        Dim strOutput As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & p.ToString & ".pdf")
+                        LogMessage(" • extracting page " & p.ToString & " to [" & strOutput & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                         Dim m_newPDF As New GdPicturePDF()
                         m_newPDF.NewPDF()
                         ' GdPicture page numbers are one-based here, so the loop runs from 1 to
                         ' the page count.
                         m_newPDF.ClonePage(m_PDF, p)
-                        m_newPDF.SaveToFile(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & p.ToString & ".pdf"))
+                        m_newPDF.SaveToFile(strOutput)
                         m_newPDF.CloseDocument()
                         m_newPDF.Dispose()
                     Next
                 Else
-                    LogMessage(" • extracting page " & Data(3) & " to [" & System.IO.Path.GetDirectoryName(Data(2)) & "\" & System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Data(3) & ".pdf] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                    Dim strOutput As String = System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Data(3) & ".pdf")
+                    LogMessage(" • extracting page " & Data(3) & " to [" & strOutput & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                     Dim m_newPDF As New GdPicturePDF()
                     m_newPDF.NewPDF()
                     m_status = m_newPDF.ClonePage(m_PDF, Int32.Parse(Data(3)))
                     ' This file name uses the text as entered, so "03" gives doc_03.pdf. The list
                     ' branch uses the parsed number instead.
-                    If m_status = GdPictureStatus.OK Then m_status = m_newPDF.SaveToFile(System.IO.Path.Combine(System.IO.Path.GetDirectoryName(Data(2)), System.IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & Data(3) & ".pdf"))
+                    If m_status = GdPictureStatus.OK Then m_status = m_newPDF.SaveToFile(strOutput)
                     m_newPDF.CloseDocument()
                     m_newPDF.Dispose()
                     If m_status <> GdPictureStatus.OK Then
