@@ -46,7 +46,6 @@ Module modREXEC
 
             LogMessage("-- REXEC execute [" & Data(5) & "] on [" & Data(1) & "]...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
-            If lREXEC IsNot Nothing Then lREXEC.Dispose()
             lREXEC = New Rexec
             bDisconnected = FALSE
             lStdOut = ""
@@ -87,10 +86,7 @@ Module modREXEC
                 .Execute(Data(5))
                 Dim waitDeadline As DateTime = DateTime.Now.AddSeconds(.Timeout)
                 Do Until bDisconnected
-                    If .Timeout > 0 AndAlso DateTime.Now > waitDeadline Then
-                        .Dispose()
-                        Throw New TimeoutException("REXEC command did not finish within the timeout.")
-                    End If
+                    If .Timeout > 0 AndAlso DateTime.Now > waitDeadline Then Throw New TimeoutException("REXEC command did not finish within the timeout.")
                     Thread.Sleep(25)
                 Loop
 
@@ -108,6 +104,11 @@ Module modREXEC
 
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+        Finally
+            If lREXEC IsNot Nothing Then
+                lREXEC.Dispose()
+                lREXEC = Nothing
+            End If
         End Try
 
     End Sub
