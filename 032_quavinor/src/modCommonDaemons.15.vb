@@ -475,10 +475,9 @@ Partial Module modCommonDaemons
                 LogMessage(">>> ERROR in ADgroupContainsUser: " & ex.Message, LogMessageEnum.eError, True)
             End If
         Finally
-            ' The context holds the directory bind. It is released through IDisposable, which the
-            ' stand-in context (stubs/) does not implement.
-            If TypeOf t__userContext Is IDisposable Then DirectCast(t__userContext, IDisposable).Dispose()
-            If TypeOf t__groupContext Is IDisposable Then DirectCast(t__groupContext, IDisposable).Dispose()
+            ' The context holds the directory bind, so it is released here.
+            If t__userContext IsNot Nothing Then t__userContext.Dispose()
+            If t__groupContext IsNot Nothing Then t__groupContext.Dispose()
         End Try
 
         Return l__Result

@@ -294,9 +294,8 @@ e0:
 				LogMessage(" • group type=" & strType, LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 				LogMessage(" • created group [" & Data(4) & "]", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
 				Finally
-					' Released through IDisposable, which the stand-in classes (stubs/) do not implement.
-					If TypeOf gp Is IDisposable Then DirectCast(gp, IDisposable).Dispose()
-					If TypeOf pc Is IDisposable Then DirectCast(pc, IDisposable).Dispose()
+					gp.Dispose()
+					pc.Dispose()
 				End Try
 			Else
 				' An existing group is left unchanged and reported as a warning, not an error.
@@ -404,8 +403,8 @@ e0:
 				Try
 					up = UserPrincipal.FindByIdentity(pc, strIdentity)
 				Finally
-					If (up Is Nothing) AndAlso (TypeOf pc Is IDisposable) Then
-						DirectCast(pc, IDisposable).Dispose()
+					If (up Is Nothing) Then
+						pc.Dispose()
 					End If
 				End Try
 				' The pause also runs after a successful lookup, so every call takes at least half

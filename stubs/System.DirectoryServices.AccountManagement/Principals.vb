@@ -34,6 +34,7 @@ Namespace System.DirectoryServices.AccountManagement
     ''' server's naming context when none is given) and the login used to bind.
     ''' </summary>
     Public Class PrincipalContext
+        Implements IDisposable
         Friend ReadOnly Server As String
         Private ReadOnly _container As String
         Private ReadOnly _userName As String
@@ -84,6 +85,10 @@ Namespace System.DirectoryServices.AccountManagement
             Dim path As String = found(0).Path
             Return Entry(path.Substring(path.IndexOf("/"c, path.IndexOf("//") + 2) + 1))
         End Function
+
+        ''' <summary>Nothing to release: each entry binds on its own.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     ''' <summary>
@@ -91,6 +96,7 @@ Namespace System.DirectoryServices.AccountManagement
     ''' the account name) in the context's container the first time.
     ''' </summary>
     Public MustInherit Class Principal
+        Implements IDisposable
         Protected ReadOnly Context As PrincipalContext
         Private ReadOnly _objectClass As String
         Private _entry As DirectoryEntry
@@ -197,6 +203,11 @@ Namespace System.DirectoryServices.AccountManagement
             Next
             Return s.ToString()
         End Function
+
+        ''' <summary>Releases the entry and its directory connection.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+            If _entry IsNot Nothing Then _entry.Dispose()
+        End Sub
     End Class
 
     ''' <summary>
