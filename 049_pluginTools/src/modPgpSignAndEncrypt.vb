@@ -205,7 +205,9 @@ Module modPgpSignAndEncrypt
                 ByVal privateKeyPath As String,
                 ByVal passPhrase As String)
             Try
-                ' Every failure that reaches this constructor's Catch is logged and rethrown.
+                ' Every failure that reaches this constructor's Catch is logged and rethrown. ReadPublicKey
+                ' and ReadSecretKey log their own failures and return Nothing: a missing secret key then
+                ' fails in ReadPrivateKey, but PublicKey stays Nothing and only fails later, when it is used.
                 If Not File.Exists(publicKeyPath) Then _
                     Throw New ArgumentException("Public key file not found", "publicKeyPath")
 
