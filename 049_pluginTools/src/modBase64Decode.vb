@@ -10,38 +10,31 @@ Module modBase64Decode
     Friend Sub RunBase64Decode(Data() As String, orgData() As String)
 
         Try
-            ' Any exception in the file branch is logged here and ends the command, so Data(1)
-            ' is not decoded as Base64 text instead.
-            Try
-                ' An empty encoding name becomes "Default" before it is logged or resolved.
-                If Data(5) = "" Then
-                    Data(5) = "Default"
-                End If
-                ' Only an existing file takes this branch and returns; otherwise Data(1) itself is
-                ' treated as the Base64 text.
-                If FileExists(Data(1)) = True Then
-                    LogMessage("-- Decoding Base64 data from file [" & Data(1) & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
-                    ' With Data(3) "0" an existing target aborts the command; any other value
-                    ' deletes it first.
-                    If FileExists(Data(2)) = True Then
-                        ' Existing file!
-                        If Data(3) = "0" Then
-                            ' Avbryt!
-                            LogMessage(">>> ERROR: File [" & Data(2) & "] exists & OVERWRITE=OFF, aborted!", LogMessageEnum.eError, True)
-                            Return
-                        Else
-                            File.Delete(Data(2))
-                        End If
+            ' An empty encoding name becomes "Default" before it is logged or resolved.
+            If Data(5) = "" Then
+                Data(5) = "Default"
+            End If
+            ' Only an existing file takes this branch and returns; otherwise Data(1) itself is
+            ' treated as the Base64 text.
+            If FileExists(Data(1)) = True Then
+                LogMessage("-- Decoding Base64 data from file [" & Data(1) & "] ...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                ' With Data(3) "0" an existing target aborts the command; any other value
+                ' deletes it first.
+                If FileExists(Data(2)) = True Then
+                    ' Existing file!
+                    If Data(3) = "0" Then
+                        ' Avbryt!
+                        LogMessage(">>> ERROR: File [" & Data(2) & "] exists & OVERWRITE=OFF, aborted!", LogMessageEnum.eError, True)
+                        Return
+                    Else
+                        File.Delete(Data(2))
                     End If
-                    If Base64DecodeFile(Data(1), Data(2), Data) = True Then
-                        LogMessage("-- Done!", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
-                    End If
-                    Exit Sub
                 End If
-            Catch ex As Exception
-                LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
-                Return
-            End Try
+                If Base64DecodeFile(Data(1), Data(2), Data) = True Then
+                    LogMessage("-- Done!", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                End If
+                Exit Sub
+            End If
             ' With Data(3) "0" an existing target aborts the command; otherwise FileMode.Create replaces it.
             If FileExists(Data(2)) = True AndAlso Data(3) = "0" Then
                 LogMessage(">>> ERROR: File [" & Data(2) & "] exists & OVERWRITE=OFF, aborted!", LogMessageEnum.eError, True)
