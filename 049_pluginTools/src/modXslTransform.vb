@@ -97,8 +97,6 @@ Module modXslTransform
          ' declaration or no encoding in it, xws.Encoding keeps its default.
          If myDoc.Declaration IsNot Nothing AndAlso Not myDoc.Declaration.Encoding Is Nothing Then
            xws.Encoding = GetEncoding(myDoc.Declaration.Encoding, "")
-           ' Data(5) is overwritten with the detected encoding.
-           Data(5) = myDoc.Declaration.Encoding
            LogMessage(" • output encoding, autodetect: " & myDoc.Declaration.Encoding, LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
          Else
            LogMessage(" • WARNING: can't detect encoding from inputfile!", LogMessageEnum.eWarning, gSettingsRuntime.Rows(0).Item("AutoLog"))
