@@ -94,7 +94,7 @@ Module modXMLupdate
                             ' are added back when the file is written, because OuterXml of the
                             ' root omits the declaration.
                             xmlDectag = reader.Value
-                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = WithEncoding(xmlDectag, encoding)
                     End Select
                 Loop
                 reader.Close()
@@ -203,7 +203,7 @@ Module modXMLupdate
                                 encoding = GetEncoding(Data(5), "")
                             End If
                             xmlDectag = reader.Value
-                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = WithEncoding(xmlDectag, encoding)
                     End Select
                 Loop
                 reader.Close()
@@ -410,7 +410,7 @@ Module modXMLupdate
                                 encoding = GetEncoding(Data(5), "")
                             End If
                             xmlDectag = reader.Value
-                            If Data(5) <> "AUTODETECT" Then xmlDectag = Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
+                            If Data(5) <> "AUTODETECT" Then xmlDectag = WithEncoding(xmlDectag, encoding)
                     End Select
                 Loop
                 reader.Close()
@@ -457,6 +457,14 @@ Module modXMLupdate
             nav = Nothing
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The declaration's encoding attribute is rewritten to name the given encoding. A declaration
+    ''' without one is returned unchanged; no attribute is added.
+    ''' </summary>
+    Private Function WithEncoding(xmlDectag As String, encoding As System.Text.Encoding) As String
+        Return Regex.Replace(xmlDectag, "encoding\s*=\s*[""'][^""']*[""']", "encoding=""" & encoding.WebName & """")
+    End Function
     ''' <summary>
     ''' One condition; entries sharing an ID must all match together.
     ''' </summary>
