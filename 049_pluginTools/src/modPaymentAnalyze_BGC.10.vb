@@ -244,12 +244,12 @@ Partial Module modPaymentAnalyze_BGC
                             myTK0.SendersBankgiroNumber = myLine.Substring(1, 8)
                             If myLine.Substring(9, 6).Trim <> "" Then myTK0.SendersCreationDate = DateTime.ParseExact(myLine.Substring(9, 6), "yyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
                             myTK0.SendersName = myLine.Substring(15, 22)
-                            If myTK0.SendersName.Trim <> "" AndAlso Not myPayees.Contains(myTK0.SendersName.Trim) Then myPayees.Add(myTK0.SendersName.Trim, myTK0.SendersName.Trim)
                             myTK0.SendersAddress = myLine.Substring(37, 35)
                             If myLine.Substring(72, 6).Trim <> "" Then myTK0.PaymentDate = DateTime.ParseExact(myLine.Substring(72, 6), "yyMMdd", CultureInfo.InvariantCulture.DateTimeFormat)
                             myTK0.LayoutCode = myLine.Substring(78, 1)
 
                             myTK0.Adjust()
+                            If myTK0.SendersName <> "" AndAlso Not myPayees.Contains(myTK0.SendersName) Then myPayees.Add(myTK0.SendersName, myTK0.SendersName)
 
                             gBGC.Add(myTK0)
                             ' The payment date is copied after Adjust, so it carries whatever
@@ -261,11 +261,11 @@ Partial Module modPaymentAnalyze_BGC
 
                             myTK2.PayeeOrSupplierNumber = myLine.Substring(1, 7)
                             myTK2.PayeeName1 = myLine.Substring(8, 30)
-                            If myTK2.PayeeName1.Trim <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName1.Trim) Then myPayees.Add(myTK2.PayeeName1.Trim, myTK2.PayeeName1.Trim)
                             myTK2.PayeeName2 = myLine.Substring(38, 35)
-                            If myTK2.PayeeName2.Trim <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName2.Trim) Then myPayees.Add(myTK2.PayeeName2.Trim, myTK2.PayeeName2.Trim)
 
                             myTK2.Adjust()
+                            If myTK2.PayeeName1 <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName1) Then myPayees.Add(myTK2.PayeeName1, myTK2.PayeeName1)
+                            If myTK2.PayeeName2 <> "" AndAlso Not myPayees.Contains(myTK2.PayeeName2) Then myPayees.Add(myTK2.PayeeName2, myTK2.PayeeName2)
 
                             gBGC.Add(myTK2)
 
