@@ -12,7 +12,7 @@ Public Class FinancialTests
         Dim sie As String = Path.Combine(dir, "books.se")
         File.WriteAllLines(sie, {"#FLAGGA 0", "#FNR ""F1""", "#ORGNR 556000-0000", "#FNAMN ""Test AB""", "#KONTO 1930 ""Bank""", "#KONTO 3010 ""Sales""",
                                  "#KTYP 1930 T", "#DIM 1 ""Cost centre""", "#VER A 1 20260301 ""Invoice 1"" 20260302 AN", "{",
-                                 "   #TRANS 1930 {} 1250.00", "   #TRANS 3010 {1 ""10""} -1250.00", "}"})
+                                 "   #TRANS 1930 {} 1250.00", "   #BTRANS 1930 {} 1000.00", "   #RTRANS 3010 {} -1250.00", "   #TRANS 3010 {1 ""10""} -1250.00", "}"})
         Using plugin As pluginTools.comClass = NewPlugin("SIE-import")
             Dim args As String() = Data(sie, "Type-4", "1", "<sie>", "0", "", "1", "SIE", ";")
             pluginTools.modSIEimport.RunSIEimport(args, args)
@@ -22,6 +22,7 @@ Public Class FinancialTests
             Assert.Equal("F1;556000-0000;Test AB;1930;Bank;T;A;1;20260301;Invoice 1;20260302;AN;;1250.00;20260301;;;", lines(1))
             Assert.Equal("F1;556000-0000;Test AB;3010;Sales;;A;1;20260301;Invoice 1;20260302;AN;10;-1250.00;20260301;;;", lines(2))
             Assert.Equal(2, plugin.RecordData.Rows.Count)
+            Assert.Equal({"1250.00", "-1250.00"}, plugin.RecordData.Rows.Cast(Of DataRow)().Select(Function(r) r("AMOUNT").ToString()).ToArray())
             Assert.Equal("SIE", plugin.SettingsRuntime.Rows(0)("RecordDataName"))
             ' a missing file is an error
             pluginTools.modSIEimport.RunSIEimport(Data(Path.Combine(dir, "none.se"), "Type-4", "1", "<x>", "0", "", "0", "", ";"), args)
