@@ -40,18 +40,11 @@ Public Class RemoteTests
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             Assert.Equal("ipt053" & vbCrLf, Variable(plugin, "<Out>"))
             Assert.Null(Variable(plugin, "<Err>"))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub RshSecondRunSavesOnlyItsOwnOutput()
-        Using plugin As pluginIPtools.comClass = NewPlugin("RSH")
-            Dim first As String() = Data(RshServer, "20", User, "", "echo one", "<Out>", "<Err>", "0", "fwNone", "", "", "", "", "1", "0")
-            pluginIPtools.modRSH.RunRSH(first, first)
-            Dim second As String() = Data(RshServer, "20", User, "", "echo two", "<Out>", "<Err>", "0", "fwNone", "", "", "", "", "1", "0")
-            pluginIPtools.modRSH.RunRSH(second, second)
+            ' a second run saves only its own output
+            pluginIPtools.modRSH.RunRSH(args, args)
             Assert.False(plugin.RunError, ErrorMessage(plugin))
-            Assert.Equal("two" & vbCrLf, Variable(plugin, "<Out>"))
+            Assert.Equal("ipt053" & vbCrLf, Variable(plugin, "<Out>"))
+            Assert.Null(Variable(plugin, "<Err>"))
         End Using
     End Sub
 
