@@ -67,7 +67,8 @@ Public Class PageDomain
         Dim tree As New ComponentArt.Web.UI.TreeView
         SetField(page, "treeview1", tree)
         SetField(page, "lblMessage", New UI.WebControls.Label)
-        SetField(page, "PanelUpload", New UI.WebControls.Panel)
+        Dim upload As New UI.WebControls.Panel
+        SetField(page, "PanelUpload", upload)
         SetField(page, "ibDownload", New UI.WebControls.ImageButton)
         SetField(page, "UpdatePanelUpload", New UI.UpdatePanel With {.UpdateMode = UI.UpdatePanelUpdateMode.Conditional})
         Invoke(page, "PopulateTreeView", New DirectoryInfo(folder), Nothing)
@@ -75,7 +76,7 @@ Public Class PageDomain
         For Each node As ComponentArt.Web.UI.TreeViewNode In tree.Nodes
             If node.Target <> "SubDir" Then Continue For
             Invoke(page, "treeview1_NodeSelected", tree, New ComponentArt.Web.UI.TreeViewNodeEventArgs(node))
-            If CType(page.GetType().GetProperty("PanelUpload", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), UI.WebControls.Panel).Visible Then out.Add(node.Text)
+            If upload.Visible Then out.Add(node.Text)
         Next
         Return out.ToArray()
     End Function
