@@ -133,7 +133,7 @@ Public Class comClass
                     gDBlog.dbUseLogonIdentity = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13)
                 End If
             Catch ex As Exception
-                'ignore exceptions, means DBlogconfig could not be found because not set by the core at all (upgrade)
+                'a missing DBlogConfig column (not set by an older core, upgrade) is not logged; any other failure is
                 If gSettingsDB.Columns.Contains("DBlogConfig") Then LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
         End Set

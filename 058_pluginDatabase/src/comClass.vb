@@ -83,7 +83,7 @@ Public Class comClass
                     gDBlog.dbUID = Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(12)
                     gDBlog.dbUseLogonIdentity = CBool(Split(gSettingsDB.Rows(0).Item("DBlogConfig").ToString, MASTER_SEP_5, -1, CompareMethod.Text)(13))
                 End If
-            Catch ex As Exception 'could be during upgrade
+            Catch ex As Exception 'a missing DBlogConfig column (not set by an older core, upgrade) is not logged; any other failure is
                 If gSettingsDB.Columns.Contains("DBlogConfig") Then LogEvent(">>> ERROR in SettingsDB: " & ex.Message, EventLogEntryType.Error)
             End Try
 
