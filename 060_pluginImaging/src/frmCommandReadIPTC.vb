@@ -12,9 +12,6 @@ Partial Friend Class frmCommandReadIPTC
     Private Sub LoadVariables()
         Try
 
-            ' This also clears and rebuilds the tag list, so tags imported from a file are lost
-            ' whenever the variables are reloaded.
-            ResetTags()
             cmbVarName.Items.Clear()
 
             If Not gVariables Is Nothing Then
@@ -68,6 +65,7 @@ Partial Friend Class frmCommandReadIPTC
         Next
 
 
+        ResetTags()
         LoadVariables()
 
         'preset form values using available data
