@@ -336,6 +336,10 @@ Friend Class frmCommandSimpleImageConvert
 			' The license key is registered before any image is loaded.
 			Dim oLicenseManager As New GdPicture14.LicenseManager() : oLicenseManager.RegisterKEY(ReadSerial("GdPictureSDK_PDF"))
 			Dim gdPictureImage = oGdPictureImaging.CreateGdPictureImageFromFile(strFilename)
+			If oGdPictureImaging.GetStat() <> GdPictureStatus.OK Then
+				MessageBox.Show("Unable to load image: " & oGdPictureImaging.GetStat().ToString(), "Get Dimensions", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+				Return
+			End If
 
 			Dim intWidth = oGdPictureImaging.GetWidth(gdPictureImage)
 			Dim intHeight = oGdPictureImaging.GetHeight(gdPictureImage)
