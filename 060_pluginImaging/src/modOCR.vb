@@ -15,7 +15,8 @@ Module modOCR
     Friend Sub RunOCR(Data() As String, orgData() As String)
         Dim oGdP As New GdPictureImaging
         ' The ".jpg" suffix sets the format used by SaveAsJPEG below.
-        Dim TMPfile As String = Path.GetTempFileName & ".jpg"
+        Dim TMPbase As String = Path.GetTempFileName
+        Dim TMPfile As String = TMPbase & ".jpg"
         Try
             LogMessage($"--- Extracting text from [{Data(1)}] using OCR (language={Data(2)})...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
 
@@ -74,6 +75,7 @@ Module modOCR
             ' The temp file is removed on every path, including the early exit after a failed
             ' save.
             If FileExists(TMPfile) Then File.Delete(TMPfile)
+            If FileExists(TMPbase) Then File.Delete(TMPbase)
             oGdP.Dispose()
         End Try
     End Sub
