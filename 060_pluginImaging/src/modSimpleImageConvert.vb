@@ -99,10 +99,10 @@ Module modSimpleImageConvert
                                 If gdPicture_1.GetPageCount > 1 Then
                                     ' A multi-page source gets one numbered file per page.
                                     ' "out.png" with 3 pages gives "out_1.png" to "out_3.png".
-                                    Convert(myImage, Data, IO.Path.GetDirectoryName(Data(2)) & "\" & IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & i.ToString & IO.Path.GetExtension(Data(2)))
+                                    Convert(myImage, Data, IO.Path.Combine(IO.Path.GetDirectoryName(Data(2)), IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & i.ToString & IO.Path.GetExtension(Data(2))))
                                 Else
                                     ' A one-page document keeps the plain output name.
-                                    Convert(myImage, Data, IO.Path.GetDirectoryName(Data(2)) & "\" & IO.Path.GetFileNameWithoutExtension(Data(2)) & IO.Path.GetExtension(Data(2)))
+                                    Convert(myImage, Data, IO.Path.Combine(IO.Path.GetDirectoryName(Data(2)), IO.Path.GetFileNameWithoutExtension(Data(2)) & IO.Path.GetExtension(Data(2))))
                                 End If
 
                                 'next page
@@ -117,7 +117,7 @@ Module modSimpleImageConvert
                     LogMessage(" • using Ghostscript (" & vi.Version.ToString & ", " & vi.LicenseType.ToString & ")", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
 
                     'initiate rasterizer
-                    Dim rasterizer As New GhostscriptRasterizer()
+                    Using rasterizer As New GhostscriptRasterizer()
                     ' Same "file:N" page syntax as the GdPicture branch.
                     If Regex.IsMatch(Data(1), ".+:[0-9]+$") Then
                         Dim myPage As Integer = Integer.Parse(Regex.Replace(Data(1), ".+:([0-9]+)$", "$1"))
@@ -129,6 +129,7 @@ Module modSimpleImageConvert
                         ' the rendered pixels reach Convert unchanged.
                         Dim img As System.Drawing.Image = rasterizer.GetPage(myResolution, myResolution, myPage)
                         img.Save(tempFileName, System.Drawing.Imaging.ImageFormat.Png)
+                        img.Dispose()
                         myImage = gdpTools.CreateGdPictureImageFromFile(tempFileName)
 
                         'process image
@@ -146,18 +147,20 @@ Module modSimpleImageConvert
                             'save image
                             If FileExists(tempFileName) Then System.IO.File.Delete(tempFileName)
                             img.Save(tempFileName, System.Drawing.Imaging.ImageFormat.Png)
+                            img.Dispose()
 
                             'open image
                             myImage = gdpTools.CreateGdPictureImageFromFile(tempFileName)
 
                             'process image
                             If rasterizer.PageCount > 1 Then
-                                Convert(myImage, Data, IO.Path.GetDirectoryName(Data(2)) & "\" & IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & i.ToString & IO.Path.GetExtension(Data(2)))
+                                Convert(myImage, Data, IO.Path.Combine(IO.Path.GetDirectoryName(Data(2)), IO.Path.GetFileNameWithoutExtension(Data(2)) & "_" & i.ToString & IO.Path.GetExtension(Data(2))))
                             Else
-                                Convert(myImage, Data, IO.Path.GetDirectoryName(Data(2)) & "\" & IO.Path.GetFileNameWithoutExtension(Data(2)) & IO.Path.GetExtension(Data(2)))
+                                Convert(myImage, Data, IO.Path.Combine(IO.Path.GetDirectoryName(Data(2)), IO.Path.GetFileNameWithoutExtension(Data(2)) & IO.Path.GetExtension(Data(2))))
                             End If
                         Next
                     End If
+                    End Using
                 End If
             Else
                 'open image
@@ -177,6 +180,7 @@ Module modSimpleImageConvert
             GdPictureDocumentUtilities.ReleaseAllGdPictureImages()
 
             gdpTools.Dispose()
+            gdpTools = New GdPictureImaging
         End Try
     End Sub
 
@@ -331,7 +335,7 @@ Module modSimpleImageConvert
 
                 'thumbnail
                 Dim myThumbnail As Integer = .GetAttachedThumbnail(myImage)
-                .SaveAsJPEG(myThumbnail, "c:\thumb.jpg")
+                .ReleaseGdPictureImage(myThumbnail)
 
                 'check for auto-rotate
                 If Data(22) = "1" Then
