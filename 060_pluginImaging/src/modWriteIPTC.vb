@@ -9,6 +9,7 @@ Module modWriteIPTC
   ''' </summary>
   Friend Sub RunWriteIPTC(ByVal Data() As String, ByVal orgData() As String)
     Dim oGdApp As New GdPictureImaging
+    Dim sTempFile As String = ""
 
     Try
       If Data(4) = "1" Then
@@ -33,7 +34,6 @@ Module modWriteIPTC
 
       Dim lTagFound As Boolean = False
 
-      Dim sTempFile As String = ""
       Dim sOutputFormat As String = ""
       If Data(4) = "1" Then
         ' For in-place updates the image is saved to a temp file first and copied over the source
@@ -73,20 +73,23 @@ Module modWriteIPTC
       If lTagFound = True Then
         LogMessage(" • quality=" & Data(6), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
         ' Only these extensions are saved.
+        Dim lSaved As Boolean = False
         Select Case sOutputFormat.ToUpper
           Case ".JPG", ".JPEG"
-            If oGdApp.SaveAsJPEG(imageID, sTempFile, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True)
+            If oGdApp.SaveAsJPEG(imageID, sTempFile, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
           Case ".TIF", ".TIFF"
-            If oGdApp.SaveAsTIFF(imageID, sTempFile, TiffCompression.TiffCompressionAUTO, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True)
+            If oGdApp.SaveAsTIFF(imageID, sTempFile, TiffCompression.TiffCompressionAUTO, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
+          Case Else
+            LogMessage(">>> ERROR unsupported output format [" & sOutputFormat & "]", LogMessageEnum.eError, True)
         End Select
 
         oGdApp.ReleaseGdPictureImage(imageID)
 
-        If Data(4) = "1" Then
+        If lSaved AndAlso Data(4) = "1" Then
           _FileCopy(sTempFile, Data(1), True)
           System.IO.File.Delete(sTempFile)
           LogMessage(" • updated sourcefile", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
-        Else
+        ElseIf lSaved Then
           LogMessage(" • output saved to [" & Data(5) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
         End If
       End If
@@ -99,6 +102,7 @@ Module modWriteIPTC
       ' This runs even after an exception, so no image handles are left open.
       GdPictureDocumentUtilities.ReleaseAllGdPictureImages()
       oGdApp.Dispose()
+      If sTempFile <> "" AndAlso Data(4) = "1" AndAlso File.Exists(sTempFile) Then File.Delete(sTempFile)
     End Try
   End Sub
 
