@@ -94,6 +94,12 @@ Friend Class CertificateListForm
     Private Sub BuildTree()
         Cursor.Current = Cursors.WaitCursor
         Me.treeView.BeginUpdate()
+        For Each root As TreeNode In Me.treeView.Nodes
+            For Each child As TreeNode In root.Nodes
+                Dim oldStore As X509Store = TryCast(child.Tag, X509Store)
+                If oldStore IsNot Nothing Then oldStore.Close()
+            Next
+        Next
         Me.treeView.Nodes.Clear()
         AddLocation(StoreLocation.CurrentUser)
         AddLocation(StoreLocation.LocalMachine)
@@ -165,6 +171,8 @@ Friend Class CertificateListForm
                 ' The Tag holds the opened X509Store. AfterSelect and Refresh tell store nodes
                 ' from location nodes by this type, because location nodes hold a StoreLocation.
                 myParent.LastNode.Tag = Me._Store
+            Else
+                Me._Store.Close()
             End If
         Catch
         End Try
@@ -175,7 +183,11 @@ Friend Class CertificateListForm
         For i As Integer = node.Nodes.Count - 1 To 0 Step -1
             ' Keeps only the personal store node. The location itself is removed if nothing is
             ' left.
-            If node.Nodes(i).Text <> StoreName.My.ToString Then node.Nodes(i).Remove()
+            If node.Nodes(i).Text <> StoreName.My.ToString Then
+                Dim oldStore As X509Store = TryCast(node.Nodes(i).Tag, X509Store)
+                If oldStore IsNot Nothing Then oldStore.Close()
+                node.Nodes(i).Remove()
+            End If
         Next
 
         If node.Nodes.Count = 0 Then
