@@ -332,11 +332,10 @@ Partial Friend Class frmCommandFTP
     ''' </summary>
     Private Sub cmdBrowseDestination_Click(sender As Object, e As EventArgs) Handles cmdBrowseDestination.Click
         With FolderBrowserDialog
-            ' In .NET Framework, Path.GetDirectoryName throws ArgumentException on invalid path
-            ' characters such as "<", so text containing it is not passed in. For a folder it
-            ' returns the parent: "C:\Data\In" gives "C:\Data".
+            ' Text containing an invalid path character such as "<" is not passed in. The
+            ' configured folder itself is preselected: "C:\Data\In" stays "C:\Data\In".
             If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = IO.Path.GetDirectoryName(txtDestinationFolder.Text)
+                .SelectedPath = txtDestinationFolder.Text
             Else
                 .SelectedPath = ""
             End If
