@@ -35,8 +35,9 @@ Partial Friend Class frmCommandFTP
     ''' </summary>
     Private Sub gridCommands_RowsAdded(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsAddedEventArgs) Handles gridCommands.RowsAdded
         Try
-            Dim cboCommand As DataGridViewComboBoxCell = gridCommands.Rows(e.RowIndex).Cells(0)
-            Dim cboCondition As DataGridViewComboBoxCell = gridCommands.Rows(e.RowIndex).Cells(2)
+            For RowIndex As Integer = e.RowIndex To e.RowIndex + e.RowCount - 1
+            Dim cboCommand As DataGridViewComboBoxCell = gridCommands.Rows(RowIndex).Cells(0)
+            Dim cboCondition As DataGridViewComboBoxCell = gridCommands.Rows(RowIndex).Cells(2)
 
             ' Split on single spaces, so no command name may contain a space.
             Dim Commands As String() = "ABOR ACCT ADATRFC ALLO APPE AUTHRFC CCCRFC CDUP CONFRFC CWD DELE ENCRFC EPRTRFC EPSVRFC FEATRFC HELP LANGRFC LIST LPRTRFC LPSVRFC MDTMRFC MICRFC MKD MLSDRFC MLSTRFC MODE NLST NOOP OPTSRFC PASS PASV PBSZRFC PORT PROTRFC PWD REIN REST RETR RMD RNFR RNTO SITE SIZERFC SMNT STAT STOR STOU STRU SYST TYPE USER XCUP XMKD XPWD XRCP XRMD XRSQ XSEM XSEN".Split(" ")
@@ -58,6 +59,7 @@ Partial Friend Class frmCommandFTP
                     cboCondition.Items.Add("<" & Variable.varName & ">")
                 Next
             End If
+            Next
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Rows Added", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
@@ -76,7 +78,7 @@ Partial Friend Class frmCommandFTP
 
     Private Sub cmdBrowseQuickDestination_Click(sender As Object, e As EventArgs) Handles cmdBrowseQuickDestination.Click
         With SaveFileDialog1
-            .Filter = "All files (*.*);*.*"
+            .Filter = "All files (*.*)|*.*"
             .OverwritePrompt = True
             ' Cancel leaves the current path unchanged. Only the path is stored, and nothing is
             ' written to the file here.
