@@ -716,7 +716,11 @@ Module modFTPcommon
                                 LogMessage(" • uploaded [" & strToPut & "]" & resSpeed, LogMessageEnum.eNormal, CType(gSettingsRuntime.Rows(0)("AutoLog"), Boolean))
                             End If
                         End If
+                    Else
+                        GoTo 6
                     End If
+                Else
+                    GoTo 6
                 End If
             Else
                 GoTo 6
@@ -1119,6 +1123,8 @@ Module modFTPcommon
                                 LogMessage(" • there are " & intNotStable.ToString & " files not stable", LogMessageEnum.eNormal, CType(gSettingsRuntime.Rows(0)("AutoLog"), Boolean))
                             End If
                         End If
+                    Else
+                        GoTo 2
                     End If
                 End If
             Else
@@ -1147,8 +1153,8 @@ Module modFTPcommon
             lStableList = New Collection
         End Try
 2:
-        ' Label 2 is reached only when the connection failed or an exception was caught. It
-        ' returns False, so RetryFTPdownload makes another attempt.
+        ' Label 2 is reached when the connection failed, the root path could not be entered or
+        ' an exception was caught. It returns False, so RetryFTPdownload makes another attempt.
         Try
             dartFTP.Timeout = 1000
             dartFTP.Close()
@@ -1508,14 +1514,14 @@ Module modFTPcommon
         Try
             If Not entry = "" Then dartFTP.SetDirectory(entry)
         Catch
-            Return False
+            Return True
         End Try
         Try
             If lCurrentDirectory <> "" Then dartFTP.SetDirectory(lCurrentDirectory)
         Catch ex As Exception
             If ex.Message.Trim <> "" Then LogMessage(">>> ERROR in DoCheckLink: " & ex.Message, GlobalError, True)
         End Try
-        Return True
+        Return entry = ""
     End Function
 
     Private Sub InvalidList(ByVal ln As String)
