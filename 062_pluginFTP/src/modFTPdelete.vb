@@ -154,12 +154,12 @@ ErrorHandler:
 
                                     If DoCheckLink(myEntry.Destination) Then
                                         FI.isDirectory = False
-                                        FI.isLink = True
-                                        FI.isFolderLink = False
-                                    Else
-                                        FI.isDirectory = False
                                         FI.isLink = False
                                         FI.isFolderLink = True
+                                    Else
+                                        FI.isDirectory = False
+                                        FI.isLink = True
+                                        FI.isFolderLink = False
                                     End If
                                     lFileList.Add(FI)
 
@@ -239,6 +239,7 @@ ErrorHandler:
         Catch ex As Exception
 
             LogMessage(ex.Message, LogMessageEnum.eError, True)
+            Throw
 
         End Try
 
@@ -325,7 +326,7 @@ ErrorHandler:
 
                     If dartFTP.Features.Utf8Encoding Then
                         If doQuitUTF8 Then
-                            dartFTP.Send("OPTS UTF8 ON")
+                            dartFTP.Encoding = System.Text.Encoding.Default
                         End If
                     End If
 
