@@ -269,9 +269,9 @@ Module modS3list
 
         Try
 
-            ' The prefix always ends in "/", so an empty prefix becomes "/". The direct-children
-            ' test below compares folders against this value.
-            If Regex.IsMatch(Data(5), ".*/$") = False Then Data(5) &= "/"
+            ' A non-empty prefix always ends in "/", and an empty prefix stays empty. The
+            ' direct-children test below compares folders against this value.
+            If Data(5) <> "" AndAlso Regex.IsMatch(Data(5), ".*/$") = False Then Data(5) &= "/"
             ' Empty means "0". Any value other than "0" or "1" matches neither side of the filter
             ' and yields an empty list.
             If Data(8) = "" Then Data(8) = "0"
