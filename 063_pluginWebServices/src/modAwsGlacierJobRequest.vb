@@ -68,7 +68,7 @@ Module modAwsGlacierJobRequest
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 
 			LogMessage(" • connecting...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
-			Dim myClient As New AmazonGlacierClient(Data(4), Data(5), myRegion)
+			Using myClient As New AmazonGlacierClient(Data(4), Data(5), myRegion)
 
 			Select Case Data(7)
 				Case "Request"
@@ -113,7 +113,7 @@ Module modAwsGlacierJobRequest
 
 					Dim myStart As DateTime = DateTime.Now
 					Using webStream As Stream = myClient.GetJobOutput(myRequest).Body
-						Using fileStream As Stream = File.OpenWrite(myOutputFile)
+						Using fileStream As Stream = File.Create(myOutputFile)
 							webStream.CopyTo(fileStream)
 						End Using
 					End Using
@@ -121,7 +121,7 @@ Module modAwsGlacierJobRequest
 					Dim myBytes As Long = 0
 					' The file size is taken in bits for the throughput figure. Inventory output
 					' is not measured.
-					If Data(10) <> "inventory" Then myBytes = (New System.IO.FileInfo(Data(9))).Length * 8
+					If Data(10) <> "inventory" Then myBytes = (New System.IO.FileInfo(myOutputFile)).Length * 8
 
 					If Data(9) <> "" Then
 						If myOutputFile <> Data(9) Then _
@@ -166,7 +166,7 @@ Module modAwsGlacierJobRequest
 								If Data(13) <> "" Then gSettingsRuntime.Rows(0)("RecordDataTableName") = Data(13)
 								gSettingsRuntime.Rows(0)("PostRecordData") = True
 							Else
-								If Data(6) = "" Then
+								If Data(13) = "" Then
 									LogMessage(" • created recordset [" & Data(12) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 								Else
 									LogMessage(" • created recordset [" & Data(12) & "#" & Data(13) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
@@ -206,6 +206,7 @@ Module modAwsGlacierJobRequest
 					End If
 
 			End Select
+			End Using
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
