@@ -27,13 +27,13 @@ Module modAwsGlacierUpload
 			' Get RegionEndpoint
 			Dim myRegion As Amazon.RegionEndpoint = Nothing
 			For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-				' A region is selected only by an exact match on the endpoint's ToString() text.
-				If region.ToString() = Data(3) Then myRegion = region : Exit For
+				' A region is selected by an exact match on the endpoint's ToString() text or its system name (e.g. us-east-1).
+				If region.ToString() = Data(3) OrElse region.SystemName = Data(3) Then myRegion = region : Exit For
 			Next
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 
 			LogMessage(" • connecting...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
-			Dim myManager As New ArchiveTransferManager(Data(4), Data(5), myRegion)
+			Using myManager As New ArchiveTransferManager(Data(4), Data(5), myRegion)
 
 			' The size is taken in bits because throughput is reported in bits per second.
 			Dim myBytes As Long = (New System.IO.FileInfo(Data(1))).Length * 8
@@ -82,6 +82,7 @@ Module modAwsGlacierUpload
 			LogMessage(" • ArchiveID saved to variable " & orgData(6), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+			End Using
 
 		Catch ex As Exception
 			LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
