@@ -49,8 +49,8 @@ Module modSharePointDownload
                     ' FileMode.Create overwrites an existing file. It is opened only after
                     ' OpenBinaryDirect returns, but a failure during the copy leaves a partial
                     ' file.
-                    Using fileStream As New FileStream(Data(2), FileMode.Create, FileAccess.ReadWrite)
-                        fileInfo.Stream.CopyTo(fileStream)
+                    Using responseStream As Stream = fileInfo.Stream, fileStream As New FileStream(Data(2), FileMode.Create, FileAccess.ReadWrite)
+                        responseStream.CopyTo(fileStream)
                     End Using
 
                     LogMessage(" • download operation completed", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
