@@ -330,7 +330,7 @@ Module modSharePointEdit
                 Catch ex As SoapException
                     LogMessage(">>> ERROR in " & gCommandName & ", Message: " & ex.Message,
                                LogMessageEnum.eError, True)
-                    If ex.Detail.InnerText <> "" Then
+                    If ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "" Then
                         LogMessage(">>> ERROR in " & gCommandName & ", Detail: " & ex.Detail.InnerText,
                                    LogMessageEnum.eError,
                                    True)
