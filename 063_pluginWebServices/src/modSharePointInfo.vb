@@ -164,7 +164,7 @@ Partial Friend Module modSharePointInfo
 
                     Catch ex As System.Web.Services.Protocols.SoapException
                         LogMessage(">>> ERROR in GetListsCollection, Message: " & ex.Message, LogMessageEnum.eError, True)
-                        If ex.Detail.InnerText <> "" Then LogMessage(">>> ERROR in GetListsCollection, Detail: " & ex.Detail.InnerText, LogMessageEnum.eError, True)
+                        If ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "" Then LogMessage(">>> ERROR in GetListsCollection, Detail: " & ex.Detail.InnerText, LogMessageEnum.eError, True)
                     End Try
 
                 End With
@@ -228,7 +228,7 @@ Partial Friend Module modSharePointInfo
 
                     Catch ex As System.Web.Services.Protocols.SoapException
                         LogMessage(">>> ERROR in GetViewsCollection, Message: " & ex.Message, LogMessageEnum.eError, True)
-                        If ex.Detail.InnerText IsNot Nothing Then LogMessage(">>> ERROR in GetViewsCollection, Detail: " & ex.Detail.InnerText, LogMessageEnum.eError, True)
+                        If ex.Detail IsNot Nothing Then LogMessage(">>> ERROR in GetViewsCollection, Detail: " & ex.Detail.InnerText, LogMessageEnum.eError, True)
                     End Try
 
                 End With
