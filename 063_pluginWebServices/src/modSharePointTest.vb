@@ -37,10 +37,10 @@ Module modSharePointTest
 
                             Case "ONLINE"
                                 .CookieContainer = GetAuthCookies(New System.Uri(Data(1)), Data(3), Data(4))
-                                ' When no sign-in cookies come back, the step ends here without
-                                ' storing a result or logging "-- Done".
+                                ' When no sign-in cookies come back, the site is treated as
+                                ' unreachable.
                                 If .CookieContainer Is Nothing Then
-                                    Exit Sub
+                                    Throw New System.InvalidOperationException("No sign-in cookies were returned.")
                                 End If
 
                             Case Else
