@@ -436,6 +436,8 @@ Module modSharePointUpload
                                 "<Field Name='" & strContentTypeColumn & "'>" & contentType & "</Field>" &
                                 "</Method>"
 
+            SharePointLists.UpdateListItems(listID, xmlBatch)
+
           Catch ex As SoapException
             LogMessage(">>> ERROR in UpdateContentType, ListID: [" & listID & "], ViewID: [" & viewID & "]", eError, True)
             LogMessage(">>> ERROR in UpdateContentType, Message: " & ex.Message, eError, True)
@@ -538,6 +540,8 @@ Module modSharePointUpload
             xmlLookup &= "</Method>"
 
             xmlBatch.InnerXml = xmlLookup
+
+            SharePointLists.UpdateListItems(listID, xmlBatch)
 
           Catch ex As SoapException
             LogMessage(">>> ERROR in UpdateLookup, Message: " & ex.Message, eError, True)
