@@ -270,7 +270,7 @@ Module modFTP
             lRootPath = Data(5)
             lSearchPattern = Data(6)
 
-            If Data(10) = "1" Then lTrace = True
+            lTrace = (Data(10) = "1")
             lTraceLogfile = Data(11)
             If Data(14) <> "" Then lIgnoreName = CBool(Data(14))
 
@@ -541,6 +541,7 @@ Module modFTP
                             lSession.Security.Certificates.Add(lCerts)
                         End If
                     Next
+                    lStore.Close()
                 End If
             End With
             Try
@@ -738,7 +739,7 @@ Module modFTP
                 dartFTP.SetDirectory(entry)
             End If
         Catch ex As Exception
-            Return False
+            Return True
         End Try
         Try
             If lCurrentDirectory <> "" Then
@@ -749,7 +750,7 @@ Module modFTP
                 LogMessage(">>> [Trigger " + gTriggerName + "][DoCheckLick] ERROR: " & ex.Message, LogMessageEnum.eError, True)
             End If
         End Try
-        Return True
+        Return entry = ""
     End Function
     Private Sub InvalidList(ByVal ln As String)
         Try
@@ -1049,7 +1050,7 @@ Module modFTP
                     End If
                     myFileInfo.Directory = currentDir
                     If currentDir <> lRootPath AndAlso currentDir.Contains(lRootPath) Then
-                        myFileInfo.Subdir = currentDir.Substring(lRootPath.Length, currentDir.Length - lRootPath.Length)
+                        myFileInfo.Subdir = currentDir.Substring(lRootPath.Length, currentDir.Length - lRootPath.Length).TrimStart("/"c, "\"c)
                     End If
                     If myFileInfo.isDirectory Or (Not myFileInfo.isDirectory And Regex.IsMatch(myFileInfo.FileName, lSearchPattern)) Then
                         myList.Add(myFileInfo, "K" & (myFileInfo.Directory + myFileInfo.FileName).GetHashCode.ToString)

@@ -70,7 +70,7 @@ Public Class FTPTests
             Dim row As DataRow = Assert.Single(Rows(trigger))
             Assert.Equal("order.xml", row("fldFilename"))
             Assert.Equal(root & "/in/order.xml", row("fldFullPath"))
-            Assert.Equal("\in", row("fldSubdir"))
+            Assert.Equal("in", row("fldSubdir"))
             Assert.Equal(8L, row("fldFilesize"))
             Assert.Equal(root, row("fldRootDirectory"))
             Assert.Equal("", ErrorMessage(trigger))
