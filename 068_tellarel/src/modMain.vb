@@ -11,6 +11,7 @@ Module modMain
     Private gThreads As New Collection
     Private gConfiguration As New clsConfiguration
     Private gLogfile As String = ""
+    Private gLogLock As New Object
 
 
     Friend bShutdown As Boolean = False
@@ -271,6 +272,7 @@ Module modMain
                 gPools(_poolIndex).varStopped = True
             Catch ex As Exception
                 LogThread(gPools(_poolIndex).varName, ">>> ERROR in InitPool [" & gPools(_poolIndex).varName & "] : " & ex.Message, LogMessageEnum.eError)
+                gPools(_poolIndex).varStopped = True
             Finally
                 ' Runs on both the normal and the error path, so queued messages are written
                 ' before the thread ends.
@@ -324,7 +326,7 @@ Module modMain
 
                 blnContinue = True
                 ' There is no time limit. The loop ends only when stop or daemonstop messages,
-                ' polled through CheckRegistry, clear every Active flag.
+                ' polled through CheckRegistry, or the periodic CheckDaemons clear every Active flag.
                 While blnContinue
                     blnContinue = False
                     For Each oWf As clsWorkflow In gPools(_poolIndex).varWorkflows
@@ -334,7 +336,12 @@ Module modMain
                         End If
                     Next
                     CheckRegistry()
+                    If _CheckDaemonsTimeout > 600 Then
+                        CheckDaemons()
+                        _CheckDaemonsTimeout = 0
+                    End If
                     System.Threading.Thread.Sleep(10)
+                    _CheckDaemonsTimeout += 1
                 End While
 
                 _stopping = False
@@ -689,18 +696,25 @@ Module modMain
         Private Function StartService(ByVal strServiceName As String) As Boolean
 
             Try
-                Dim sc As New System.ServiceProcess.ServiceController(strServiceName, ".")
-                If sc.Status <> ServiceProcess.ServiceControllerStatus.Running Then
-                    sc.Start()
-                    ' A fresh ServiceController is made on each check because one instance keeps
-                    ' its cached Status until Refresh. The wait has no timeout.
-                    Do While New System.ServiceProcess.ServiceController(strServiceName).Status <> ServiceProcess.ServiceControllerStatus.Running
-                        System.Threading.Thread.Sleep(50)
-                    Loop
-                    LogThread(gPools(_poolIndex).varName, "Service [" & strServiceName & "] STARTED", LogMessageEnum.eNormal)
-                End If
-                ' Returns False only when an exception occurs, for example when the service name
-                ' does not exist.
+                Using sc As New System.ServiceProcess.ServiceController(strServiceName, ".")
+                    If sc.Status <> ServiceProcess.ServiceControllerStatus.Running Then
+                        sc.Start()
+                        ' The ServiceController is refreshed on each check because it keeps its
+                        ' cached Status until Refresh. The wait ends when the service runs or stops.
+                        sc.Refresh()
+                        Do While sc.Status <> ServiceProcess.ServiceControllerStatus.Running AndAlso sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped
+                            System.Threading.Thread.Sleep(50)
+                            sc.Refresh()
+                        Loop
+                        If sc.Status <> ServiceProcess.ServiceControllerStatus.Running Then
+                            LogThread(gPools(_poolIndex).varName, ">>> ERROR in StartService: Service [" & strServiceName & "] STOPPED during start", LogMessageEnum.eError)
+                            Return False
+                        End If
+                        LogThread(gPools(_poolIndex).varName, "Service [" & strServiceName & "] STARTED", LogMessageEnum.eNormal)
+                    End If
+                End Using
+                ' Returns False when an exception occurs, for example when the service name
+                ' does not exist, or when the service stops during start.
                 Return True
             Catch ex As Exception
                 LogThread(gPools(_poolIndex).varName, ">>> ERROR in StartService:" & ex.Message, LogMessageEnum.eError)
@@ -712,14 +726,17 @@ Module modMain
         Private Function StopService(ByVal strServiceName As String) As Boolean
 
             Try
-                Dim sc As New System.ServiceProcess.ServiceController(strServiceName)
-                If sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped Then
-                    sc.Stop()
-                    Do While New System.ServiceProcess.ServiceController(strServiceName).Status <> ServiceProcess.ServiceControllerStatus.Stopped
-                        System.Threading.Thread.Sleep(50)
-                    Loop
-                    LogThread(gPools(_poolIndex).varName, "Service [" & strServiceName & "] STOPPED", LogMessageEnum.eNormal)
-                End If
+                Using sc As New System.ServiceProcess.ServiceController(strServiceName)
+                    If sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped Then
+                        sc.Stop()
+                        sc.Refresh()
+                        Do While sc.Status <> ServiceProcess.ServiceControllerStatus.Stopped
+                            System.Threading.Thread.Sleep(50)
+                            sc.Refresh()
+                        Loop
+                        LogThread(gPools(_poolIndex).varName, "Service [" & strServiceName & "] STOPPED", LogMessageEnum.eNormal)
+                    End If
+                End Using
                 Return True
             Catch ex As Exception
                 ' During shutdown, stop failures are not logged.
@@ -802,7 +819,7 @@ Module modMain
                     p.mainThread.Start()
 
                     ' wait for pool to be initialized
-                    Do Until gPools(lngPool).varRunning
+                    Do Until gPools(lngPool).varRunning OrElse Not p.mainThread.IsAlive
 
                         System.Threading.Thread.Sleep(10)
 
@@ -859,6 +876,7 @@ Module modMain
             If Not gLogfile = "" Then
                 Dim strState As String = ""
                 Dim strSection As String = "SYS"
+                SyncLock gLogLock
                 Using sw As New System.IO.StreamWriter(gLogfile, True, System.Text.Encoding.Default)
                     Select Case lType
                         Case modMain.LogMessageEnum.eNormal
@@ -876,6 +894,7 @@ Module modMain
                     "[" & strState & "]" &
                     "[" & strSection & "] " & txt)
                 End Using
+                End SyncLock
             End If
         Catch ex As Exception
         End Try
@@ -916,9 +935,10 @@ Module modMain
                     If strIn.StartsWith("[CONFIGURATION]") Then
                         ' read configuration section
                         Do Until sr.EndOfStream
+                            ' The header that ends this section is left unread, so the outer
+                            ' loop also sees the section that directly follows CONFIGURATION.
+                            If sr.Peek = AscW("[") Then Exit Do
                             strIn = sr.ReadLine
-                            ' The header that ends this section is consumed here, so the outer
-                            ' loop does not see the section that directly follows CONFIGURATION.
                             If strIn.StartsWith("[") Then Exit Do
                             ' The greedy "(.+)=" takes the key up to the last "=": "a=b=c" gives
                             ' key "a=b" and value "c". A line without "=" is left unchanged and
@@ -953,12 +973,12 @@ Module modMain
 
                                     Dim t As New clsPool
                                     t.varName = strTmp(0)
-                                    t.varDaemons = strTmp(1)
-                                    t.varClean = strTmp(2)
+                                    t.varDaemons = strTmp(1) & ""
+                                    If Not strTmp(2) = "" Then t.varClean = strTmp(2)
                                     If Not strTmp(7) = "" Then t.varAutoStart = strTmp(7)
                                     ' Removes one trailing colon: "1:2:" becomes "1:2".
-                                    If t.varDaemons.Substring(t.varDaemons.Length - 1, 1) = ":" Then t.varDaemons = t.varDaemons.Substring(0, t.varDaemons.Length - 1)
-                                    gPools.Add(t)
+                                    If t.varDaemons.EndsWith(":") Then t.varDaemons = t.varDaemons.Substring(0, t.varDaemons.Length - 1)
+                                    If Not t.varDaemons = "" Then gPools.Add(t)
 
                                 End If
                             Loop
@@ -988,17 +1008,19 @@ Module modMain
                                 ElseIf System.Text.RegularExpressions.Regex.IsMatch(strIn, "^Interval=.*") Then
                                     strInterval = System.Text.RegularExpressions.Regex.Replace(strIn, "^Interval=(.*)", "$1")
                                     strTmpRunOnce = "0"
-                                    ' RunOnce is searched for from the Interval line onward, even
-                                    ' past the end of the section. Without an Interval line,
-                                    ' RunOnce stays False.
+                                    ' RunOnce is searched for from the Interval line onward, up to
+                                    ' the Enabled line, which is then handled below. Without an
+                                    ' Interval line, RunOnce stays False.
                                     Do Until sr.EndOfStream
                                         strIn = sr.ReadLine
                                         If System.Text.RegularExpressions.Regex.IsMatch(strIn, "^RunOnce=.*") Then
                                             strTmpRunOnce = System.Text.RegularExpressions.Regex.Replace(strIn, "^RunOnce=(.*)", "$1")
                                             Exit Do
                                         End If
+                                        If System.Text.RegularExpressions.Regex.IsMatch(strIn, "^Enabled=.*") Then Exit Do
                                     Loop
-                                ElseIf System.Text.RegularExpressions.Regex.IsMatch(strIn, "^Enabled=.*") Then
+                                End If
+                                If System.Text.RegularExpressions.Regex.IsMatch(strIn, "^Enabled=.*") Then
                                     ' Only Enabled values 0, 1 and 2 register the workflow. Any
                                     ' other value drops it. ID and Interval must come before this
                                     ' line to be used.

@@ -48,6 +48,10 @@ Namespace Global.System.ServiceProcess
             End Get
         End Property
 
+        ''' <summary>Status is read anew each time, so there is no cached state to discard.</summary>
+        Public Sub Refresh()
+        End Sub
+
         ''' <summary>The start mode where Windows keeps it (here Mono's registry): the value Start under the service's key; Manual, ServiceInstaller's default, where none is kept.</summary>
         Public ReadOnly Property StartType As ServiceStartMode
             Get
