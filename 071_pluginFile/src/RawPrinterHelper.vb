@@ -73,9 +73,10 @@ Friend Class RawPrinterHelper
 
     ' Function called to send a file to a printer
     Public Shared Function SendFileToPrinter(ByVal szPrinterName As String, ByVal szFileName As String) As Boolean
+        Dim oStream As FileStream = Nothing
         Try
             ' Open the file
-            Dim oStream As New FileStream(szFileName, FileMode.Open)
+            oStream = New FileStream(szFileName, FileMode.Open, FileAccess.Read)
             Dim oReader As New BinaryReader(oStream)
 
             ' Read the contents of the file raw
@@ -102,6 +103,8 @@ Friend Class RawPrinterHelper
         Catch ex As Exception
             If ex.Message.Trim <> "" Then LogMessage(">>> ERROR in SendFileToPrinter: " & ex.Message, LogMessageEnum.eError, True)
             Return False
+        Finally
+            If oStream IsNot Nothing Then oStream.Close()
         End Try
     End Function 'SendFileToPrinter
 
