@@ -300,7 +300,7 @@ error_handler:
                 If gemboxFile.Worksheets.Item(intSheet).Visibility = SheetVisibility.Visible Or (Data(7) = "1" And gemboxFile.Worksheets.Item(intSheet).Visibility = SheetVisibility.Hidden) Then
                     ' The name match ignores case. An empty Data(6) puts no name filter on the
                     ' sheets.
-                    If Data(6) = "" Or (Data(6) <> "" And (";" & Data(6).ToUpper & ";").Contains(gemboxFile.Worksheets.Item(intSheet).Name.ToUpper)) Then
+                    If Data(6) = "" Or (Data(6) <> "" And (";" & Data(6).ToUpper & ";").Contains(";" & gemboxFile.Worksheets.Item(intSheet).Name.ToUpper & ";")) Then
                         If Not (intCounter >= intFrom And intCounter <= intTo) Then
                             gemboxFile.Worksheets.Remove(intSheet)
                         End If
