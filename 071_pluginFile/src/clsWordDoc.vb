@@ -72,13 +72,14 @@ Friend Class clsWordDoc
 
     ''' <summary>
     ''' Font is set on the selection before typing so the new text takes it; no paragraph mark is
-    ''' added. Errors are swallowed, so text can go missing silently.
+    ''' added. Errors are logged.
     ''' </summary>
     Public Sub AppendParagraph(ByVal sText As String, Optional ByVal iFont As cwdFonts = cwdFonts.USE_DEFAULT)
         Try
             myApp.Selection.Font.Name = sFonts(iFont)
             myApp.Selection.TypeText(sText)
         Catch ex As Exception
+            LogMessage(">>> ERROR in AppendParagraph: " + ex.Message, LogMessageEnum.eError, True)
         End Try
     End Sub
 
@@ -86,6 +87,7 @@ Friend Class clsWordDoc
         Try
             myApp.Selection.InsertBreak()
         Catch ex As Exception
+            LogMessage(">>> ERROR in InsertPageBreak: " + ex.Message, LogMessageEnum.eError, True)
         End Try
     End Sub
 
@@ -103,9 +105,9 @@ Friend Class clsWordDoc
         End Try
         If myDoc IsNot Nothing Then
             Try
-                ' Saves again under the current name; failures here and in Quit do not change the
-                ' return value.
-                myDoc.Save()
+                ' Saves again under the current name, if it has one; failures here and in Quit do
+                ' not change the return value.
+                If myDoc.Path <> "" Then myDoc.Save()
                 myDoc.Close(False, Missing.Value, Missing.Value)
             Catch exception2 As Exception
             Finally

@@ -120,6 +120,13 @@ Namespace Microsoft.Office.Interop.Word
 
         Public ReadOnly Property PageSetup As New PageSetup
 
+        ''' <summary>The folder of the saved file; "" while the document has never been saved.</summary>
+        Public ReadOnly Property Path As String
+            Get
+                Return If(_fileName = "", "", System.IO.Path.GetDirectoryName(System.IO.Path.GetFullPath(_fileName)))
+            End Get
+        End Property
+
         Public Sub Activate()
             _app.ActiveDocument = Me
         End Sub
