@@ -110,11 +110,13 @@ Module modAddAccessRule
 					fInfo.SetAccessControl(fSecurity)
 				End If
 			Else
+				Using myContext As New PrincipalContext(ContextType.Domain, myData(7), myData(8), myData(9))
+				Using myPrincipal As UserPrincipal = UserPrincipal.FindByIdentity(myContext, myData(2))
 				If blnIsFile Then
 					Dim fInfo As New FileInfo(myData(1))
 					Dim fSecurity As FileSecurity = fInfo.GetAccessControl()
 					fSecurity.AddAccessRule(
-						New FileSystemAccessRule(UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, myData(7), myData(8), myData(9)), myData(2)).Sid,
+						New FileSystemAccessRule(myPrincipal.Sid,
 										   [Enum].Parse(GetType(FileSystemRights), myData(3)),
 										   myInheritanceFlags,
 										   [Enum].Parse(GetType(PropagationFlags), myData(5)),
@@ -125,7 +127,7 @@ Module modAddAccessRule
 					Dim fInfo As New DirectoryInfo(myData(1))
 					Dim fSecurity As DirectorySecurity = fInfo.GetAccessControl()
 					fSecurity.AddAccessRule(
-						New FileSystemAccessRule(UserPrincipal.FindByIdentity(New PrincipalContext(ContextType.Domain, myData(7), myData(8), myData(9)), myData(2)).Sid,
+						New FileSystemAccessRule(myPrincipal.Sid,
 										   [Enum].Parse(GetType(FileSystemRights), myData(3)),
 										   myInheritanceFlags,
 										   [Enum].Parse(GetType(PropagationFlags), myData(5)),
@@ -133,6 +135,8 @@ Module modAddAccessRule
 
 					fInfo.SetAccessControl(fSecurity)
 				End If
+				End Using
+				End Using
 			End If
 
 		Catch ex As Exception
