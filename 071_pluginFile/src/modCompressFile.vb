@@ -74,7 +74,7 @@ Module modCompressFile
                     If FileExists(Data(2)) Then
                         FileInfo.FileName = Path.GetFileName(Data(2))
                         FileInfo.FilePath = ""
-                        FileInfo.FileFullPath = Path.GetDirectoryName(Data(2))
+                        FileInfo.FileFullPath = Path.GetDirectoryName(Path.GetFullPath(Data(2)))
                         ' GetDirectoryName keeps the slash of a drive root ("C:\"). It is stripped
                         ' here because a "\" is appended again when the path is rebuilt.
                         If FileInfo.FileFullPath.Substring(FileInfo.FileFullPath.Length - 1, 1) = "\" Then
@@ -155,7 +155,7 @@ Module modCompressFile
                                     ' Example: Data(2) "C:\data" and a file in "C:\data\sub" give
                                     ' "\sub". That is trimmed to "sub", so the entry is added as
                                     ' "sub\a.txt".
-                                    Dim strReduced As String = FileInfo.FileFullPath.Replace(Data(2), "")
+                                    Dim strReduced As String = FileInfo.FileFullPath.Replace(strSourceDir, "")
                                     If strReduced.StartsWith("\") Then
                                         If strReduced.Length > 1 Then
                                             strReduced = strReduced.Substring(1, strReduced.Length - 1)
@@ -166,7 +166,7 @@ Module modCompressFile
                                     ' The current directory belongs to the whole process. It is
                                     ' changed here so the relative name below resolves against
                                     ' Data(2). The Finally block restores it.
-                                    Directory.SetCurrentDirectory(Data(2))
+                                    Directory.SetCurrentDirectory(strSourceDir)
                                     If strReduced = "" Then
                                         sFileName = ""
                                     Else
@@ -248,7 +248,10 @@ Module modCompressFile
 
         ' Must be set before ListFiles runs, which uses its length to cut out each file's relative
         ' folder.
-        strSourceDir = strDirectory
+        strSourceDir = di_info.FullName
+        If strSourceDir.Length > Path.GetPathRoot(strSourceDir).Length Then
+            strSourceDir = strSourceDir.TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar)
+        End If
         ListFiles(di_info, IncludeSubdir)
     End Sub
     Private Sub ListFiles(ByVal dir_info As DirectoryInfo, ByVal IncludeSubdir As Boolean)
