@@ -20,6 +20,9 @@ Module modDecompressFile
             Dim strExt As String
             ' GetExtension returns only the last extension, so "a.tar.gz" yields ".GZ".
             strExt = Path.GetExtension(Data(1)).ToUpper
+            If Data(1).ToUpper.EndsWith(".TAR.GZ") OrElse Data(1).ToUpper.EndsWith(".TAR.GZIP") Then
+                strExt = ".TGZ"
+            End If
             Select Case strExt
                 Case ".ZIP"
                     '--- starting extraction from extract.xaml v 14.05.14 ---
@@ -139,6 +142,7 @@ Module modDecompressFile
                 Case Else
                     '--- Fehlermeldung ausgeben ---
                     LogMessage(">>> WARNINING: Unknown file format, decompression aborted!", LogMessageEnum.eWarning, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
+                    Exit Sub
             End Select
             ' Reached only when nothing above threw.
             If Data(2) = "1" Then
