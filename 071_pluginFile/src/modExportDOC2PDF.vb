@@ -10,10 +10,10 @@ Module modExportDOC2PDF
         ByVal lpszString As String) As Long
 
     Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (
-        ByVal hwnd As Long,
-        ByVal wMsg As Long,
-        ByVal wParam As Long,
-        ByVal lparam As String) As Long
+        ByVal hwnd As IntPtr,
+        ByVal wMsg As Integer,
+        ByVal wParam As IntPtr,
+        ByVal lparam As String) As IntPtr
 #End Region
     ''' <summary>
     ''' Data(1) is the source document, Data(2) the target PDF, Data(3) the overwrite flag, Data(4)
@@ -22,6 +22,7 @@ Module modExportDOC2PDF
     ''' </summary>
     Friend Sub RunExportDOC2PDF(Data() As String, orgData() As String)
         Dim myWordDoc As New clsWordDoc
+        Dim lastPrinterName As String = Nothing
         Try
             'delete existing file if the case
             If Data(3) = "1" And FileExists(Data(2)) Then
@@ -38,7 +39,6 @@ Module modExportDOC2PDF
             End If
 
             LogMessage("Opening Word document [" & Data(1) & "].....", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0).Item("AutoLog"))
-            Dim lastPrinterName As String
             ' Captured before any switch so the original default can be written back after the
             ' export.
             lastPrinterName = DefaultPrinterName()
@@ -62,16 +62,15 @@ Module modExportDOC2PDF
                 LogMessage(">>> ERROR opening document", LogMessageEnum.eError, True)
             End If
 
-            If Data(12) <> "" And Data(12) <> "[Default]" Then
-                If lastPrinterName.ToUpper <> Data(12).ToUpper Then SetDefaultPrinter(lastPrinterName, "", "")
-            End If
-
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
             Exit Sub
         Finally
             ' Finally runs even after the early Exit Sub, so FinalizeDocument is called whether or
             ' not a document was opened.
+            If lastPrinterName IsNot Nothing AndAlso Data(12) <> "" And Data(12) <> "[Default]" Then
+                If lastPrinterName.ToUpper <> Data(12).ToUpper Then SetDefaultPrinter(lastPrinterName, "", "")
+            End If
             myWordDoc.FinalizeDocument()
             myWordDoc = Nothing
         End Try
@@ -91,7 +90,7 @@ Module modExportDOC2PDF
             'Set default printer
             WriteProfileString(strSection, strKey, sPrinterAndPort)
             'Broadcast the message so that applications know that there was a change
-            SendMessage(HWND_BROADCAST, WM_WININICHANGE, 0, "windows")
+            SendMessage(New IntPtr(HWND_BROADCAST), WM_WININICHANGE, IntPtr.Zero, "windows")
         Catch ex As Exception
 
         End Try
