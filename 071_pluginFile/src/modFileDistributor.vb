@@ -22,6 +22,7 @@ Module modFileDistributor
     Private strHash As String
     Private strDirHash As String
     Private intTotal As Long
+    Private blnInfoFailed As Boolean
 
     Friend Sub RunFileDistributor(ByVal Data() As String, ByVal orgData() As String)
         ' Purpose   :   Determines the preferred output folder that will be returned to the FileReader console.
@@ -57,6 +58,7 @@ Module modFileDistributor
                 ' so it must be zeroed before each candidate or one folder's total would carry
                 ' into the next.
                 intTotal = 0
+                blnInfoFailed = False
 
                 If Data(i + 1) <> "" Then
                     ' Fields: 0 enabled, 1 folder, 2 include subfolders, 3 save the measured
@@ -108,14 +110,17 @@ Module modFileDistributor
                                     lngTemp = 0
                             End Select
 
-                            ' Add info to collection
-                            currentDir = New clsDirInfo
-                            currentDir.strDirectory = strTempArray(1)
-                            currentDir.lngSizeInfo = lngTemp
-                            destDirs.Add(currentDir)
+                            ' A folder whose count could not be completed is left out of the selection
+                            If blnInfoFailed = False Then
+                                ' Add info to collection
+                                currentDir = New clsDirInfo
+                                currentDir.strDirectory = strTempArray(1)
+                                currentDir.lngSizeInfo = lngTemp
+                                destDirs.Add(currentDir)
 
-                            ' Save info to variable
-                            If strTempArray(3) = "1" Then Save2Variable(orgTempArray(4), lngTemp.ToString)
+                                ' Save info to variable
+                                If strTempArray(3) = "1" Then Save2Variable(orgTempArray(4), lngTemp.ToString)
+                            End If
                         End If
                     End If
                 End If
@@ -298,6 +303,7 @@ Module modFileDistributor
             GetInfo = intTotal
 
         Catch ex As Exception
+            blnInfoFailed = True
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
         End Try
     End Function
