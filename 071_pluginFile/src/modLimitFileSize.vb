@@ -49,10 +49,10 @@ Module modLimitFileSize
                             LogMessage("-- Limiting file [" & Data(1) & "] to " & Data(2) & " lines, starting from end of Global.System.IO.File...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                             LogMessage(" • filesize:" & lngFileSize.ToString & " kb (" & iNumLines.ToString & " lines)", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                             If iNumLines > Integer.Parse(Data(2)) Then
-                                ' A start of 1 skips nothing, because skipping only runs above 1.
+                                ' A start of 0 skips nothing, because skipping only runs above 0.
                                 ' This keeps the first Data(2) lines and drops the rest from the
                                 ' end.
-                                LimitLines(1, Integer.Parse(Data(2)), Data)
+                                LimitLines(0, Integer.Parse(Data(2)), Data)
                                 LogMessage(" • " & (iNumLines - Integer.Parse(Data(2))).ToString & " lines removed from file", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                             Else
                                 LogMessage(" • file only contains " & iNumLines.ToString & " lines. Nothing to do.", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
@@ -85,21 +85,22 @@ Module modLimitFileSize
     End Sub
 
     ''' <summary>
-    ''' iStart above 1 is the number of lines to skip. iEnd is the most lines to copy, and -1 means
+    ''' iStart above 0 is the number of lines to skip. iEnd is the most lines to copy, and -1 means
     ''' all of them.
     ''' </summary>
     Private Sub LimitLines(iStart As Integer, iEnd As Integer, Data() As String)
+        Dim sTmpFile As String = ""
         Try
             ' The result is built in a temp file and copied over the source only after both
             ' streams are closed.
-            Dim sTmpFile As String = Path.GetTempFileName
+            sTmpFile = Path.GetTempFileName
             ' Reading and writing use the same system ANSI code page, so characters keep their
             ' encoding. WriteLine ends every copied line with Environment.NewLine.
             Using srSrc As New StreamReader(Data(1), System.Text.Encoding.Default)
                 Using swDst As New StreamWriter(sTmpFile, False, System.Text.Encoding.Default)
                     Dim icount As Integer = 0
                     'Move to startindex
-                    If iStart > 1 Then
+                    If iStart > 0 Then
                         Do Until srSrc.EndOfStream Or icount >= iStart
                             srSrc.ReadLine()
                             icount += 1
@@ -120,6 +121,8 @@ Module modLimitFileSize
             File.Delete(sTmpFile)
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+        Finally
+            If sTmpFile <> "" AndAlso File.Exists(sTmpFile) Then File.Delete(sTmpFile)
         End Try
     End Sub
 
@@ -128,8 +131,9 @@ Module modLimitFileSize
     ''' line breaks, so they run below the byte size on disk.
     ''' </summary>
     Private Sub LimitSize(fSize As Integer, Data() As String)
+        Dim sTmpFile As String = ""
         Try
-            Dim sTmpFile As String = Path.GetTempFileName
+            sTmpFile = Path.GetTempFileName
             Using srSrc As New StreamReader(Data(1), System.Text.Encoding.Default)
                 Using swDst As New StreamWriter(sTmpFile, False, System.Text.Encoding.Default)
                     Dim sHold As String = ""
@@ -165,6 +169,8 @@ Module modLimitFileSize
             File.Delete(sTmpFile)
         Catch ex As Exception
             LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
+        Finally
+            If sTmpFile <> "" AndAlso File.Exists(sTmpFile) Then File.Delete(sTmpFile)
         End Try
     End Sub
 
