@@ -35,7 +35,7 @@ Module modMoveFile
                         LogMessage(">>> ERROR: File [" & sDestination & "] exists & OVERWRITE=OFF, file not moved!", LogMessageEnum.eError, True)
                         Exit Sub
                     End If
-                    If FileExists(sDestination) And Data(3) = "1" Then
+                    If FileExists(sDestination) And Data(3) = "1" AndAlso Not (Data(6) = "1" AndAlso New FileInfo(sDestination).Length = New FileInfo(Data(1)).Length) Then
                         ' The existing target is removed first so the move does not meet it.
                         File.Delete(sDestination)
                     End If
