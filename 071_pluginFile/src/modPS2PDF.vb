@@ -93,7 +93,16 @@ Friend Partial Module modPS2PDF
 
                 sStage = "Convert"
                 'go
-                aDist.FileToPDF(Data(1), Data(2), Data(3))
+                Try
+                    aDist.FileToPDF(Data(1), Data(2), Data(3))
+                Catch
+                    Try
+                        Marshal.FinalReleaseComObject(aDist)
+                    Catch ex As Exception
+
+                    End Try
+                    Throw
+                End Try
 
                 sStage = "Cleanup"
                 Try
@@ -142,7 +151,7 @@ Friend Partial Module modPS2PDF
             Using oDistillerMessages As StreamWriter = New StreamWriter(Path.GetDirectoryName(PDFfile) & "\" & Path.GetFileNameWithoutExtension(PDFfile) & ".log", True, System.Text.Encoding.Default)
                 Dim sMessage As String
                 For Each sMessage In gMessages
-                    oDistillerMessages.Write(sMessage)
+                    oDistillerMessages.WriteLine(sMessage)
                 Next
             End Using
             LogMessage("Saved logfile [" & Path.GetDirectoryName(PDFfile) & "\" & Path.GetFileNameWithoutExtension(PDFfile) & ".log]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
