@@ -2,7 +2,7 @@ Module modPrintFile
 
 #Region "Variables"
     Private Declare Function WriteProfileString Lib "kernel32" Alias "WriteProfileStringA" (ByVal lpszSection As String, ByVal lpszKeyName As String, ByVal lpszString As String) As Long
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Long, ByVal wMsg As Long, ByVal wParam As Long, ByVal lparam As String) As Long
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lparam As String) As IntPtr
     Private Const HWND_BROADCAST As Long = &HFFFF
     Private Const WM_WININICHANGE As Long = &H1A
 
@@ -18,6 +18,7 @@ Module modPrintFile
     Friend Sub RunPrintFile(Data() As String, orgData() As String)
         Dim sDefaultPrinter As String = DefaultPrinterName()
         Dim oPrintProcess As Process = Nothing
+        Dim bStarted As Boolean = False
         Try
             ' Printer names are compared ignoring case.
             If Data(2).ToUpper <> sDefaultPrinter.ToUpper Then
@@ -30,7 +31,7 @@ Module modPrintFile
                 oPrintProcess.StartInfo.FileName = Data(1)
                 oPrintProcess.StartInfo.Verb = "print"
                 oPrintProcess.StartInfo.CreateNoWindow = True
-                oPrintProcess.Start()
+                bStarted = oPrintProcess.Start()
                 If oPrintProcess.HasExited = False Then
                     ' The timeout is in milliseconds, so 30 becomes 30000. A program still running
                     ' afterwards is handled in Finally.
@@ -50,13 +51,16 @@ Module modPrintFile
             If Data(4) <> "1" Then
                 ' A program still running after the wait counts as a timeout. It is asked to close
                 ' first and killed if it stays open.
-                If oPrintProcess.HasExited = False Then
+                If bStarted AndAlso oPrintProcess.HasExited = False Then
                     oPrintProcess.CloseMainWindow()
                     If oPrintProcess.HasExited = False Then
                         oPrintProcess.Kill()
                     End If
                     oPrintProcess.Close()
                     LogMessage("Timeout, print proces terminated!", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+                End If
+                If oPrintProcess IsNot Nothing Then
+                    oPrintProcess.Close()
                 End If
             End If
             If Data(2).ToUpper <> sDefaultPrinter.ToUpper Then
@@ -78,7 +82,7 @@ Module modPrintFile
             strSection = "windows"
             strKey = "Device"
             WriteProfileString(strSection, strKey, strValue)
-            SendMessage(HWND_BROADCAST, WM_WININICHANGE, 0, "windows")
+            SendMessage(New IntPtr(HWND_BROADCAST), CInt(WM_WININICHANGE), IntPtr.Zero, "windows")
         Catch ex As Exception
             LogMessage(">>> ERROR in SetDefaultPrinter: " & ex.Message, LogMessageEnum.eError, True)
             Exit Sub
