@@ -188,8 +188,9 @@ checkrow:
         ' In DIR mode the subfolder path below the source is kept under the destination. Example:
         ' with source C:\in, a file in C:\in\a\b goes to D:\out\a\b. This relies on strSource
         ' being an exact prefix of DirectoryName.
-        If (fInfo.DirectoryName <> strSource) And (strOption = "DIR") Then
-          tmpDestination &= fInfo.DirectoryName.Substring(strSource.Length, fInfo.DirectoryName.Length - strSource.Length)
+        Dim srcDir As String = strSource.TrimEnd("\"c)
+        If (fInfo.DirectoryName.TrimEnd("\"c) <> srcDir) And (strOption = "DIR") Then
+          tmpDestination &= fInfo.DirectoryName.Substring(srcDir.Length, fInfo.DirectoryName.Length - srcDir.Length)
         End If
 
         ' Without autocreate the destination folder must already exist.
