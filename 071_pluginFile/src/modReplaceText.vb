@@ -9,6 +9,7 @@ Module modReplaceText
     ''' instead of a regex.
     ''' </summary>
     Friend Sub RunReplaceText(Data() As String, orgData() As String)
+        Dim strTmpFile As String = "" 'temp file for editing
         Try
             If Data(14) = "" Then Data(14) = "Default" 'output encoding
             ' "1" turns the per-line change messages off, because the value is passed on as Not
@@ -17,7 +18,6 @@ Module modReplaceText
             If Data(16) = "" Then Data(16) = "Default" 'input encoding
             If Data(17) = "" Then Data(17) = "0" 'line-by-line processing
 
-            Dim strTmpFile As String = "" 'temp file for editing
             Dim lineNo As Integer = 1 'line # in file
             Dim bNormal As Boolean = False 'normal (contains) or regularexpression search/replace
             Dim bCaseSensitive As Boolean = False 'case sensitive? default = false
@@ -90,6 +90,12 @@ Module modReplaceText
             ' Errors are only logged. A failure before the write leaves every output file
             ' untouched.
             modCommon.LogMessage(">>> ERROR in " & modCommon.gCommandName & ": " & ex.Message, modCommon.LogMessageEnum.eError, True)
+            If strTmpFile <> "" AndAlso Data(8) = "1" Then
+                Try
+                    IO.File.Delete(strTmpFile)
+                Catch
+                End Try
+            End If
         End Try
     End Sub
     ''' <summary>
