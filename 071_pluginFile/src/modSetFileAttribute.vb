@@ -33,7 +33,7 @@ Module modSetFileAttribute
                     Case "ABSOLUTE"
                         If Data(2) = "1" Then
                             fileAttr = fileAttr Or FileAttributes.Normal
-                            strLog = strLog & "Normal"
+                            strLog = strLog & "Normal,"
                         End If
                         If Data(3) = "1" Then
                             fileAttr = fileAttr Or FileAttributes.ReadOnly
