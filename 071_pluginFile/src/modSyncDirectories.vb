@@ -213,14 +213,15 @@ Module modSyncDirectories
         Try
             Call _FileCopy(strSource, strDestination,True)
         Catch ex As Exception
-            ' Both branches swallow the exception, so the sync continues. The flag only selects
-            ' warning or error logging.
+            ' With the flag set the exception is swallowed and logged as a warning, so the sync
+            ' continues. Without it the error is logged and rethrown, which stops the sync.
             If bContinueOnError Then
                 LogMessage(">>> WARNING copying file: " & ex.Message, LogMessageEnum.eWarning, True)
             Else
                 If ex.Message.Trim <> "" Then
                     LogMessage(">>> ERROR copying file: " & ex.Message, LogMessageEnum.eError, True)
                 End If
+                Throw
             End If
         End Try
     End Sub
@@ -275,6 +276,7 @@ Module modSyncDirectories
             ListFiles(New DirectoryInfo(strDirectory), IncludeSubdir, IncludeHidden, colResult)
         Catch ex As Exception
             LogMessage(">>> ERROR in CreateTreeList: " & ex.Message, LogMessageEnum.eError, True)
+            If colResult Is gMasterDir Then Throw
         End Try
     End Sub
 
@@ -312,8 +314,8 @@ Module modSyncDirectories
                     End If
                     objFile.Filename = dir_file.Name
                     objFile.Filesize = dir_file.Length
-                    ' Timestamps compared later are creation times.
-                    objFile.FileTimeStamp = dir_file.CreationTime
+                    ' Timestamps compared later are last write times.
+                    objFile.FileTimeStamp = dir_file.LastWriteTime
                     If bUseCRC = True Then
                         ' With CRC on, every file in both trees is read completely while listing,
                         ' before any comparison starts.
@@ -349,6 +351,7 @@ Module modSyncDirectories
             End If
         Catch ex As Exception
             LogMessage(">>> ERROR in ListFiles: " & ex.Message, LogMessageEnum.eError, True)
+            If colResult Is gMasterDir Then Throw
         End Try
     End Sub
 
