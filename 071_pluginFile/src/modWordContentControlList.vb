@@ -36,7 +36,7 @@ Module modWordContentControlList
 					' In one-row mode each title becomes a column, so two controls with the same
 					' title throw and no data is flagged.
 					gRecordData.Columns.Add(New DataColumn(myContentControl.Title, System.Type.GetType("System.String")))
-					myRow(myContentControl.Title) = myContentControl.Value
+					myRow(gRecordData.Columns.Count - 1) = myContentControl.Value
 				Next
 				gRecordData.Rows.Add(myRow)
 
