@@ -128,14 +128,14 @@ Module modXmlCombine
             'create outputfile
             'import all to get the root children
             If FileExists(Data(2)) Then
-                ' If the existing output cannot be parsed, strRandomFileOut is never created. The
-                ' read below then fails silently and the result holds only the input children.
+                ' If the existing output cannot be parsed, the error is passed on and Data(2) is
+                ' left as it is.
                 Try
                     Dim xmlOutputfile As New XmlDocument
                     xmlOutputfile.Load(Data(2))
                     xmlOutputfile.Save(strRandomFileOut)
                 Catch ex As Exception
-
+                    Throw
                 End Try
             End If
 
@@ -180,7 +180,7 @@ Module modXmlCombine
             For Each _part As System.Text.StringBuilder In inputFilesData
                 outputFilePart2.Append(_part.ToString)
             Next
-            outputFilePart2.Append(endroot)
+            outputFilePart2.Append(EndLine)
 
             LogMessage(" • saving combined data to [" & Data(2) & "] ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
             ' The combined text goes to a temp file and is parsed first. Malformed text fails
@@ -201,8 +201,8 @@ Module modXmlCombine
             If File.Exists(strRandomFileOut) Then
                 File.Delete(strRandomFileOut)
             End If
-            fileList = Nothing
-            inputFilesData = Nothing
+            fileList = New Collection
+            inputFilesData = New Collection
         End Try
 
     End Sub
