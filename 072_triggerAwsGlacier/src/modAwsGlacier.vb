@@ -28,6 +28,7 @@ Module modAwsGlacier
 	Friend Function TriggerAwsGlacier(Data() As String) As Boolean
 
 		Dim myTempFile As String = Path.GetTempFileName
+		Dim client As AmazonGlacierClient = Nothing
 
 		Try
 
@@ -49,7 +50,7 @@ Module modAwsGlacier
 				Return Nothing
 			End If
 
-			Dim client As New AmazonGlacierClient(Data(4), Data(5), RegionEndpoint)
+			client = New AmazonGlacierClient(Data(4), Data(5), RegionEndpoint)
 
 			Dim request As New DescribeJobRequest()
 			request.VaultName = Data(1)
@@ -127,6 +128,7 @@ Module modAwsGlacier
 			' Runs on every return, so the temp file and parser are always released.
 			If FileExists(myTempFile) Then File.Delete(myTempFile)
 			If Not myJSON Is Nothing Then myJSON.Dispose()
+			If Not client Is Nothing Then client.Dispose()
 		End Try
 
 		Return False
