@@ -11,7 +11,7 @@ Partial Public Class admin_aspx
 
         __ctrl.ApplyStyleSheetSkin(Me)
         __ctrl.ID = "ValidatorCalloutExtender7"
-        __ctrl.TargetControlID = "txtLSnewServerName"
+        __ctrl.TargetControlID = "RequiredFieldValidator7"
 
         Return __ctrl
     End Function
