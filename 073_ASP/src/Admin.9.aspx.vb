@@ -78,10 +78,10 @@ Partial Class Admin
                             End If
 
                             If (Split(Line, "<#*ht*#>", , CompareMethod.Text)(2).Contains("<->")) Then
-                                ' Width and name both come from segment 2, with "<->" replaced by
-                                ' "%" and "~" respectively.
-                                txtVariableWidth.Text = RegularExpressions.Regex.Replace(Split(Line, "<#*ht*#>", , CompareMethod.Text)(2), "<->", "%")
-                                txtVariableName.Text = RegularExpressions.Regex.Replace(Split(Line, "<#*ht*#>", , CompareMethod.Text)(2), "<->", "~")
+                                ' Width and name both come from segment 2, split on "<->" into
+                                ' name then width.
+                                txtVariableWidth.Text = Split(Split(Line, "<#*ht*#>", , CompareMethod.Text)(2), "<->", , CompareMethod.Text)(1)
+                                txtVariableName.Text = Split(Split(Line, "<#*ht*#>", , CompareMethod.Text)(2), "<->", , CompareMethod.Text)(0)
                             Else
                                 txtVariableName.Text = Split(Line, "<#*ht*#>", , CompareMethod.Text)(2)
                                 ' With no "<->" in the name, the width shows as just "%".
@@ -341,6 +341,8 @@ Partial Class Admin
         panelCheckboxList.Visible = False
         panelTextarea.Visible = False
         panelFileUpload.Visible = False
+        panelDatePicker.Visible = True
+        panelMandatory.Visible = True
     End Sub
     Protected Sub cmdAddTicketCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAddTicketCancel.Click
         'Clear my values
