@@ -120,8 +120,8 @@ Partial Class Admin
                             .strWidth = ""
 
                             If .strName.Contains(";") Then
-                                .strWidth = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "px")
-                                .strName = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "")
+                                .strWidth = Split(.strName, ";", , vbTextCompare)(1)
+                                .strName = Split(.strName, ";", , vbTextCompare)(0)
                             End If
 
                             .strHelp = Split(variable, vbTab, , vbTextCompare)(3)
@@ -163,7 +163,7 @@ Partial Class Admin
                 Dim aff As Integer = SQLcommand.ExecuteNonQuery
             End If
 
-            ShowMessage("Successfully sorted Variables", "Opgeslagen", True)
+            ShowMessage("Successfully sorted Variables", "Opgeslagen", False)
 
         Catch ex As Exception
 
@@ -212,8 +212,8 @@ Partial Class Admin
                             .strWidth = ""
 
                             If .strName.Contains(";") Then
-                                .strWidth = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "px")
-                                .strName = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "")
+                                .strWidth = Split(.strName, ";", , vbTextCompare)(1)
+                                .strName = Split(.strName, ";", , vbTextCompare)(0)
                             End If
 
                             .strHelp = Split(variable, vbTab, , vbTextCompare)(3)
@@ -309,8 +309,8 @@ Partial Class Admin
                             .strWidth = ""
 
                             If .strName.Contains(";") Then
-                                .strWidth = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "px")
-                                .strName = System.Text.RegularExpressions.Regex.Replace(.strName, ";", "")
+                                .strWidth = Split(.strName, ";", , vbTextCompare)(1)
+                                .strName = Split(.strName, ";", , vbTextCompare)(0)
                             End If
 
                             .strHelp = Split(variable, vbTab, , vbTextCompare)(3)
