@@ -482,7 +482,7 @@ Partial Class Admin
                 End If
             Next
 
-            cmd = New SqlCommand("Update ProccessList set Servername = @NewServername where Servername = @Servername;", con)
+            cmd = New SqlCommand("Update ProcessList set Servername = @NewServername where Servername = @Servername;", con)
             cmd.Parameters.AddWithValue("@NewServername", txtPMserverNameRename.Text)
             cmd.Parameters.AddWithValue("@Servername", listPMservers.SelectedItem.Text)
 
