@@ -381,7 +381,7 @@ Partial Class Admin
                    (tabMain2.Tabs(intCount).Text <> "Printing") And _
                    (tabMain2.Tabs(intCount).Text <> "Uploading") And _
                    (tabMain2.Tabs(intCount).Text <> "Mailserver") Then
-                    tabMain2.Tabs(intCount).Visible = (listSecGroups.SelectedItem.Text = WRS_GROUP_SYSADMIN)
+                    tabMain2.Tabs(intCount).Visible = (listSecGroups.SelectedItem IsNot Nothing AndAlso listSecGroups.SelectedItem.Text = WRS_GROUP_SYSADMIN)
                 End If
             Next
 
@@ -416,7 +416,7 @@ Partial Class Admin
             panelLayoutConfiguration.Enabled = bEnabled
             panelMonitor.Enabled = bEnabled
 
-            panelPrivileges.Visible = (listSecGroups.SelectedItem.Text = WRS_GROUP_SYSADMIN)
+            panelPrivileges.Visible = (listSecGroups.SelectedItem IsNot Nothing AndAlso listSecGroups.SelectedItem.Text = WRS_GROUP_SYSADMIN)
 
             ' The daemon list ignores bEnabled and is always enabled, so its clear button, panel
             ' and label are always usable and visible.
