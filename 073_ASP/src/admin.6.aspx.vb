@@ -34,7 +34,7 @@ Partial Public Class Admin
             If ConfigurationManager.AppSettings("security_method") = "asp" Then
                 Dim newuser As MembershipUser
                 If Not Membership.GetUser(txtLoginName.Text) Is Nothing Then Membership.DeleteUser(txtLoginName.Text)
-                newuser = Membership.CreateUser(txtLoginName.Text, "password")
+                newuser = Membership.CreateUser(txtLoginName.Text, If(ConfigurationManager.AppSettings("new_account_password"), "password"))
                 If Roles.IsUserInRole(txtLoginName.Text, "users") = False Then Roles.AddUserToRole(txtLoginName.Text, "users")
             End If
 
@@ -106,7 +106,7 @@ Partial Public Class Admin
                     cmd.Parameters.AddWithValue("@groupname", li.Text)
                     dr = cmd.ExecuteReader
                     If dr.Read() Then
-                        strFlowGroupMembers = Regex.Replace(dr("members") & "", ";" & listUsers.SelectedItem.Text & ";", ";")
+                        strFlowGroupMembers = Regex.Replace(dr("members") & "", ";" & Regex.Escape(listUsers.SelectedItem.Text) & ";", ";")
                         dr.Close()
                         cmd = New SqlCommand("UPDATE z_flowgroups SET members=@members WHERE groupname=@groupname", cn)
                         cmd.Parameters.AddWithValue("@members", strFlowGroupMembers)
@@ -157,8 +157,9 @@ Partial Public Class Admin
                 If ConfigurationManager.AppSettings("security_method") = "asp" Then
                     newuser = Membership.GetUser(listUsers.SelectedItem.Text)
                     If Roles.IsUserInRole(listUsers.SelectedItem.Text, "supervisors") Then Roles.RemoveUserFromRole(listUsers.SelectedItem.Text, "supervisors")
+                    If Roles.IsUserInRole(listUsers.SelectedItem.Text, "administrators") Then Roles.RemoveUserFromRole(listUsers.SelectedItem.Text, "administrators")
                     If Roles.IsUserInRole(listUsers.SelectedItem.Text, "users") Then Roles.RemoveUserFromRole(listUsers.SelectedItem.Text, "users")
-                    Roles.AddUserToRole(listUsers.SelectedItem.Text, listSecGroups.SelectedItem.Text)
+                    If Not Roles.IsUserInRole(listUsers.SelectedItem.Text, listSecGroups.SelectedItem.Text) Then Roles.AddUserToRole(listUsers.SelectedItem.Text, listSecGroups.SelectedItem.Text)
                 End If
 
                 Dim strSecSettings As String = ""
@@ -170,7 +171,8 @@ Partial Public Class Admin
 
                 '***********************  ACCOUNTS ******************************
 
-                cmd = New SqlCommand("DELETE FROM z_accounts WHERE username=@username", cn)
+                Dim tr As SqlTransaction = cn.BeginTransaction()
+                cmd = New SqlCommand("DELETE FROM z_accounts WHERE username=@username", cn, tr)
                 cmd.Parameters.AddWithValue("@username", listUsers.SelectedItem.Text)
                 status = cmd.ExecuteNonQuery
 
@@ -350,10 +352,11 @@ Partial Public Class Admin
 
                 strSecSettings = strSecSettings & ";"
 
-                cmd = New SqlCommand("INSERT INTO z_accounts(username,security_settings,defaultpage)VALUES(@username,@security_settings,0)", cn)
+                cmd = New SqlCommand("INSERT INTO z_accounts(username,security_settings,defaultpage)VALUES(@username,@security_settings,0)", cn, tr)
                 cmd.Parameters.AddWithValue("@username", listUsers.SelectedItem.Text)
                 cmd.Parameters.AddWithValue("@security_settings", strSecSettings)
                 status = cmd.ExecuteNonQuery
+                tr.Commit()
 
                 '***********************  FLOW GROUPS ******************************
                 Dim strGroupMembers As String
@@ -375,7 +378,7 @@ Partial Public Class Admin
                                     status = cmd.ExecuteNonQuery
                                 End If
                             Else
-                                strGroupMembers = Regex.Replace(dr("members") & "", ";" & listUsers.SelectedItem.Text & ";", ";")
+                                strGroupMembers = Regex.Replace(dr("members") & "", ";" & Regex.Escape(listUsers.SelectedItem.Text) & ";", ";")
                                 dr.Close()
                                 cmd = New SqlCommand("UPDATE z_flowgroups SET members=@members WHERE groupname=@groupname", cn)
                                 cmd.Parameters.AddWithValue("@members", strGroupMembers)
@@ -451,7 +454,7 @@ Partial Public Class Admin
 
                     cmd = New SqlCommand("INSERT INTO z_tickets(name,xml)VALUES(@name,'<job description=""' + @description + '""></job>')", cn)
                     cmd.Parameters.AddWithValue("@name", txtNewTicketName.Text)
-                    cmd.Parameters.AddWithValue("@description", txtNewTicketDescription.Text)
+                    cmd.Parameters.AddWithValue("@description", Replace(HttpUtility.HtmlEncode(txtNewTicketDescription.Text), "'", "€€€"))
                     status = cmd.ExecuteNonQuery
 
                     'update tickets list
