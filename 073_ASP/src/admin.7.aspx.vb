@@ -243,7 +243,7 @@ Partial Class Admin
                         ' The pattern matches everything between the first and the last "<|>" in
                         ' the value. For example, "a<|>b<|>" becomes "a<|><|>".
                         If variableVALUE.Contains("<|>") Then
-                            variableDEFAULT = Text.RegularExpressions.Regex.Replace(variableVALUE, "(?<=<\|>).*(?=<\|>)", "(quotes added)")
+                            variableDEFAULT = Text.RegularExpressions.Regex.Match(variableVALUE, "(?<=<\|>).*(?=<\|>)").Value
                             variableVALUE = Text.RegularExpressions.Regex.Replace(variableVALUE, "(?<=<\|>).*(?=<\|>)", "")
                         End If
                         variableDESCRIPTION = Split(variable, "#|#", -1, CompareMethod.Text)(3)
@@ -255,7 +255,7 @@ Partial Class Admin
                         If variableVALUE <> lbVariables.SelectedItem.Text Then
                             ' Each kept entry is written back ending in "|~|". If every entry is
                             ' dropped, an empty string is stored.
-                            tmplist += variableTITLE & "#|#" & variableNAME & "#|#" & variableVALUE & "<|>" & variableDEFAULT & "#|#" & variableDESCRIPTION & "#|#" & variableTYPE & "#|#" & variableOPTIONS & "|~|"
+                            tmplist += variableTITLE & "#|#" & variableNAME & "#|#" & Split(variable, "#|#", -1, CompareMethod.Text)(2) & "#|#" & variableDESCRIPTION & "#|#" & variableTYPE & "#|#" & variableOPTIONS & "|~|"
                         End If
                     End If
                 Next
