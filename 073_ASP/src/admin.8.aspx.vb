@@ -74,7 +74,7 @@ Partial Class Admin
                             If sVariableHelp.ToUpper() = txtVariableName.Text.ToUpper() Then
                                 bVariableNameIsUnique = False
                             Else
-                                s = s & sVariableCaptionDisplay & cFieldSeparator & sVariableCaption & cFieldSeparator & sVariableHelp & vbCrLf & sVariableHelpDisplay & cFieldSeparator & sVar_OnAfterSubmit & cFieldSeparator & sVar_MandatoryMessage & cFieldSeparator & sVar_Mandatory & cSeparator
+                                s = s & sVariable & cSeparator
                             End If
 
                         End If
@@ -331,6 +331,7 @@ Partial Class Admin
                                     Else
                                         s = s & cFalse
                                     End If
+                                    s = s & cSeparator
                                 ElseIf cmbVariableType.Text = cFieldTypePulldownList Then
                                     '12= Items in the List, 13: blank
                                     s = s & Replace(Replace(txtPulldownItems.Text, vbCrLf, cMultilineSeparator), vbLf, cMultilineSeparator) & cFieldSeparator & cSeparator
@@ -364,7 +365,7 @@ Partial Class Admin
                                     s = s & txtTextareaCols.Text & cFieldSeparator & txtTextareaRows.Text & cFieldSeparatorInternal & Replace(Replace(txtTextAreaText.Text, vbCrLf, cMultilineSeparator), vbLf, cMultilineSeparator) & cSeparator
                                 End If
                             Else
-                                s = s & sVariableCaptionDisplay & cFieldSeparator & sVariableCaption & cFieldSeparator & sVariableHelp & vbCrLf & sVariableHelpDisplay & cFieldSeparator & sVar_OnAfterSubmit & cFieldSeparator & sVar_MandatoryMessage & cFieldSeparator & sVar_Mandatory & cSeparator
+                                s = s & sVariable & cSeparator
                             End If
                         End If
                     Next
