@@ -388,7 +388,7 @@ Partial Public Class ProcesMonitor
                         If TableRow Then
 
                             'Make Group-page
-                            MonitorLiteral.Text = "<a href=""ProcessKiosk.aspx?Groep=" & HttpUtility.HtmlEncode(dtrProcesmonitor.Item("Bd_Id")) & "&GroepOmschrijving=" & HttpUtility.HtmlEncode(dtrProcesmonitor.Item("Bd_GX")) & """ Style=""text-decoration: none"">" & dtrProcesmonitor.Item("Bd_Id") & "</a>"
+                            MonitorLiteral.Text = "<a href=""ProcessKiosk.aspx?Groep=" & HttpUtility.UrlEncode(dtrProcesmonitor.Item("Bd_Id").ToString) & "&GroepOmschrijving=" & HttpUtility.UrlEncode(dtrProcesmonitor.Item("Bd_GX").ToString) & """ Style=""text-decoration: none"">" & dtrProcesmonitor.Item("Bd_Id") & "</a>"
 
                         Else
                             MonitorLiteral.Text = "<font color='blue'>" & dtrProcesmonitor.Item("Bd_Id") & "</font>"
