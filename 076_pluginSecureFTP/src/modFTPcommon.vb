@@ -438,6 +438,7 @@ Module modFTPcommon
                                 LogMessage(" • added certificate " & Data(34), LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                             End If
                         End While
+                        st.Close()
 
                     End If
                 End With
@@ -1141,11 +1142,11 @@ ErrExit:
                             Dim stable As Boolean = True
                             If lCheckStableTime Then
                                 'check if the file is stable
-                                If lTrace Then
-                                    Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldFilesize=" & lFile.FileSize.ToString & ", newFilesize=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).FileSize.ToString)
-                                    Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldLastWrite=" & lFile.ModificationTime & ", newLastWrite=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).ModificationTime)
-                                End If
                                 Try
+                                    If lTrace Then
+                                        Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldFilesize=" & lFile.FileSize.ToString & ", newFilesize=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).FileSize.ToString)
+                                        Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldLastWrite=" & lFile.ModificationTime & ", newLastWrite=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).ModificationTime)
+                                    End If
                                     ' A file counts as stable only if its size and modification
                                     ' time are the same in both listings. If the file is missing
                                     ' from the second listing, the lookup throws and the catch
@@ -1177,11 +1178,11 @@ ErrExit:
                             Dim stable As Boolean = True
                             If lCheckStableTime Then
                                 'check if the file is stable
-                                If lTrace Then
-                                    Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldFilesize=" & lFile.FileSize.ToString & ", newFilesize=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).FileSize.ToString)
-                                    Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldLastWrite=" & lFile.ModificationTime & ", newLastWrite=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).ModificationTime)
-                                End If
                                 Try
+                                    If lTrace Then
+                                        Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldFilesize=" & lFile.FileSize.ToString & ", newFilesize=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).FileSize.ToString)
+                                        Log2Trace("StableTimer: fileName=" & lFile.FileName & ", oldLastWrite=" & lFile.ModificationTime & ", newLastWrite=" & CType(lStableList("K" & (lFile.Directory + lFile.FileName).GetHashCode.ToString), clsFileInfo).ModificationTime)
+                                    End If
                                     ' In single-file mode only a size or time difference adds to
                                     ' notStable. A file missing from the second listing is skipped
                                     ' but not counted.
