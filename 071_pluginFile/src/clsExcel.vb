@@ -724,7 +724,7 @@ Public Class clsExcel
 
       If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
 
-        gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
+        gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Regex.Replace(Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lData.Replace("""", """""") & """)"
 
       Else
         _UpdateCell(lRow, lCell, lData, columnDataType, Nothing)
@@ -751,7 +751,7 @@ Public Class clsExcel
       If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
 
         For Each itemCell In gemboxSheet.Cells.GetSubrange(lCell)
-          itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
+          itemCell.Formula = "=HYPERLINK(""" & Regex.Replace(Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lData.Replace("""", """""") & """)"
         Next
       Else
 
@@ -788,7 +788,7 @@ Public Class clsExcel
       End If
 
       gemboxSheet.Cells(lRow - 1, lCell - 1).Value = lAddr
-      gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr.Replace("""", """""") & """)"
+      gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Regex.Replace(Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lAddr.Replace("""", """""") & """)"
 
       Return True
 
@@ -814,7 +814,7 @@ Public Class clsExcel
 
       For Each itemCell In gemboxSheet.Cells.GetSubrange(lCell)
         itemCell.Value = lAddr
-        itemCell.Formula = "=HYPERLINK(""" & Uri.EscapeUriString(lData) & """,""" & lAddr.Replace("""", """""") & """)"
+        itemCell.Formula = "=HYPERLINK(""" & Regex.Replace(Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lAddr.Replace("""", """""") & """)"
       Next
 
       Return True
