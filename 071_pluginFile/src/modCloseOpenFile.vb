@@ -124,6 +124,7 @@ Module modCloseOpenFile
 				While Not .HasExited
 					Threading.Thread.Sleep(100)
 				End While
+				.WaitForExit()
 				.CancelOutputRead()
 				.CancelErrorRead()
 			End With
