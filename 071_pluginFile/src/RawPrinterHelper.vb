@@ -22,7 +22,7 @@ Friend Class RawPrinterHelper
     ''' <summary>
     ''' Passing 0 for pd opens the printer with no default settings.
     ''' </summary>
-    Declare Unicode Function OpenPrinter Lib "winspool.Drv" Alias "OpenPrinterW" (ByVal src As String, ByRef hPrinter As IntPtr, ByVal pd As Long) As Boolean
+    Declare Unicode Function OpenPrinter Lib "winspool.Drv" Alias "OpenPrinterW" (ByVal src As String, ByRef hPrinter As IntPtr, ByVal pd As IntPtr) As Boolean
     Declare Unicode Function ClosePrinter Lib "winspool.Drv" (ByVal hPrinter As IntPtr) As Boolean
     Declare Unicode Function StartDocPrinter Lib "winspool.Drv" Alias "StartDocPrinterW" (ByVal hPrinter As IntPtr, ByVal level As Integer, ByRef pDI As DOCINFOW) As Boolean
     Declare Unicode Function EndDocPrinter Lib "winspool.Drv" (ByVal hPrinter As IntPtr) As Boolean
@@ -46,7 +46,7 @@ Friend Class RawPrinterHelper
 
             ' Open the printer
             Dim bSuccess As Boolean = False
-            If OpenPrinter(szPrinterName, hPrinter, 0) Then
+            If OpenPrinter(szPrinterName, hPrinter, IntPtr.Zero) Then
                 ' Level 1 tells the spooler to read di as a DOC_INFO_1 structure.
                 If StartDocPrinter(hPrinter, 1, di) Then
                     If StartPagePrinter(hPrinter) Then

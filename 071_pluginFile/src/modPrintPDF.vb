@@ -6,7 +6,7 @@ Friend Module modPrintPDF
     ''' The [windows] Device entry holds the default printer as "name,driver,port".
     ''' </summary>
     Private Declare Function WriteProfileString Lib "kernel32" Alias "WriteProfileStringA" (ByVal lpszSection As String, ByVal lpszKeyName As String, ByVal lpszString As String) As Long
-    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As Long, ByVal wMsg As Long, ByVal wParam As Long, ByVal lparam As String) As Long
+    Private Declare Function SendMessage Lib "user32" Alias "SendMessageA" (ByVal hwnd As IntPtr, ByVal wMsg As Integer, ByVal wParam As IntPtr, ByVal lparam As String) As IntPtr
     ''' <summary>
     ''' A broadcast of WM_WININICHANGE tells all top-level windows that the default printer entry
     ''' has changed.
@@ -89,7 +89,7 @@ Friend Module modPrintPDF
             WriteProfileString("windows", "Device", sDevice)
 
             'notify applications
-            SendMessage(HWND_BROADCAST, WM_WININICHANGE, 0, "windows")
+            SendMessage(New IntPtr(HWND_BROADCAST), CInt(WM_WININICHANGE), IntPtr.Zero, "windows")
         Catch ex As Exception
             LogMessage(">>> ERROR in SetDefaultPrinter: " & ex.Message, LogMessageEnum.eError, True)
         End Try
