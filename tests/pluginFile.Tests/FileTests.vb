@@ -173,6 +173,48 @@ Public Class FileTests
         End Using
     End Sub
 
+    ' --- issue 50: compress and decompress mends ---
+
+    <Fact>
+    Public Sub CompressDirectoryGivenWithATrailingSeparator()
+        Dim dir As String = NewDir("zipslash")
+        Directory.CreateDirectory(Path.Combine(dir, "in", "sub"))
+        File.WriteAllText(Path.Combine(dir, "in", "a.txt"), "alpha")
+        File.WriteAllText(Path.Combine(dir, "in", "sub", "b.txt"), "bravo")
+        Dim zip As String = Path.Combine(dir, "out.zip")
+        Using plugin As pluginFile.comClass = NewPlugin("CompressDirectory")
+            pluginFile.modCompressFile.RunCompressFile(Data("ZIP", Path.Combine(dir, "in") & Path.DirectorySeparatorChar, zip, "0", "", "0", "1", "None", "5", "None", "", ""), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            pluginFile.modDecompressFile.RunDecompressFile(Data(zip, "0", "", Path.Combine(dir, "x"), "0", "1"), Nothing)
+            Assert.Equal({"a.txt", "b.txt"}, Names(Path.Combine(dir, "x")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DecompressTarGzExtractsTheTar()
+        Dim dir As String = NewDir("targz")
+        Directory.CreateDirectory(Path.Combine(dir, "in"))
+        File.WriteAllText(Path.Combine(dir, "in", "a.txt"), "alpha")
+        Dim targz As String = Path.Combine(dir, "a.tar.gz")
+        Process.Start(New ProcessStartInfo("tar", "-czf """ & targz & """ -C """ & Path.Combine(dir, "in") & """ a.txt") With {.UseShellExecute = False}).WaitForExit()
+        Using plugin As pluginFile.comClass = NewPlugin("DecompressFile")
+            pluginFile.modDecompressFile.RunDecompressFile(Data(targz, "0", "", Path.Combine(dir, "x"), "1", "1"), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(dir, "x", "a.txt")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DecompressOfAnUnknownFormatKeepsTheSource()
+        Dim dir As String = NewDir("unknownarc")
+        Dim arc As String = Path.Combine(dir, "a.rar")
+        File.WriteAllText(arc, "data")
+        Using plugin As pluginFile.comClass = NewPlugin("DecompressFile")
+            pluginFile.modDecompressFile.RunDecompressFile(Data(arc, "1", "", Path.Combine(dir, "x"), "1", "1"), Nothing)
+            Assert.True(File.Exists(arc))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub AppendFileJoinsTheSourcesThroughCopy()
         Dim dir As String = NewDir("append")
