@@ -162,6 +162,21 @@ Public Class OfficeTests
         End Using
     End Sub
 
+    ' --- issue 50: PrintFile mend ---
+
+    <Fact>
+    Public Sub PrintFileThatNoProgramCanPrintReportsTheError()
+        Dim dir As String = NewDir("printfileassoc")
+        Dim f As String = Path.Combine(dir, "a.unknownext")
+        File.WriteAllText(f, "raw")
+        Using plugin As pluginFile.comClass = NewPlugin("PrintFile")
+            Dim ex As Exception = Record.Exception(Sub() pluginFile.modPrintFile.RunPrintFile(Data(f, "", "5", "0"), Nothing))
+            Assert.True(ex Is Nothing, If(ex Is Nothing, "", ex.ToString()))
+            Assert.True(plugin.RunError)
+            Assert.Contains("ERROR in PrintFile", WorkflowLog())
+        End Using
+    End Sub
+
     <Fact>
     Public Sub PS2PDFConvertsAndDeletesThePostScript()
         Dim dir As String = NewDir("ps2pdf")
