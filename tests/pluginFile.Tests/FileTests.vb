@@ -48,6 +48,20 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub MoveFileSkipsATargetOfEqualSize()
+        Dim dir As String = NewDir("moveequal")
+        Dim source As String = Path.Combine(dir, "a.txt"), target As String = Path.Combine(dir, "b.txt")
+        File.WriteAllText(source, "alpha")
+        File.WriteAllText(target, "bravo")
+        Using plugin As pluginFile.comClass = NewPlugin("MoveFile")
+            ' overwrite on, skip equal size on: the target stays, the source is not moved
+            pluginFile.modMoveFile.RunMoveFile(Data(source, target, "1", "0", "0", "1", "0"), Nothing)
+            Assert.Equal("bravo", File.ReadAllText(target))
+            Assert.True(File.Exists(source))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PurgeFileDeletesOldFilesAndKeepsTheNewest()
         Dim dir As String = NewDir("purge")
         For i As Integer = 1 To 4
@@ -65,6 +79,22 @@ Public Class FileTests
             ' keep the newest file only (NUMFILES)
             pluginFile.modPurgeFile.RunPurgeFile(Data("", dir, "DIR", "0", "0", "0", "0", "", "0", "MODIFICATIONDATE", "", "NUMFILES", "1"), Nothing)
             Assert.Equal({"f1.log"}, Names(dir))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PurgeFileMovesFromASourceWithATrailingBackslash()
+        Dim dir As String = NewDir("purgemove")
+        Directory.CreateDirectory(Path.Combine(dir, "in", "sub"))
+        File.WriteAllText(Path.Combine(dir, "in", "top.log"), "t")
+        File.WriteAllText(Path.Combine(dir, "in", "sub", "deep.log"), "d")
+        Dim dest As String = Path.Combine(dir, "out")
+        Using plugin As pluginFile.comClass = NewPlugin("PurgeFile")
+            ' age 0, recursive, move with autocreate, subfolders kept under the destination
+            pluginFile.modPurgeFile.RunPurgeFile(Data("0", Path.Combine(dir, "in") & "\", "DIR", "1", "0", "0", "1", dest, "1", "MODIFICATIONDATE", "", "TIMESTAMP", ""), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("t", File.ReadAllText(Path.Combine(dest, "top.log")))
+            Assert.Equal("d", File.ReadAllText(Path.Combine(dest, "sub", "deep.log")))
         End Using
     End Sub
 
@@ -293,6 +323,18 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub LimitFileSizeDropsTheOneLineOverTheLimit()
+        Dim dir As String = NewDir("limitone")
+        Dim f As String = Path.Combine(dir, "a.log")
+        File.WriteAllLines(f, Enumerable.Range(1, 5).Select(Function(i) "line " & i))
+        Using plugin As pluginFile.comClass = NewPlugin("LimitFileSize")
+            pluginFile.modLimitFileSize.RunLimitFileSize(Data(f, "4", "LINES", "START"), Nothing)
+            Assert.Equal({"line 2", "line 3", "line 4", "line 5"}, File.ReadAllLines(f))
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub SyncDirectoriesMirrorsTheMasterWithCrc()
         Dim dir As String = NewDir("sync")
         Dim master As String = Path.Combine(dir, "master"), slave As String = Path.Combine(dir, "slave")
@@ -313,6 +355,20 @@ Public Class FileTests
     End Sub
 
     <Fact>
+    Public Sub SyncDirectoriesKeepsTheSlaveWhenTheMasterCannotBeRead()
+        Dim dir As String = NewDir("syncnomaster")
+        Dim master As String = Path.Combine(dir, "master"), slave As String = Path.Combine(dir, "slave")
+        Directory.CreateDirectory(slave)
+        File.WriteAllText(Path.Combine(slave, "a.txt"), "alpha")
+        Using plugin As pluginFile.comClass = NewPlugin("SyncDirectories")
+            ' delete surplus on, but the master folder is not there
+            pluginFile.modSyncDirectories.RunSyncDirectories(Data(master, "1", "0", slave, "1", "0", "0", "0", "0", "0"), Nothing)
+            Assert.True(plugin.RunError)
+            Assert.Equal("alpha", File.ReadAllText(Path.Combine(slave, "a.txt")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub XmlCombineMergesTheRootChildren()
         Dim dir As String = NewDir("xml")
         File.WriteAllText(Path.Combine(dir, "1.xml"), "<?xml version=""1.0"" encoding=""utf-8""?><items><item id=""1"" /></items>")
@@ -324,6 +380,24 @@ Public Class FileTests
             Assert.False(plugin.RunError, ErrorMessage(plugin))
             Dim doc As XDocument = XDocument.Load(outFile)
             Assert.Equal({"1", "2", "3"}, doc.Root.Elements("item").Select(Function(e) e.Attribute("id").Value).OrderBy(Function(v) v).ToArray())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XmlCombineRunsAgainIntoItsOwnOutput()
+        Dim dir As String = NewDir("xmlagain")
+        File.WriteAllText(Path.Combine(dir, "1.xml"), "<?xml version=""1.0"" encoding=""utf-8""?><items><item id=""1"" /></items>")
+        File.WriteAllText(Path.Combine(dir, "2.xml"), "<?xml version=""1.0"" encoding=""utf-8""?><items><item id=""2"" /></items>")
+        File.WriteAllText(Path.Combine(dir, "empty.xml"), "<?xml version=""1.0"" encoding=""utf-8""?><items />")
+        Dim outFile As String = Path.Combine(dir, "combined.out")
+        Using plugin As pluginFile.comClass = NewPlugin("XMLcombine")
+            ' a second run in the same process adds to the output; a last input without children adds nothing
+            For Each input As String In {"1.xml", "2.xml", "empty.xml"}
+                pluginFile.modXmlCombine.RunXmlCombine(Data(Path.Combine(dir, input), outFile, "<items>"), Nothing)
+                Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Next
+            Dim doc As XDocument = XDocument.Load(outFile)
+            Assert.Equal({"1", "2"}, doc.Root.Elements("item").Select(Function(e) e.Attribute("id").Value).ToArray())
         End Using
     End Sub
 
