@@ -238,6 +238,20 @@ Public Class OfficeTests
     End Sub
 
     <Fact>
+    Public Sub WordContentControlListAsOneRowWithAnUntitledControl()
+        Dim dir As String = NewDir("contentcontrolsuntitled")
+        Dim docx As String = Path.Combine(dir, "form.docx")
+        Using doc = WordprocessingDocument.Create(docx, WordprocessingDocumentType.Document)
+            doc.AddMainDocumentPart().Document = New Document(New Body(New Paragraph(New SdtRun(New SdtProperties(New Tag With {.Val = "ref"}), New SdtContentRun(New Run(New Text("A-17")))))))
+        End Using
+        Using plugin As pluginFile.comClass = NewPlugin("WordContentControlList")
+            pluginFile.modWordContentControlList.RunWordContentControlList(Data(docx, "form", "fields", "1"), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("A-17", plugin.RecordData.Rows(0)(0))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ExportDOC2PDFOnLandscapeLetterPaper()
         Dim dir As String = NewDir("doc2pdf")
         Dim pdf As String = Path.Combine(dir, "out", "letter.pdf")
