@@ -20,6 +20,7 @@ Public Class comClass : Implements IDisposable
     ' That local copy of the Property 
     Private lAuthor As String
     Private lInfo As String
+    Private lTriggerName As String
 
     Private lImageSmall As ImageList = New ImageList
     Private lImageLarge As ImageList = New ImageList
@@ -47,9 +48,10 @@ Public Class comClass : Implements IDisposable
             ' The licence is checked once at construction. Registered returns this cached result.
             gRegistered = DC.CheckLicense()
 
-            ' Depends on SET_MASTER_SEPARATORS having run earlier in this constructor. This name
-            ' is also the ImageList key used by Init and the image properties.
+            ' Depends on SET_MASTER_SEPARATORS having run earlier in this constructor. A copy of
+            ' this name is the ImageList key used by Init and the image properties.
             gTriggerName = "FTP" & MASTER_SEP_M & "FTP Hotfolder"
+            lTriggerName = gTriggerName
 
             lAuthor = "BranoNix Holding BV"
             lInfo = "Trigger FTP:native"
@@ -320,13 +322,13 @@ Public Class comClass : Implements IDisposable
     Public ReadOnly Property TriggerImageSmall() As Image
         Get
             ' Returns Nothing until Init has added the image under this name.
-            Return lImageSmall.Images(gTriggerName)
+            Return lImageSmall.Images(lTriggerName)
         End Get
     End Property
 
     Public ReadOnly Property TriggerImageLarge() As Image
         Get
-            Return lImageLarge.Images(gTriggerName)
+            Return lImageLarge.Images(lTriggerName)
         End Get
     End Property
 
@@ -344,7 +346,7 @@ Public Class comClass : Implements IDisposable
 
     Public ReadOnly Property Name() As String
         Get
-            Return gTriggerName
+            Return lTriggerName
         End Get
     End Property
 
@@ -423,13 +425,13 @@ Public Class comClass : Implements IDisposable
             ' Initial actions, if any, to be executed prior to startup
             lImageSmall.ImageSize = New System.Drawing.Size(16, 16)
             lImageSmall.ColorDepth = ColorDepth.Depth32Bit
-            ' The key is the current gTriggerName. Execute replaces that name, and after that the
-            ' image properties look up a key that may not exist and return Nothing.
-            lImageSmall.Images.Add(gTriggerName, My.Resources.trigger_ftp_16)
+            ' The key is the plugin name kept in lTriggerName, which Execute does not change, so the
+            ' image properties keep finding it.
+            lImageSmall.Images.Add(lTriggerName, My.Resources.trigger_ftp_16)
 
             lImageLarge.ImageSize = New System.Drawing.Size(48, 48)
             lImageLarge.ColorDepth = ColorDepth.Depth32Bit
-            lImageLarge.Images.Add(gTriggerName, My.Resources.trigger_ftp_481)
+            lImageLarge.Images.Add(lTriggerName, My.Resources.trigger_ftp_481)
 
         Catch ex As Exception
             ' Exceptions with a blank message are not logged.
