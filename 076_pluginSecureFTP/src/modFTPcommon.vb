@@ -1589,8 +1589,8 @@ ErrExit:
                                     pFile.FileSize = dirEntry.Length
                                     pFile.LastWrite = dirEntry.LastWriteTime
                                     pFile.Directory = lCurrentDirectory
-                                    ' DoCheckLink returns True when the destination can be entered
-                                    ' as a directory, or when it is empty. Such entries are
+                                    ' DoCheckLink returns True when the destination cannot be
+                                    ' entered as a directory, or when it is empty. Such entries are
                                     ' flagged isLink, and the rest are flagged isFolderLink.
                                     ' Neither kind is a directory, so both pass the isDirectory
                                     ' filter and reach GetFile.
@@ -1650,7 +1650,7 @@ ErrExit:
                 DartFTP.SetDirectory(entry)
             End If
         Catch ex As Exception
-            Return False
+            Return True
         End Try
         Try
             ' The session goes back to the listing directory after the probe, so that the next
@@ -1663,7 +1663,7 @@ ErrExit:
                 LogMessage(">>> ERROR in DoCheckLink: " & ex.Message, GlobalError, True)
             End If
         End Try
-        Return True
+        Return entry = ""
     End Function
 
     Private Sub InvalidList(ByVal ln As String)
