@@ -670,13 +670,13 @@ Module modFTPcommon
             If FTPconnect(Data, DataOrg) Then
                 If Data(7) = "1" AndAlso lRootPath <> "" Then
                     If Not CreateDirectoryTree(lRootPath) Then
-                        ' Jumping to DoDisconnect skips the upload but still returns True, so the
-                        ' retry loop does not try again.
-                        GoTo DoDisconnect
+                        ' The upload is skipped and the attempt fails, so the retry loop tries
+                        ' again.
+                        GoTo ErrExit
                     End If
                 End If
                 ' An empty Data(6) keeps the login directory. A directory that cannot be entered
-                ' skips the upload, and the attempt still ends as successful.
+                ' skips the upload, and the attempt fails.
                 If lRootPath = "" OrElse DoCwd(lRootPath) Then
                     lRootPath = lCurrentDirectory
                     If lRootPath = "" Then
@@ -823,6 +823,8 @@ Module modFTPcommon
                     Else
                         LogMessage(" • uploaded [" & remoteFilename & "]" & lAverageKBps, LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                     End If
+                Else
+                    GoTo ErrExit
                 End If
             Else
                 GoTo ErrExit
@@ -1225,6 +1227,8 @@ ErrExit:
                         LogMessage(" • there are " & notStable.ToString & " files not stable", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
                     End If
                 End If
+            Else
+                GoTo ErrExit
             End If
 
 DoDisconnect:

@@ -577,10 +577,10 @@ Module modsFTPcommon
                             sFTPclient.CloseHandle(handle)
                         Catch ex As Exception
                             If Data.ElementAt(14) <> "1" And Data.ElementAt(9) = "1" Then
-                                If Not CreateDirectoryTree(currentDir) Then Exit Select
+                                If Not CreateDirectoryTree(currentDir) Then GoTo eFailed
                             ElseIf Data.ElementAt(14) <> "1" Then
                                 modCommon.LogMessage(">>> ERROR: Directory [" & currentDir & "] does not exist!", GlobalError, True)
-                                Exit Select
+                                GoTo eFailed
                             End If
                         End Try
                         currentDir = sFTPclient.RequestAbsolutePath(currentDir)
