@@ -252,11 +252,10 @@ Partial Friend Class frmCommandFTP
     Private Sub cmdBrowseDestination_Click(sender As Object, e As EventArgs) Handles cmdBrowseDestination.Click
         Dim fld As FolderBrowserDialog = FolderBrowserDialog
 
-        ' A value containing "<" is kept away from Path.GetDirectoryName, which in .NET Framework
-        ' throws on that invalid path character. For a folder path it returns the parent, so
-        ' "C:\Data\In" opens the browser at "C:\Data".
+        ' A value containing an invalid path character such as "<" is not passed in. The
+        ' configured folder itself is preselected: "C:\Data\In" opens the browser at "C:\Data\In".
         If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
-            fld.SelectedPath = Path.GetDirectoryName(txtDestinationFolder.Text)
+            fld.SelectedPath = txtDestinationFolder.Text
         Else
             fld.SelectedPath = ""
         End If

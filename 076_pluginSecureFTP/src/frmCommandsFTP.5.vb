@@ -77,9 +77,8 @@ Partial Friend Class frmCommandsFTP
     Private Sub cmdBrowseDestination_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBrowseDestination.Click
         With FolderBrowserDialog1
             If txtDestinationFolder.Text <> "" And txtDestinationFolder.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
-                ' GetDirectoryName returns the parent of the typed folder, so "C:\Data\Out" opens
-                ' the dialog at "C:\Data" rather than at Out itself.
-                .SelectedPath = Path.GetDirectoryName(txtDestinationFolder.Text)
+                ' The typed folder itself is preselected, so "C:\Data\Out" opens the dialog at Out.
+                .SelectedPath = txtDestinationFolder.Text
             Else
                 .SelectedPath = ""
             End If
