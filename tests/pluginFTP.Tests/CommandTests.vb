@@ -118,6 +118,22 @@ Public Class CommandTests
     End Sub
 
     <Fact>
+    Public Sub AMissingRemoteFolderIsAnErrorAfterItsRetries()
+        Dim local As String = NewDir("nofolder")
+        File.WriteAllText(Path.Combine(local, "a.txt"), "a")
+        RemoteDir("nofolder")
+        Using plugin As pluginFTP.comClass = NewPlugin("FTPupload")
+            ' Data(7) off: the folder is not made; a warning alone would let the job pass with nothing sent
+            pluginFTP.modFTPcommon.RetryFTPupload(FtpData(5, Path.Combine(local, "a.txt"), 6, "nofolder/missing", 13, "1"), FtpData())
+            Assert.True(plugin.RunError)
+        End Using
+        Using plugin As pluginFTP.comClass = NewPlugin("FTPdownload")
+            pluginFTP.modFTPcommon.RetryFTPdownload(FtpData(5, "nofolder/missing", 6, ".", 9, local, 13, "1"), FtpData())
+            Assert.True(plugin.RunError)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CommandsRunInOrderAndRepliesGoToVariables()
         Dim remote As String = RemoteDir("cmd")
         Dim sep6 As String = pluginFTP.modEncryption.MASTER_SEP_6, sep7 As String = pluginFTP.modEncryption.MASTER_SEP_7
