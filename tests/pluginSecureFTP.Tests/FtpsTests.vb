@@ -63,6 +63,21 @@ Public Class FtpsTests
     End Sub
 
     <Fact>
+    Public Sub AFolderThatCannotBeMadeIsAnErrorAfterItsRetries()
+        Dim local As String = NewDir("ftpsnofolder")
+        File.WriteAllText(Path.Combine(local, "a.txt"), "a")
+        Dim remote As String = Path.Combine(FtpHome, "ftpsnofolder")
+        If Directory.Exists(remote) Then Directory.Delete(remote, True)
+        ' not handed to the FTP user, who may not make folders in it
+        Directory.CreateDirectory(remote)
+        Using plugin As pluginSecureFTP.comClass = NewPlugin("FTPSupload")
+            ' Data(7) makes the remote folder; a warning alone would let the job pass with nothing sent
+            pluginSecureFTP.modFTPcommon.RetryFTPupload(FtpsData(5, Path.Combine(local, "a.txt"), 6, "ftpsnofolder/sub", 7, "1", 13, "1"), FtpsData())
+            Assert.True(plugin.RunError)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AWrongPasswordIsAnError()
         Dim local As String = NewDir("ftpswrong")
         File.WriteAllText(Path.Combine(local, "a.txt"), "a")
