@@ -165,4 +165,16 @@ Public Class CommandTests
         Assert.Equal({"keep.txt"}, Directory.GetFiles(remote, "*", SearchOption.AllDirectories).Select(Function(f) Path.GetFileName(f)).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub DeleteInAMissingFolderLeavesTheHomeAlone()
+        Dim home As String = Path.Combine(FtpHome, "delmissing.tmp")
+        File.WriteAllText(home, "1")
+        Chown(home)
+        Using plugin As pluginFTP.comClass = NewPlugin("FTPdelete")
+            pluginFTP.modFTPdelete.RunFTPdelete({"", FtpHost, FtpPort, FtpUser, FtpPassword, "delmissing", "0", "^delmissing\.tmp$", "", "1", "0", "None", "", "", "", ""})
+            Assert.True(plugin.RunError)
+        End Using
+        Assert.True(File.Exists(home))
+    End Sub
+
 End Class
