@@ -41,13 +41,14 @@ Module modAwsGlacierCreateVault
             End If
 
             LogMessage(" • connecting...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
-            Dim gGlacierClient As New ArchiveTransferManager(Data(2), Data(3), gRegionEndpoint)
+            Using gGlacierClient As New ArchiveTransferManager(Data(2), Data(3), gRegionEndpoint)
 
             LogMessage(" • creating vault [" & Data(4) & "]...", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
             gGlacierClient.CreateVault(Data(4))
 
             LogMessage(" • vault created", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
             LogMessage("-- Done", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
+            End Using
 
         Catch ex As Exception
             ' Exceptions from the client or CreateVault end here and are only logged, never

@@ -34,13 +34,14 @@ Module modAwsGlacierDelete
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 
 			LogMessage(" • connecting...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
-			Dim myManager As New ArchiveTransferManager(Data(4), Data(5), myRegion)
+			Using myManager As New ArchiveTransferManager(Data(4), Data(5), myRegion)
 
 			LogMessage(" • deleting [" & Data(1) & "]...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 			myManager.DeleteArchive(Data(2), Data(1))
 			LogMessage(" • delete complete", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+			End Using
 
 		Catch ex As Exception
 			LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)

@@ -30,7 +30,7 @@ Module modAwsGlacierDeleteVault
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 
 			LogMessage(" • connecting...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
-			Dim myManager As New ArchiveTransferManager(Data(2), Data(3), myRegion)
+			Using myManager As New ArchiveTransferManager(Data(2), Data(3), myRegion)
 
 			LogMessage(" • deleting vault [" & Data(4) & "]...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 			' Glacier refuses to delete a vault that still holds archives. That failure surfaces
@@ -39,6 +39,7 @@ Module modAwsGlacierDeleteVault
 			LogMessage(" • vault deleted", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+			End Using
 
 		Catch ex As Exception
 			LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)

@@ -36,7 +36,7 @@ Module modAwsGlacierDownload
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 
 			LogMessage(" • connecting...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
-			Dim myManager As New ArchiveTransferManager(Data(5), Data(6), myRegion)
+			Using myManager As New ArchiveTransferManager(Data(5), Data(6), myRegion)
 
 			LogMessage(" • downloading [" & Data(1) & "]...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 			LogMessage(" • waiting for download to become ready (this takes about 4 hours)...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
@@ -47,6 +47,7 @@ Module modAwsGlacierDownload
 			LogMessage(" • download complete [" & Data(2) & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
 
 			LogMessage("-- Done", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+			End Using
 
 		Catch ex As Exception
 			LogMessage(">>> ERROR in " & gCommandName & ": " & ex.Message, LogMessageEnum.eError, True)
