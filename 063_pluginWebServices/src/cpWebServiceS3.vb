@@ -37,9 +37,9 @@ Module modS3copy
                     gClientS3.CopyObject(copyRequest)
                 End Using
             Else
-                ' The match is exact and case-sensitive against each region's ToString text.
+                ' The match is exact and case-sensitive against each region's ToString text or system name.
                 For Each tRegion In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If tRegion.ToString = Data(1) Then
+                    If tRegion.ToString = Data(1) OrElse tRegion.SystemName = Data(1) Then
                         regionEndPoint = tRegion
                         Exit For
                     End If
@@ -94,7 +94,7 @@ Module modS3delete
                 End Using
             Else
                 For Each tRegion In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If tRegion.ToString = Data(1) Then
+                    If tRegion.ToString = Data(1) OrElse tRegion.SystemName = Data(1) Then
                         regionEndPoint = tRegion
                         Exit For
                     End If
@@ -209,7 +209,7 @@ Module modS3download
                 End Using
             Else
                 For Each tRegion In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If tRegion.ToString = Data(1) Then
+                    If tRegion.ToString = Data(1) OrElse tRegion.SystemName = Data(1) Then
                         regionEndPoint = tRegion
                         Exit For
                     End If
@@ -354,7 +354,7 @@ Module modS3list
                 End Using
             Else
                 For Each tRegion In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If tRegion.ToString = Data(1) Then
+                    If tRegion.ToString = Data(1) OrElse tRegion.SystemName = Data(1) Then
                         regionEndPoint = tRegion
                         Exit For
                     End If

@@ -27,9 +27,9 @@ Module modAwsGlacierCreateVault
 
             'find the region
             Dim gRegionEndpoint As RegionEndpoint = Nothing
-            ' Data(1) must equal a region's ToString text exactly, case included.
+            ' Data(1) must equal a region's ToString text or system name exactly, case included.
             For Each tRegion In RegionEndpoint.EnumerableAllRegions
-                If tRegion.ToString = Data(1) Then
+                If tRegion.ToString = Data(1) OrElse tRegion.SystemName = Data(1) Then
                     gRegionEndpoint = tRegion
                     Exit For
                 End If

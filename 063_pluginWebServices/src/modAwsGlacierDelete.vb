@@ -24,10 +24,10 @@ Module modAwsGlacierDelete
 
 			' Get RegionEndpoint
 			Dim myRegion As Amazon.RegionEndpoint = Nothing
-			' The region text must equal an endpoint's ToString() text exactly. No partial or
+			' The region text must equal an endpoint's ToString() text or system name exactly. No partial or
 			' case-insensitive match is tried.
 			For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-				If region.ToString() = Data(3) Then myRegion = region : Exit For
+				If region.ToString() = Data(3) OrElse region.SystemName = Data(3) Then myRegion = region : Exit For
 			Next
 			' If no region matches, the command logs an error and stops before any connection is
 			' made.

@@ -24,8 +24,8 @@ Module modAwsGlacierDeleteVault
 			' Get RegionEndpoint
 			Dim myRegion As Amazon.RegionEndpoint = Nothing
 			For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-				' A region is selected only by an exact match on the endpoint's ToString() text.
-				If region.ToString() = Data(1) Then myRegion = region : Exit For
+				' A region is selected only by an exact match on the endpoint's ToString() text or system name.
+				If region.ToString() = Data(1) OrElse region.SystemName = Data(1) Then myRegion = region : Exit For
 			Next
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 

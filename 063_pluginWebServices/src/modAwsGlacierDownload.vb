@@ -31,7 +31,7 @@ Module modAwsGlacierDownload
 			' Get RegionEndpoint
 			Dim myRegion As Amazon.RegionEndpoint = Nothing
 			For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-				If region.ToString() = Data(4) Then myRegion = region : Exit For
+				If region.ToString() = Data(4) OrElse region.SystemName = Data(4) Then myRegion = region : Exit For
 			Next
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 

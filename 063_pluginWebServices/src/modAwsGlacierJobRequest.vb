@@ -63,7 +63,7 @@ Module modAwsGlacierJobRequest
 
 			' Get RegionEndpoint
 			For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-				If region.ToString() = Data(3) Then myRegion = region : Exit For
+				If region.ToString() = Data(3) OrElse region.SystemName = Data(3) Then myRegion = region : Exit For
 			Next
 			If myRegion Is Nothing Then LogMessage(">>> ERROR in " & gCommandName & ": Could not determine RegionEndpoint!", LogMessageEnum.eError, True) : Exit Sub
 

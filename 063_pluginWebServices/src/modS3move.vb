@@ -59,10 +59,10 @@ Module modS3move
 
             Else
 
-                ' The match is exact against each region's string form. With no match,
+                ' The match is exact against each region's string form or system name. With no match,
                 ' targetRegion stays Nothing.
                 For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If region.ToString = Data(1) Then
+                    If region.ToString = Data(1) OrElse region.SystemName = Data(1) Then
                         targetRegion = region
                         Exit For
                     End If

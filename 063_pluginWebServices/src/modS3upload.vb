@@ -50,7 +50,7 @@ Module modS3upload
             Else
 
                 For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If region.ToString = Data(1) Then
+                    If region.ToString = Data(1) OrElse region.SystemName = Data(1) Then
                         targetRegion = region
                         Exit For
                     End If

@@ -60,7 +60,7 @@ Public Class GlacierTests
     <Fact>
     Public Sub AnUnknownRegionStopsBeforeAnyCall()
         Using plugin = NewPlugin("AwsGlacierCreateVault")
-            pluginWebServices.modAwsGlacierCreateVault.RunAwsGlacierCreateVault(Data("us-east-1", AccessKey, SecretKey, Unique("vault")), Nothing)
+            pluginWebServices.modAwsGlacierCreateVault.RunAwsGlacierCreateVault(Data("nowhere-1", AccessKey, SecretKey, Unique("vault")), Nothing)
             Assert.True(plugin.RunError)
             Assert.Contains("Could not determine RegionEndpoint", ErrorMessage(plugin))
         End Using
