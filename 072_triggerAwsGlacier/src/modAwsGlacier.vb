@@ -38,7 +38,7 @@ Module modAwsGlacier
 
 			For Each Region In Amazon.RegionEndpoint.EnumerableAllRegions
 				' Region names compare case-insensitively.
-				If Region.ToString.ToUpper = Data(3).ToUpper Then
+				If Region.ToString.ToUpper = Data(3).ToUpper OrElse Region.SystemName.ToUpper = Data(3).ToUpper Then
 					RegionEndpoint = Region
 					Exit For
 				End If
