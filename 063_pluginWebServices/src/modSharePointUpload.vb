@@ -346,7 +346,7 @@ Module modSharePointUpload
             LogMessage(">>> ERROR in " & gCommandName & ", Message: " & ex.Message, eError, True)
             ' A SOAP failure is logged here and not rethrown, so the check-in below still runs
             ' after a failed upload.
-            If (ex.Detail.InnerText <> "") Then
+            If (ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "") Then
               LogMessage(">>> ERROR in " & gCommandName & ", Detail: " & ex.Detail.InnerText, eError, True)
             End If
           End Try
@@ -441,7 +441,7 @@ Module modSharePointUpload
           Catch ex As SoapException
             LogMessage(">>> ERROR in UpdateContentType, ListID: [" & listID & "], ViewID: [" & viewID & "]", eError, True)
             LogMessage(">>> ERROR in UpdateContentType, Message: " & ex.Message, eError, True)
-            If (ex.Detail.InnerText <> "") Then
+            If (ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "") Then
               LogMessage(">>> ERROR in UpdateContentType, Detail: " & ex.Detail.InnerText, eError, True)
             End If
           End Try
@@ -545,7 +545,7 @@ Module modSharePointUpload
 
           Catch ex As SoapException
             LogMessage(">>> ERROR in UpdateLookup, Message: " & ex.Message, eError, True)
-            If (ex.Detail.InnerText <> "") Then
+            If (ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "") Then
               LogMessage(">>> ERROR in UpdateLookup, Detail: " & ex.Detail.InnerText, eError, True)
             End If
             LogMessage(">>> ERROR in UpdateLookup, itemID: [" & itemID & "], listID: [" & listID & "], viewID: [" & viewID & "], listName: [" & listName &
@@ -608,7 +608,7 @@ Module modSharePointUpload
           End If
         Catch ex As SoapException
           LogMessage(">>> ERROR in Checkin, Message: " & ex.Message, eError, True)
-          If (ex.Detail.InnerText <> "") Then
+          If (ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "") Then
             LogMessage(">>> ERROR in Checkin, Detail: " & ex.Detail.InnerText, eError, True)
           End If
         End Try
@@ -672,7 +672,7 @@ Module modSharePointUpload
           End If
         Catch ex As SoapException
           LogMessage(">>> ERROR in GetDocumentInfo, Message: " & ex.Message, eError, True)
-          If (ex.Detail.InnerText <> "") Then
+          If (ex.Detail IsNot Nothing AndAlso ex.Detail.InnerText <> "") Then
             LogMessage(">>> ERROR in GetDocumentInfo, Detail: " & ex.Detail.InnerText, eError, True)
           End If
         End Try
