@@ -101,6 +101,39 @@ Public Class GlacierTests
     End Sub
 
     <Fact>
+    Public Sub JobRequestDownloadsAnArchiveUploadedByRegionCode()
+        Dim vault As String = Unique("vault")
+        Dim dir As String = NewDir("glacierjobarchive")
+        IO.File.WriteAllText(Path.Combine(dir, "in.bin"), "short")
+        Using m = Manager()
+            m.CreateVault(vault)
+        End Using
+        Using plugin = NewPlugin("AwsGlacierUpload")
+            Dim upload As String() = Data(Path.Combine(dir, "in.bin"), vault, "us-east-1", AccessKey, SecretKey, "<ArchiveID>")
+            pluginWebServices.modAwsGlacierUpload.RunAwsGlacierUpload(upload, upload)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Dim archiveId As String = Variable(plugin, "<ArchiveID>")
+
+            pluginWebServices.modCommon.gCommandName = "AwsGlacierJobRequest"
+            Dim request As String() = Data(vault, "", Region, AccessKey, SecretKey, "<JobID>", "Request", "", "", "archive", archiveId, "", "")
+            pluginWebServices.modAwsGlacierJobRequest.RunAwsGlacierJobRequest(request, request)
+            Dim jobId As String = Variable(plugin, "<JobID>")
+            WaitForJob(vault, jobId)
+
+            ' without OUTPUT the job output goes to a temp file
+            Dim download As String() = Data(vault, "", Region, AccessKey, SecretKey, "", "Download", jobId, "", "archive", archiveId, "", "")
+            pluginWebServices.modAwsGlacierJobRequest.RunAwsGlacierJobRequest(download, download)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            ' an OUTPUT file longer than the archive is replaced whole
+            download(9) = Path.Combine(dir, "out.bin")
+            IO.File.WriteAllText(download(9), "a much longer old content")
+            pluginWebServices.modAwsGlacierJobRequest.RunAwsGlacierJobRequest(download, download)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("short", File.ReadAllText(download(9)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DownloadRetrievesTheArchive()
         Dim vault As String = Unique("vault")
         Dim dir As String = NewDir("glacierdownload")

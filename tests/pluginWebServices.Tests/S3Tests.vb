@@ -88,6 +88,11 @@ Public Class S3Tests
             Assert.Equal("FOLDER", rows.Single(Function(r) r("colKey").ToString() = "in/sub/")("colType"))
             Assert.Equal("in/sub/", rows.Single(Function(r) r("colKey").ToString() = "in/sub/c.txt")("colPath"))
         End Using
+        Using plugin = NewPlugin("S3list")
+            ' no prefix, with all subfolders: the whole bucket
+            pluginWebServices.modS3list.RunS3list(Data(MotoUrl, AccessKey, SecretKey, bucket, "", "files", "", "1"), Nothing)
+            Assert.Equal({"in/a.txt", "in/b.txt", "in/sub/", "in/sub/c.txt", "other.txt"}, plugin.RecordData.Rows.Cast(Of DataRow)().Select(Function(r) r("colKey").ToString()).ToArray())
+        End Using
     End Sub
 
     <Fact>

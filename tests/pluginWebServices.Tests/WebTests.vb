@@ -102,6 +102,10 @@ Public Class WebTests
             args = Data("http://127.0.0.1:9/sites/team", "DEFAULT", "", "", "", "<State>")
             pluginWebServices.modSharePointTest.RunSharePointTest(args, args)
             Assert.Equal("UNREACHABLE", Variable(plugin, "<State>"))
+            ' online sign-in that returns no cookie
+            args = Data(LocalServer.Url & "/sites/team", "ONLINE", "user", "pwd", "", "<Online>")
+            pluginWebServices.modSharePointTest.RunSharePointTest(args, args)
+            Assert.Equal("UNREACHABLE", Variable(plugin, "<Online>"))
         End Using
     End Sub
 
