@@ -271,7 +271,7 @@ Friend Class frmCommandSharePointInfo
 
 	Private Sub optOnline_CheckedChanged(sender As Object, e As EventArgs) Handles optOnline.CheckedChanged
 		panelLogin.Enabled = True
-		picDomain.Enabled = True
+		picDomain.Enabled = False
 		' Online keeps username and password but disables the domain box.
 		txtDomain.Enabled = False
 	End Sub

@@ -131,7 +131,7 @@ Friend Class frmCommandSharePointTest
 
     Private Sub optOnline_CheckedChanged(sender As Object, e As EventArgs) Handles optOnline.CheckedChanged
         panelLogin.Enabled = True
-        picDomain.Enabled = True
+        picDomain.Enabled = False
         ' Online uses the username and password but not the domain.
         txtDomain.Enabled = False
     End Sub

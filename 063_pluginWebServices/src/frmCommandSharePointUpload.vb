@@ -313,7 +313,7 @@ Friend Class frmCommandSharePointUpload
 
     Private Sub optOnline_CheckedChanged(sender As Object, e As EventArgs) Handles optOnline.CheckedChanged
         panelLogin.Enabled = True
-        picDomain.Enabled = True
+        picDomain.Enabled = False
         ' Online keeps the login panel but disables the domain box.
         txtDomain.Enabled = False
     End Sub
