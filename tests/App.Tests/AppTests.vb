@@ -90,6 +90,13 @@ Public Class AppTests
         Assert.Contains("Failed to download file - Could not find file", PageDomain.Create().FileManagerDownloadOfADeletedFile(folder))
     End Sub
 
+    ' Job: with no security group selected (first load, an account just removed) the admin page disables the
+    ' account editing controls.
+    <Fact>
+    Public Sub AdminDisablesAccountEditingWithNoSecurityGroupSelected()
+        Assert.False(PageDomain.Create().AdminAccountSaveEnabledAfterDisable())
+    End Sub
+
     ' Job: the log viewer shows the end of a daemon log, only the lines of the chosen level, with the
     ' searched text marked; the first line cut by the 40 KB window is dropped.
     <Fact>

@@ -81,6 +81,24 @@ Public Class PageDomain
         Return out.ToArray()
     End Function
 
+    ''' <summary>The admin page's account Save button after SetEnable(False) with no security group selected, as on
+    ''' its first load and after an account is removed; the tab strip holds the Display and Variables tabs.</summary>
+    Public Function AdminAccountSaveEnabledAfterDisable() As Boolean
+        Dim page As Admin = NewPage(Of Admin)("admin.aspx", New Hashtable)
+        For Each name As String In {"tabMain2", "listSecGroups", "chkEnable", "cmdAccountSave", "cmdAccountRemove", "cmdAccountChangePassword",
+            "cmdClearFlowGroups", "cmdClearTickets", "cmdClearProcesMonitorServers", "listTickets", "listFlowGroups", "listProcesMonitorServers",
+            "txtMonitorServers", "listPaymentAnalyze", "txtPaymentAnalyzeCompanies", "cmdClearPaymentAnalyze", "panelPrivileges",
+            "panelLayoutConfiguration", "panelMonitor", "listDaemons", "cmdClearDaemons", "panelDaemons", "lblDaemons"}
+            Dim control As PropertyInfo = GetType(Admin).GetProperty(name, BindingFlags.Instance Or BindingFlags.NonPublic)
+            control.SetValue(page, Activator.CreateInstance(control.PropertyType))
+        Next
+        Dim tabs As ComponentArt.Web.UI.TabStrip = CType(GetType(Admin).GetProperty("tabMain2", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), ComponentArt.Web.UI.TabStrip)
+        tabs.Tabs.Add(New ComponentArt.Web.UI.TabStripTab With {.Text = "Display"})
+        tabs.Tabs.Add(New ComponentArt.Web.UI.TabStripTab With {.Text = "Variables"})
+        Invoke(page, "SetEnable", False)
+        Return CType(GetType(Admin).GetProperty("cmdAccountSave", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), UI.WebControls.Button).Enabled
+    End Function
+
     ''' <summary>The file manager's message after the user opens it (behind its licence check) on a folder, selects the
     ''' folder's file and, the file being deleted meanwhile, clicks download.</summary>
     Public Function FileManagerDownloadOfADeletedFile(ByVal folder As String) As String
