@@ -244,6 +244,8 @@ Partial Class Admin
                         panelCheckboxList.Visible = False
                         panelTextarea.Visible = False
                         panelFileUpload.Visible = False
+                        panelDatePicker.Visible = True
+                        panelMandatory.Visible = True
 
                         ShowMessage("Variabled added to the ticket form.", "Variable added to the form", False)
                     End If
@@ -415,6 +417,8 @@ Partial Class Admin
                     panelCheckboxList.Visible = False
                     panelTextarea.Visible = False
                     panelFileUpload.Visible = False
+                    panelDatePicker.Visible = True
+                    panelMandatory.Visible = True
                     ' Re-enabling the name box switches the next OK back to adding a field.
                     txtVariableName.Enabled = True
 
