@@ -186,11 +186,11 @@ Module modActiveDirectory2012
                                         Else
                                             deRoot.Properties(strPropDetails(2)).Add(strPropDetails(3))
                                         End If
+                                        deRoot.CommitChanges()
+                                        LogMessage(" • " & strPropDetails(2) & "=" & strPropDetails(3) & " (" & strPropDetails(1) & ")", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
                                     Catch ex As Exception
                                         LogMessage(">>> ERROR in setting property [" & strPropDetails(2) & "] " & ex.Message, LogMessageEnum.eError, True)
                                     End Try
-                                    deRoot.CommitChanges()
-                                    LogMessage(" • " & strPropDetails(2) & "=" & strPropDetails(3) & " (" & strPropDetails(1) & ")", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
                                 End If
                             Next
                         End If
@@ -533,6 +533,7 @@ Module modActiveDirectory2012
                 Else
                     dirEntry = Nothing
                 End If
+                deRoot.Dispose()
             Else
                 dirEntry = Nothing
             End If
@@ -870,7 +871,11 @@ Module modActiveDirectory2012
                                         deGroup = New DirectoryEntry("LDAP://" & lDomainOrg & "/" & arrGroups(i) & "," & lDomain, lADUsername, lADPassword)
                                     End If
 
-                                    deGroup.RefreshCache()
+                                    Try
+                                        deGroup.RefreshCache()
+                                    Catch ex As Exception
+                                        deGroup = Nothing
+                                    End Try
                                     If Not deGroup Is Nothing Then
                                         'add user to group
                                         Try
@@ -947,7 +952,7 @@ Module modActiveDirectory2012
                     '   set new password and not expire this password (linux,unix,bsd) OR
                     '   set new password at next logon (windows servers)
                     If Data(6) = "1" Then
-                        dirEntry.Password = Data(7)
+                        dirEntry.Invoke("SetPassword", Data(7))
                         dirEntry.CommitChanges()
                         LogMessage(" • changed password", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0).Item("AutoLog")))
                     End If
