@@ -151,14 +151,11 @@ Module modActiveDirectory2008
                                         Else
                                             myGC.Properties(strPropValues(2)).Add(strPropValues(3))
                                         End If
+                                        myGC.CommitChanges()
+                                        LogMessage(" • " & strPropValues(2) & "=" & strPropValues(3) & " (" & strPropValues(1) & ")", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                                     Catch ex As Exception
                                         LogMessage(">>> ERROR in setting property [" & strPropValues(2) & "] " & ex.Message, LogMessageEnum.eError, True)
                                     End Try
-                                    ' The commit is outside the inner Try, so a failed commit
-                                    ' skips every later property and all group steps through the
-                                    ' catch below.
-                                    myGC.CommitChanges()
-                                    LogMessage(" • " & strPropValues(2) & "=" & strPropValues(3) & " (" & strPropValues(1) & ")", LogMessageEnum.eNormal, CBool(gSettingsRuntime.Rows(0)("AutoLog")))
                                 End If
                             Next strEntry
                         End If
