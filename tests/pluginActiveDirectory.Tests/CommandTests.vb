@@ -193,6 +193,22 @@ Public Class CommandTests
         Assert.Equal("555-0159", Attr(dn, "telephoneNumber"))
     End Sub
 
+    ''' <summary>A property the directory rejects is logged as an error; the properties after it are still set.</summary>
+    <Theory>
+    <InlineData("2008")>
+    <InlineData("2012")>
+    Public Sub ADmodifyContactSetsTheOtherPropertiesWhenOneIsRejected(version As String)
+        Dim dn As String = "CN=Contact059," & Staff
+        Add(Staff, "CN=Contact059", "contact", "mail", "old@example.com")
+        Dim args As String() = ContactData("Contact059", Props("noSuchAttribute059", "x", "telephoneNumber", "555-0159"))
+        args(8) = version
+        Using plugin As pluginActiveDirectory.comClass = NewPlugin("ADmodifyContact")
+            pluginActiveDirectory.modActiveDirectory.RunADmodifyContact(args)
+            Assert.Contains("ERROR in setting property [noSuchAttribute059]", ErrorMessage(plugin))
+        End Using
+        Assert.Equal("555-0159", Attr(dn, "telephoneNumber"))
+    End Sub
+
     <Fact>
     Public Sub ADdeleteContactRemovesTheContact()
         Add(Staff, "CN=Gone059", "contact")
