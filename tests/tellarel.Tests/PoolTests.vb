@@ -11,7 +11,7 @@ Public Class PoolTests
 
     Private ReadOnly Bin As String = Path.GetDirectoryName(GetType(PoolTests).Assembly.Location)
     Private ReadOnly PoolLog As String = Path.Combine(Bin, "Logging", "TestPool.log")
-    Private ReadOnly host As Process
+    Private host As Process
 
     Public Sub New()
         Dim sep6 As String = "|-6-|"
@@ -26,7 +26,10 @@ Public Class PoolTests
             ";", "; CFGV2", ";",
             "[Scan]", "ID=1", "Interval=00:05:00", "RunOnce=0", "Enabled=1",
             "[Startup]", "ID=2", "Interval=*ON-STARTUP*", "RunOnce=1", "Enabled=1"}) & vbCrLf)
+        StartHost()
+    End Sub
 
+    Private Sub StartHost()
         Dim lockFile As String = Path.Combine(Path.GetTempPath(), "quavinorsv-tests.lock")
         File.Delete(lockFile)
         Dim start As New ProcessStartInfo("mono-service", "--no-daemon -l:" & lockFile & " -m:quavinorsv """ & Path.Combine(Bin, "tellarel.PoolHost.exe") & """")
@@ -103,6 +106,34 @@ Public Class PoolTests
         Send("end 3 Scan 1")
         WaitFor(Function() File.ReadAllText(PoolLog).Contains(">>> Initialized, 2 workflows on 2 daemons"), "the reload")
         Assert.StartsWith("Run", Send("try 4 Scan"))
+    End Sub
+
+    ''' <summary>A workflow written without a RunOnce line leaves the workflow after it in place.</summary>
+    <Fact>
+    Public Sub ReloadKeepsTheWorkflowAfterOneWithoutRunOnce()
+        File.WriteAllText(Path.Combine(Bin, "Config", "quavinor3.ini"), String.Join(vbCrLf, {
+            ";", "; CFGV2", ";",
+            "[Scan]", "ID=1", "Interval=00:05:00", "Enabled=1",
+            "[Startup]", "ID=2", "Interval=*ON-STARTUP*", "RunOnce=1", "Enabled=1"}) & vbCrLf)
+        Send("set TestPool task reload")
+        WaitFor(Function() File.ReadAllText(PoolLog).Contains(">>> Initialized"), "the reload")
+        Assert.Contains(">>> Initialized, 2 workflows on 2 daemons", File.ReadAllText(PoolLog))
+    End Sub
+
+    ''' <summary>
+    ''' Settings that end without LOGPOOLACTIVITY right before the pools, and a pool line without daemons
+    ''' ahead of TestPool: TestPool is still loaded and admits its daemons.
+    ''' </summary>
+    <Fact>
+    Public Sub PoolsAfterSettingsWithoutLogPoolActivityAndAPoolWithoutDaemonsAreLoaded()
+        Dispose()
+        File.Delete(PoolLog)
+        File.WriteAllText(Path.Combine(Bin, "Config", "obterel5shared.ini"), String.Join(vbCrLf, {
+            ";", "; CFGV2", ";", "[CONFIGURATION]", "LOGDIRECTORY=" & Path.Combine(Bin, "Logging"), "[POOLS]",
+            "POOL=" & String.Join("|-6-|", {"Empty", "", "False", "", "", "", "True", "False"}),
+            "POOL=" & String.Join("|-6-|", {"TestPool", "3:4:", "False", "", "", "", "True", "False"})}) & vbCrLf)
+        StartHost()
+        Assert.Equal("True", Send("join 3"))
     End Sub
 
 End Class
