@@ -118,6 +118,16 @@ Public Class CommandTests
             Using page As New Bitmap(Path.Combine(dir, "gs.png"))
                 Assert.Equal(New Size(298, 421), page.Size)
             End Using
+            ' an output named without a folder lands in the working folder
+            Dim current As String = Environment.CurrentDirectory
+            Try
+                Environment.CurrentDirectory = dir
+                modSimpleImageConvert.RunSimpleImageConvert(ConvertArgs(pdf, "bare.png"), Nothing)
+            Finally
+                Environment.CurrentDirectory = current
+            End Try
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.True(File.Exists(Path.Combine(dir, "bare_2.png")))
         End Using
     End Sub
 
