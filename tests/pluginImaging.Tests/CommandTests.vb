@@ -152,6 +152,13 @@ Public Class CommandTests
             modWriteIPTC.RunWriteIPTC(Data(source, "IPTCTagColour", "red", "0", Path.Combine(dir, "c.jpg"), ""), Nothing)
             Assert.True(plugin.RunError)
             Assert.False(File.Exists(Path.Combine(dir, "c.jpg")))
+            ' in place on a type it cannot write is an error and leaves the source as it was
+            Dim png As String = Picture(Path.Combine(dir, "a.png"), 60, 40, Color.Green)
+            Dim before As Byte() = File.ReadAllBytes(png)
+            pluginImaging.modCommon.gError = False
+            modWriteIPTC.RunWriteIPTC(Data(png, "IPTCTagCity", "Bergen", "1", "", ""), Nothing)
+            Assert.Equal(before, File.ReadAllBytes(png))
+            Assert.True(plugin.RunError)
         End Using
     End Sub
 
