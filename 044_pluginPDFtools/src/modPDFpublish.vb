@@ -154,8 +154,8 @@ Module modPDFpublish
                     If myProcess.HasExited = False Then
                         LogMessage(" • timeout: terminating process...", LogMessageEnum.eError, True)
                         myProcess.Kill()
-                        myProcess.WaitForExit()
                     End If
+                    myProcess.WaitForExit()
                     If Data(39) = "1" Then myProcess.CancelOutputRead()
                     myProcess.CancelErrorRead()
                     ' Only positive exit codes are logged. The run still goes on as if it had
