@@ -853,11 +853,11 @@ Module modMain
 
             If mService.Status = ServiceControllerStatus.Running Then
                 mService.Stop()
-                ' A new ServiceController is made on every pass because a controller caches Status
-                ' until Refresh is called, so re-reading mService.Status would keep returning
-                ' Running.
-                Do While (New ServiceController(strServiceName)).Status = ServiceControllerStatus.Running
+                ' The controller is refreshed on every pass because it caches Status until Refresh
+                ' is called, so re-reading mService.Status alone would keep returning Running.
+                Do While mService.Status = ServiceControllerStatus.Running
                     Thread.Sleep(50)
+                    mService.Refresh()
                 Loop
             End If
 
