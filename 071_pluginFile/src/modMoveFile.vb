@@ -80,10 +80,10 @@ Module modMoveFile
                     Dim iIndex As Integer = 1
                     ' D:\out\log.txt tries log_1.txt, then log_2.txt, and so on, until a free name
                     ' is found. Each name is built from Data(2), so suffixes never stack.
-                    sDestination = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & iIndex.ToString & Path.GetExtension(Data(2))
+                    sDestination = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & iIndex.ToString & Path.GetExtension(Data(2)))
                     Do While FileExists(sDestination)
                         iIndex += 1
-                        sDestination = Path.GetDirectoryName(Data(2)) & "\" & Path.GetFileNameWithoutExtension(Data(2)) & "_" & iIndex.ToString & Path.GetExtension(Data(2))
+                        sDestination = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & "_" & iIndex.ToString & Path.GetExtension(Data(2)))
                     Loop
                     bRenamed = True
                 End If
