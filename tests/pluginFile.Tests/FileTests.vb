@@ -44,6 +44,17 @@ Public Class FileTests
             Assert.Equal("alpha", File.ReadAllText(Path.Combine(dir, "b_1.txt")))
             Assert.False(File.Exists(source))
             Assert.False(plugin.RunError, ErrorMessage(plugin))
+            ' numbering of a target named without a folder stays in the working folder
+            File.WriteAllText(source, "charlie")
+            Dim current As String = Environment.CurrentDirectory
+            Try
+                Environment.CurrentDirectory = dir
+                pluginFile.modMoveFile.RunMoveFile(Data(source, "b.txt", "0", "0", "0", "0", "1"), Nothing)
+            Finally
+                Environment.CurrentDirectory = current
+            End Try
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Assert.Equal("charlie", File.ReadAllText(Path.Combine(dir, "b_2.txt")))
         End Using
     End Sub
 
