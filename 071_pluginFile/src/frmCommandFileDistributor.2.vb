@@ -229,13 +229,11 @@ Partial Class frmCommandFileDistributor
     ''' </summary>
     Private Sub cmdBrowse1_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse1.Click
         With FolderBrowserDialog1
-            ' "<" is one of the characters GetDirectoryName rejects with an ArgumentException
-            ' under .NET Framework 4.7.2, so a path holding it is never passed in; like an empty
+            ' A path holding an invalid path character such as "<" is never passed in; like an empty
             ' box, it opens the dialog with no preset path.
             If txtDir1.Text <> "" And txtDir1.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                ' GetDirectoryName gives the parent of the stored folder, so the dialog starts one
-                ' level up: "D:\Out\Daily" opens the browser at "D:\Out".
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir1.Text)
+                ' The stored folder itself is preselected: "D:\Out\Daily" opens the browser at "D:\Out\Daily".
+                .SelectedPath = txtDir1.Text
             Else
                 ' All ten Browse buttons share FolderBrowserDialog1, so the start path is reset on
                 ' every click; otherwise the folder last picked for another slot would carry over.
@@ -256,7 +254,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse2_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse2.Click
         With FolderBrowserDialog1
             If txtDir2.Text <> "" And txtDir2.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir2.Text)
+                .SelectedPath = txtDir2.Text
             Else
                 .SelectedPath = ""
             End If
@@ -273,7 +271,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse3_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse3.Click
         With FolderBrowserDialog1
             If txtDir3.Text <> "" And txtDir3.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir3.Text)
+                .SelectedPath = txtDir3.Text
             Else
                 .SelectedPath = ""
             End If
@@ -290,7 +288,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse4_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse4.Click
         With FolderBrowserDialog1
             If txtDir4.Text <> "" And txtDir4.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir4.Text)
+                .SelectedPath = txtDir4.Text
             Else
                 .SelectedPath = ""
             End If
@@ -307,7 +305,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse5_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse5.Click
         With FolderBrowserDialog1
             If txtDir5.Text <> "" And txtDir5.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir5.Text)
+                .SelectedPath = txtDir5.Text
             Else
                 .SelectedPath = ""
             End If
@@ -324,7 +322,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse6_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse6.Click
         With FolderBrowserDialog1
             If txtDir6.Text <> "" And txtDir6.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir6.Text)
+                .SelectedPath = txtDir6.Text
             Else
                 .SelectedPath = ""
             End If
@@ -341,7 +339,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse7_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse7.Click
         With FolderBrowserDialog1
             If txtDir7.Text <> "" And txtDir7.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir7.Text)
+                .SelectedPath = txtDir7.Text
             Else
                 .SelectedPath = ""
             End If
@@ -358,7 +356,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse8_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse8.Click
         With FolderBrowserDialog1
             If txtDir8.Text <> "" And txtDir8.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir8.Text)
+                .SelectedPath = txtDir8.Text
             Else
                 .SelectedPath = ""
             End If
@@ -375,7 +373,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse9_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse9.Click
         With FolderBrowserDialog1
             If txtDir9.Text <> "" And txtDir9.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir9.Text)
+                .SelectedPath = txtDir9.Text
             Else
                 .SelectedPath = ""
             End If
@@ -392,7 +390,7 @@ Partial Class frmCommandFileDistributor
     Private Sub cmdBrowse10_Click(sender As System.Object, e As System.EventArgs) Handles cmdBrowse10.Click
         With FolderBrowserDialog1
             If txtDir10.Text <> "" And txtDir10.Text.IndexOfAny(System.IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = System.IO.Path.GetDirectoryName(txtDir10.Text)
+                .SelectedPath = txtDir10.Text
             Else
                 .SelectedPath = ""
             End If
