@@ -118,8 +118,8 @@ Friend Class frmCommandDecompressFile
 
         With FolderBrowserDialog
             If txtOutputDirectory.Text <> Nothing And txtOutputDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
-                ' Opens at the parent of the typed folder, e.g. "C:\out\zips" gives "C:\out".
-                .SelectedPath = Path.GetDirectoryName(txtOutputDirectory.Text)
+                ' Opens at the typed folder itself, e.g. "C:\out\zips" stays "C:\out\zips".
+                .SelectedPath = txtOutputDirectory.Text
             Else
                 .SelectedPath = ""
             End If

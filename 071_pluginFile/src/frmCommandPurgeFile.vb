@@ -165,7 +165,7 @@ Friend Class frmCommandPurgeFile
         With FolderBrowserDialog1
 
             If txtDestination.Text <> "" And txtDestination.Text.IndexOfAny(IO.Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = IO.Path.GetDirectoryName(txtDestination.Text)
+                .SelectedPath = txtDestination.Text
             Else
                 .SelectedPath = ""
             End If

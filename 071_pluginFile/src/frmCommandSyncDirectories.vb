@@ -169,9 +169,9 @@ Friend Class frmCommandSyncDirectories
 
         With FolderBrowserDialog1
 
-            ' Same rule as the master browse button.
+            ' Same rule as the master browse button, but the dialog opens at the destination folder itself.
             If txtSlaveDirectory.Text <> "" And txtSlaveDirectory.Text.IndexOfAny(Path.GetInvalidPathChars()) < 0 Then
-                .SelectedPath = Path.GetDirectoryName(txtSlaveDirectory.Text)
+                .SelectedPath = txtSlaveDirectory.Text
             Else
                 .SelectedPath = ""
             End If
