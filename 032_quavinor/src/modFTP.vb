@@ -429,6 +429,7 @@ SubEnd:
                                 .Security.Certificates.Add(objCertificate)
                             End If
                         Next
+                        store.Close()
                     End If
                 End With
                 'connect
