@@ -355,11 +355,11 @@ Partial Module modCommonAll
                                     Dim loadPool = New clsPool
                                     loadPool.varName = sValues(0)
                                     loadPool.varDaemons = sValues(1)
-                                    loadPool.varClean = CBool(sValues(2))
+                                    If sValues(2) <> "" Then loadPool.varClean = CBool(sValues(2))
                                     loadPool.varRootPosition = sValues(3)
                                     loadPool.varDaemonPositions = sValues(4)
                                     loadPool.varDaemonLabels = sValues(5)
-                                    loadPool.varInitialized = CBool(sValues(6))
+                                    If sValues(6) <> "" Then loadPool.varInitialized = CBool(sValues(6))
                                     If sValues(7) <> "" Then loadPool.varAutoStart = CBool(sValues(7))
                                     gPools.Add(loadPool)
 

@@ -75,4 +75,19 @@ Public Class EngineTests
         Assert.Equal(1, gActiveWorkflow.FileListCount)
     End Sub
 
+    ''' <summary>A pool line without a daemons field ahead of this instance's pool: the later pool is still loaded and pools this instance.</summary>
+    <Fact>
+    Public Sub APoolLineWithoutDaemonsKeepsTheLaterPools()
+        Try
+            Load("", "[POOLS]" & vbCrLf & "POOL=Old" & vbCrLf & "POOL=" & Opts("Pool1", "1:2:", "0", "", "", "", "1", "0") & vbCrLf)
+            Assert.Equal(2, gPools.Count)
+            Assert.True(gConfiguration.DaemonPooling)
+            Assert.Equal("Pool1", gActivePool.varName)
+        Finally
+            ' The pool stays in the engine's module state; later tests log outside any pool.
+            gActivePool = Nothing
+            GetType(modCommonDaemons).GetField("gPool", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        End Try
+    End Sub
+
 End Class
