@@ -302,14 +302,15 @@ Partial Module modCommonDaemons
             Next
 
             If awsRegion IsNot Nothing Then
-                Dim awsGlacier As New Amazon.Glacier.AmazonGlacierClient(strData.Split(CChar("@"))(0), strData.Split(CChar("@"))(1), awsRegion)
-                Dim req1 As New Amazon.Glacier.Model.DescribeJobRequest
-                With req1
-                    .VaultName = strData.Split(CChar("@"))(3)
-                    .JobId = strData.Split(CChar("@"))(4)
-                End With
+                Using awsGlacier As New Amazon.Glacier.AmazonGlacierClient(strData.Split(CChar("@"))(0), strData.Split(CChar("@"))(1), awsRegion)
+                    Dim req1 As New Amazon.Glacier.Model.DescribeJobRequest
+                    With req1
+                        .VaultName = strData.Split(CChar("@"))(3)
+                        .JobId = strData.Split(CChar("@"))(4)
+                    End With
 
-                Return awsGlacier.DescribeJob(req1).Completed
+                    Return awsGlacier.DescribeJob(req1).Completed
+                End Using
             End If
 
         Catch ex As Exception
