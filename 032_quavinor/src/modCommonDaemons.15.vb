@@ -284,7 +284,7 @@ Partial Module modCommonDaemons
     End Function
 
     ''' <summary>
-    ''' The region is matched case-insensitively against each RegionEndpoint's ToString. An unknown
+    ''' The region is matched case-insensitively against each RegionEndpoint's ToString or system name. An unknown
     ''' region returns False without creating a client. Any field containing "@" shifts the
     ''' positions of the fields after it.
     ''' </summary>
@@ -295,7 +295,7 @@ Partial Module modCommonDaemons
             Dim awsRegion As Amazon.RegionEndpoint = Nothing
 
             For Each _regionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-                If CBool(_regionEndpoint.ToString.ToUpper = strData.Split(CChar("@"))(2).ToUpper) Then
+                If CBool(_regionEndpoint.ToString.ToUpper = strData.Split(CChar("@"))(2).ToUpper OrElse _regionEndpoint.SystemName.ToUpper = strData.Split(CChar("@"))(2).ToUpper) Then
                     awsRegion = _regionEndpoint
                     Exit For
                 End If

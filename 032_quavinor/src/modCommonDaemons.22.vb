@@ -60,7 +60,7 @@ Partial Module modCommonDaemons
             Dim ep As Amazon.RegionEndpoint = Nothing
 
             ' Anything starting with "http" is used as a service URL for S3-compatible stores.
-            ' Otherwise sData(0) must exactly equal a region's ToString text, and the comparison
+            ' Otherwise sData(0) must exactly equal a region's ToString text or system name, and the comparison
             ' is case-sensitive.
             If sData(0).StartsWith("http") Then
                 ' own URL for custom S3 implementations
@@ -180,7 +180,7 @@ Partial Module modCommonDaemons
             Else
                 ' Region name - find endpoint
                 For Each region As Amazon.RegionEndpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-                    If region.ToString = sData(0) Then
+                    If region.ToString = sData(0) OrElse region.SystemName = sData(0) Then
                         ep = region
                         Exit For
                     End If

@@ -583,7 +583,7 @@ Module modSetVariable
 
     ''' <summary>
     ''' strConnectInfo is "accessKey@secretKey@region", so none of the fields may contain "@".
-    ''' The region text must equal a RegionEndpoint's ToString. When no region matches, the
+    ''' The region text must equal a RegionEndpoint's ToString or system name. When no region matches, the
     ''' function returns "" without a log entry.
     ''' </summary>
     Private Function AwsGlacierJobStatus(ByVal strConnectInfo As String,
@@ -592,7 +592,7 @@ Module modSetVariable
         Try
             Dim awsRegion As Amazon.RegionEndpoint = Nothing
             For Each endpoint In Amazon.RegionEndpoint.EnumerableAllRegions
-                If endpoint.ToString = strConnectInfo.Split("@"c)(2) Then
+                If endpoint.ToString = strConnectInfo.Split("@"c)(2) OrElse endpoint.SystemName = strConnectInfo.Split("@"c)(2) Then
                     awsRegion = endpoint
                     Exit For
                 End If
