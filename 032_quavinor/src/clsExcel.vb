@@ -570,7 +570,7 @@ Public Class clsExcel
     Public Function UpdateCellAutoDetect(ByVal lRow As Integer, ByVal lCell As Integer, ByVal lData As String, ByVal columnDataType As String) As Boolean
         Try
             If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
-                gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
+                gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Regex.Replace(System.Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lData.Replace("""", """""") & """)"
             Else
                 _UpdateCell(lRow, lCell, lData, columnDataType, Nothing)
             End If
@@ -589,7 +589,7 @@ Public Class clsExcel
         Try
             If Regex.IsMatch(lData, "^http\://.*|^https\://.*|^mailto\:.*|^file\://.*", RegexOptions.IgnoreCase) Then
                 For Each cell In gemboxSheet.Cells.GetSubrange(lCell)
-                    cell.Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & lData.Replace("""", """""") & """)"
+                    cell.Formula = "=HYPERLINK(""" & Regex.Replace(System.Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & lData.Replace("""", """""") & """)"
                 Next
             Else
                 For Each cell In gemboxSheet.Cells.GetSubrange(lCell)
@@ -617,7 +617,7 @@ Public Class clsExcel
             If Regex.IsMatch(lData, "^mailto\:(.+)", RegexOptions.IgnoreCase) Then strEmail = Regex.Replace(lData, "^mailto\:(.+)", "$1", RegexOptions.IgnoreCase)
 
             gemboxSheet.Cells(lRow - 1, lCell - 1).Value = strEmail
-            gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & strEmail.Replace("""", """""") & """)"
+            gemboxSheet.Cells(lRow - 1, lCell - 1).Formula = "=HYPERLINK(""" & Regex.Replace(System.Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & strEmail.Replace("""", """""") & """)"
 
             Return True
         Catch ex As Exception
@@ -634,7 +634,7 @@ Public Class clsExcel
 
             For Each cell In gemboxSheet.Cells.GetSubrange(lCell)
                 cell.Value = strEmail
-                cell.Formula = "=HYPERLINK(""" & System.Uri.EscapeUriString(lData) & """,""" & strEmail.Replace("""", """""") & """)"
+                cell.Formula = "=HYPERLINK(""" & Regex.Replace(System.Uri.EscapeUriString(lData), "%25([0-9A-Fa-f]{2})", "%$1") & """,""" & strEmail.Replace("""", """""") & """)"
             Next
 
             Return True
