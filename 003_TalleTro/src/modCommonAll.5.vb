@@ -51,11 +51,11 @@ Partial Module modCommonAll
                                         With objPool
                                             .varName = Pools(0)
                                             .varDaemons = Pools(1)
-                                            .varClean = Pools(2)
+                                            If Pools(2) <> "" Then .varClean = Pools(2)
                                             .varRootPosition = Pools(3)
                                             .varDaemonPositions = Pools(4)
                                             .varDaemonLabels = Pools(5)
-                                            .varInitialized = Pools(6)
+                                            If Pools(6) <> "" Then .varInitialized = Pools(6)
                                             ' Nothing compares equal to "" here, so a missing
                                             ' eighth field leaves varAutoStart unchanged.
                                             If Pools(7) <> "" Then
