@@ -120,12 +120,13 @@ Partial Public Class Search
                     Case Else
                         lblHotfolder.Text = CrossCutter.N.B(1165)
                 End Select
-                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblWorkflowName.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
-                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblCommands.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
-                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), CrossCutter.N.B(1203) + Regex.Escape(Server.HtmlEncode(txtFind.Text)) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
-                lblComments.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), Server.HtmlEncode(txtFind.Text), CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                Dim sfindEncoded As String = Server.HtmlEncode(txtFind.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), CrossCutter.N.B(1203) + Regex.Escape(sfindEncoded) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblWorkflowName.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1172)) & ""), sfindEncoded, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), CrossCutter.N.B(1203) + Regex.Escape(sfindEncoded) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblCommands.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1360)) & ""), sfindEncoded, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
+                ssqlStatement = Regex.Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), CrossCutter.N.B(1203) + Regex.Escape(sfindEncoded) + CrossCutter.N.B(1210), CrossCutter.N.B(1217), RegexOptions.IgnoreCase)
+                lblComments.Text = Replace(Server.HtmlEncode(osqlDataReader(CrossCutter.N.B(1383)) & ""), sfindEncoded, CrossCutter.N.B(1222) + ssqlStatement + CrossCutter.N.B(1345), 1, -1, CompareMethod.Text)
                 panelResult.Visible = True
             End If
         Catch ex As Exception
