@@ -130,13 +130,9 @@ Module modXmlCombine
             If FileExists(Data(2)) Then
                 ' If the existing output cannot be parsed, the error is passed on and Data(2) is
                 ' left as it is.
-                Try
-                    Dim xmlOutputfile As New XmlDocument
-                    xmlOutputfile.Load(Data(2))
-                    xmlOutputfile.Save(strRandomFileOut)
-                Catch ex As Exception
-                    Throw
-                End Try
+                Dim xmlOutputfile As New XmlDocument
+                xmlOutputfile.Load(Data(2))
+                xmlOutputfile.Save(strRandomFileOut)
             End If
 
             LogMessage(" • importing [" & Data(2) & "] ...", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
