@@ -125,8 +125,9 @@ Friend Partial Module modPS2PDF
                 If Data(6) = "SAVE" Or (Data(6) = "SAVEONERROR" And iError = True) Then
                     If gMessages.Count > 0 Then SaveLogfile(Data(2))
                 Else
-                    If FileExists(Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & ".log")) Then
-                        File.Delete(Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & ".log"))
+                    Dim sLogfile As String = Path.Combine(Path.GetDirectoryName(Data(2)), Path.GetFileNameWithoutExtension(Data(2)) & ".log")
+                    If FileExists(sLogfile) Then
+                        File.Delete(sLogfile)
                     End If
                 End If
                 gMessages = Nothing
@@ -148,13 +149,14 @@ Friend Partial Module modPS2PDF
         Try
             ' The file is opened for appending, so an existing log is extended, and the system
             ' default encoding is used.
-            Using oDistillerMessages As StreamWriter = New StreamWriter(Path.Combine(Path.GetDirectoryName(PDFfile), Path.GetFileNameWithoutExtension(PDFfile) & ".log"), True, System.Text.Encoding.Default)
+            Dim sLogfile As String = Path.Combine(Path.GetDirectoryName(PDFfile), Path.GetFileNameWithoutExtension(PDFfile) & ".log")
+            Using oDistillerMessages As StreamWriter = New StreamWriter(sLogfile, True, System.Text.Encoding.Default)
                 Dim sMessage As String
                 For Each sMessage In gMessages
                     oDistillerMessages.WriteLine(sMessage)
                 Next
             End Using
-            LogMessage("Saved logfile [" & Path.Combine(Path.GetDirectoryName(PDFfile), Path.GetFileNameWithoutExtension(PDFfile) & ".log") & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
+            LogMessage("Saved logfile [" & sLogfile & "]", LogMessageEnum.eNormal, gSettingsRuntime.Rows(0)("AutoLog"))
         Catch ex As Exception
             ' A log that cannot be saved produces only a warning and does not fail the conversion.
             LogMessage("WARNING: Could not save logfile [" & ex.Message & "]", LogMessageEnum.eWarning, gSettingsRuntime.Rows(0)("AutoLog"))
