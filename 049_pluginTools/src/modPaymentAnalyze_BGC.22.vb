@@ -19,9 +19,7 @@ Partial Module modPaymentAnalyze_BGC
             OpeningBalance = OpeningBalance.TrimStart("0"c).Trim
             ' An all-zero field strips to "" and is set to "000", which the next step turns into
             ' "0,00".
-            If OpeningBalance.Length < 3 Then
-                OpeningBalance = OpeningBalance.PadLeft(3, "0"c)
-            End If
+            OpeningBalance = OpeningBalance.PadLeft(3, "0"c)
             ' The last two digits are öre, so the comma goes in front of them: "000000000012345"
             ' becomes "12345" and then "123,45". A value with only one or two significant digits
             ' is padded first, e.g. "000000000000005" becomes "0,05".
@@ -30,25 +28,19 @@ Partial Module modPaymentAnalyze_BGC
             End If
 
             OpeningBalanceDeductions = OpeningBalanceDeductions.TrimStart("0"c).Trim
-            If OpeningBalanceDeductions.Length < 3 Then
-                OpeningBalanceDeductions = OpeningBalanceDeductions.PadLeft(3, "0"c)
-            End If
+            OpeningBalanceDeductions = OpeningBalanceDeductions.PadLeft(3, "0"c)
             If OpeningBalanceDeductions.Length > 2 Then
                 OpeningBalanceDeductions = OpeningBalanceDeductions.Insert(OpeningBalanceDeductions.Length - 2, ",")
             End If
 
             TotalAmountProcessedInvoices = TotalAmountProcessedInvoices.TrimStart("0"c).Trim
-            If TotalAmountProcessedInvoices.Length < 3 Then
-                TotalAmountProcessedInvoices = TotalAmountProcessedInvoices.PadLeft(3, "0"c)
-            End If
+            TotalAmountProcessedInvoices = TotalAmountProcessedInvoices.PadLeft(3, "0"c)
             If TotalAmountProcessedInvoices.Length > 2 Then
                 TotalAmountProcessedInvoices = TotalAmountProcessedInvoices.Insert(TotalAmountProcessedInvoices.Length - 2, ",")
             End If
 
             TotalAmountProcessedDeductions = TotalAmountProcessedDeductions.TrimStart("0"c).Trim
-            If TotalAmountProcessedDeductions.Length < 3 Then
-                TotalAmountProcessedDeductions = TotalAmountProcessedDeductions.PadLeft(3, "0"c)
-            End If
+            TotalAmountProcessedDeductions = TotalAmountProcessedDeductions.PadLeft(3, "0"c)
             If TotalAmountProcessedDeductions.Length > 2 Then
                 TotalAmountProcessedDeductions = TotalAmountProcessedDeductions.Insert(TotalAmountProcessedDeductions.Length - 2, ",")
             End If
@@ -71,33 +63,25 @@ Partial Module modPaymentAnalyze_BGC
             ' Leading zeros are stripped before spaces are trimmed, so zeros that follow leading
             ' spaces are kept. " 0012" ends up as "0012" and then "00,12".
             TotalAmountPaidInvoices = TotalAmountPaidInvoices.TrimStart("0"c).Trim
-            If TotalAmountPaidInvoices.Length < 3 Then
-                TotalAmountPaidInvoices = TotalAmountPaidInvoices.PadLeft(3, "0"c)
-            End If
+            TotalAmountPaidInvoices = TotalAmountPaidInvoices.PadLeft(3, "0"c)
             If TotalAmountPaidInvoices.Length > 2 Then
                 TotalAmountPaidInvoices = TotalAmountPaidInvoices.Insert(TotalAmountPaidInvoices.Length - 2, ",")
             End If
 
             CreditInvoices = CreditInvoices.TrimStart("0"c).Trim
-            If CreditInvoices.Length < 3 Then
-                CreditInvoices = CreditInvoices.PadLeft(3, "0"c)
-            End If
+            CreditInvoices = CreditInvoices.PadLeft(3, "0"c)
             If CreditInvoices.Length > 2 Then
                 CreditInvoices = CreditInvoices.Insert(CreditInvoices.Length - 2, ",")
             End If
 
             TotalAmountCancelledInvoices = TotalAmountCancelledInvoices.TrimStart("0"c).Trim
-            If TotalAmountCancelledInvoices.Length < 3 Then
-                TotalAmountCancelledInvoices = TotalAmountCancelledInvoices.PadLeft(3, "0"c)
-            End If
+            TotalAmountCancelledInvoices = TotalAmountCancelledInvoices.PadLeft(3, "0"c)
             If TotalAmountCancelledInvoices.Length > 2 Then
                 TotalAmountCancelledInvoices = TotalAmountCancelledInvoices.Insert(TotalAmountCancelledInvoices.Length - 2, ",")
             End If
 
             TotalAmountCancelledDeductions = TotalAmountCancelledDeductions.TrimStart("0"c).Trim
-            If TotalAmountCancelledDeductions.Length < 3 Then
-                TotalAmountCancelledDeductions = TotalAmountCancelledDeductions.PadLeft(3, "0"c)
-            End If
+            TotalAmountCancelledDeductions = TotalAmountCancelledDeductions.PadLeft(3, "0"c)
             If TotalAmountCancelledDeductions.Length > 2 Then
                 TotalAmountCancelledDeductions = TotalAmountCancelledDeductions.Insert(TotalAmountCancelledDeductions.Length - 2, ",")
             End If
@@ -123,33 +107,25 @@ Partial Module modPaymentAnalyze_BGC
 
         Public Sub Adjust()
             TotalAmountReportedInvoices = TotalAmountReportedInvoices.TrimStart("0"c).Trim
-            If TotalAmountReportedInvoices.Length < 3 Then
-                TotalAmountReportedInvoices = TotalAmountReportedInvoices.PadLeft(3, "0"c)
-            End If
+            TotalAmountReportedInvoices = TotalAmountReportedInvoices.PadLeft(3, "0"c)
             If TotalAmountReportedInvoices.Length > 2 Then
                 TotalAmountReportedInvoices = TotalAmountReportedInvoices.Insert(TotalAmountReportedInvoices.Length - 2, ",")
             End If
 
             ReportedDeductions = ReportedDeductions.TrimStart("0"c).Trim
-            If ReportedDeductions.Length < 3 Then
-                ReportedDeductions = ReportedDeductions.PadLeft(3, "0"c)
-            End If
+            ReportedDeductions = ReportedDeductions.PadLeft(3, "0"c)
             If ReportedDeductions.Length > 2 Then
                 ReportedDeductions = ReportedDeductions.Insert(ReportedDeductions.Length - 2, ",")
             End If
 
             ClosingBalance = ClosingBalance.TrimStart("0"c).Trim
-            If ClosingBalance.Length < 3 Then
-                ClosingBalance = ClosingBalance.PadLeft(3, "0"c)
-            End If
+            ClosingBalance = ClosingBalance.PadLeft(3, "0"c)
             If ClosingBalance.Length > 2 Then
                 ClosingBalance = ClosingBalance.Insert(ClosingBalance.Length - 2, ",")
             End If
 
             ClosingBalanceDeductions = ClosingBalanceDeductions.TrimStart("0"c).Trim
-            If ClosingBalanceDeductions.Length < 3 Then
-                ClosingBalanceDeductions = ClosingBalanceDeductions.PadLeft(3, "0"c)
-            End If
+            ClosingBalanceDeductions = ClosingBalanceDeductions.PadLeft(3, "0"c)
             If ClosingBalanceDeductions.Length > 2 Then
                 ClosingBalanceDeductions = ClosingBalanceDeductions.Insert(ClosingBalanceDeductions.Length - 2, ",")
             End If
@@ -173,17 +149,13 @@ Partial Module modPaymentAnalyze_BGC
 
         Public Sub Adjust()
             AmountOfInvoicesAndDeductions = AmountOfInvoicesAndDeductions.TrimStart("0"c).Trim
-            If AmountOfInvoicesAndDeductions.Length < 3 Then
-                AmountOfInvoicesAndDeductions = AmountOfInvoicesAndDeductions.PadLeft(3, "0"c)
-            End If
+            AmountOfInvoicesAndDeductions = AmountOfInvoicesAndDeductions.PadLeft(3, "0"c)
             If AmountOfInvoicesAndDeductions.Length > 2 Then
                 AmountOfInvoicesAndDeductions = AmountOfInvoicesAndDeductions.Insert(AmountOfInvoicesAndDeductions.Length - 2, ",")
             End If
 
             AmountOfCreditInvoices = AmountOfCreditInvoices.TrimStart("0"c).Trim
-            If AmountOfCreditInvoices.Length < 3 Then
-                AmountOfCreditInvoices = AmountOfCreditInvoices.PadLeft(3, "0"c)
-            End If
+            AmountOfCreditInvoices = AmountOfCreditInvoices.PadLeft(3, "0"c)
             If AmountOfCreditInvoices.Length > 2 Then
                 AmountOfCreditInvoices = AmountOfCreditInvoices.Insert(AmountOfCreditInvoices.Length - 2, ",")
             End If
@@ -250,9 +222,7 @@ Partial Module modPaymentAnalyze_BGC
             ' Amount gets the decimal comma. PaymentDate stays as the raw six-character text and
             ' is not touched here.
             Amount = Amount.TrimStart("0"c).Trim
-            If Amount.Length < 3 Then
-                Amount = Amount.PadLeft(3, "0"c)
-            End If
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -293,9 +263,7 @@ Partial Module modPaymentAnalyze_BGC
             ' spaces stay. SpecifiedDate and NewDate are not changed by Adjust.
             PayeeBankNumber = PayeeBankNumber.TrimStart("0"c)
             Amount = Amount.TrimStart("0"c).Trim
-            If Amount.Length < 3 Then
-                Amount = Amount.PadLeft(3, "0"c)
-            End If
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -408,9 +376,7 @@ Partial Module modPaymentAnalyze_BGC
             ' CustomerAmount and InvoiceAmount get the decimal comma. The payee number, account
             ' and codes are only trimmed, and FinalMonitoringDate is left as set.
             CustomerAmount = CustomerAmount.TrimStart("0"c).Trim()
-            If CustomerAmount.Length < 3 Then
-                CustomerAmount = CustomerAmount.PadLeft(3, "0"c)
-            End If
+            CustomerAmount = CustomerAmount.PadLeft(3, "0"c)
             If CustomerAmount.Length > 2 Then
                 CustomerAmount = CustomerAmount.Insert(CustomerAmount.Length - 2, ",")
             End If
@@ -420,9 +386,7 @@ Partial Module modPaymentAnalyze_BGC
             Code = Code.Trim()
 
             InvoiceAmount = InvoiceAmount.TrimStart("0"c).Trim()
-            If InvoiceAmount.Length < 3 Then
-                InvoiceAmount = InvoiceAmount.PadLeft(3, "0"c)
-            End If
+            InvoiceAmount = InvoiceAmount.PadLeft(3, "0"c)
             If InvoiceAmount.Length > 2 Then
                 InvoiceAmount = InvoiceAmount.Insert(InvoiceAmount.Length - 2, ",")
             End If
@@ -457,9 +421,7 @@ Partial Module modPaymentAnalyze_BGC
             PaymentsSpecification = PaymentsSpecification.Trim()
             ' Same handling as clsBGCIP_TK5.Adjust. PaymentDate is not changed here.
             CustomerAmount = CustomerAmount.TrimStart("0"c).Trim()
-            If CustomerAmount.Length < 3 Then
-                CustomerAmount = CustomerAmount.PadLeft(3, "0"c)
-            End If
+            CustomerAmount = CustomerAmount.PadLeft(3, "0"c)
             If CustomerAmount.Length > 2 Then
                 CustomerAmount = CustomerAmount.Insert(CustomerAmount.Length - 2, ",")
             End If
@@ -469,9 +431,7 @@ Partial Module modPaymentAnalyze_BGC
             Code = Code.Trim()
 
             InvoiceAmount = InvoiceAmount.TrimStart("0"c).Trim()
-            If InvoiceAmount.Length < 3 Then
-                InvoiceAmount = InvoiceAmount.PadLeft(3, "0"c)
-            End If
+            InvoiceAmount = InvoiceAmount.PadLeft(3, "0"c)
             If InvoiceAmount.Length > 2 Then
                 InvoiceAmount = InvoiceAmount.Insert(InvoiceAmount.Length - 2, ",")
             End If
@@ -521,9 +481,7 @@ Partial Module modPaymentAnalyze_BGC
             ' TotalAmount gets the comma. The hash totals and the record count below are plain
             ' integers, so an empty field becomes "0" rather than "000" and no comma is added.
             TotalAmount = TotalAmount.TrimStart("0"c).Trim()
-            If TotalAmount.Length < 3 Then
-                TotalAmount = TotalAmount.PadLeft(3, "0"c)
-            End If
+            TotalAmount = TotalAmount.PadLeft(3, "0"c)
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
             End If
@@ -584,9 +542,7 @@ Partial Module modPaymentAnalyze_BGC
             PayeesAccountNumber = PayeesAccountNumber.Trim()
             ' Same amount rule as elsewhere: "0000000250000" becomes "2500,00".
             Amount = Amount.TrimStart("0"c).Trim()
-            If Amount.Length < 3 Then
-                Amount = Amount.PadLeft(3, "0"c)
-            End If
+            Amount = Amount.PadLeft(3, "0"c)
             If Amount.Length > 2 Then
                 Amount = Amount.Insert(Amount.Length - 2, ",")
             End If
@@ -604,9 +560,7 @@ Partial Module modPaymentAnalyze_BGC
             ' TotalAmount is money and gets the comma. NumberOfPaymentRecords is a count and stays
             ' a plain integer, e.g. "000042" becomes "42" and "000000" becomes "0".
             TotalAmount = TotalAmount.TrimStart("0"c).Trim()
-            If TotalAmount.Length < 3 Then
-                TotalAmount = TotalAmount.PadLeft(3, "0"c)
-            End If
+            TotalAmount = TotalAmount.PadLeft(3, "0"c)
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
             End If

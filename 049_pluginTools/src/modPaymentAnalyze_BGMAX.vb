@@ -841,9 +841,7 @@ Module modPaymentAnalyze_BGMAX
             DepositAmount = DepositAmount.Trim.TrimStart(CChar("0"))
             ' An all-zero amount strips to an empty string. "000" restores it so the comma step
             ' gives "0,00".
-            If DepositAmount.Length < 3 Then
-                DepositAmount = DepositAmount.PadLeft(3, "0"c)
-            End If
+            DepositAmount = DepositAmount.PadLeft(3, "0"c)
             If DepositAmount.Length > 2 Then
                 ' Amounts arrive as 18 digits in the smallest currency unit, with no separator.
                 ' After the zeros are stripped, a comma goes before the last two digits:
@@ -874,9 +872,7 @@ Module modPaymentAnalyze_BGMAX
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
             ' An all-zero payment amount becomes "000" here, so the next step gives "0,00".
-            If PaymentAmount.Length < 3 Then
-                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
-            End If
+            PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             If PaymentAmount.Length > 2 Then
                 ' Same rule as the deposit amount: "000000000000004711" becomes "4711" and then
                 ' "47,11".
@@ -902,9 +898,7 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount.Length < 3 Then
-                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
-            End If
+            PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")
             End If
@@ -928,9 +922,7 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount.Length < 3 Then
-                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
-            End If
+            PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")
             End If
@@ -953,9 +945,7 @@ Module modPaymentAnalyze_BGMAX
             RemittingBankGiroNumber = RemittingBankGiroNumber.Trim.TrimStart("0")
             Ref = Ref.Trim
             PaymentAmount = PaymentAmount.Trim.TrimStart("0")
-            If PaymentAmount.Length < 3 Then
-                PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
-            End If
+            PaymentAmount = PaymentAmount.PadLeft(3, "0"c)
             If PaymentAmount.Length > 2 Then
                 PaymentAmount = PaymentAmount.Insert(PaymentAmount.Length - 2, ",")
             End If

@@ -129,18 +129,14 @@ Partial Module modPaymentAnalyze_NORDEA
             ' Zeros are stripped before spaces, so zeros are only removed when they start the
             ' field.
             GrossSalary = GrossSalary.TrimStart("0").Trim
-            If GrossSalary.Length < 3 Then
-                GrossSalary = GrossSalary.PadLeft(3, "0"c)
-            End If
+            GrossSalary = GrossSalary.PadLeft(3, "0"c)
             ' The comma is inserted only when more than two digits remain.
             If GrossSalary.Length > 2 Then
                 GrossSalary = GrossSalary.Insert(GrossSalary.Length - 2, ",")
             End If
 
             AmountPaid = AmountPaid.TrimStart("0").Trim
-            If AmountPaid.Length < 3 Then
-                AmountPaid = AmountPaid.PadLeft(3, "0"c)
-            End If
+            AmountPaid = AmountPaid.PadLeft(3, "0"c)
             If AmountPaid.Length > 2 Then
                 AmountPaid = AmountPaid.Insert(AmountPaid.Length - 2, ",")
             End If
@@ -252,9 +248,7 @@ Partial Module modPaymentAnalyze_NORDEA
             ' Same zero-stripping and comma rule as clsNORDEA_L10.Adjust, e.g. "000099900" gives
             ' "999,00".
             DebitedAmount = DebitedAmount.TrimStart("0").Trim
-            If DebitedAmount.Length < 3 Then
-                DebitedAmount = DebitedAmount.PadLeft(3, "0"c)
-            End If
+            DebitedAmount = DebitedAmount.PadLeft(3, "0"c)
             If DebitedAmount.Length > 2 Then
                 DebitedAmount = DebitedAmount.Insert(DebitedAmount.Length - 2, ",")
             End If
@@ -288,9 +282,7 @@ Partial Module modPaymentAnalyze_NORDEA
 
         Public Sub Adjust()
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount.Length < 3 Then
-                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
-            End If
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             End If
@@ -473,9 +465,7 @@ Partial Module modPaymentAnalyze_NORDEA
             ' fallback.
             NumberOfPayments = NumberOfPayments.TrimStart("0").Trim
             TotalAmount = TotalAmount.TrimStart("0").Trim
-            If TotalAmount.Length < 3 Then
-                TotalAmount = TotalAmount.PadLeft(3, "0"c)
-            End If
+            TotalAmount = TotalAmount.PadLeft(3, "0"c)
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
             End If
@@ -521,9 +511,7 @@ Partial Module modPaymentAnalyze_NORDEA
         Public Sub Adjust()
             NumberOfPayments = NumberOfPayments.TrimStart("0").Trim
             TotalAmount = TotalAmount.TrimStart("0").Trim
-            If TotalAmount.Length < 3 Then
-                TotalAmount = TotalAmount.PadLeft(3, "0"c)
-            End If
+            TotalAmount = TotalAmount.PadLeft(3, "0"c)
             If TotalAmount.Length > 2 Then
                 TotalAmount = TotalAmount.Insert(TotalAmount.Length - 2, ",")
             End If
@@ -565,9 +553,7 @@ Partial Module modPaymentAnalyze_NORDEA
             BeneficiaryPlusGiroAccount = BeneficiaryPlusGiroAccount.Trim
             MessageToBeneficiary = MessageToBeneficiary.Trim
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount.Length < 3 Then
-                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
-            End If
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             End If
@@ -590,9 +576,7 @@ Partial Module modPaymentAnalyze_NORDEA
             PaymentType = PaymentType.Trim
             BlankOrReturnAccount = BlankOrReturnAccount.Trim
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount.Length < 3 Then
-                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
-            End If
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             End If
@@ -617,9 +601,7 @@ Partial Module modPaymentAnalyze_NORDEA
             PaymentType = PaymentType.Trim
             ' Same zero-stripping and comma rule as clsNORDEA_L10.Adjust.
             OrderedAmount = OrderedAmount.TrimStart("0").Trim
-            If OrderedAmount.Length < 3 Then
-                OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
-            End If
+            OrderedAmount = OrderedAmount.PadLeft(3, "0"c)
             If OrderedAmount.Length > 2 Then
                 OrderedAmount = OrderedAmount.Insert(OrderedAmount.Length - 2, ",")
             End If
