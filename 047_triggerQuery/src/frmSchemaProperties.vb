@@ -22,11 +22,6 @@ Friend Class frmSchemaProperties
     ''' while the list box shows the names sorted.
     ''' </summary>
     Dim lSchemaEntries As New Collection
-    ''' <summary>
-    ''' True while an imported file is loaded. The file was picked on this computer, so it is read
-    ''' here even when connected to a remote server.
-    ''' </summary>
-    Dim bLocalImport As Boolean
 
     <System.Runtime.InteropServices.ComVisible(False)>
     Private Class clsSchemaEntry
@@ -66,7 +61,7 @@ Friend Class frmSchemaProperties
     ''' Replaces every entry and list item. Any exception stops the load, and the message names the
     ''' entry and the last line read.
     ''' </summary>
-    Private Sub LoadSchema(strFilename As String)
+    Private Sub LoadSchema(strFilename As String, Optional bLocalImport As Boolean = False)
         Dim lLine As String = ""
         Dim lEntryCheck As String = ""
         Try
@@ -76,8 +71,8 @@ Friend Class frmSchemaProperties
             panelProperties.Enabled = False
             gridColumns.Rows.Clear()
 
-            ' A "localhost" server or an imported file is read straight from the file, not through
-            ' the server task.
+            ' A "localhost" server or an imported file (bLocalImport: picked on this computer) is read
+            ' straight from the file, not through the server task.
             If gRemoteConnected And frmMain.lRemoteServer <> "localhost" And Not bLocalImport Then
                 If RemoteAlive() Then
                     Dim sResult As String = frmMain.server.Task(frmMain.serverSessionID, "loadschema", {strFilename})
@@ -494,9 +489,7 @@ Friend Class frmSchemaProperties
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     If .FileName <> "" Then
                         bNoSave = True
-                        bLocalImport = True
-                        LoadSchema(.FileName)
-                        bLocalImport = False
+                        LoadSchema(.FileName, True)
                         bNoSave = False
                     End If
                 End If
