@@ -82,7 +82,7 @@ Module modDatabaseObjects
                         xDBpreset.dbPWD = xDBpreset.dbPWD
                         xDBpreset.dbDB = xDBpreset.dbDB
                     Else
-                        Dim xCopy As clsDBpreset = CopyDBpreset(xDBpreset)
+                        Dim xCopy As clsDBpreset = xDBpreset.Copy()
 
                         ' check and correct values if nothing numeric is set
                         If IsNumeric(xCopy.dbConnectionTimeout) = False Then xCopy.dbConnectionTimeout = Integer.Parse(CommandInterpreter(CStr(xCopy.dbConnectionTimeout)))
@@ -107,26 +107,6 @@ Module modDatabaseObjects
         End Try
 
         Return Nothing
-    End Function
-
-    Private Function CopyDBpreset(ByVal lPreset As clsDBpreset) As clsDBpreset
-        Dim xCopy As New clsDBpreset
-        xCopy.dbName = lPreset.dbName
-        xCopy.dbDescription = lPreset.dbDescription
-        xCopy.dbDriver = lPreset.dbDriver
-        xCopy.dbServer = lPreset.dbServer
-        xCopy.dbMDB = lPreset.dbMDB
-        xCopy.dbDSN = lPreset.dbDSN
-        xCopy.dbUID = lPreset.dbUID
-        xCopy.dbPWD = lPreset.dbPWD
-        xCopy.dbDB = lPreset.dbDB
-        xCopy.dbConnectionTimeout = lPreset.dbConnectionTimeout
-        xCopy.dbQueryTimeout = lPreset.dbQueryTimeout
-        xCopy.dbType = lPreset.dbType
-        xCopy.dbUseLogonIdentity = lPreset.dbUseLogonIdentity
-        xCopy.dbPersistSecurityInfo = lPreset.dbPersistSecurityInfo
-        xCopy.dbTrustedConnection = lPreset.dbTrustedConnection
-        Return xCopy
     End Function
 
     ''' <summary>
@@ -323,6 +303,11 @@ Friend Class clsDBpreset
     Public dbUseLogonIdentity As Boolean ' Use NTSecurity
     Public dbPersistSecurityInfo As Boolean ' Use Persistent security inforation
     Public dbTrustedConnection As Boolean ' Use Nutzeranmeldung auf Windowsebene
+
+    ' Every field is a value or a string, so the member-wise copy can be changed without touching the original.
+    Friend Function Copy() As clsDBpreset
+        Return DirectCast(MemberwiseClone(), clsDBpreset)
+    End Function
 
 End Class
 
