@@ -281,7 +281,6 @@ Class DatabaseORACLE
 			If Not dbCmd Is Nothing Then
 				dbCmd.Dispose()
 			End If
-			' This is never Nothing, because it is created at declaration.
 		End Try
 		Return True
 	End Function

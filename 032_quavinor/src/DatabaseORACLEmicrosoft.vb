@@ -312,8 +312,6 @@ Friend Class DatabaseORACLEmicrosoft
             If Not OleDbCmd Is Nothing Then
                 OleDbCmd.Dispose()
             End If
-
-            ' The adapter is always created at declaration, so it is never Nothing here.
         End Try
         Return True
     End Function
