@@ -483,11 +483,6 @@ Partial Module modManagerCommon
 
                 If frmMain.lRemoteServer = "localhost" Then
                     frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Green
-                    If Not gActiveAccount Is Nothing Then
-                        If gActiveAccount.Username.ToUpper = "ADMIN" Then
-                            frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Green
-                        End If
-                    End If
                 Else
                     frmMain.lblStatusAccount.BackColor = System.Drawing.Color.Red
                 End If
