@@ -1,4 +1,0 @@
-Partial Public Class Admin
-    Inherits System.Web.UI.Page
-
-End Class
