@@ -1,5 +1,5 @@
 ' Names the admin pieces read and no file of them declares: the pieces of a ticket variable record
-' (as admin.9 reads them back), the security groups and the default process category.
+' (as admin.TicketAndVariableEdit reads them back), the security groups and the default process category.
 Partial Public Class Admin
 
     Private Const cSeparator As String = vbCrLf

@@ -1,7 +1,7 @@
 Namespace ASP
 Partial Public Class admin_aspx
 
-    ''' <summary>The page's local resources (App_LocalResources/admin.aspx.resx) that admin.6's controls read
+    ''' <summary>The page's local resources (App_LocalResources/admin.aspx.resx) that admin.VariableEditor's controls read
     ''' by key, as a meta:resourcekey does.</summary>
     Private ReadOnly Property resources As LocalResources
         Get
