@@ -40,7 +40,7 @@ Partial Public Class Tickets
                 ' cannot throw. Unmatched statuses fall through to the stored session message.
                 Select Case myReader("status") & ""
                     Case "None"
-                        Return CType(ConfigurationManager.AppSettings("ACollect_Tickets_StatusMsg_None"), String)
+                        Return ConfigurationManager.AppSettings("ACollect_Tickets_StatusMsg_None")
                     Case "Err"
                         If (myReader("cd") & "") <> "" Then
                             ' Stored so that later polls, which end at the final Return, keep
@@ -48,7 +48,7 @@ Partial Public Class Tickets
                             Session("AFeedbackPostSubmit") = myReader("cd") & ""
                             Return CType(Session("AFeedbackPostSubmit"), String)
                         Else
-                            Return CType(ConfigurationManager.AppSettings("ACollect_ATickets_StatusMsg_Err"), String)
+                            Return ConfigurationManager.AppSettings("ACollect_ATickets_StatusMsg_Err")
                         End If
 
                     Case "Complete"

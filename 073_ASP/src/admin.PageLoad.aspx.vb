@@ -313,7 +313,7 @@ Partial Class Admin
             lstSortedVariables.Sort()
 
             For Each strName As String In lstSortedVariables
-                myVariables.Add(col(CType(strName, String)))
+                myVariables.Add(col(strName))
             Next
             Return myVariables
         Catch ex As Exception
