@@ -85,8 +85,7 @@ Public Class DatabaseError : Inherits System.Web.UI.Page
 
             End Try
 
-            Dim strReult As String = System.Text.Encoding.ASCII.GetString(arrbyOut)
-            Return strReult
+            Return System.Text.Encoding.ASCII.GetString(arrbyOut)
 
         Catch ex As Exception
 
