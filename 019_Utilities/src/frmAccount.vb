@@ -1,10 +1,10 @@
 Public Class frmAccount
 
-    Private Sub optRemove_CheckedChanged(sender As Object, e As EventArgs) Handles optAccount.CheckedChanged
+    Private Sub optAccount_CheckedChanged(sender As Object, e As EventArgs) Handles optAccount.CheckedChanged
         panelAccount.Enabled = True
     End Sub
 
-    Private Sub optKeep_CheckedChanged(sender As Object, e As EventArgs) Handles optLocalSystem.CheckedChanged
+    Private Sub optLocalSystem_CheckedChanged(sender As Object, e As EventArgs) Handles optLocalSystem.CheckedChanged
         panelAccount.Enabled = False
     End Sub
 
