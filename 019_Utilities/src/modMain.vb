@@ -892,7 +892,7 @@ Module modMain
             With New ServiceController
                 .MachineName = "."
                 .ServiceName = strServiceName
-                Dim missingServices As String = .Status.ToString
+                Dim strStatus As String = .Status.ToString
 
                 Dim srvList As ServiceController() = .ServicesDependedOn
                 ' If the service depends on anything besides RpcSs and LanmanWorkstation, its
@@ -911,7 +911,7 @@ Module modMain
                 With New ServiceController
                     .MachineName = "."
                     .ServiceName = strServiceName
-                    Dim missingServices As String = .Status.ToString
+                    Dim strStatus As String = .Status.ToString
 
                     Dim srvList As ServiceController() = .ServicesDependedOn
                     If srvList.Any(Function(myService As ServiceController) Not ":RPCSS:LANMANWORKSTATION:".Contains(":" & myService.ServiceName.ToUpper & ":")) Then
