@@ -202,11 +202,11 @@ Partial Friend Class frmCommandReadIPTC
         With cmbIPTCtag
             ' Focus can move the selection, so it is saved and then restored for the popup menu.
             Dim selectionStart = .SelectionStart
-            Dim selectionLenght = .SelectionLength
+            Dim selectionLength = .SelectionLength
             .Focus()
 
             .SelectionStart = selectionStart
-            .SelectionLength = selectionLenght
+            .SelectionLength = selectionLength
 
         End With
 
