@@ -317,13 +317,13 @@ Module modActiveDirectory2008
                 ' this query will return: "OU=DomainControllers,DC=mydomain,DC=local"
                 myDomain = DSE.Properties("DefaultNamingContext").Value.ToString
                 lDomainOrg = ""
-                Dim strDC() As String = myDomain.Split(CChar(","))
+                Dim strDC() As String = myDomain.Split(","c)
                 For Each strEntry As String In strDC
                     lDomainOrg &= strEntry.Substring(strEntry.IndexOf("=") + 1) & "."
                 Next
                 lDomainOrg = lDomainOrg.Substring(0, lDomainOrg.Length - 1)
             ElseIf strDomain.Contains(".") Then
-                Dim strDC() As String = strDomain.Split(CChar("."))
+                Dim strDC() As String = strDomain.Split("."c)
                 For intCtr1 As Integer = 0 To strDC.Length - 1
                     If Not strDC(intCtr1) = "" Then myDomain &= "DC=" & strDC(intCtr1) & ","
                 Next
