@@ -22,10 +22,10 @@ Module modActiveDirectory
                 Dim DSE As New DirectoryEntry("LDAP://RootDSE")
                 myDomain = DSE.Properties("DefaultNamingContext").Value.ToString
             Else
-                For Each strDC As String In strDomain.Split(CChar("."))
+                For Each strDC As String In strDomain.Split("."c)
                     If strDC <> "" Then myDomain &= "DC=" & strDC & ","
                 Next
-                myDomain = myDomain.TrimEnd(CChar(","))
+                myDomain = myDomain.TrimEnd(","c)
                 strServer = strDomain & "/"
             End If
 
