@@ -81,7 +81,7 @@ Module modManageExchangeMailbox
             Next
             Dim Credential As New PSCredential(CustomUsername, oSecureString)
 
-            Dim wsManConnInfo As New WSManConnectionInfo
+            Dim wsManConnInfo As WSManConnectionInfo
             ' If Exchange is not registered as url then insert IP address here
             wsManConnInfo = New WSManConnectionInfo(New Uri(Data(1)), ExchangeHost, Credential)
             ' Basic authentication sends the user name and password from Data(4) and Data(5).
