@@ -24,13 +24,13 @@ Module modRSSfeed
                                 Case "FeedHasNewArticles"
                                     ' The state file is keyed on trigger instance and workflow
                                     ' name, so separate workflows keep separate state.
-                                    Dim xmlfile As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & "_" & gSettingsTriggers.Rows(0).Item("Instance").ToString & "_" & gSettingsTriggersRuntime.Rows(0).Item("WorkflowName").ToString & "_rssinfo.tmp"
+                                    Dim stateFile As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & "_" & gSettingsTriggers.Rows(0).Item("Instance").ToString & "_" & gSettingsTriggersRuntime.Rows(0).Item("WorkflowName").ToString & "_rssinfo.tmp"
                                     Dim data1 As String = ""
                                     Dim data2 As String = ""
                                     ' With no earlier file, data1 stays empty and the first check
                                     ' fires.
-                                    If FileExists(xmlfile) Then
-                                        data1 = System.IO.File.ReadAllText(xmlfile)
+                                    If FileExists(stateFile) Then
+                                        data1 = System.IO.File.ReadAllText(stateFile)
                                     End If
                                     For Each entry As AtomEntry In .Entries
                                         data2 &= entry.Id & ":"
@@ -41,7 +41,7 @@ Module modRSSfeed
                                     data2 = CreateHash(data2)
                                     ' Saved before comparing, so the next check compares against
                                     ' this one whether or not it fires.
-                                    System.IO.File.WriteAllText(xmlfile, data2)
+                                    System.IO.File.WriteAllText(stateFile, data2)
                                     ' CreateHash returns an empty string on failure, which never
                                     ' fires.
                                     If data2 <> data1 And data2 <> "" Then
@@ -73,17 +73,17 @@ Module modRSSfeed
                                 Case "FeedHasNewArticles"
                                     ' Same state file and rules as the Atom branch, keyed on item
                                     ' Guid instead of entry Id.
-                                    Dim xmlfile As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & "_" & gSettingsTriggers.Rows(0).Item("Instance").ToString & "_" & gSettingsTriggersRuntime.Rows(0).Item("WorkflowName").ToString & "_rssinfo.tmp"
+                                    Dim stateFile As String = System.Environment.GetEnvironmentVariable("TEMP") & "\" & "_" & gSettingsTriggers.Rows(0).Item("Instance").ToString & "_" & gSettingsTriggersRuntime.Rows(0).Item("WorkflowName").ToString & "_rssinfo.tmp"
                                     Dim data1 As String = ""
                                     Dim data2 As String = ""
-                                    If FileExists(xmlfile) Then
-                                        data1 = System.IO.File.ReadAllText(xmlfile)
+                                    If FileExists(stateFile) Then
+                                        data1 = System.IO.File.ReadAllText(stateFile)
                                     End If
                                     For Each entry As RSSItem In .Items
                                         data2 &= entry.Guid & ":"
                                     Next
                                     data2 = CreateHash(data2)
-                                    System.IO.File.WriteAllText(xmlfile, data2)
+                                    System.IO.File.WriteAllText(stateFile, data2)
                                     If data2 <> data1 And data2 <> "" Then
                                         Return True
                                     End If
