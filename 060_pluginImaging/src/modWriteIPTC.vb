@@ -76,9 +76,9 @@ Module modWriteIPTC
         Dim lSaved As Boolean = False
         Select Case sOutputFormat.ToUpper
           Case ".JPG", ".JPEG"
-            If oGdApp.SaveAsJPEG(imageID, sTempFile, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
+            If oGdApp.SaveAsJPEG(imageID, sTempFile, Integer.Parse(Data(6))) <> GdPictureStatus.OK Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
           Case ".TIF", ".TIFF"
-            If oGdApp.SaveAsTIFF(imageID, sTempFile, TiffCompression.TiffCompressionAUTO, Integer.Parse(Data(6))) <> 0 Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
+            If oGdApp.SaveAsTIFF(imageID, sTempFile, TiffCompression.TiffCompressionAUTO, Integer.Parse(Data(6))) <> GdPictureStatus.OK Then LogMessage(">>> ERROR saving outputfile [" & oGdApp.GetStat().ToString, LogMessageEnum.eError, True) Else lSaved = True
           Case Else
             LogMessage(">>> ERROR unsupported output format [" & sOutputFormat & "]", LogMessageEnum.eError, True)
         End Select
