@@ -61,7 +61,7 @@ namespace runVBscript
 					{
 						switch (My.MyProject.Application.CommandLineArgs[0])
 						{
-							case string s when s == "-RunVB":
+							case "-RunVB":
 								{
 									// Run VB.NET code.
 									pluginName = "RunVBDotNetCode";
@@ -95,7 +95,7 @@ namespace runVBscript
 
 									break;
 								}
-							case string s when s == "-RunCSharp":
+							case "-RunCSharp":
 								{
 									pluginName = "RunCSharpDotNetCode";
 									if (scriptOrig != null)
