@@ -49,7 +49,7 @@ Friend Class frmCommandCurl
         ' default, for example a 300 second timeout. Flags are stored as "1" or "0", which CBool
         ' turns into True or False.
         txtCurlExe.Text = gData(0)
-        If gData(1) <> "" Then txtTimeout.Text = CStr(gData(1))
+        If gData(1) <> "" Then txtTimeout.Text = gData(1)
         If gData(2) <> "" Then chkUseExitCode.Checked = CBool(gData(2))
         txtCommandline.Text = gData(3)
         If gData(4) <> "" Then chkShowStdOut.Checked = CBool(gData(4))
@@ -82,7 +82,7 @@ Friend Class frmCommandCurl
         If gData(15) <> "" Then
             ' cmbEncoding is editable, so a saved name that is not in the list is still shown as
             ' it is.
-            cmbEncoding.Text = CStr(gData(15))
+            cmbEncoding.Text = gData(15)
         End If
     End Sub
 
@@ -119,7 +119,7 @@ Friend Class frmCommandCurl
         ' it is written again below.
         ReDim gData(15)
         gData(0) = txtCurlExe.Text
-        gData(1) = CStr(txtTimeout.Text)
+        gData(1) = txtTimeout.Text
         If chkUseExitCode.Checked Then
             gData(2) = "1"
         Else
