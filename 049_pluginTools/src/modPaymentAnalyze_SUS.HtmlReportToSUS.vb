@@ -471,8 +471,7 @@ Partial Module modPaymentAnalyze_SUS
             Dim lobjStringWriter As StringWriter = New StringWriter
             Dim lobjHtmlTextWriter As System.Web.UI.HtmlTextWriter = New System.Web.UI.HtmlTextWriter(lobjStringWriter)
             lobjTable.RenderControl(lobjHtmlTextWriter)
-            Dim resultText As String = lobjStringWriter.ToString
-            Return resultText
+            Return lobjStringWriter.ToString
 
         Catch ex As Exception
             LogMessage(">>> ERROR in TO_SUS_CreateReportHtml: " & ex.Message, LogMessageEnum.eError, True)
