@@ -28,8 +28,8 @@ Partial Module modPaymentAnalyze_BGC
             ' Width of the gray banner rows, columns A to I.
             iMaxColumns = 9
 
-            Using xlWoorkBook As ExcelPackage = New ExcelPackage(New IO.FileInfo(strOutputfile))
-                xlWorkSheet = xlWoorkBook.Workbook.Worksheets.Add("BGC REPORT")
+            Using xlWorkBook As ExcelPackage = New ExcelPackage(New IO.FileInfo(strOutputfile))
+                xlWorkSheet = xlWorkBook.Workbook.Worksheets.Add("BGC REPORT")
 
                 iRow = 1
                 xlWorkSheet.Cells(iRow, 1).Value = "Payment Analyze - From BGC Reconciliation Report"
@@ -202,7 +202,7 @@ Partial Module modPaymentAnalyze_BGC
 
                 ' Reached only when every record was written. An exception before this point means
                 ' nothing is saved.
-                xlWoorkBook.Save()
+                xlWorkBook.Save()
             End Using
         Catch ex As Exception
             ' The error is only logged and not rethrown, so the caller gets no failure signal.

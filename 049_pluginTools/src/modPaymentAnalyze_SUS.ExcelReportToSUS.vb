@@ -111,9 +111,9 @@ Partial Module modPaymentAnalyze_SUS
                             reportSheet.Cells(excelrow, 4).Value = "Name department: " & CType(oRecord, clsSUS_10).NameDept
                         End If
 
-                        If CType(oRecord, clsSUS_10).DelilveryAddress <> "" Then
+                        If CType(oRecord, clsSUS_10).DeliveryAddress <> "" Then
                             excelrow = excelrow + 1
-                            reportSheet.Cells(excelrow, 4).Value = "Delivery adddress: " & CType(oRecord, clsSUS_10).DelilveryAddress
+                            reportSheet.Cells(excelrow, 4).Value = "Delivery adddress: " & CType(oRecord, clsSUS_10).DeliveryAddress
                         End If
 
                         If CType(oRecord, clsSUS_10).PlaceName <> "" Then

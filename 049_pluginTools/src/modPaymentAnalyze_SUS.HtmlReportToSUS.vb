@@ -37,7 +37,7 @@ Partial Module modPaymentAnalyze_SUS
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 2, "Different Sender's Address", "pa_report_section"))
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Name Unit: " & CType(obj, clsSUS_10).NameUnit, "pa_report_entry"))
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Name Department: " & CType(obj, clsSUS_10).NameDept, "pa_report_entry"))
-                    lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Delivery Address: " & CType(obj, clsSUS_10).DelilveryAddress, "pa_report_entry"))
+                    lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Delivery Address: " & CType(obj, clsSUS_10).DeliveryAddress, "pa_report_entry"))
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Place Name: " & CType(obj, clsSUS_10).PlaceName, "pa_report_entry"))
                     lobjTable.Rows.Add(ReportTableAddRow(mintColumns, 3, "Postcode: " & CType(obj, clsSUS_10).Postcode, "pa_report_entry"))
 

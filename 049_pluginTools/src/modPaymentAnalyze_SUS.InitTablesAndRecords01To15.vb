@@ -490,7 +490,7 @@ Partial Module modPaymentAnalyze_SUS
         Public AgreementNo As String = ""
         Public NameUnit As String = ""
         Public NameDept As String = ""
-        Public DelilveryAddress As String = ""
+        Public DeliveryAddress As String = ""
         Public PlaceName As String = ""
         Public Postcode As String = ""
 
@@ -502,7 +502,7 @@ Partial Module modPaymentAnalyze_SUS
             AgreementNo = AgreementNo.Trim
             NameUnit = NameUnit.Trim
             NameDept = NameDept.Trim
-            DelilveryAddress = DelilveryAddress.Trim
+            DeliveryAddress = DeliveryAddress.Trim
             PlaceName = PlaceName.Trim
             ' Leading zeros are stripped, so "01234" becomes "1234" and an all-zero postcode
             ' becomes an empty string.

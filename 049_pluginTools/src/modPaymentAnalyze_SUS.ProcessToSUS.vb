@@ -77,7 +77,7 @@ Module modPaymentAnalyze_SUS
                         gSUS_10.AgreementNo = myLine.Substring(2, 6)
                         gSUS_10.NameUnit = myLine.Substring(58, 36)
                         gSUS_10.NameDept = myLine.Substring(94, 36)
-                        gSUS_10.DelilveryAddress = myLine.Substring(130, 27)
+                        gSUS_10.DeliveryAddress = myLine.Substring(130, 27)
                         gSUS_10.PlaceName = myLine.Substring(157, 13)
                         gSUS_10.Postcode = myLine.Substring(170, 5)
                         gSUS_10.Adjust()
