@@ -189,10 +189,10 @@ Friend Class frmCommandRegEdit
             ' The selection is saved before Focus and restored after it, so the user's selection
             ' is kept.
             Dim iSelectionStart As Integer = .SelectionStart
-            Dim iSelectionLenght As Integer = .SelectionLength
+            Dim iSelectionLength As Integer = .SelectionLength
             .Focus()
             .SelectionStart = iSelectionStart
-            .SelectionLength = iSelectionLenght
+            .SelectionLength = iSelectionLength
         End With
         ContextPopupMenu(Me).Show(sender, e.Location)
     End Sub
