@@ -42,7 +42,7 @@ Module modRunProgram
 			' A zero or non-numeric timeout becomes Integer.MaxValue seconds, in effect no limit.
 			' A decimal such as "1.5" passes IsNumeric but makes Integer.Parse throw into the
 			' catch.
-			If intMaxTimeout = 0 Then intMaxTimeout = 2147483647
+			If intMaxTimeout = 0 Then intMaxTimeout = Integer.MaxValue
 			myProcess = New Process
 			myProcess.StartInfo.FileName = Data(1)
 			myProcess.StartInfo.Arguments = Data(9)

@@ -34,7 +34,7 @@ Module modShell
 			Dim intMaxTimeout As Integer = 0
 			If IsNumeric(Data(3)) = True Then intMaxTimeout = Integer.Parse(Data(3))
 			' A zero or non-numeric timeout becomes Integer.MaxValue seconds, in effect no limit.
-			If intMaxTimeout = 0 Then intMaxTimeout = 2147483647
+			If intMaxTimeout = 0 Then intMaxTimeout = Integer.MaxValue
 			myProcess = New Process
 			' COMSPEC names the command interpreter; "/C" makes it run the command and exit, so
 			' the process ends when the command does.
