@@ -1,4 +1,0 @@
-Partial Class frmCommandFileDistributor
-    Inherits System.Windows.Forms.Form
-
-End Class
