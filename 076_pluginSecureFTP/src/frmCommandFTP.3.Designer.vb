@@ -1,4 +1,0 @@
-Partial Class frmCommandFTP
-    Inherits System.Windows.Forms.Form
-
-End Class
