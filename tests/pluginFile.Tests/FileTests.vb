@@ -214,7 +214,7 @@ Public Class FileTests
         End Using
     End Sub
 
-    ' --- issue 50: compress and decompress mends ---
+    ' --- compress and decompress: a folder given with a trailing separator, a .tar.gz, an archive of unknown format ---
 
     <Fact>
     Public Sub CompressDirectoryGivenWithATrailingSeparator()

@@ -162,7 +162,7 @@ Public Class OfficeTests
         End Using
     End Sub
 
-    ' --- issue 50: PrintFile mend ---
+    ' --- PrintFile on a file that no program can print ---
 
     <Fact>
     Public Sub PrintFileThatNoProgramCanPrintReportsTheError()
