@@ -70,7 +70,7 @@ Public Class frmCommandPrintXLS
     End Sub
 
     Private Sub picExcelFile_MouseDown(sender As Object, e As MouseEventArgs) Handles picExcelFile.MouseDown
-        Dim popup As CSProjectPopup
+        Dim popup As ContextMenuStrip
 
         txtExcelfile.Focus()
         popup = ContextPopupMenu(Me)
@@ -79,7 +79,7 @@ Public Class frmCommandPrintXLS
     End Sub
 
     Private Sub picPrinter_MouseDown(sender As Object, e As MouseEventArgs) Handles picPrinter.MouseDown
-        Dim popup As CSProjectPopup
+        Dim popup As ContextMenuStrip
 
         With cmbPrinter
             ' Focus can change the selection, so it is saved before and restored after.
@@ -95,7 +95,7 @@ Public Class frmCommandPrintXLS
     End Sub
 
     Private Sub picSheetName_MouseDown(sender As Object, e As MouseEventArgs) Handles picSheetName.MouseDown
-        Dim popup As CSProjectPopup
+        Dim popup As ContextMenuStrip
 
         txtSheetName.Focus()
         popup = ContextPopupMenu(Me)
@@ -104,7 +104,7 @@ Public Class frmCommandPrintXLS
     End Sub
 
     Private Sub picPagesPerSheet_MouseDown(sender As Object, e As MouseEventArgs) Handles picPagesPerSheet.MouseDown
-        Dim popup As CSProjectPopup
+        Dim popup As ContextMenuStrip
 
         With cmbPagesPerSheet
             Dim iselstart As Integer = .SelectionStart
