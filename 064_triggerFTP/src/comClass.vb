@@ -115,7 +115,7 @@ Public Class comClass : Implements IDisposable
             ' Needs at least one row; only row 0 is read.
             If gSettingsTriggers.Rows(0)("ACRlist").ToString <> "" Then
 
-                Dim ACRarr() As String = Split(CStr(gSettingsTriggers.Rows(0)("ACRlist").ToString), MASTER_SEP_5, -1, CompareMethod.Text)
+                Dim ACRarr() As String = Split(gSettingsTriggers.Rows(0)("ACRlist").ToString, MASTER_SEP_5, -1, CompareMethod.Text)
                 For Each sValue As String In ACRarr
                     If sValue <> "" Then
                         Dim clsMyTrigger As New clsTrigger
@@ -168,7 +168,7 @@ Public Class comClass : Implements IDisposable
 
                 ' PresetList entries are separated by ":", not MASTER_SEP_5. Only the part before
                 ' MASTER_SEP_2 is kept.
-                Dim PresetList() As String = Split(CStr(gSettingsTriggersRuntime.Rows(0)("PresetList").ToString), ":", -1, CompareMethod.Text)
+                Dim PresetList() As String = Split(gSettingsTriggersRuntime.Rows(0)("PresetList").ToString, ":", -1, CompareMethod.Text)
                 For Each sValue As String In PresetList
                     If sValue <> "" Then
                         gPresetList.Add(Split(sValue, MASTER_SEP_2, -1, CompareMethod.Text)(0))
