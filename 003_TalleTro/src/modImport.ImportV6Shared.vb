@@ -275,9 +275,9 @@ Partial Module modImport
                                             Case "ALIAS"
                                                 'no use for the moment
                                             Case "RUNDAYS"
-                                                myWorkflow.RunDays = CStr(strData)
+                                                myWorkflow.RunDays = strData
                                             Case "RUNTIME"
-                                                myWorkflow.RunTime = CStr(strData)
+                                                myWorkflow.RunTime = strData
                                             Case "SCRIPTINFO"
                                                 ' "}|{" marks line breaks in the stored text.
                                                 ' ScriptInfo is set only when CorrectName returns
@@ -286,7 +286,7 @@ Partial Module modImport
                                                     myWorkflow.ScriptInfo = CorrectName(Replace(strData, "}|{", vbCrLf))
                                                 End If
                                             Case "SCANDIRECTORY"
-                                                myWorkflow.ScanDirectory = CStr(strData)
+                                                myWorkflow.ScanDirectory = strData
                                             Case "INCLUDESUBDIR"
                                                 myWorkflow.IncludeSubdir = CBool(strData)
                                             Case "DIRECTORYTRIGGER"
@@ -319,9 +319,9 @@ Partial Module modImport
                                                         myWorkflow.FileSortOrder = enumFileOrder.FilenameZA
                                                 End Select
                                             Case "INPUTFILTER"
-                                                myWorkflow.InputFilter = CStr(strData)
+                                                myWorkflow.InputFilter = strData
                                             Case "REJECTFILTER"
-                                                myWorkflow.RejectFilter = CStr(strData)
+                                                myWorkflow.RejectFilter = strData
                                             Case "SKIPREJECTED"
                                                 ' SKIPREJECTED, REMOVEREJECTED and MOVEREJECTED
                                                 ' share one option. The last of them set to "1"
@@ -338,7 +338,7 @@ Partial Module modImport
                                                     myWorkflow.RejectedOption = enumRejectedOption.Move
                                                 End If
                                             Case "MOVEREJECTEDDIRECTORY"
-                                                myWorkflow.RejectedDirectory = CStr(strData)
+                                                myWorkflow.RejectedDirectory = strData
                                             Case "INTERVAL"
                                                 ' A value ending in ":DAY" becomes a fixed interval
                                                 ' that keeps its first 12 characters. Left returns

@@ -94,7 +94,7 @@ NodesSearch:
                         If Not IsDBNull(tmpRow.Cells(0).Value) Then
                             ' The grid name is compared exactly and case-sensitively, unlike the
                             ' usage search above.
-                            If If(CStr(tmpRow.Cells(0).Value), "").ToString = myVar.varName Then
+                            If If(CStr(tmpRow.Cells(0).Value), "") = myVar.varName Then
                                 tmpRow.Selected = True
                             End If
                         End If
@@ -116,7 +116,7 @@ NodesSearch:
                 For Each tmpRow As DataGridViewRow In frmMain.gridVariables.SelectedRows
                     If Not IsDBNull(tmpRow.Cells(0).Value) Then
                         ' gVariables is keyed by variable name.
-                        gVariables.Remove(If(CStr(tmpRow.Cells(0).Value), "").ToString)
+                        gVariables.Remove(If(CStr(tmpRow.Cells(0).Value), ""))
                         frmMain.gridVariables.Rows.Remove(tmpRow)
                     End If
                 Next
@@ -181,7 +181,7 @@ NodesSearch:
                     ' variable isn't used so can be deleted
                     For Each tmpRow As DataGridViewRow In frmMain.gridSharedVariables.Rows
                         If Not IsDBNull(tmpRow.Cells(0).Value) Then
-                            If If(CStr(tmpRow.Cells(0).Value), "").ToString = myVar.varName Then
+                            If If(CStr(tmpRow.Cells(0).Value), "") = myVar.varName Then
                                 tmpRow.Selected = True
                             End If
                         End If
@@ -203,7 +203,7 @@ NodesSearch:
                 For Each tmpRow As DataGridViewRow In frmMain.gridSharedVariables.SelectedRows
                     If Not IsDBNull(tmpRow.Cells(0).Value) Then
                         ' gVariablesShared is keyed by variable name.
-                        gVariablesShared.Remove(If(CStr(tmpRow.Cells(0).Value), "").ToString)
+                        gVariablesShared.Remove(If(CStr(tmpRow.Cells(0).Value), ""))
                         frmMain.gridSharedVariables.Rows.Remove(tmpRow)
                     End If
                 Next

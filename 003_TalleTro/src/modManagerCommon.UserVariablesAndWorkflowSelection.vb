@@ -39,20 +39,20 @@ Partial Module modManagerCommon
                 Case UserDefType.optLocal
                     For Each row In frmMain.gridVariables.Rows()
                         If Not IsDBNull(row.Cells(0).Value) Then
-                            If If(CType(row.Cells(0).Value, String), "").ToString <> "" Then
+                            If If(CType(row.Cells(0).Value, String), "") <> "" Then
                                 ' With bOnlyCheckName True and extraCheck 0, only the name rules
                                 ' run (reserved name, characters, database handle). A row naming
                                 ' an existing variable therefore passes and updates that variable.
-                                If CheckUserVar(If(CType(row.Cells(0).Value, String), "").ToString, True, False, 0) Then
-                                    If IsLocalUserVar(If(CType(row.Cells(0).Value, String), "").ToString) Then
-                                        uvar = CType(gVariables(If(CType(row.Cells(0).Value, String), "").ToString), clsVariable)
+                                If CheckUserVar(If(CType(row.Cells(0).Value, String), ""), True, False, 0) Then
+                                    If IsLocalUserVar(If(CType(row.Cells(0).Value, String), "")) Then
+                                        uvar = CType(gVariables(If(CType(row.Cells(0).Value, String), "")), clsVariable)
                                         newVar = False
                                     Else
                                         uvar = New clsVariable
                                         newVar = True
                                     End If
 
-                                    If uvar.varName <> If(CType(row.Cells(0).Value, String), "").ToString Then
+                                    If uvar.varName <> If(CType(row.Cells(0).Value, String), "") Then
                                         ' Local variables get varLastUpdate as a Date, while
                                         ' shared variables get a "dd-MMM-yyyy HH:mm:ss" string.
                                         uvar.varLastUpdate = Now
@@ -76,7 +76,7 @@ Partial Module modManagerCommon
                                     ' Cells 1 and 5 must hold a value, and cells 3 and 4 must
                                     ' convert to Boolean. Otherwise an exception reaches the Catch
                                     ' and the function returns False.
-                                    uvar.varName = If(CType(row.Cells(0).Value, String), "").ToString
+                                    uvar.varName = If(CType(row.Cells(0).Value, String), "")
                                     uvar.varValue = row.Cells(1).Value.ToString
                                     uvar.varGroup = CType(row.Cells(2), DataGridViewComboBoxCell).Value & ""
                                     uvar.varHidden = row.Cells(3).Value
@@ -108,17 +108,17 @@ Partial Module modManagerCommon
                 Case UserDefType.optShared
                     For Each row In frmMain.gridSharedVariables.Rows()
                         If Not IsDBNull(row.Cells(0).Value) Then
-                            If If(CType(row.Cells(0).Value, String), "").ToString <> "" Then
-                                If CheckUserVar(If(CType(row.Cells(0).Value, String), "").ToString, True, False, 0) Then
-                                    If IsSharedUserVar(If(CType(row.Cells(0).Value, String), "").ToString) Then
-                                        uvar = CType(gVariablesShared(If(CType(row.Cells(0).Value, String), "").ToString), clsVariable)
+                            If If(CType(row.Cells(0).Value, String), "") <> "" Then
+                                If CheckUserVar(If(CType(row.Cells(0).Value, String), ""), True, False, 0) Then
+                                    If IsSharedUserVar(If(CType(row.Cells(0).Value, String), "")) Then
+                                        uvar = CType(gVariablesShared(If(CType(row.Cells(0).Value, String), "")), clsVariable)
                                         newVar = False
                                     Else
                                         uvar = New clsVariable
                                         newVar = True
                                     End If
 
-                                    If uvar.varName <> If(CType(row.Cells(0).Value, String), "").ToString Then
+                                    If uvar.varName <> If(CType(row.Cells(0).Value, String), "") Then
                                         uvar.varLastUpdate = Format(Now, "dd-MMM-yyyy HH:mm:ss")
                                     End If
                                     If uvar.varValue <> row.Cells(1).Value.ToString Then
@@ -137,7 +137,7 @@ Partial Module modManagerCommon
                                         uvar.varLastUpdate = Format(Now, "dd-MMM-yyyy HH:mm:ss")
                                     End If
 
-                                    uvar.varName = If(CType(row.Cells(0).Value, String), "").ToString
+                                    uvar.varName = If(CType(row.Cells(0).Value, String), "")
                                     uvar.varValue = row.Cells(1).Value.ToString
                                     uvar.varGroup = CType(row.Cells(2), DataGridViewComboBoxCell).Value & ""
                                     uvar.varHidden = row.Cells(3).Value
