@@ -10,7 +10,7 @@ Partial Module modManagerCommon
             If setupData <> "" Then
                 ' Every occurrence of the marker is removed before splitting, so no field ever
                 ' contains it.
-                gData = Replace(setupData, "_$PW$_", "")
+                gData = Replace(setupData, PWIDENT, "")
                 ' A limit of -1 keeps all fields, including empty ones. CompareMethod.Text matches
                 ' the separator without regard to case.
                 garrData = Split(gData, MASTER_SEP_5, -1, CompareMethod.Text)

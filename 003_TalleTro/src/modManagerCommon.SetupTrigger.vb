@@ -8,7 +8,7 @@ Partial Module modManagerCommon
 
             ' Null becomes empty, and every "_$PW$_" marker is removed before the data reaches the
             ' trigger control.
-            pData = If(pData, "").Replace("_$PW$_", "")
+            pData = If(pData, "").Replace(PWIDENT, "")
 
             Dim tProps As String
 
