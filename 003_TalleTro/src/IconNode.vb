@@ -165,7 +165,7 @@ Public Class IconNode
             lParam1 = value
             ' Param1 changes the size only in icon-left layout, where it takes a second text line.
             If lIconLeft Then
-                Bounds = New RectangleF(Bounds.Location, CalculateSize2())
+                Bounds = New RectangleF(Bounds.Location, CalculateSizeWithParam1())
             End If
         End Set
     End Property
@@ -300,7 +300,7 @@ Public Class IconNode
     ''' This uses the current Font without setting it, so it relies on CalculateSize having run
     ''' first.
     ''' </summary>
-    Private Function CalculateSize2() As SizeF
+    Private Function CalculateSizeWithParam1() As SizeF
         ' Needed to convert to the proper graphics unit
         Dim b As New Bitmap(1, 1)
         Dim gr As New GdiGraphics(Graphics.FromImage(b))
