@@ -13,23 +13,23 @@ Partial Module modManagerCommon
     ''' </summary>
     Friend Sub RefreshSupervisorStatus()
         Try
-            Dim bCurrentStatus As Integer = 0
+            Dim iCurrentStatus As Integer = 0
             Using svcController As New ServiceController(gInfo.ServiceName & "sv")
                 Select Case svcController.Status
                     Case ServiceControllerStatus.Stopped
-                        bCurrentStatus = 0
+                        iCurrentStatus = 0
                     Case ServiceControllerStatus.Running
-                        bCurrentStatus = 1
+                        iCurrentStatus = 1
                     Case Else
-                        bCurrentStatus = 2
+                        iCurrentStatus = 2
                 End Select
             End Using
 
             ' Buttons are only rewritten when the mapped status differs from the last one seen.
             ' gLastSupervisorStatus starts at 0, so a service already stopped on the first call
             ' leaves the buttons in their existing state.
-            If bCurrentStatus <> gLastSupervisorStatus Then
-                Select Case bCurrentStatus
+            If iCurrentStatus <> gLastSupervisorStatus Then
+                Select Case iCurrentStatus
                     Case 0
                         frmMain.tsSupervisorStart.Enabled = True
                         frmMain.tsSupervisorStop.Enabled = False
@@ -43,7 +43,7 @@ Partial Module modManagerCommon
                         frmMain.tsSupervisorStop.Enabled = False
                         frmMain.tsSupervisorRestart.Enabled = False
                 End Select
-                gLastSupervisorStatus = bCurrentStatus
+                gLastSupervisorStatus = iCurrentStatus
             End If
         Catch ex As Exception
             ' Any failure reading the status, such as a missing service, disables all three
@@ -145,22 +145,22 @@ Partial Module modManagerCommon
 
     Friend Sub RefreshRemoteControlStatus()
         Try
-            Dim bCurrentStatus As Integer = 0
+            Dim iCurrentStatus As Integer = 0
             Using svcController As New ServiceController(gInfo.ServiceName & "rc")
                 Select Case svcController.Status
                     Case ServiceControllerStatus.Stopped
-                        bCurrentStatus = 0
+                        iCurrentStatus = 0
                     Case ServiceControllerStatus.Running
-                        bCurrentStatus = 1
+                        iCurrentStatus = 1
                     Case Else
-                        bCurrentStatus = 2
+                        iCurrentStatus = 2
                 End Select
             End Using
 
             ' The same change-only rule applies as for the supervisor, and
             ' gLastRemoteControlStatus also starts at 0.
-            If bCurrentStatus <> gLastRemoteControlStatus Then
-                Select Case bCurrentStatus
+            If iCurrentStatus <> gLastRemoteControlStatus Then
+                Select Case iCurrentStatus
                     Case 0
                         frmMain.tsRemoteControlStart.Enabled = True
                         frmMain.tsRemoteControlStop.Enabled = False
@@ -174,7 +174,7 @@ Partial Module modManagerCommon
                         frmMain.tsRemoteControlStop.Enabled = False
                         frmMain.tsRemoteControlRestart.Enabled = False
                 End Select
-                gLastRemoteControlStatus = bCurrentStatus
+                gLastRemoteControlStatus = iCurrentStatus
             End If
         Catch ex As Exception
             frmMain.tsRemoteControlStart.Enabled = False
@@ -257,21 +257,21 @@ Partial Module modManagerCommon
 
     Friend Sub RefreshSyslogStatus()
         Try
-            Dim bCurrentStatus As Integer = 0
+            Dim iCurrentStatus As Integer = 0
             Using svcController As New ServiceController(gInfo.ServiceName & "syslog")
                 Select Case svcController.Status
                     Case ServiceControllerStatus.Stopped
-                        bCurrentStatus = 0
+                        iCurrentStatus = 0
                     Case ServiceControllerStatus.Running
-                        bCurrentStatus = 1
+                        iCurrentStatus = 1
                     Case Else
-                        bCurrentStatus = 2
+                        iCurrentStatus = 2
                 End Select
             End Using
 
             ' The same change-only rule applies, and gLastSyslogStatus also starts at 0.
-            If bCurrentStatus <> gLastSyslogStatus Then
-                Select Case bCurrentStatus
+            If iCurrentStatus <> gLastSyslogStatus Then
+                Select Case iCurrentStatus
                     Case 0
                         frmMain.tsSyslogStart.Enabled = True
                         frmMain.tsSyslogStop.Enabled = False
@@ -285,7 +285,7 @@ Partial Module modManagerCommon
                         frmMain.tsSyslogStop.Enabled = False
                         frmMain.tsSyslogRestart.Enabled = False
                 End Select
-                gLastSyslogStatus = bCurrentStatus
+                gLastSyslogStatus = iCurrentStatus
             End If
         Catch ex As Exception
             frmMain.tsSyslogStart.Enabled = False
