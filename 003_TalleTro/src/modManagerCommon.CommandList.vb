@@ -1,6 +1,6 @@
 Imports WComm
 
-Module modManagerCommon
+Partial Module modManagerCommon
 
     Friend Sub RemoteRelease()
         Try

@@ -4,7 +4,7 @@ Imports System.ServiceModel
 Imports wcfRemoteControl.clsHistory
 
 
-Module modManagerCommon
+Partial Module modManagerCommon
 
 
     Friend Function IsSharedUserVar(ByVal VarName As String) As Boolean

@@ -5,7 +5,7 @@ Imports System.Windows.Forms.ListViewItem
 Imports GemBox.Spreadsheet
 Imports System.Text.RegularExpressions
 
-Module modManagerCommon
+Partial Module modManagerCommon
 
     Friend Sub SelectPageInifile()
         Try

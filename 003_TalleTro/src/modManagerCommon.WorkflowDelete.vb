@@ -5,7 +5,7 @@ Imports System.Management
 Imports MindFusion.Diagramming
 Imports ComponentOwl.BetterListView
 
-Module modManagerCommon
+Partial Module modManagerCommon
     Friend gSelectedWorkflow As clsWorkflow
 
 #Region "Workflow Approval"
