@@ -5,7 +5,7 @@ Imports Xunit
 Public Class PluginTests
 
     ' The names the engine (032 modCommonDaemons.29/.9, ControlName "PluginWindows") and the manager (003
-    ' modManagerCommon.12/.20, modImport.4) know these commands by.
+    ' modManagerCommon.LoadPlugins/.SetupPlugin, modImport.ReorderCommandData) know these commands by.
     Private Shared ReadOnly Commands As String() = {"ServicesControl", "RegEdit"}
 
     <Fact>
