@@ -143,7 +143,7 @@ Partial Module modManagerCommon
             For Each var As clsVariable In gVariables
                 If isVarGroup(var.varGroup) = False Then
                     Dim objGroup As New clsGroups
-                    objGroup.varName = var.varGroup.ToString.ToUpper
+                    objGroup.varName = var.varGroup.ToUpper
                     objGroup.varDescription = "Automatically created missing Group"
                     gVarGroups.Add(objGroup)
                     bMissingVarGroup = True
@@ -152,7 +152,7 @@ Partial Module modManagerCommon
             For Each var As clsVariable In gVariablesShared
                 If isVarGroup(var.varGroup) = False Then
                     Dim objGroup As New clsGroups
-                    objGroup.varName = var.varGroup.ToString.ToUpper
+                    objGroup.varName = var.varGroup.ToUpper
                     objGroup.varDescription = "Automatically created missing Group"
                     gVarGroups.Add(objGroup)
                     bMissingVarGroup = True
