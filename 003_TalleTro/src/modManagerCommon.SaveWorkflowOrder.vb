@@ -34,7 +34,6 @@ Imports System.Security.Principal
 Imports Amazon
 Imports ComponentOwl.BetterListView.Enums
 Imports Amazon.S3.Transfer
-Imports zalvarel.Diagramming
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Runtime.InteropServices.ComTypes
 Imports HtmlRenderer.Boxes
