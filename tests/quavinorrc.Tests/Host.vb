@@ -84,7 +84,7 @@ Public Class ServiceFixture
 
     ''' <summary>
     ''' A client as the manager builds it (003 frmMain.4 RemoteControlInit): binary messages over TCP,
-    ''' buffered; "fs" gives the file-transfer endpoint the engine uses (032 modCommonDaemons.13). On Mono the
+    ''' buffered; "fs" gives the file-transfer endpoint the engine uses (032 modCommonDaemons.ControlCenterCommands). On Mono the
     ''' service runs without the SSL stream and client certificate (012 modMain), and so does this client.
     ''' </summary>
     Friend Function Connect(Optional ByVal strEndpoint As String = "") As IwcfRemoteControl
