@@ -7,7 +7,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Plays the engine's part: builds the settings tables as 032 modCommonAll does and hands them to a new
-''' comClass as the run path (modCommonDaemons.9) does; tests then call the run module that Execute calls
+''' comClass as the run path (modCommonDaemons.RunCommandsSubSub) does; tests then call the run module that Execute calls
 ''' once the licence check has passed. The directory is the slapd of .ci/services.d/slapd.sh (domain
 ''' "localhost", AD-like schema), reached as the plugin reaches a domain: LDAP://&lt;domain&gt;/&lt;dn&gt; with a login.
 ''' </summary>

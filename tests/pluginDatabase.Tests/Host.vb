@@ -7,7 +7,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Plays the engine's part: builds the settings tables as 032 modCommonAll does and hands them to a new
-''' comClass as the run path (modCommonDaemons.9) does; tests then call the run module that Execute calls
+''' comClass as the run path (modCommonDaemons.RunCommandsSubSub) does; tests then call the run module that Execute calls
 ''' once the licence check has passed. The databases are the shared MariaDB (.ci/services.d/mariadb.sh) and
 ''' its ODBC data sources (.ci/services.d/pluginDatabase.sh).
 ''' </summary>

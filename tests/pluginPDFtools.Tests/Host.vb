@@ -6,7 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' Plays the engine's part: builds the settings tables the way 032 modCommonAll does, hands them to a new
-''' comClass as the run path (modCommonDaemons.9) does, and prepares a run as Execute does once the licence
+''' comClass as the run path (modCommonDaemons.RunCommandsSubSub) does, and prepares a run as Execute does once the licence
 ''' check has passed. Tests then call the run module that Execute would call.
 ''' </summary>
 Friend Module Host

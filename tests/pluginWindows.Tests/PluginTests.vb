@@ -4,7 +4,7 @@ Imports Xunit
 
 Public Class PluginTests
 
-    ' The names the engine (032 modCommonDaemons.29/.9, ControlName "PluginWindows") and the manager (003
+    ' The names the engine (032 modCommonDaemons.LoadPlugins/.RunCommandsSubSub, ControlName "PluginWindows") and the manager (003
     ' modManagerCommon.LoadPlugins/.SetupPlugin, modImport.ReorderCommandData) know these commands by.
     Private Shared ReadOnly Commands As String() = {"ServicesControl", "RegEdit"}
 

@@ -2,7 +2,7 @@ Imports System.DirectoryServices
 Imports System.IO
 
 ''' <summary>
-''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.24) does and prepares the run as Execute
+''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.ExternalTrigger) does and prepares the run as Execute
 ''' does once the engine has found the trigger registered; tests call modActiveDirectory.TriggerActiveDirectory.
 ''' The directory is the slapd of .ci/services.d/slapd.sh (domain "localhost", AD-like schema), which the
 ''' trigger reaches as it reaches a domain: LDAP://&lt;domain&gt;/&lt;dn&gt;, bound without a login.

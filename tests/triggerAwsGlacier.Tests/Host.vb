@@ -3,7 +3,7 @@ Imports Amazon.Glacier
 Imports Amazon.Glacier.Transfer
 
 ''' <summary>
-''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.24) does and prepares the run as Execute
+''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.ExternalTrigger) does and prepares the run as Execute
 ''' does once the engine has found the trigger registered; tests call modAwsGlacier.TriggerAwsGlacier. Glacier
 ''' is the moto_server of .ci/services.d/moto.sh, which the Glacier stand-in, like the SDK, finds through
 ''' AWS_ENDPOINT_URL; moto completes a standard job about five seconds after it starts.

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.24) does and prepares the run as Execute
+''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.ExternalTrigger) does and prepares the run as Execute
 ''' does once the engine has found the trigger registered; tests call modFTP.TriggerFTP. The servers are those
 ''' of .ci/services.d/pluginFTP.sh: Pure-FTPd (FTP) and sshd (SFTP) on 127.0.0.1, one user whose home is
 ''' $PLUGINFTP_HOME; the tests write their files there directly.

@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.24) does and prepares the run as Execute
+''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.ExternalTrigger) does and prepares the run as Execute
 ''' does once the engine has found the trigger registered; tests call modMailOnServer.TriggerMailOnServer.
 ''' The mail server is dovecot on 127.0.0.1 (.ci/services.d/pluginIPtools.sh: POP3 user pop053, IMAP user
 ''' imap053, password mail053, maildirs under $IPTOOLS_MAIL).

@@ -3,7 +3,7 @@ Imports MySql.Data.MySqlClient
 
 ''' <summary>
 ''' Plays the engine's part: hands the settings tables to a new comClass as Trigger_EXTERNAL (032
-''' modCommonDaemons.24) does and prepares the run as Execute does once the engine has found the trigger
+''' modCommonDaemons.ExternalTrigger) does and prepares the run as Execute does once the engine has found the trigger
 ''' registered. Tests then call the run function Execute calls, modQuery.TriggerQuery.
 ''' </summary>
 Friend Module Host

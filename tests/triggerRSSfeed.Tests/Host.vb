@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Threading
 
 ''' <summary>
-''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.24) does and prepares the run as Execute
+''' Plays the engine's part as Trigger_EXTERNAL (032 modCommonDaemons.ExternalTrigger) does and prepares the run as Execute
 ''' does once the engine has found the trigger registered; tests call modRSSfeed.TriggerRSSfeed. The feeds are
 ''' files served over HTTP on 127.0.0.1 by a listener in the test process ($TRIGGERRSS_PORT, 18026).
 ''' </summary>
