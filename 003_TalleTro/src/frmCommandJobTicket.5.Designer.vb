@@ -1,4 +1,0 @@
-Partial Class frmCommandJobTicket
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmCommandOpenDatabase
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmCommandSetWorkflow
-    Inherits System.Windows.Forms.Form
-
-End Class

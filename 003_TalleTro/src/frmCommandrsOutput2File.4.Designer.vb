@@ -1,4 +1,0 @@
-Partial Class frmCommandrsOutput2File
-    Inherits System.Windows.Forms.Form
-
-End Class

@@ -1,4 +1,0 @@
-Partial Class frmLib
-    Inherits System.Windows.Forms.Form
-
-End Class

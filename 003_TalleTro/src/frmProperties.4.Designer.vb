@@ -1,4 +1,0 @@
-Partial Class frmProperties
-    Inherits System.Windows.Forms.Form
-
-End Class
