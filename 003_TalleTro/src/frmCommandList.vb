@@ -446,16 +446,16 @@ Public Class frmCommandList
                             ' The colour code in Tag selects the brush. 0 or any unlisted value
                             ' gives the default blue, 1 to 4 give the shades below, all at alpha
                             ' 200.
-                            aBrush = .ScriptHelper.CreateSolidBrush(200, 220, 220, 255)
+                            aBrush = .ScriptHelper.CreateSolidBrush(boxAlpha, 220, 220, 255)
                             Select Case czCurr.lColor
                                 Case 1 'grijs
-                                    aBrush = .ScriptHelper.CreateSolidBrush(200, 250, 250, 250)
+                                    aBrush = .ScriptHelper.CreateSolidBrush(boxAlpha, 250, 250, 250)
                                 Case 2 'groen
-                                    aBrush = .ScriptHelper.CreateSolidBrush(200, 220, 255, 220)
+                                    aBrush = .ScriptHelper.CreateSolidBrush(boxAlpha, 220, 255, 220)
                                 Case 3 'rood
-                                    aBrush = .ScriptHelper.CreateSolidBrush(200, 255, 220, 220)
+                                    aBrush = .ScriptHelper.CreateSolidBrush(boxAlpha, 255, 220, 220)
                                 Case 4 'geel
-                                    aBrush = .ScriptHelper.CreateSolidBrush(200, 255, 255, 220)
+                                    aBrush = .ScriptHelper.CreateSolidBrush(boxAlpha, 255, 255, 220)
                             End Select
 
                             Select Case czCurr.lVertical
@@ -930,7 +930,7 @@ Public Class frmCommandList
 
         With newShape
             .Shape = Shape.FromId("myShape")
-            .Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 220, 255)
+            .Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 220, 255)
             .Font = New Font("Segoe UI", 9, FontStyle.Bold, GraphicsUnit.Point)
             .TextBrush = New SolidBrush(Color.DarkGreen)
             .TextFormat.Alignment = StringAlignment.Near

@@ -14,7 +14,7 @@ Partial Public Class frmMain
         Try
             ' Only the first selected item is recoloured. If it is not a ShapeNode, the cast below
             ' throws, the handler stops there, and the brush and Tag stay as set here.
-            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 250, 250, 250)
+            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 250, 250, 250)
             ' Tag records which colour was picked. The brush values here must match the Gray case
             ' in PropertyGridCommand_PropertyValueChanged, so both paths give the same colour.
             diaWorkflow.Selection.Items(0).Tag = 1
@@ -25,7 +25,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub cmDiagramColorGreen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmDiagramColorGreen.Click
         Try
-            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 255, 220)
+            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 255, 220)
             diaWorkflow.Selection.Items(0).Tag = 2
             UpdateCommentProps(CType(diaWorkflow.Selection.Items(0), ShapeNode))
         Catch ex As Exception
@@ -34,7 +34,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub cmDiagramColorRed_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmDiagramColorRed.Click
         Try
-            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 255, 220, 220)
+            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 255, 220, 220)
             diaWorkflow.Selection.Items(0).Tag = 3
             UpdateCommentProps(CType(diaWorkflow.Selection.Items(0), ShapeNode))
         Catch ex As Exception
@@ -43,7 +43,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub cmDiagramColorYellow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmDiagramColorYellow.Click
         Try
-            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 255, 255, 220)
+            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 255, 255, 220)
             diaWorkflow.Selection.Items(0).Tag = 4
             UpdateCommentProps(CType(diaWorkflow.Selection.Items(0), ShapeNode))
         Catch ex As Exception
@@ -56,7 +56,7 @@ Partial Public Class frmMain
             Dim Shape As New ShapeNode()
 
             Shape.Shape = MindFusion.Diagramming.Shape.FromId("myShape")
-            Shape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 220, 255)
+            Shape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 220, 255)
             Shape.Font = New System.Drawing.Font("Consolas", 9.0!, System.Drawing.FontStyle.Bold, GraphicsUnit.Point)
             Shape.TextBrush = New MindFusion.Drawing.SolidBrush(Color.DarkGreen)
             Shape.TextFormat.Alignment = Drawing.StringAlignment.Near
@@ -148,15 +148,15 @@ Partial Public Class frmMain
                 End Select
                 Select Case commentProps.Color
                     Case CommentProps.enumColor.Blue
-                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 220, 255)
+                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 220, 255)
                     Case CommentProps.enumColor.Gray
-                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 250, 250, 250)
+                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 250, 250, 250)
                     Case CommentProps.enumColor.Green
-                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 255, 220)
+                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 255, 220)
                     Case CommentProps.enumColor.Red
-                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 255, 220, 220)
+                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 255, 220, 220)
                     Case CommentProps.enumColor.Yellow
-                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 255, 255, 220)
+                        selectedShape.Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 255, 255, 220)
                 End Select
 
                 ' Tag is kept in step with the brush so the colour choice survives later edits.

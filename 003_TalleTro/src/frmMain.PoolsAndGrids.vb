@@ -566,7 +566,7 @@ Partial Public Class frmMain
         Try
             ' Only the first selected item is recoloured. With nothing selected, Items(0) throws
             ' and the empty Catch leaves the diagram unchanged.
-            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(200, 220, 220, 255)
+            diaWorkflow.Selection.Items(0).Brush = diaWorkflow.ScriptHelper.CreateSolidBrush(boxAlpha, 220, 220, 255)
             diaWorkflow.Selection.Items(0).Tag = 0 ' Set first palette color
             UpdateCommentProps(diaWorkflow.Selection.Items(0))
 
