@@ -86,7 +86,7 @@ Public Class frmCredentialsEdit
 					If pool <> "" Then
 						' Leading ":" plus ":i:" keeps daemon 1 from matching inside "11"; the
 						' last number in a pool's list only matches if the list ends with ":".
-						If CStr(":" & Split(pool, MASTER_SEP_A, -1, CompareMethod.Text)(1)).Contains(":" & i.ToString & ":") Then
+						If (":" & Split(pool, MASTER_SEP_A, -1, CompareMethod.Text)(1)).Contains(":" & i.ToString & ":") Then
 							li.LongText = "(" & Split(pool, MASTER_SEP_A, -1, CompareMethod.Text)(0) & ")"
 							Exit For
 						End If

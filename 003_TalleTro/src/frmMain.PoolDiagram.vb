@@ -190,7 +190,7 @@ Partial Public Class frmMain
                     'save to daemon
                     sId = Int32.Parse(Regex.Replace(CType(sender, ToolStripMenuItem).Text, "Daemon #(..)", "$1")).ToString
                     If gRemoteConnected Then
-                        If Not CType(gActiveAccount, clsUserRights) Is Nothing Then
+                        If Not gActiveAccount Is Nothing Then
                             If (gActiveAccount.SaveConfiguration = True) Or (gActiveAccount.Administrator = True) Then
                                 ' The daemon is locked on the server before saving. "[OK]" means
                                 ' the lock was taken, "[LOCKED]" means another user holds it, and
@@ -220,7 +220,7 @@ Partial Public Class frmMain
                     For Each vPool As clsPool In gPools
                         If vPool.varName = sId Then
                             If gRemoteConnected Then
-                                If Not CType(gActiveAccount, clsUserRights) Is Nothing Then
+                                If Not gActiveAccount Is Nothing Then
                                     If (gActiveAccount.SaveConfiguration = True) Or (gActiveAccount.Administrator = True) Then
                                         Dim sResult As String = server.Task(serverSessionID, "usedaemon", {vPool.varName})
                                         If sResult <> "[OK]" Then
@@ -251,7 +251,7 @@ Partial Public Class frmMain
                 End If
 
                 If gRemoteConnected And lRemoteServer <> "localhost" Then
-                    If Not CType(gActiveAccount, clsUserRights) Is Nothing Then
+                    If Not gActiveAccount Is Nothing Then
                         If (gActiveAccount.SaveConfiguration = True) Or (gActiveAccount.Administrator = True) Then
                             ' The unlock key is sId, which is the pool name for pools and the
                             ' number for daemons, the same keys used by "usedaemon" above.
