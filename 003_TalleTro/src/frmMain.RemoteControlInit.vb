@@ -16,7 +16,7 @@ Partial Public Class frmMain
     'remote control section
 
     Private Function RemoteControlInit(ByVal strServerName As String) As Boolean
-        Dim salt As String
+        Dim strPort As String
 
         If Not server Is Nothing Then
             Try
@@ -57,31 +57,31 @@ Partial Public Class frmMain
             'By default, we use the RC defined port value in gInfo
             'This can be over-ridden by putting a separate value
             'in the Registry at HKLM\Software\<Company>\<Product>\RemoteControl\Port.
-            Dim saltValue As Object = Nothing   'expect a String
+            Dim portValue As Object = Nothing   'expect a String
 
             Try
                 Using rcKey As Microsoft.Win32.RegistryKey = My.Computer.Registry.LocalMachine.OpenSubKey("Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\RemoteControl", False)
-                    saltValue = rcKey.GetValue("Port")
+                    portValue = rcKey.GetValue("Port")
                 End Using
             Catch ex As Exception
 
             Finally
-                If Not saltValue Is Nothing Then
-                    If Not saltValue.ToString = "" Then
-                        gConfiguration.RemoteControlPort = saltValue.ToString
+                If Not portValue Is Nothing Then
+                    If Not portValue.ToString = "" Then
+                        gConfiguration.RemoteControlPort = portValue.ToString
                     End If
                 End If
             End Try
-            saltValue = Nothing
+            portValue = Nothing
 
-            salt = gConfiguration.RemoteControlPort
+            strPort = gConfiguration.RemoteControlPort
             If strServerName.Contains(":") Then     'user can override
-                salt = strServerName.Split(":"c)(1)
+                strPort = strServerName.Split(":"c)(1)
                 strServerName = strServerName.Split(":"c)(0)
             End If
 
-            If Not IsHostReachable(strServerName, salt) Then    'first, ensure that server is listening on designated port
-                MessageBox.Show("Server " & strServerName & ":" & salt & " is unreachable!", "Server Unreachable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If Not IsHostReachable(strServerName, strPort) Then    'first, ensure that server is listening on designated port
+                MessageBox.Show("Server " & strServerName & ":" & strPort & " is unreachable!", "Server Unreachable", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End
             End If
 
@@ -128,9 +128,9 @@ Partial Public Class frmMain
 
             binding = New CustomBinding(binding)
 
-            Dim httpsDbKey As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(col(0)))
-            Dim myCfac As New ChannelFactory(Of IwcfRemoteControl)(binding, New EndpointAddress(New Uri("net.tcp://" & strServerName & ":" & salt & "/" & gInfo.RemoteControlService),
-                                                                                                httpsDbKey, New AddressHeader() {}))
+            Dim identity As EndpointIdentity = If(gMonoWcf, Nothing, EndpointIdentity.CreateX509CertificateIdentity(col(0)))
+            Dim myCfac As New ChannelFactory(Of IwcfRemoteControl)(binding, New EndpointAddress(New Uri("net.tcp://" & strServerName & ":" & strPort & "/" & gInfo.RemoteControlService),
+                                                                                                identity, New AddressHeader() {}))
 
             myCfac.Credentials.ServiceCertificate.Authentication.CertificateValidationMode = X509CertificateValidationMode.None
             myCfac.Credentials.ServiceCertificate.Authentication.RevocationMode = X509RevocationMode.NoCheck
