@@ -92,11 +92,11 @@ Partial Public Class frmCommandOpenDatabase
             If (gRemoteConnected = True) And (frmMain.lRemoteServer <> "localhost") Then
                 cmbDSN.Items.Clear()
                 If RemoteAlive() Then
-                    Dim xmlFilter As String = frmMain.server.Task(frmMain.serverSessionID, "getdsnlist", Nothing)
-                    If xmlFilter <> "" Then
+                    Dim strReply As String = frmMain.server.Task(frmMain.serverSessionID, "getdsnlist", Nothing)
+                    If strReply <> "" Then
                         ' The list arrives as one string separated by MASTER_SEP_7; empty entries
                         ' are skipped.
-                        Dim a = Split(xmlFilter, MASTER_SEP_7, -1, CompareMethod.Text)
+                        Dim a = Split(strReply, MASTER_SEP_7, -1, CompareMethod.Text)
                         For Each dsn In a
                             If dsn <> "" Then
                                 cmbDSN.Items.Add(dsn)

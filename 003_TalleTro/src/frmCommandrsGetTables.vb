@@ -76,8 +76,8 @@ Public Class frmCommandrsGetTables
             If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
                 If RemoteAlive() Then
                     If gActiveAccount.Administrator Or gActiveAccount.Username.ToUpper = "ADMIN" Or gActiveAccount.QueryDatabase Then
-                        Dim RrmDbInfo As String = GetDBinfo(GetPresetDatabase(strHandle, True))
-                        odsSchema = frmMain.server.LoadTables(frmMain.serverSessionID, RrmDbInfo)
+                        Dim strDBinfo As String = GetDBinfo(GetPresetDatabase(strHandle, True))
+                        odsSchema = frmMain.server.LoadTables(frmMain.serverSessionID, strDBinfo)
                         odsSchema = odsSchema.Copy
                     Else
                         MessageBox.Show("You do not have enough priviliges to execute remote queries!", "Query Failed", MessageBoxButtons.OK, MessageBoxIcon.Warning)
