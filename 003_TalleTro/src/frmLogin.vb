@@ -4,7 +4,7 @@ Public Class frmLogin
     ''' after OK.
     ''' </summary>
     Friend bRemoteControl As Boolean = False
-    Friend bRemoteServer As String = ""
+    Friend strRemoteServer As String = ""
     Friend Username As String = ""
     Friend Password As String = ""
 
@@ -14,7 +14,7 @@ Public Class frmLogin
 
     Private Sub frmLogin_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         If bRemoteControl Then
-            Me.Text = gInfo.ProductName & " - Remote Login - " & bRemoteServer
+            Me.Text = gInfo.ProductName & " - Remote Login - " & strRemoteServer
             lblLogin.Text = "Remote Login"
             ' Remote mode swaps the panel background for picRemote's image.
             Me.KryptonPanel.StateCommon.Image = picRemote.Image
@@ -96,7 +96,7 @@ Public Class frmLogin
             Password = Me.txtPassword.Text
             ' A local admin login on localhost is checked against the registry even in remote
             ' mode.
-            If bRemoteServer.ToUpper = "LOCALHOST" And Username.ToUpper = "ADMIN" Then bRemoteControl = False
+            If strRemoteServer.ToUpper = "LOCALHOST" And Username.ToUpper = "ADMIN" Then bRemoteControl = False
 
             MainCursorBusy()
             Me.Refresh()

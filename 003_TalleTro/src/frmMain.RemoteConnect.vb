@@ -131,7 +131,7 @@ Partial Public Class frmMain
                                 frmLogin.txtUsername.Text = lUsername
                                 frmLogin.txtPassword.Text = lPassword
                                 frmLogin.bRemoteControl = Not isLocal
-                                frmLogin.bRemoteServer = lNewServer
+                                frmLogin.strRemoteServer = lNewServer
 
                                 'maak een local copy van password/username voor ifnbodig succesvol locaal te inloggen
                                 Select Case frmLogin.ShowDialog(Me)

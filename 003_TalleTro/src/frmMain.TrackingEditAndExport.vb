@@ -395,7 +395,7 @@ Partial Public Class frmMain
                         frmLogin.chkAdminLogon.Checked = True
                         If gRemoteConnected And lRemoteServer <> "localhost" Then
                             frmLogin.bRemoteControl = True
-                            frmLogin.bRemoteServer = lRemoteServer
+                            frmLogin.strRemoteServer = lRemoteServer
                         End If
                         If frmLogin.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then
                             MessageBox.Show("Access denied!", "Login Failed", MessageBoxButtons.OK, MessageBoxIcon.Error)
