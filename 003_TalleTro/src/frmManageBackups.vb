@@ -23,7 +23,7 @@ Public Class frmManageBackups
     ''' selection.
     ''' </summary>
     Private strBackupID As String = ""
-    Private strProtected As Boolean
+    Private bSelectedProtected As Boolean
     Private gDirs As Collection = New Collection
     Private _isSizing As Boolean = False
 #End Region
@@ -502,10 +502,10 @@ Public Class frmManageBackups
         If listBackups.SelectedItems.Count > 0 Then
             cmBackups.Enabled = True
             Dim strString() As String = listBackups.SelectedItems(0).Tag.Split("~"c)
-            strProtected = CBool(strString(0))
+            bSelectedProtected = CBool(strString(0))
             strBackupID = strString(1)
             ' Protect is offered only for unprotected backups.
-            If strProtected Then
+            If bSelectedProtected Then
                 mnuProtect.Enabled = False
             Else
                 mnuProtect.Enabled = True
@@ -524,9 +524,9 @@ Public Class frmManageBackups
         If listBackups.SelectedItems.Count > 0 Then
             cmBackups.Enabled = True
             Dim strString() As String = listBackups.SelectedItems(0).Tag.Split("~"c)
-            strProtected = CBool(strString(0))
+            bSelectedProtected = CBool(strString(0))
             strBackupID = strString(1)
-            If strProtected Then
+            If bSelectedProtected Then
                 mnuProtect.Enabled = False
             Else
                 mnuProtect.Enabled = True
