@@ -45,7 +45,7 @@ Public Class ServiceFixture
             MachineKey = board("SerialNumber").ToString & MachineKey
             Exit For
         Next
-        ' The admin password as the manager sets it (003 frmMain.17).
+        ' The admin password as the manager sets it (003 frmMain.TrackingEditAndExport).
         savedAdmin = SetRegistry("Manager", "AdminPassword", EncryptString128Bit(AdminPassword, "AdminPassword" & MachineKey))
 
         Dim start As New ProcessStartInfo("mono", """" & Path.Combine(Bin, "quavinorrc.TestHost.exe") & """")
@@ -83,7 +83,7 @@ Public Class ServiceFixture
     End Sub
 
     ''' <summary>
-    ''' A client as the manager builds it (003 frmMain.4 RemoteControlInit): binary messages over TCP,
+    ''' A client as the manager builds it (003 frmMain.RemoteControlInit): binary messages over TCP,
     ''' buffered; "fs" gives the file-transfer endpoint the engine uses (032 modCommonDaemons.ControlCenterCommands). On Mono the
     ''' service runs without the SSL stream and client certificate (012 modMain), and so does this client.
     ''' </summary>
