@@ -1,4 +1,0 @@
-Partial Class frmCommandPDFpublish
-    Inherits System.Windows.Forms.Form
-
-End Class
