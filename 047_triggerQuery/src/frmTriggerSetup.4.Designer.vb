@@ -1,4 +1,0 @@
-Partial Class frmTriggerSetup
-    Inherits System.Windows.Forms.Form
-
-End Class
