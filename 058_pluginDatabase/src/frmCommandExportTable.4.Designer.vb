@@ -1,4 +1,0 @@
-Partial Class frmCommandExportTable
-    Inherits System.Windows.Forms.Form
-
-End Class
