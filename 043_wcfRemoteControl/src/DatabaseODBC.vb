@@ -308,7 +308,7 @@ Imports System.Data.Odbc
             Dim dr As DataRow
             Dim bFound As Boolean = False
             ' These are the required column names, split on the underscore.
-            Dim lENV() As String = "STRSERVER_STRINSTANCE".Split(CType("_", Char))
+            Dim lENV() As String = "STRSERVER_STRINSTANCE".Split("_"c)
             Dim dt As DataTable
             ' The ODBC columns result lists catalog, schema, table name and column name first, so
             ' Item(2) is the table and Item(3) the column.
@@ -383,7 +383,7 @@ Imports System.Data.Odbc
             Dim dr As DataRow
             Dim bFound As Boolean = False
             ' This runs the same check as CheckCreatePartnerTable, with three required columns.
-            Dim lENV() As String = "STRHASH_STRSERVER_STRINSTANCE".Split(CType("_", Char))
+            Dim lENV() As String = "STRHASH_STRSERVER_STRINSTANCE".Split("_"c)
             Dim dt As DataTable
             dt = dbCon.GetSchema(OdbcMetaDataCollectionNames.Columns)
             ' First check for the entire structure

@@ -433,7 +433,7 @@ errorhandler:
                         Dim dCnt As Long = 0
                         ' Daemon instances are colon-separated and empty segments are skipped. For
                         ' example, "1:2:" with values 10 and 5 returns "15".
-                        Dim arrDaemons() As String = lpool.varDaemons.Split(CType(":", Char))
+                        Dim arrDaemons() As String = lpool.varDaemons.Split(":"c)
                         For Each lInstance As String In arrDaemons
                             If lInstance <> "" Then
                                 Try
