@@ -824,7 +824,7 @@ ErrorHandler:
             LogEvent("Automatic Crash Recovery triggered by: " & strTriggerString, EventLogEntryType.Warning)
             ' Shell returns without waiting; the restart tool runs hidden and is given the service
             ' name followed by the instance number.
-            Shell(Application.StartupPath & "\Tools\Utilities.exe -restart " & gInfo.ServiceName & gSettings.Rows(0)("Instance").ToString.ToString, AppWinStyle.Hide)
+            Shell(Application.StartupPath & "\Tools\Utilities.exe -restart " & gInfo.ServiceName & gSettings.Rows(0)("Instance").ToString, AppWinStyle.Hide)
         Catch ex As Exception
             LogEvent(">>> ERROR in TriggerACR: " & ex.Message, EventLogEntryType.Error)
         End Try
@@ -832,7 +832,7 @@ ErrorHandler:
 
     Friend Sub LogEvent(ByVal Message As String, ByVal logType As EventLogEntryType)
         Try
-            EventLog.WriteEntry(gInfo.ServiceName & gSettings.Rows(0)("Instance").ToString.ToString & "_" & gCommandName, Message & vbCrLf & "[PLUGIN]", logType)
+            EventLog.WriteEntry(gInfo.ServiceName & gSettings.Rows(0)("Instance").ToString & "_" & gCommandName, Message & vbCrLf & "[PLUGIN]", logType)
         Catch ex As Exception
             ' When the settings or command name cannot be read, the entry goes to the "_??" source
             ' instead, so the message is still recorded.
