@@ -201,19 +201,19 @@ Module modCommon
     Private Function GetWeekday(lDate As Date) As String
         Try
             Select Case lDate.DayOfWeek
-                Case 1 'Monday 
+                Case DayOfWeek.Monday
                     Return "1"
-                Case 2 'Tuesday
+                Case DayOfWeek.Tuesday
                     Return "2"
-                Case 3 'Wednesday
+                Case DayOfWeek.Wednesday
                     Return "3"
-                Case 4 'Thursday
+                Case DayOfWeek.Thursday
                     Return "4"
-                Case 5 'Friday
+                Case DayOfWeek.Friday
                     Return "5"
-                Case 6 'Saturday
+                Case DayOfWeek.Saturday
                     Return "6"
-                Case 0 'Sunday
+                Case DayOfWeek.Sunday
                     Return "7"
                 Case Else
                     Return "0"
