@@ -862,20 +862,20 @@ ErrorHandler:
             If TypeOf myActiveForm.ActiveControl Is TextBox Then
                 intStartPositionCursor = DirectCast(myActiveForm.ActiveControl, TextBox).SelectionStart
                 If DirectCast(myActiveForm.ActiveControl, TextBox).SelectionLength > 0 Then DirectCast(myActiveForm.ActiveControl, TextBox).SelectedText = ""
-                myActiveForm.ActiveControl.Text = myActiveForm.ActiveControl.Text.Insert(intStartPositionCursor, DirectCast(sender, ToolStripMenuItem).Text.ToString.Replace("(", "{(}").Replace(")", "{)}"))
-                DirectCast(myActiveForm.ActiveControl, TextBox).SelectionStart = intStartPositionCursor + (DirectCast(sender, ToolStripMenuItem)).Text.ToString.Replace("(", "{(}").Replace(")", "{)}").Length
+                myActiveForm.ActiveControl.Text = myActiveForm.ActiveControl.Text.Insert(intStartPositionCursor, DirectCast(sender, ToolStripMenuItem).Text.Replace("(", "{(}").Replace(")", "{)}"))
+                DirectCast(myActiveForm.ActiveControl, TextBox).SelectionStart = intStartPositionCursor + (DirectCast(sender, ToolStripMenuItem)).Text.Replace("(", "{(}").Replace(")", "{)}").Length
             ElseIf TypeOf myActiveForm.ActiveControl Is KryptonTextBox Then
                 intStartPositionCursor = DirectCast(myActiveForm.ActiveControl, KryptonTextBox).SelectionStart
                 If DirectCast(myActiveForm.ActiveControl, KryptonTextBox).SelectionLength > 0 Then DirectCast(myActiveForm.ActiveControl, KryptonTextBox).SelectedText = ""
-                myActiveForm.ActiveControl.Text = myActiveForm.ActiveControl.Text.Insert(intStartPositionCursor, DirectCast(sender, ToolStripMenuItem).Text.ToString.Replace("(", "{(}").Replace(")", "{)}"))
-                DirectCast(myActiveForm.ActiveControl, KryptonTextBox).SelectionStart = intStartPositionCursor + (DirectCast(sender, ToolStripMenuItem)).Text.ToString.Replace("(", "{(}").Replace(")", "{)}").Length
+                myActiveForm.ActiveControl.Text = myActiveForm.ActiveControl.Text.Insert(intStartPositionCursor, DirectCast(sender, ToolStripMenuItem).Text.Replace("(", "{(}").Replace(")", "{)}"))
+                DirectCast(myActiveForm.ActiveControl, KryptonTextBox).SelectionStart = intStartPositionCursor + (DirectCast(sender, ToolStripMenuItem)).Text.Replace("(", "{(}").Replace(")", "{)}").Length
             Else
                 ' Other controls receive the text as keystrokes, where "(" and ")" are SendKeys
                 ' special characters and must be wrapped in braces.
-                SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text.ToString.Replace("(", "{(}").Replace(")", "{)}"))
+                SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text.Replace("(", "{(}").Replace(")", "{)}"))
             End If
         Catch ex As Exception
-            SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text.ToString.Replace("(", "{(}").Replace(")", "{)}"))
+            SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text.Replace("(", "{(}").Replace(")", "{)}"))
         End Try
     End Sub
 
