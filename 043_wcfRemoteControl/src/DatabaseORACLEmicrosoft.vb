@@ -299,7 +299,7 @@ Imports System.Data.OleDb
 					Select Case colType(Param)
 						' OleDbType has no member named Int, so that name is mapped by hand. Every
 						' other name must match an OleDbType member exactly.
-						Case "Int" : SqlParam = CType(OleDbType.Integer, OleDbType)
+						Case "Int" : SqlParam = OleDbType.Integer
 						Case Else : SqlParam = CType([Enum].Parse(GetType(OleDbType), colType(Param)), OleDbType)
 					End Select
 					dbCmd.Parameters.Add(colName(Param), SqlParam, Convert.ToInt32(colSize(Param)))
