@@ -93,10 +93,10 @@ Module modCommon
 
                         'Check for "User Variables first !"
                         If IsLocalUserVar(strMatch) Then    'get local user variable
-                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariables(strMatch), clsVariable).varValue).Replace("$", "$$"))
+                            strCommand = Regex.Replace(strCommand, strMatch2, CType(gVariables(strMatch), clsVariable).varValue.Replace("$", "$$"))
                             Continue For
                         ElseIf IsSharedUserVar(strMatch) Then    'get global user variable
-                            strCommand = Regex.Replace(strCommand, strMatch2, CStr(CType(gVariablesShared(strMatch), clsVariable).varValue).Replace("$", "$$"))
+                            strCommand = Regex.Replace(strCommand, strMatch2, CType(gVariablesShared(strMatch), clsVariable).varValue.Replace("$", "$$"))
                             Continue For
                         End If
 
@@ -241,7 +241,7 @@ Module modCommon
             ' Any failure returns the input unchanged, so callers always get a usable string.
             If daemonAPI Is Nothing Then daemonAPI = CreateObject(gInfo.ServiceName & ".comAPI")
             Try
-                Return CType(daemonAPI, Object).CommandInterpreter(strData).ToString
+                Return daemonAPI.CommandInterpreter(strData).ToString
             Catch ex As Exception
                 LogEvent("ERROR in API_CommandInterpreter [1][" & gCommandName & "] " & ex.Message, EventLogEntryType.Error)
             End Try
@@ -277,7 +277,7 @@ Module modCommon
                     ' The COM API is created on first use and then cached. A failed creation
                     ' leaves daemonAPI as Nothing, so the next call tries again.
                     If daemonAPI Is Nothing Then daemonAPI = CreateObject(gInfo.ServiceName & ".comAPI")
-                    CType(daemonAPI, Object).LogMessageQueue(strMessage, mStatus.ToString, bDoLog, gSettingsRuntime.Rows(0)("WorkflowID").ToString, gSettingsRuntime.Rows(0)("WorkflowName").ToString)
+                    daemonAPI.LogMessageQueue(strMessage, mStatus.ToString, bDoLog, gSettingsRuntime.Rows(0)("WorkflowID").ToString, gSettingsRuntime.Rows(0)("WorkflowName").ToString)
                 Catch ex As Exception
                     ' If background delivery fails, the message is written locally instead of
                     ' being lost.
