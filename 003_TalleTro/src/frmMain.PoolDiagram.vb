@@ -196,7 +196,7 @@ Partial Public Class frmMain
                                 ' the lock was taken, "[LOCKED]" means another user holds it, and
                                 ' any other reply is shown as the holder's name; every reply but
                                 ' "[OK]" aborts the save. Accounts without save or admin rights
-                                ' skip the lock but still save.
+                                ' save nothing.
                                 Dim sResult As String = server.Task(serverSessionID, "usedaemon", {sId})
                                 If sResult <> "[OK]" Then
                                     If sResult = "[LOCKED]" Then
@@ -206,6 +206,8 @@ Partial Public Class frmMain
                                     End If
                                     Exit Sub
                                 End If
+                            Else
+                                Exit Sub
                             End If
                         End If
                         ' Remote saves go to the folder GetConfigRemote returns, local ones to
@@ -231,6 +233,8 @@ Partial Public Class frmMain
                                             End If
                                             Exit Sub
                                         End If
+                                    Else
+                                        Exit Sub
                                     End If
                                 End If
                                 ' A pool is saved to the ini of its first daemon: "3:4:" gives

@@ -263,4 +263,27 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' File > Save to Daemon by an account logged on to the service without the save right or admin
+    ''' rights: the daemon's configuration is not written.
+    ''' </summary>
+    <Fact>
+    Public Sub SaveToDaemonWritesNothingForAnAccountWithoutTheSaveRight()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Dim saved As String = gInifile
+                        ManagerTests.NewWorkflow("NotAllowed")
+                        gRemoteConnected = True
+                        gActiveAccount = New clsUserRights With {.Username = "viewer", .Enabled = True, .AuthorizedDaemons = "1:"}
+                        Try
+                            Main.UpdateSave2Daemons()
+                            Manager.Click(Main.mnuFileSave2Daemon.DropDownItems.Cast(Of ToolStripItem).First(Function(i) i.Text = "Daemon #01"))
+                        Finally
+                            gRemoteConnected = False
+                            gActiveAccount = Nothing
+                        End Try
+                        Assert.DoesNotContain("[NotAllowed]", File.ReadAllText(saved, Text.Encoding.Default))
+                    End Sub)
+    End Sub
+
 End Class
