@@ -30,6 +30,24 @@ Public Class IconNodeExport
     ''' </summary>
     Sub New(Prototype As ShapeNode)
         MyBase.New(Prototype)
+        ' A copy of an IconNodeExport takes its icon, title and style; any other prototype gives
+        ' the icon and format of a new node.
+        Dim source As IconNodeExport = TryCast(Prototype, IconNodeExport)
+        If source IsNot Nothing Then
+            imgIcon = source.imgIcon
+            title = source.title
+            format = CType(source.format.Clone(), StringFormat)
+            tcolor = source.tcolor
+            lItalic = source.lItalic
+            lBold = source.lBold
+            lStrikeout = source.lStrikeout
+            lCommandIndex = source.lCommandIndex
+        Else
+            imgIcon = defaultIcon
+            format = New StringFormat()
+            format.Alignment = StringAlignment.Center
+            format.LineAlignment = StringAlignment.Center
+        End If
         Bounds = New RectangleF(Bounds.Location, New SizeF(16, 16))
 
     End Sub
