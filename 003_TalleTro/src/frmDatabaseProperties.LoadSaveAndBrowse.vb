@@ -342,7 +342,7 @@ Partial Public Class frmDatabaseProperties
                 lDatabase.dbUseLogonIdentity = Me.chkSQLserverUseLogon.Checked
                 lDatabase.dbPersistSecurityInfo = Me.chkSQLserverPersist.Checked
             Case "ORACLE"
-                lDatabase.dbDriver = DatabaseDriver.dbOracle
+                lDatabase.dbDriver = DatabaseDriver.dbOracleOLEDB
                 lDatabase.dbDB = Me.txtOracleDatasource.Text
                 lDatabase.dbUID = Me.txtOracleUsername.Text
                 lDatabase.dbPWD = Me.txtOraclePassword.Text
@@ -351,7 +351,7 @@ Partial Public Class frmDatabaseProperties
 
                 If Me.chkMicrosoftOracleODBC.Checked Then lDatabase.dbDriver = DatabaseDriver.dbOracleMS
                 ' ODP is applied last, so it wins when both Oracle checkboxes are ticked. With
-                ' neither ticked, the driver stays dbOracle.
+                ' neither ticked, the driver stays dbOracleOLEDB.
                 If Me.chkOracleODP.Checked Then lDatabase.dbDriver = DatabaseDriver.dbOracle
             Case "MYSQL"
                 lDatabase.dbDriver = DatabaseDriver.dbMYSQL

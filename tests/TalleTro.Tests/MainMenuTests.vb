@@ -286,4 +286,24 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Options > Manage Databases, Properties of an Oracle preset on the OLE DB driver (neither the
+    ''' Microsoft nor the ODP box ticked), then OK: the preset keeps its driver.
+    ''' </summary>
+    <Fact>
+    Public Sub AnOracleOleDbPresetKeepsItsDriverThroughItsProperties()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration("Database=" & String.Join(MASTER_SEP_6, {"orders", "ORACLE", "", "", "scott", "tiger", "ORCL", "30", "300", "", "", "0", "0", "0"}) & vbCrLf)
+                        Manager.Expect("frmManageDatabases", Sub(f)
+                                                                 Dim manage As frmManageDatabases = CType(f, frmManageDatabases)
+                                                                 manage.listDatabases.Items.Cast(Of ComponentOwl.BetterListView.BetterListViewItem).First(Function(i) CStr(i.Tag) = "orders").Selected = True
+                                                                 Manager.Expect("frmDatabaseProperties", Sub(p) Manager.Fill(p))
+                                                                 Manager.Click(manage.cmProperties)
+                                                                 Manager.Click(manage.cmdOk)
+                                                             End Sub)
+                        Manager.Click(Main.mnuOptionsManageDatabases)
+                        Assert.Equal(DatabaseDriver.dbOracleOLEDB, CType(gDatabasePresets("orders"), clsDBpreset).dbDriver)
+                    End Sub)
+    End Sub
+
 End Class
