@@ -974,12 +974,13 @@ Public Class frmCommandList
                 Dim bChangedOrigin As Boolean = False
 
                 ' An OnCondition origin takes the branch opposite to its first remaining outgoing
-                ' link. No links gives T, an existing T gives F, and an existing F gives T.
+                ' link. The new link already counts among them: alone it gives T, an existing T
+                ' gives F, and an existing F gives T.
                 If TypeOf (orgOrigin) Is IconNode Then
                     bChangedOrigin = orgOrigin.Command = "OnCondition"
                 End If
                 If bChangedOrigin Then
-                    If orgOrigin.OutgoingLinks.Count = 0 Then
+                    If orgOrigin.OutgoingLinks.Count = 1 Then
                         Link.Pen = New Pen(Color.Green)
                         Link.HyperLink = "T"
                         Link.ToolTip = "True"

@@ -20,8 +20,9 @@ Partial Public Class frmMain
                     End If
                     If vCondition Then
                         ' The first link drawn from an OnCondition node becomes the True branch:
-                        ' green pen, HyperLink "T".
-                        If CType(orgOrigin, IconNode).OutgoingLinks.Count = 0 Then
+                        ' green pen, HyperLink "T". The new link already counts among its
+                        ' outgoing links.
+                        If CType(orgOrigin, IconNode).OutgoingLinks.Count = 1 Then
                             vSDrule.Pen = New MindFusion.Drawing.Pen(Color.Green)
                             vSDrule.HyperLink = "T"
                             vSDrule.ToolTip = "True"

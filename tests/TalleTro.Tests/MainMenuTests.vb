@@ -306,4 +306,35 @@ Public Class MainMenuTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A command deleted between an OnCondition and the next command: the two are joined, and the
+    ''' join, then the condition's only link, is its True branch.
+    ''' </summary>
+    <Fact>
+    Public Sub DeletingTheCommandAfterAConditionJoinsItsTrueBranch()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        ManagerTests.NewWorkflow("Branches")
+                        ' The library holds an OnCondition trigger too: the command is the one under Workflow.
+                        Dim command As TreeNode = Main.tvCommandList.Nodes(0).Nodes.Cast(Of TreeNode).First(Function(c) c.Text = "Workflow").Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "OnCondition")
+                        Dim p As Drawing.Point = Main.dvWorkflow.PointToScreen(New Drawing.Point(200, 150))
+                        Manager.Raise("dvWorkflow_DragDrop", New DragEventArgs(New DataObject(command), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+                        Dim condition As IconNode = Main.diaWorkflow.Nodes.OfType(Of IconNode).Single(Function(n) n.Command = "OnCondition")
+                        Dim middle As IconNode = ManagerTests.DropCommand("LogMessage")
+                        Dim last As IconNode = ManagerTests.DropCommand("LogMessage")
+                        condition.Move(10, 10) : middle.Move(10, 60) : last.Move(10, 110)
+                        Drag(condition.Center, middle.Center)
+                        Drag(middle.Center, last.Center)
+                        Assert.Equal("T", condition.OutgoingLinks.Single().HyperLink)
+
+                        Main.diaWorkflow.Selection.Clear()
+                        middle.Selected = True
+                        GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Main.dvWorkflow, New Object() {New KeyEventArgs(Keys.Delete)})
+                        For i As Integer = 1 To 20 : Application.DoEvents() : Threading.Thread.Sleep(50) : Next
+                        Dim join As DiagramLink = condition.OutgoingLinks.Single()
+                        Assert.Same(last, join.Destination)
+                        Assert.Equal("T", join.HyperLink)
+                    End Sub)
+    End Sub
+
 End Class
