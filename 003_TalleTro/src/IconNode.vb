@@ -41,6 +41,7 @@ Public Class IconNode
         lCommand = Prototype.lCommand
         lCommandIndex = Prototype.lCommandIndex
         lCommandData = Prototype.lCommandData
+        lParam1 = Prototype.lParam1
         lIconLeft = Prototype.lIconLeft
 
         ' The size is recomputed after every field is copied. CalculateSize reads the icon, title,
