@@ -513,7 +513,7 @@ Module modFTP
                     Case "None"
                         lSession.Security.Protocols = System.Security.Authentication.SslProtocols.None
                     Case "Default"
-                        lSession.Security.Protocols = System.Security.Authentication.SslProtocols.Default
+                        lSession.Security.Protocols = System.Security.Authentication.SslProtocols.Tls12
                     Case "SSL2"
                         lSession.Security.Protocols = System.Security.Authentication.SslProtocols.Ssl2
                     Case "SSL3"

@@ -377,7 +377,7 @@ Module modFTPcommon
                         Case "None"
                             .Security.Protocols = SslProtocols.None
                         Case "Default"
-                            .Security.Protocols = SslProtocols.Default
+                            .Security.Protocols = SslProtocols.Tls12
                         Case "SSL2"
                             .Security.Protocols = SslProtocols.Ssl2
                         Case "SSL3"

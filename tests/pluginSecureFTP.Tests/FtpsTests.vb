@@ -22,6 +22,21 @@ Public Class FtpsTests
         Assert.Equal("<x/>", File.ReadAllText(Path.Combine(remote, "data.xml")))
     End Sub
 
+    <Theory>
+    <InlineData("")>
+    <InlineData("Default")>
+    Public Sub TheDefaultProtocolConnectsOverTls12(protocol As String)
+        Dim local As String = NewDir("ftpsdefault")
+        File.WriteAllText(Path.Combine(local, "a.txt"), "a")
+        Dim remote As String = RemoteDir("ftpsdefault")
+        Using plugin As pluginSecureFTP.comClass = NewPlugin("FTPSupload")
+            ' Data(40), the security protocol, left empty or at the form's "Default"; the server speaks TLS 1.2 and up
+            pluginSecureFTP.modFTPcommon.RetryFTPupload(FtpsData(5, Path.Combine(local, "a.txt"), 6, "ftpsdefault", 40, protocol), FtpsData())
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+        End Using
+        Assert.Equal("a", File.ReadAllText(Path.Combine(remote, "a.txt")))
+    End Sub
+
     <Fact>
     Public Sub DownloadByPatternThroughSubfolders()
         Dim remote As String = RemoteDir("ftpsin")

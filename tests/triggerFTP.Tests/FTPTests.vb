@@ -28,6 +28,20 @@ Public Class FTPTests
     End Sub
 
     <Fact>
+    Public Sub ExplicitTlsWithTheDefaultProtocolConnectsOverTls12()
+        Dim root As String = NewRoot("ftpstls")
+        PutFile(root, "a.txt", "a")
+        Using trigger As triggerFTP.comClass = NewTrigger()
+            ' Data(12) explicit TLS with the data channel encrypted (Data(32)); Data(31), the protocol, left empty
+            ' as in setups made before it existed, so "Default". The server speaks TLS 1.2 and up.
+            Dim tls As String() = Data("FTP", "FTP", root, "\.txt$", False)
+            tls(12) = "Explicit" : tls(32) = "1"
+            Assert.True(triggerFTP.modFTP.TriggerFTP(tls), ErrorMessage(trigger))
+            Assert.Equal(1, triggerFTP.modFTP.triggerFileCount)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FtpHotfolderHandsOnTheStableFilesAndLeavesOutAGrowingOne()
         Dim root As String = NewRoot("ftphot")
         PutFile(root, "stable.txt", "done")
