@@ -1005,6 +1005,12 @@ eFailed:
             If KeepDir = "1" Then LocalDir = Replace(tmpdir & "\" & GetSubdir(lFile.Directory), "/", "\")
             If Right$(LocalDir, 1) = "\" Then LocalDir = Left$(LocalDir, LocalDir.Length - 1)
             myLocalFile = LocalDir & "\" & lFile.FileName
+            ' the local file must stay inside the local download directory
+            Dim localBase As String = Path.GetFullPath(tmpdir & "\")
+            If Not Path.GetFullPath(myLocalFile).StartsWith(localBase, StringComparison.OrdinalIgnoreCase) OrElse Path.GetFullPath(myLocalFile).Length <= localBase.Length Then
+                LogMessage(">>> ERROR in GetFile: local path [" & myLocalFile & "] is outside of [" & tmpdir & "]", GlobalError, True)
+                Return False
+            End If
             If modCommon.FileExists(myLocalFile) Then
                 Dim myFilestring As New FileInfo(myLocalFile)
             ElseIf Not modCommon.DirectoryExists(LocalDir) Then
