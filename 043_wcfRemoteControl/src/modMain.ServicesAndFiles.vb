@@ -569,10 +569,10 @@ Partial Module modMain
 
     End Function
 
-    Private Function IsInLogDir(strFilename As String) As Boolean
+    Friend Function IsInLogDir(strFilename As String) As Boolean
         Dim strBase As String = gConfiguration.Logdir
         If String.IsNullOrEmpty(strBase) Then strBase = "."
-        Dim strRoot As String = Path.GetFullPath(strBase).TrimEnd("\"c, "/"c) & "\"
+        Dim strRoot As String = Path.GetFullPath(strBase).TrimEnd("\"c, "/"c) & Path.DirectorySeparatorChar
         Return Path.GetFullPath(strFilename).StartsWith(strRoot, StringComparison.OrdinalIgnoreCase)
     End Function
 

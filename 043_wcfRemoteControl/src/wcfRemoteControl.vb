@@ -853,8 +853,8 @@ Imports System.Windows.Forms
                     Try
                         If ValidClient(strSessionID, "DownloadFile") Then
                             If strParams(1) = "~InternalDownload~" Then
-                                ' --- Internal download only - like update latest components by SYNCTOOL
-                                If File.Exists(strParams(0)) = True Then
+                                ' --- Internal download only - a log of the log directory, as the manager opens it
+                                If File.Exists(strParams(0)) = True AndAlso IsInLogDir(strParams(0)) Then
                                     Return File.ReadAllText(strParams(0), System.Text.Encoding.Default)
                                 Else
                                     Return ""

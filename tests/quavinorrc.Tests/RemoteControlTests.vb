@@ -162,6 +162,25 @@ Public Class RemoteControlTests
         Directory.Delete(Path.Combine(rc.Bin, "Logging", "Daemon07"), True)
     End Sub
 
+    ' Job: the manager opens a remote log (003 tsLogOpenLog) by downloading the file it names in the service's
+    ' log directory, and shows it in its log viewer (003 LoggingWorker); a file elsewhere on the server is not
+    ' handed out.
+    <Fact>
+    Public Sub DownloadFileHandsOutALogOfTheLogDirectoryOnly()
+        Dim log As String = rc.Server.Task(rc.SessionID, "logdirectory") & "\WF001_Download.log"
+        File.WriteAllText(log, "log line", Encoding.Default)
+        Dim other As String = Path.Combine(Path.GetTempPath(), "quavinorrc.Tests", Guid.NewGuid().ToString("N") & ".txt")
+        Directory.CreateDirectory(Path.GetDirectoryName(other))
+        File.WriteAllText(other, "elsewhere", Encoding.Default)
+
+        Assert.Equal("log line", rc.Server.Task(rc.SessionID, "downloadfile", log, "~InternalDownload~"))
+        ' the log viewer reads the same file
+        Assert.Equal("log line", rc.Server.Task(rc.SessionID, "getlog", log, "1000"))
+        Assert.Equal("", rc.Server.Task(rc.SessionID, "downloadfile", other, "~InternalDownload~"))
+        File.Delete(log)
+        File.Delete(other)
+    End Sub
+
     ''' <summary>A folder holding the given schema.ini, for a TEXT preset.</summary>
     Private Function TextFolder(ByVal schema As String) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "quavinorrc.Tests", Guid.NewGuid().ToString("N"))
