@@ -136,7 +136,7 @@ Partial Module modCommonDaemons
         Dim strResult As String = "2"
         Try
             'servertype¦hostname¦username¦password
-            Dim myProcess As Process = Process.Start(Application.StartupPath & "\Tools\Utilities.exe", "-rdploginok -servertype=" & strData.Split("¦")(0) & " -server=" & strData.Split("¦")(1) & " -username=" & strData.Split("¦")(2) & " -password=" & strData.Split("¦")(3))
+            Dim myProcess As Process = Process.Start(Application.StartupPath & "\Tools\Utilities.exe", "-rdploginok " & QuoteArgument("-servertype=" & strData.Split("¦")(0)) & " " & QuoteArgument("-server=" & strData.Split("¦")(1)) & " " & QuoteArgument("-username=" & strData.Split("¦")(2)) & " " & QuoteArgument("-password=" & strData.Split("¦")(3)))
             ' Blocks with no timeout until the tool exits.
             myProcess.WaitForExit()
             Select Case myProcess.ExitCode
@@ -156,6 +156,15 @@ Partial Module modCommonDaemons
         End Try
         Return strResult
 
+    End Function
+    ''' <summary>
+    ''' One argument of a command line in double quotes, as the started program reads it back (the Windows
+    ''' rules): a quote in it is escaped, and the backslashes before a quote or before the closing quote are
+    ''' doubled. "John Smith" stays one argument.
+    ''' </summary>
+    Private Function QuoteArgument(ByVal strArg As String) As String
+        Dim strQuoted As String = System.Text.RegularExpressions.Regex.Replace(strArg, "(\\*)""", "$1$1\""")
+        Return """" & System.Text.RegularExpressions.Regex.Replace(strQuoted, "(\\+)\z", "$1$1") & """"
     End Function
     Private Function OperatorPing(ByVal strHostname As String) As Boolean
 
