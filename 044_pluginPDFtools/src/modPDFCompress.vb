@@ -341,7 +341,7 @@ Module modPDFCompress
                             Case "Acrobat 5 and later (PDF v1.4)"
                                 pdfEncr = PdfEncryption.RC4128Bits
                             Case "Acrobat 6 and later (PDF v1.5)"
-                                pdfEncr = PdfEncryption.RC440Bits
+                                pdfEncr = PdfEncryption.RC4128Bits
                             Case "Acrobat 7 and later (PDF v1.6)"
                                 pdfEncr = PdfEncryption.AES128Bits
                             Case "Acrobat 9 and later (PDF v1.8)"

@@ -160,6 +160,28 @@ Public Class ContentTests
         End Using
     End Sub
 
+    ''' <summary>Each security compatibility encrypts with the key the setup form names for it: 40-bit RC4 for PDF v1.2, 128-bit RC4 for v1.4 and v1.5.</summary>
+    <Fact>
+    Public Sub CompressEncryptsWithTheKeyLengthOfTheChosenCompatibility()
+        Dim dir As String = NewDir("compresslevels")
+        Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One"})
+        Dim options As New List(Of String) From {source, "", "0", "", "", "None", "50", "None", "5", "000000", "1", "", "0", "", "owner", "High Resolution", "None", "1", "1",
+            "", "", "", "", "Default", "Default", "Default", "", "", ""}
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_Compress")
+            For Each level In {"Acrobat 3 and later (PDF v1.2)", "Acrobat 5 and later (PDF v1.4)", "Acrobat 6 and later (PDF v1.5)"}
+                options(1) = Path.Combine(dir, level.Substring(8, 1) & ".pdf") : options(3) = level
+                modPDFCompress.RunPDFCompress(Data(options.ToArray()), Nothing)
+                Assert.False(plugin.RunError, ErrorMessage(plugin))
+                Assert.Equal({"One"}, PageTexts(options(1)))
+            Next
+            Assert.Equal(1.0, EncryptEntry(Path.Combine(dir, "3.pdf"), "V"))
+            Assert.Equal(2.0, EncryptEntry(Path.Combine(dir, "5.pdf"), "V"))
+            Assert.Equal(128.0, EncryptEntry(Path.Combine(dir, "5.pdf"), "Length"))
+            Assert.Equal(2.0, EncryptEntry(Path.Combine(dir, "6.pdf"), "V"))
+            Assert.Equal(128.0, EncryptEntry(Path.Combine(dir, "6.pdf"), "Length"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RemoveRestrictionsNeedsTheOwnerPasswordAndKeepsABackup()
         Dim dir As String = NewDir("restrictions")

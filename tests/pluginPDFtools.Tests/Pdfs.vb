@@ -86,4 +86,14 @@ Friend Module Pdfs
         Return result?.Text
     End Function
 
+    ''' <summary>A number from the encryption dictionary of a file without an open password (e.g. "V", "Length", "P"); NaN where the entry is missing.</summary>
+    Friend Function EncryptEntry(file As String, name As String) As Double
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(file)
+            Dim reference = DirectCast(doc.Structure.Trailer.EncryptionToken, UglyToad.PdfPig.Tokens.IndirectReferenceToken).Data
+            Dim encrypt = DirectCast(doc.Structure.GetObject(reference).Data, UglyToad.PdfPig.Tokens.DictionaryToken)
+            Dim value As UglyToad.PdfPig.Tokens.NumericToken = Nothing
+            Return If(encrypt.TryGet(UglyToad.PdfPig.Tokens.NameToken.Create(name), value), value.Double, Double.NaN)
+        End Using
+    End Function
+
 End Module
