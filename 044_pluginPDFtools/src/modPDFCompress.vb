@@ -392,7 +392,7 @@ Module modPDFCompress
                                 allowModifyAnnotations = False
                                 allowFillIn = False
                                 allowAssembleDocument = False
-                            Case "Deny adding or changing annotations or form fields"
+                            Case "Deny adding or changing annotations or form fields", "Deny Adding or changing annotations or form fields is"
                                 allowModifyContents = True
                                 allowModifyAnnotations = False
                                 allowFillIn = False

@@ -182,6 +182,24 @@ Public Class ContentTests
         End Using
     End Sub
 
+    ''' <summary>The annotation and form-field choice the setup form offers denies just those: content changes and assembly stay allowed.</summary>
+    <Fact>
+    Public Sub CompressDeniesOnlyTheChangesChosenInTheForm()
+        Dim dir As String = NewDir("compresschanges")
+        Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One"})
+        Dim options As New List(Of String) From {source, Path.Combine(dir, "b.pdf"), "0", "Acrobat 9 and later (PDF v1.8)", "", "None", "50", "None", "5", "000000", "1", "", "0", "", "owner", "High Resolution",
+            "Deny Adding or changing annotations or form fields is", "1", "1", "", "", "", "", "Default", "Default", "Default", "", "", ""}
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_Compress")
+            modPDFCompress.RunPDFCompress(Data(options.ToArray()), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Dim permissions As Integer = CInt(EncryptEntry(Path.Combine(dir, "b.pdf"), "P"))
+            Assert.Equal(8, permissions And 8)          ' modify contents
+            Assert.Equal(1024, permissions And 1024)    ' assemble
+            Assert.Equal(0, permissions And 32)         ' annotations
+            Assert.Equal(0, permissions And 256)        ' fill in forms
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RemoveRestrictionsNeedsTheOwnerPasswordAndKeepsABackup()
         Dim dir As String = NewDir("restrictions")
