@@ -320,8 +320,8 @@ Module modPDFCompress
                     If Not Data(28) = "" Then
                         If Data(28).Substring(0, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.DisplayDocTitle, True) 'Display the doc title in the viewer UI instead of the file name
                         If Data(28).Substring(1, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.PickTrayByPDFSize, True) 'Pick tray by PDF size
-                        If Data(28).Substring(2, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.HideToolbar, True) 'Hide the viewer's tool bars
-                        If Data(28).Substring(3, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.HideMenubar, True)  'Hide the viewer's menu bar
+                        If Data(28).Substring(3, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.HideToolbar, True) 'Hide the viewer's tool bars
+                        If Data(28).Substring(2, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.HideMenubar, True)  'Hide the viewer's menu bar
                         If Data(28).Substring(4, 1) = "1" Then pdf.SetViewerPreference(PdfViewerPreference.HideWindowUI, True)  ' Hide all user interface elements
                     End If
 

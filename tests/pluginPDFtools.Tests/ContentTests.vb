@@ -200,6 +200,26 @@ Public Class ContentTests
         End Using
     End Sub
 
+    ''' <summary>Each of the setup form's Hide Menu Bar and Hide Tool Bars boxes hides the bar it names.</summary>
+    <Fact>
+    Public Sub CompressHidesTheBarsTickedInTheForm()
+        Dim dir As String = NewDir("compressviewer")
+        Dim source As String = MakePdf(Path.Combine(dir, "a.pdf"), {"One"})
+        Dim options As New List(Of String) From {source, "", "0", "", "", "None", "50", "None", "5", "000000", "0", "", "0", "", "", "High Resolution", "None", "1", "1",
+            "", "", "", "", "Default", "Default", "Default", "", "", ""}
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_Compress")
+            For Each flags In {"00100", "00010"}
+                options(1) = Path.Combine(dir, flags & ".pdf") : options(27) = flags
+                modPDFCompress.RunPDFCompress(Data(options.ToArray()), Nothing)
+                Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Next
+            Assert.True(ViewerPreference(Path.Combine(dir, "00100.pdf"), "HideMenubar"))
+            Assert.False(ViewerPreference(Path.Combine(dir, "00100.pdf"), "HideToolbar"))
+            Assert.True(ViewerPreference(Path.Combine(dir, "00010.pdf"), "HideToolbar"))
+            Assert.False(ViewerPreference(Path.Combine(dir, "00010.pdf"), "HideMenubar"))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub RemoveRestrictionsNeedsTheOwnerPasswordAndKeepsABackup()
         Dim dir As String = NewDir("restrictions")

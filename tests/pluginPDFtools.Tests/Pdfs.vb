@@ -96,4 +96,15 @@ Friend Module Pdfs
         End Using
     End Function
 
+    ''' <summary>Whether the file's viewer preferences set the named flag (e.g. "HideMenubar") to true.</summary>
+    Friend Function ViewerPreference(file As String, name As String) As Boolean
+        Using doc = UglyToad.PdfPig.PdfDocument.Open(file)
+            Dim preferences As UglyToad.PdfPig.Tokens.IToken = Nothing
+            If Not doc.Structure.Catalog.CatalogDictionary.TryGet(UglyToad.PdfPig.Tokens.NameToken.Create("ViewerPreferences"), preferences) Then Return False
+            If TypeOf preferences Is UglyToad.PdfPig.Tokens.IndirectReferenceToken Then preferences = doc.Structure.GetObject(DirectCast(preferences, UglyToad.PdfPig.Tokens.IndirectReferenceToken).Data).Data
+            Dim value As UglyToad.PdfPig.Tokens.BooleanToken = Nothing
+            Return DirectCast(preferences, UglyToad.PdfPig.Tokens.DictionaryToken).TryGet(UglyToad.PdfPig.Tokens.NameToken.Create(name), value) AndAlso value.Data
+        End Using
+    End Function
+
 End Module
