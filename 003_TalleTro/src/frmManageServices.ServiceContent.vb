@@ -312,8 +312,8 @@ Partial Public Class frmManageServices
             bQuiet = True
             stLabel.Text = "Starting service(s)....."
             Dim bRepeat As Boolean = True
-            ' A pass is repeated until every ServiceStart call in it returns True. Each pass
-            ' starts from the current selection again.
+            ' A pass is repeated until every ServiceStart call in it returns True, or until the
+            ' user declines to retry. Each pass starts from the current selection again.
             Do While bRepeat
                 statusChecksum = ""
                 bRepeat = False
@@ -355,6 +355,7 @@ Partial Public Class frmManageServices
                         Next
                         RefreshServices()
                 End Select
+                If bRepeat AndAlso MessageBox.Show("Some daemons could not be started. Retry?", "Start Daemons", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) <> Windows.Forms.DialogResult.Retry Then bRepeat = False
             Loop
         Catch ex As Exception
         Finally

@@ -510,7 +510,7 @@ Partial Public Class frmManageServices
                 bLoopExit = True
 
                 ' Passes repeat while any eligible service in any of the three lists failed to
-                ' start.
+                ' start and the user chooses to retry.
                 Do While bLoopExit
                     statusChecksum = ""
                     bLoopExit = False
@@ -546,6 +546,8 @@ Partial Public Class frmManageServices
                     Next
 
                     RefreshServices()
+
+                    If bLoopExit AndAlso MessageBox.Show("Some daemons could not be started. Retry?", "Start Daemons", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) <> System.Windows.Forms.DialogResult.Retry Then bLoopExit = False
                 Loop
             End If
 
