@@ -19,8 +19,8 @@ Partial Public Class frmManageServices
             stLabel.Text = "Restarting service(s)....."
             bLoopExit = True
 
-            ' Each pass repeats while at least one selected service failed to restart, then
-            ' refreshes the list state.
+            ' Each pass repeats while at least one selected service failed to restart and the
+            ' user chooses to retry, then refreshes the list state.
             Do While bLoopExit
                 statusChecksum = ""
                 bLoopExit = False
@@ -63,6 +63,7 @@ Partial Public Class frmManageServices
 
                         RefreshServices()
                 End Select
+                If bLoopExit AndAlso MessageBox.Show("Some daemons could not be restarted. Retry?", "Restart Daemons", MessageBoxButtons.RetryCancel, MessageBoxIcon.Warning) <> System.Windows.Forms.DialogResult.Retry Then bLoopExit = False
             Loop
 
         Catch ex As Exception
