@@ -136,9 +136,12 @@ Public Class frmRemoteControlStatus
 
                     Dim regvalue = ReadUnlockValue()
                     ' Wait for the other process to answer. It replaces the request it was given,
-                    ' so the loop polls every 100 ms until the value no longer matches.
+                    ' so the loop polls every 100 ms until the value no longer matches, for at most
+                    ' 15 seconds, as long as the pool start and stop wait; a request still unanswered
+                    ' then is reported as failed and cleared below.
                     ' MainDoEvents keeps the form responsive while waiting.
-                    Do While regvalue.ToString = sRequest
+                    Dim dtTimeout As Date = Now.AddSeconds(15)
+                    Do While regvalue.ToString = sRequest And Now < dtTimeout
                         Threading.Thread.Sleep(100)
                         MainDoEvents()
                         regvalue = ReadUnlockValue()
