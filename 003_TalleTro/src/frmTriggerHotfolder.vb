@@ -157,6 +157,14 @@ Public Class frmTriggerHotfolder
     ''' DOS filter.
     ''' </summary>
     Private Sub cmdOk_Click(sender As Object, e As EventArgs) Handles cmdOk.Click
+        ' The stable timer is checked before anything is stored, so a bad value leaves the
+        ' workflow as it was and the dialog open.
+        Dim iStableTimer As Integer
+        If Not Integer.TryParse(txtStabletimer.Text, iStableTimer) Then
+            MessageBox.Show("The stable timer must be a whole number.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
+
         'store data in workflow setting
         If cmbHotfolder.Items.Count > 0 Then
             ' With two or more folders the trailing ";" is kept, for example "C:\a;C:\b;". On
@@ -184,7 +192,7 @@ Public Class frmTriggerHotfolder
             setupData &= "0" & MASTER_SEP_5
         End If
 
-        gSelectedWorkflow.StableTimer = txtStabletimer.Text
+        gSelectedWorkflow.StableTimer = iStableTimer
         setupData &= gSelectedWorkflow.StableTimer.ToString & MASTER_SEP_5
 
         gSelectedWorkflow.SingleFileHandling = chkSingleFileHandling.Checked
