@@ -136,43 +136,45 @@ Public Class frmReportViewer
                     End If
 
                     If lWEBOpen Then
+                        Dim lBackColor2 As String = ""
+                        Dim llGroupFlow As String = ""
+                        Dim lTracking As DataSet
+                        ' get tracking steps
                         If gRemoteConnected And frmMain.lRemoteServer <> "localhost" Then
-                            frmMain.server.QueryDatabase(frmMain.serverSessionID, lWEBInfo, "SELECT * FROM WEB_TRACKING_CONFIG ORDER BY colGroup,colFlow,colStep")
+                            lTracking = frmMain.server.QueryDatabase(frmMain.serverSessionID, lWEBInfo, "SELECT * FROM WEB_TRACKING_CONFIG ORDER BY colGroup,colFlow,colStep")
                         Else
-                            Dim lBackColor2 As String = ""
-                            Dim llGroupFlow As String = ""
-                            ' get tracking steps
                             CType(gDatabase("WEB"), clsDatabase).Query("SELECT * FROM WEB_TRACKING_CONFIG ORDER BY colGroup,colFlow,colStep")
-                            For Each llRow In CType(gDatabase("WEB"), clsDatabase).ReadDataset.Tables(0).Rows
-                                lRow = Me.tableTracking.NewRow()
-                                ' Rows arrive sorted by group, flow and step, so each group/flow
-                                ' pair forms one unbroken block. The colour flips at each new
-                                ' block and starts at White because lBackColor2 begins empty. For
-                                ' example, A/F1, A/F1, A/F2 gives White, White, AliceBlue.
-                                If llRow("colGroup") & llRow("colFlow") <> llGroupFlow Then
-                                    If lBackColor2 = "White" Then
-                                        lBackColor2 = "AliceBlue"
-                                    Else
-                                        lBackColor2 = "White"
-                                    End If
-                                    llGroupFlow = llRow("colGroup") & llRow("colFlow")
-                                    ' Only the first row of a block carries the "[group] flow"
-                                    ' label. Later rows in the same block get an empty label.
-                                    lRow("colGroup") = "[" & llRow("colGroup") & "] " & llRow("colFlow")
-                                Else
-                                    lRow("colGroup") = ""
-                                End If
-                                lRow("colServer") = llRow("colServer")
-                                ' Pads the daemon number to at least two digits. For example, 7
-                                ' becomes "07", while 12 and 123 stay as they are.
-                                lRow("colDaemon") = llRow("colDaemon").ToString.PadLeft(2, "0"c)
-                                lRow("colWorkflow") = llRow("colWorkflow")
-                                lRow("colStep") = llRow("colStep")
-                                lRow("colStepDescription") = llRow("colStepDescription")
-                                lRow("colBackColor") = lBackColor2
-                                Me.tableTracking.Rows.Add(lRow)
-                            Next
+                            lTracking = CType(gDatabase("WEB"), clsDatabase).ReadDataset
                         End If
+                        For Each llRow In lTracking.Tables(0).Rows
+                            lRow = Me.tableTracking.NewRow()
+                            ' Rows arrive sorted by group, flow and step, so each group/flow
+                            ' pair forms one unbroken block. The colour flips at each new
+                            ' block and starts at White because lBackColor2 begins empty. For
+                            ' example, A/F1, A/F1, A/F2 gives White, White, AliceBlue.
+                            If llRow("colGroup") & llRow("colFlow") <> llGroupFlow Then
+                                If lBackColor2 = "White" Then
+                                    lBackColor2 = "AliceBlue"
+                                Else
+                                    lBackColor2 = "White"
+                                End If
+                                llGroupFlow = llRow("colGroup") & llRow("colFlow")
+                                ' Only the first row of a block carries the "[group] flow"
+                                ' label. Later rows in the same block get an empty label.
+                                lRow("colGroup") = "[" & llRow("colGroup") & "] " & llRow("colFlow")
+                            Else
+                                lRow("colGroup") = ""
+                            End If
+                            lRow("colServer") = llRow("colServer")
+                            ' Pads the daemon number to at least two digits. For example, 7
+                            ' becomes "07", while 12 and 123 stay as they are.
+                            lRow("colDaemon") = llRow("colDaemon").ToString.PadLeft(2, "0"c)
+                            lRow("colWorkflow") = llRow("colWorkflow")
+                            lRow("colStep") = llRow("colStep")
+                            lRow("colStepDescription") = llRow("colStepDescription")
+                            lRow("colBackColor") = lBackColor2
+                            Me.tableTracking.Rows.Add(lRow)
+                        Next
                         ' Only the local path opened a WEB handle, so only that path closes it.
                         If Not (gRemoteConnected And frmMain.lRemoteServer <> "localhost") Then Call dbCloseHandle("WEB")
                     End If

@@ -8,7 +8,8 @@ Imports Xunit
 ''' <summary>
 ''' The manager in remote mode, against the remote-control service (012 hosting 043) started on
 ''' 127.0.0.1 by the fixture of its own tests: connected and logged on through its dialogs, it opens
-''' the configuration of a daemon that the server holds and saves it back there.
+''' the configuration of a daemon that the server holds and saves it back there, and shows the
+''' server's tracking steps in the tracking report.
 ''' </summary>
 Public Class RemoteModeTests
     Implements IClassFixture(Of AccessControlledService)
@@ -77,6 +78,50 @@ Public Class RemoteModeTests
                             If Directory.Exists(Path.Combine(Application.StartupPath, "Config.Remote")) Then Directory.Delete(Path.Combine(Application.StartupPath, "Config.Remote"), True)
                             File.Delete(Path.Combine(Application.StartupPath, "servers.dat"))
                             File.Delete(serverIni)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The tracking report of an administrator logged on to the server: the server reads the tracking
+    ''' steps from the WEB database (here a text file with its schema.ini) and the report lists them.
+    ''' </summary>
+    <Fact>
+    Public Sub TheTrackingReportListsTheServersTrackingSteps()
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "talletro-tracking-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(dir)
+        File.WriteAllText(Path.Combine(dir, "schema.ini"), String.Join(vbCrLf, "[WEB_TRACKING_CONFIG.txt]", "Format=Delimited(,)", "Encoding=Default",
+                          "Col1=colGroup Char Width 50", "Col2=colFlow Char Width 200", "Col3=colStep Integer Width 4", "Col4=colStepDescription Char Width 200",
+                          "Col5=colServer Char Width 50", "Col6=colDaemon Integer Width 4", "Col7=colWorkflow Char Width 200", "", ""))
+        File.WriteAllText(Path.Combine(dir, "WEB_TRACKING_CONFIG.txt"), String.Join(vbCrLf, "Orders,Intake,2,Book,SRV1,7,Booking", "Orders,Intake,1,Receive,SRV1,7,Receiving", ""))
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration("Database=" & String.Join(MASTER_SEP_6, {"WEB", "TEXT", dir, "", "", "", "WEB_TRACKING_CONFIG", "30", "60", "WEB", "", "False", "False", "False"}) & vbCrLf)
+                        Try
+                            Manager.Expect("frmConnect", Sub(f) Manager.Fill(f, "txtServer", "127.0.0.1", "txtPort", rc.Port))
+                            Manager.Expect("frmLogin", Sub(f) Manager.Fill(f, "txtUsername", "admin", "txtPassword", ServiceFixture.AdminPassword))
+                            Manager.Click(Main.cmdRemoteConnect)
+                            Assert.True(gRemoteConnected, String.Join(" | ", Manager.MessageCaptions))
+
+                            Dim steps As New List(Of String)
+                            Manager.Expect("frmReportViewer", Sub(f)
+                                                                  For Each row As Data.DataRow In CType(f, frmReportViewer).tableTracking.Rows
+                                                                      steps.Add(String.Join("|", row("colGroup"), row("colDaemon"), row("colStep"), row("colStepDescription")))
+                                                                  Next
+                                                                  f.Close()
+                                                              End Sub)
+                            Manager.Click(Main.cmdTrackingReport)
+                            Assert.Equal({"[Orders] Intake|07|1|Receive", "|07|2|Book"}, steps)
+                        Finally
+                            gRemoteConnected = False
+                            Try
+                                CType(Main.server, ICommunicationObject).Abort()
+                            Catch
+                            End Try
+                            Main.server = Nothing
+                            Main.lRemoteServer = "localhost"
+                            gActiveAccount = Nothing
+                            File.Delete(Path.Combine(Application.StartupPath, "servers.dat"))
+                            Directory.Delete(dir, True)
                         End Try
                     End Sub)
     End Sub
