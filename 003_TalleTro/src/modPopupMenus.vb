@@ -420,7 +420,7 @@ Module modPopupMenus
     Friend Function GroupHasItems() As Boolean
         Try
             If gVarGroups.Count = 1 Then Return False
-            For Each grp As clsVariable In gVarGroups
+            For Each grp As clsGroups In gVarGroups
                 If grp.varName <> "DEFAULT" Then
                     For Each itm As clsVariable In gVariables
                         If itm.varGroup = grp.varName Then Return True
@@ -436,7 +436,7 @@ Module modPopupMenus
     Friend Function SharedGroupHasItems() As Boolean
         Try
             If gVarGroups.Count = 1 Then Return False
-            For Each grp As clsVariable In gVarGroups
+            For Each grp As clsGroups In gVarGroups
                 If grp.varName <> "DEFAULT" Then
                     For Each itm As clsVariable In gVariablesShared
                         If itm.varGroup = grp.varName Then Return True
