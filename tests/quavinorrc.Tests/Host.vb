@@ -52,9 +52,16 @@ Public Class ServiceFixture
         start.UseShellExecute = False
         start.RedirectStandardInput = True
         start.EnvironmentVariables("WINDIR") = Bin
+        Dim log As String = Path.Combine(Bin, "Logging", "quavinorrc.log")
+        Dim before As Integer = If(File.Exists(log), File.ReadAllText(log).Length, 0)
         host = Process.Start(start)
         Try
             Dim until As Date = Date.Now.AddSeconds(90)
+            ' The service first calls itself (012 ListenerStart) and only then runs its loop; a call of ours
+            ' at that moment may take its reply on Mono and hold it up, so the first call waits for its start.
+            Do Until (File.Exists(log) AndAlso File.ReadAllText(log).Substring(before).Contains("[LISTENER_START] === STARTED ===")) OrElse Date.Now > until OrElse host.HasExited
+                Threading.Thread.Sleep(200)
+            Loop
             Do
                 Try
                     Server = Connect()
