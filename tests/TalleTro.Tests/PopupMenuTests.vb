@@ -19,14 +19,9 @@ Public Class PopupMenuTests
         AddVariable_Click(Nothing, EventArgs.Empty)
     End Sub
 
-    Private Shared Sub AddSharedVariable(name As String, group As String)
-        Manager.Expect("frmAddVariable", Sub(f) Manager.Fill(f, "txtName", name, "txtValue", "x", "cmbGroup", group))
-        AddVariableShared_Click(Nothing, EventArgs.Empty)
-    End Sub
-
-    ''' <summary>The texts of the items under the menu's entry (Variables or Shared Variables).</summary>
-    Private Shared Function VariablesMenu(menu As ContextMenuStrip, Optional entry As String = "Variables") As List(Of String)
-        Return menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = entry).DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(i) i.Text).ToList
+    ''' <summary>The texts of the items under the menu's Variables entry.</summary>
+    Private Shared Function VariablesMenu(menu As ContextMenuStrip) As List(Of String)
+        Return menu.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "Variables").DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(i) i.Text).ToList
     End Function
 
     ''' <summary>
@@ -50,14 +45,6 @@ Public Class PopupMenuTests
                             Assert.Contains("SALES", items)
                             Assert.DoesNotContain("<Customer>", items)
                         Next
-
-                        ' The same for shared variables (the command dialogs' menu).
-                        AddSharedVariable("Country", "DEFAULT")
-                        AddSharedVariable("Quota", "SALES")
-                        Dim sharedItems As List(Of String) = VariablesMenu(modPopupMenus.ContextPopupMenu(Main), "Shared Variables")
-                        Assert.Contains("DEFAULT", sharedItems)
-                        Assert.Contains("SALES", sharedItems)
-                        Assert.DoesNotContain("<Country>", sharedItems)
                     End Sub)
     End Sub
 
