@@ -1007,7 +1007,8 @@ eFailed:
             myLocalFile = LocalDir & "\" & lFile.FileName
             ' the local file must stay inside the local download directory
             Dim localBase As String = Path.GetFullPath(tmpdir & "\")
-            If Not Path.GetFullPath(myLocalFile).StartsWith(localBase, StringComparison.OrdinalIgnoreCase) OrElse Path.GetFullPath(myLocalFile).Length <= localBase.Length Then
+            Dim localTarget As String = Path.GetFullPath(myLocalFile)
+            If Not localTarget.StartsWith(localBase, StringComparison.OrdinalIgnoreCase) OrElse localTarget.Length <= localBase.Length Then
                 LogMessage(">>> ERROR in GetFile: local path [" & myLocalFile & "] is outside of [" & tmpdir & "]", GlobalError, True)
                 Return False
             End If
