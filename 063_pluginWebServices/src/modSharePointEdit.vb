@@ -174,16 +174,20 @@ Module modSharePointEdit
                 '-- Create a collection of items to keep track of status
                 '-- Each item wil go through an operation: update, delete or new
                 Dim itemCollection As New Collection()
+                '-- Method ID of each new item by its item ID, so that all rows of one new item go into one New method
+                Dim newMethods As New Dictionary(Of String, Integer)
 
                 '-- Parse data
                 For Each tRow As String In Split(Data(7), MASTER_SEP_M, -1, CompareMethod.Text)
                     If tRow <> "" Then
                         '-- CurrentRecord
                         Dim tFields() As String = Split(tRow, MASTER_SEP_7, -1, CompareMethod.Text)
+                        '-- A New row whose item ID already has a New method is one more field of that item
+                        Dim sameNewItem As Boolean = Not singleItem AndAlso tFields(3) = "New" AndAlso newMethods.ContainsKey(tFields(0))
 
                         '-- Add this item to the collection
                         Dim newItem As New clsItem() With {.itemID = tFields(0), .itemOperation = tFields(3)}
-                        itemCollection.Add(newItem)
+                        If Not sameNewItem Then itemCollection.Add(newItem)
 
                         Select Case tFields(3)
                             Case "Update"
@@ -224,11 +228,16 @@ Module modSharePointEdit
                                     LogMessage(" • adding new item" & ", " & tFields(1) & "=" & tFields(2),
                                                LogMessageEnum.eNormal,
                                                gSettingsRuntime.Rows(0).Item("AutoLog"))
-                                    elBatch.InnerXml &= "<Method ID='" & itemCount.ToString & "' Cmd='New'><Field Name='" & SecurityElement.Escape(tFields(1)) & "'>" & SecurityElement.Escape(tFields(2)) & "</Field></Method>"
+                                    If sameNewItem Then
+                                        elBatch.SelectSingleNode("Method[@ID='" & newMethods(tFields(0)).ToString & "']").InnerXml &= "<Field Name='" & SecurityElement.Escape(tFields(1)) & "'>" & SecurityElement.Escape(tFields(2)) & "</Field>"
+                                    Else
+                                        newMethods(tFields(0)) = itemCount
+                                        elBatch.InnerXml &= "<Method ID='" & itemCount.ToString & "' Cmd='New'><Field Name='" & SecurityElement.Escape(tFields(1)) & "'>" & SecurityElement.Escape(tFields(2)) & "</Field></Method>"
+                                    End If
                                 End If
                         End Select
 
-                        itemCount += 1
+                        If Not sameNewItem Then itemCount += 1
                     End If
                 Next
                 ' In single-item mode the loop only gathered Field elements, and they are wrapped

@@ -7,12 +7,14 @@ Imports System.Xml.Serialization
 ''' <summary>
 ''' A small HTTP server on 127.0.0.1 that the tests start in-process: /echo answers with what it was sent
 ''' (method, query, header X-Test, content type, body), /missing* is 404, and it answers the SOAP operations
-''' the SharePoint Lists proxy (GetListCollection) and the UserIn proxy (UserImport) send.
+''' the SharePoint Lists proxy (GetListCollection, GetListAndView, UpdateListItems) and the UserIn proxy (UserImport) send.
 ''' </summary>
 Friend Module LocalServer
     Friend ReadOnly Url As String = If(Environment.GetEnvironmentVariable("WEBSERVICES_URL"), "http://127.0.0.1:28063")
     ''' <summary>The users table the last UserImport call carried.</summary>
     Friend LastImport As DataSet
+    ''' <summary>The request the last UpdateListItems call sent; the answer has one Result a Method.</summary>
+    Friend LastUpdate As XmlDocument
     Private _listener As HttpListener
 
     Friend Sub Start()
@@ -52,6 +54,18 @@ Friend Module LocalServer
             Write(ctx, Envelope("<GetListCollectionResponse xmlns=""http://schemas.microsoft.com/sharepoint/soap/""><GetListCollectionResult><Lists>" &
                   "<List Title=""Documents"" ID=""{0A1}"" ItemCount=""3"" /><List Title=""Tasks"" ID=""{0B2}"" Hidden=""False"" />" &
                   "</Lists></GetListCollectionResult></GetListCollectionResponse>"), "text/xml; charset=utf-8")
+        ElseIf path.EndsWith("/_vti_bin/Lists.asmx") AndAlso ctx.Request.Headers("SOAPAction").Contains("GetListAndView") Then
+            Write(ctx, Envelope("<GetListAndViewResponse xmlns=""http://schemas.microsoft.com/sharepoint/soap/""><GetListAndViewResult><ListAndView>" &
+                  "<List Name=""{0B2}"" /><View Name=""{0V1}"" /></ListAndView></GetListAndViewResult></GetListAndViewResponse>"), "text/xml; charset=utf-8")
+        ElseIf path.EndsWith("/_vti_bin/Lists.asmx") AndAlso ctx.Request.Headers("SOAPAction").Contains("UpdateListItems") Then
+            LastUpdate = New XmlDocument
+            LastUpdate.LoadXml(body)
+            Dim results As New StringBuilder
+            For Each m As XmlNode In LastUpdate.SelectNodes("//*[local-name()='Method']")
+                results.Append("<Result ID=""" & m.Attributes("ID").Value & "," & m.Attributes("Cmd").Value & """><ErrorCode>0x00000000</ErrorCode><z:row xmlns:z=""#RowsetSchema"" ows_ID=""" & m.Attributes("ID").Value & """ /></Result>")
+            Next
+            Write(ctx, Envelope("<UpdateListItemsResponse xmlns=""http://schemas.microsoft.com/sharepoint/soap/""><UpdateListItemsResult><Results>" & results.ToString() &
+                  "</Results></UpdateListItemsResult></UpdateListItemsResponse>"), "text/xml; charset=utf-8")
         ElseIf path = "/UserIn.asmx" Then
             ' The request carries the DataSet as parameter "ds"; the answer is a DataSet with one row a user.
             Dim doc As New XmlDocument

@@ -109,4 +109,16 @@ Public Class WebTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub SharePointEditSendsOneNewMethodForEachNewItem()
+        Using plugin = NewPlugin("SharePointEdit")
+            Dim rows As String = "A" & S7 & "Title" & S7 & "first" & S7 & "New" & M & "A" & S7 & "Body" & S7 & "one" & S7 & "New" & M &
+                                 "B" & S7 & "Title" & S7 & "second" & S7 & "New" & M & "B" & S7 & "Body" & S7 & "two" & S7 & "New" & M
+            pluginWebServices.modSharePointEdit.RunSharePointEdit(Data(LocalServer.Url & "/sites/team", "Tasks", "DEFAULT", "", "", "", rows), Nothing)
+            Assert.False(plugin.RunError, ErrorMessage(plugin))
+            Dim methods = LocalServer.LastUpdate.SelectNodes("//*[local-name()='Method']").Cast(Of Xml.XmlNode)()
+            Assert.Equal({"first|one", "second|two"}, methods.Select(Function(m) String.Join("|", m.ChildNodes.Cast(Of Xml.XmlNode)().Select(Function(f) f.InnerText))).ToArray())
+        End Using
+    End Sub
+
 End Class
