@@ -30,7 +30,7 @@ Partial Public Class Tickets
                     Dim tText As TextBox = CType(oFormElement.Parent.FindControl("fld_" + i.ToString), TextBox)
                     If Not tText Is Nothing Then
 
-                        If tText.Attributes("itype") = "sname" And Regex.IsMatch(tText.Attributes("ivalue"), ".+\{.+!.+}") Then
+                        If Regex.IsMatch(tText.Attributes("ivalue"), ".+\{.+!.+}") Then
 
                             tText.Text = ""
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
@@ -47,7 +47,7 @@ Partial Public Class Tickets
                             mySqlDataReader.Close()
                             myConnection.Close()
 
-                        ElseIf tText.Attributes("itype") = "sname" And Regex.IsMatch(tText.Attributes("ivalue"), ".+\[.+]") Then
+                        ElseIf Regex.IsMatch(tText.Attributes("ivalue"), ".+\[.+]") Then
 
                             tText.Text = ""
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
@@ -75,7 +75,7 @@ Partial Public Class Tickets
                     Dim tList As ListBox = CType(oFormElement.Parent.FindControl("fld_" + i.ToString), ListBox)
                     If Not tList Is Nothing Then
 
-                        If tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
+                        If Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -95,7 +95,7 @@ Partial Public Class Tickets
                             End While
                             mySqlDataReader.Close()
                             myConnection.Close()
-                        ElseIf tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
+                        ElseIf Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -125,7 +125,7 @@ Partial Public Class Tickets
                     Dim tList As DropDownList = CType(oFormElement.Parent.FindControl("fld_" + i.ToString), DropDownList)
                     If Not tList Is Nothing Then
 
-                        If tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
+                        If Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -145,7 +145,7 @@ Partial Public Class Tickets
                             End While
                             mySqlDataReader.Close()
                             myConnection.Close()
-                        ElseIf tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
+                        ElseIf Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -175,7 +175,7 @@ Partial Public Class Tickets
                     Dim tList As CheckBoxList = CType(oFormElement.Parent.FindControl("fld_" + i.ToString), CheckBoxList)
 
                     If Not tList Is Nothing Then
-                        If tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
+                        If Regex.IsMatch(tList.Attributes("ivalue"), ".+\{.+!.+}") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -195,7 +195,7 @@ Partial Public Class Tickets
                             End While
                             mySqlDataReader.Close()
                             myConnection.Close()
-                        ElseIf tList.Attributes("itype") = "sname" And Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
+                        ElseIf Regex.IsMatch(tList.Attributes("ivalue"), ".+\[.+]") Then
                             tList.Items().Clear()
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -227,7 +227,7 @@ Partial Public Class Tickets
                     If Not tTEXT Is Nothing Then
 
 
-                        If tTEXT.Attributes("itype") = "sname" And Regex.IsMatch(tTEXT.Attributes("ivalue"), ".+\{.+!.+}") Then
+                        If Regex.IsMatch(tTEXT.Attributes("ivalue"), ".+\{.+!.+}") Then
                             tTEXT.InnerText = ""
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()
@@ -246,7 +246,7 @@ Partial Public Class Tickets
                             End If
                             mySqlDataReader.Close()
                             myConnection.Close()
-                        ElseIf tTEXT.Attributes("itype") = "sname" And Regex.IsMatch(tTEXT.Attributes("ivalue"), ".+\[.+]") Then
+                        ElseIf Regex.IsMatch(tTEXT.Attributes("ivalue"), ".+\[.+]") Then
                             tTEXT.InnerText = ""
                             myConnection = New System.Data.SqlClient.SqlConnection(ConfigurationManager.ConnectionStrings("instruction").ConnectionString)
                             myConnection.Open()

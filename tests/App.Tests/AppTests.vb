@@ -59,6 +59,13 @@ Public Class AppTests
         End Using
     End Sub
 
+    ' Job: after a ticket is submitted, a field that fills itself from a query is emptied and filled again from
+    ' its query (no database answers here, so it stays empty).
+    <Fact>
+    Public Sub TicketsRefillsAQueryFieldAfterSubmit()
+        Assert.Equal("", PageDomain.Create().TicketsFieldAfterSubmit("Name FROM Users{a!b}Name"))
+    End Sub
+
     ' Job: the file manager lists a folder's files and sub folders (with their files) as tree nodes;
     ' a sub folder named after the user is that user's own.
     <Fact>

@@ -121,4 +121,21 @@ Public Class PageDomain
         Return message.Text
     End Function
 
+    ''' <summary>A ticket field after the Tickets page's update after submit: a text box whose ivalue fills it from a query
+    ''' (with no database here that query fails); returns its text. The page is made without its constructor, whose
+    ''' ApplicationID initialiser reads a hidden string.</summary>
+    Public Function TicketsFieldAfterSubmit(ByVal ivalue As String) As String
+        Dim page As Tickets = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(Tickets)), Tickets)
+        Dim form As New UI.UserControl, submit As New UI.WebControls.Button
+        Dim field As New UI.WebControls.TextBox With {.ID = "fld_1", .Text = "old"}
+        field.Attributes("itype") = "text"
+        field.Attributes("ivalue") = ivalue
+        submit.Attributes("NumOfFields") = "1"
+        form.Controls.Add(submit)
+        form.Controls.Add(field)
+        SetField(page, "cmdSubmit", submit)
+        Invoke(page, "UpdateAfterSubmit")
+        Return field.Text
+    End Function
+
 End Class
