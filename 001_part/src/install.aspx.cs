@@ -366,7 +366,7 @@ public partial class Install : System.Web.UI.Page
                         // Logon AntiForgery
                         else if (save.Contains("<!--##antiforgery##-->"))
                         {
-                            oFSWriting.WriteLine("$appendTxt");
+                            oFSWriting.WriteLine("                    <!--Username AntiForgery Code" + "					<add key=\"ClientIDKeyToken\" value=\"$clientUKey\" />" + "					<add key=\"UsernameKeyToken\" value=\"$Ukey\" />-->");
                         }
                         // Server Auth
                         else if (save.Contains("<!--##auth##-->"))

@@ -59,6 +59,17 @@ Public Class AppTests
         End Using
     End Sub
 
+    ' Job: Save of the setup page with forms sign-in writes the site config from a template that holds the
+    ' antiforgery marker without leaving a placeholder in it.
+    <Fact>
+    Public Sub InstallWritesNoPlaceholderIntoTheSiteConfig()
+        Dim template As String = File.ReadAllText(Path.Combine(AppSite.SourceDir, "..", "..", "001_part", "src", "web.template.config"))
+        template = template.Replace("<!--##key##-->", "<!--##antiforgery##-->" & vbLf & "    <!--##key##-->")
+        Dim config As String = PageDomain.Create().InstallSavedConfig(template, "FORMS")
+        Assert.Contains("<add name=""DB_Membership""", config)
+        Assert.DoesNotContain("$appendTxt", config)
+    End Sub
+
     ' Job: after a ticket is submitted, a field that fills itself from a query is emptied and filled again from
     ' its query (no database answers here, so it stays empty).
     <Fact>

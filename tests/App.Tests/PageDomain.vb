@@ -138,4 +138,17 @@ Public Class PageDomain
         Return field.Text
     End Function
 
+    ''' <summary>The site config that the setup page's Save writes from the given template, with the given sign-in type.</summary>
+    Public Function InstallSavedConfig(ByVal template As String, ByVal signIn As String) As String
+        File.WriteAllText(Path.Combine(HttpRuntime.AppDomainAppPath, "web.template.config"), template)
+        Dim page As Install = NewPage(Of Install)("install.aspx", New Hashtable)
+        For Each control As FieldInfo In GetType(Install).GetFields(BindingFlags.Instance Or BindingFlags.NonPublic)
+            If GetType(UI.WebControls.WebControl).IsAssignableFrom(control.FieldType) Then control.SetValue(page, Activator.CreateInstance(control.FieldType))
+        Next
+        Dim optType As UI.WebControls.RadioButtonList = CType(GetType(Install).GetField("optType", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(page), UI.WebControls.RadioButtonList)
+        optType.Items.Add(New UI.WebControls.ListItem(signIn, signIn) With {.Selected = True})
+        Invoke(page, "UpdateWebConfig")
+        Return File.ReadAllText(Path.Combine(HttpRuntime.AppDomainAppPath, "web.config"))
+    End Function
+
 End Class
