@@ -392,7 +392,7 @@ public partial class Install : System.Web.UI.Page
                         // Use Mixed
                         if (save.Contains("<!--##type##-->"))
                         {
-                            oFSWriting.WriteLine("$appendTxt");
+                            oFSWriting.WriteLine("    <add key=\"AuthType\" value=\"Mixed\" />");
                         }
                         // Remove All Ctrl On Event and on PageSave
                         else if (save.Contains("<!--##RemoveAllCtrlOnEvent##-->") | save.Contains("<!--##RemoveAllCtrlOnPageSave##-->"))

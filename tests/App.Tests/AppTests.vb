@@ -59,8 +59,8 @@ Public Class AppTests
         End Using
     End Sub
 
-    ' Job: Save of the setup page with forms sign-in writes the site config from a template that holds the
-    ' antiforgery marker without leaving a placeholder in it.
+    ' Job: Save of the setup page with forms or directory sign-in writes the site config from a template that holds
+    ' the antiforgery marker without leaving a placeholder in it.
     <Fact>
     Public Sub InstallWritesNoPlaceholderIntoTheSiteConfig()
         Dim template As String = File.ReadAllText(Path.Combine(AppSite.SourceDir, "..", "..", "001_part", "src", "web.template.config"))
@@ -68,6 +68,7 @@ Public Class AppTests
         Dim config As String = PageDomain.Create().InstallSavedConfig(template, "FORMS")
         Assert.Contains("<add name=""DB_Membership""", config)
         Assert.DoesNotContain("$appendTxt", config)
+        Assert.DoesNotContain("$appendTxt", PageDomain.Create().InstallSavedConfig(template, "AD"))
     End Sub
 
     ' Job: after a ticket is submitted, a field that fills itself from a query is emptied and filled again from
