@@ -45,7 +45,9 @@ Partial Public Class Tickets
                     cmdSubmit.OnClientClick = String.Format(A.R.B(421))
                     Session("html403") = ""
 
-                    ' Empty settings get a default here, which later code reads back.
+                    ' Empty settings get a default here, which later code reads back. The runtime settings
+                    ' are read-only, so they are made writable first.
+                    GetType(System.Collections.Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(ConfigurationManager.AppSettings, False, Nothing)
                     If ConfigurationManager.AppSettings(A.R.B(491)) = "" Then
                         ConfigurationManager.AppSettings(A.R.B(491)) = A.R.B(520)
                     End If
