@@ -152,13 +152,16 @@ Partial Module modMain
 			LogMessage("Starting pool [" & poolName & "] ...", LogMessageEnum.eNormal)
 			My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "startpool")
 			Dim strResult As Object = ""
-			Do Until strResult.ToString = "startcomplete"
+			' The pool answers startcomplete; the wait ends after 15 seconds, as the manager's pool start waits.
+			Dim dtTimeout As Date = Now.AddSeconds(15)
+			Do Until strResult.ToString = "startcomplete" Or Now > dtTimeout
 				strResult = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "")
 				If strResult Is Nothing Then strResult = ""
 				Thread.Sleep(50)
 				System.Windows.Forms.Application.DoEvents()
 			Loop
 			My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "")
+			If strResult.ToString <> "startcomplete" Then Throw New TimeoutException("Timeout starting pool!")
 			LogMessage("Pool started", LogMessageEnum.eNormal)
 			Return "1"
 		Catch ex As Exception
@@ -171,13 +174,16 @@ Partial Module modMain
 			LogMessage("Stopping pool [" & poolName & "] ...", LogMessageEnum.eNormal)
 			My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "stoppool")
 			Dim strResult As Object = ""
-			Do Until strResult.ToString = "stopcomplete"
+			' The pool answers stopcomplete; the wait ends after 15 seconds, as the manager's pool stop waits.
+			Dim dtTimeout As Date = Now.AddSeconds(15)
+			Do Until strResult.ToString = "stopcomplete" Or Now > dtTimeout
 				strResult = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "")
 				If strResult Is Nothing Then strResult = ""
 				Thread.Sleep(50)
 				System.Windows.Forms.Application.DoEvents()
 			Loop
 			My.Computer.Registry.SetValue("HKEY_LOCAL_MACHINE\Software\" & gInfo.Company & "\" & gInfo.ProductNameShort & "\Pools\" & poolName, "task", "")
+			If strResult.ToString <> "stopcomplete" Then Throw New TimeoutException("Timeout stopping pool!")
 			LogMessage("Pool stopped", LogMessageEnum.eNormal)
 			Return "1"
 		Catch ex As Exception

@@ -119,6 +119,19 @@ Public Class RemoteControlTests
     End Sub
 
     <Fact>
+    Public Sub APoolStartThatNoPoolAnswersFails()
+        ' No pool supervisor runs here to answer the request.
+        Dim client As IwcfRemoteControl = rc.Connect()
+        CType(client, ServiceModel.IContextChannel).OperationTimeout = TimeSpan.FromMinutes(1)
+        Try
+            Assert.Equal("0", client.Task(rc.SessionID, "poolstart", "NoSuchPool"))
+        Finally
+            CType(client, ServiceModel.ICommunicationObject).Abort()
+            Microsoft.Win32.Registry.LocalMachine.DeleteSubKeyTree("Software\" & rc.Info.Company & "\" & rc.Info.ProductNameShort & "\Pools\NoSuchPool", False)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub UnknownTasksAndWrongPasswordsAreRefused()
         Assert.Equal("ERROR: Unknown function: nosuchtask", rc.Server.Task(rc.SessionID, "nosuchtask"))
         Assert.Equal("ERROR:Incorrect password for user [admin]", rc.Server.Task("", "requestlogon", "TESTS", "admin", "wrong"))
