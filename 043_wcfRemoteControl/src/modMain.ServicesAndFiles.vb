@@ -390,7 +390,8 @@ Partial Module modMain
     Private Function ServiceDisabled(strServiceName As String) As Boolean
 
         Dim objStart As Object = My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SYSTEM\CurrentControlSet\Services\" & strServiceName, "Start", "")
-        If objStart.ToString = "4" Then Return True Else Return False
+        ' Nothing when the service has no key (any more): such a service is not disabled.
+        If objStart IsNot Nothing AndAlso objStart.ToString = "4" Then Return True Else Return False
 
     End Function
 
