@@ -364,7 +364,9 @@ Module modCommon
                     'Write to Log file
                     If Not DirectoryExists(strPath) Then Directory.CreateDirectory(strPath)
 
-                    'Retry writing the log entry until it succeeds
+                    'Retry writing the log entry for about 5 seconds, as _FileCopy and _FileMove retry a
+                    'locked file; then the last error goes to the event log (Catch below)
+                    Dim intRetry As Integer = 0
                     Do
                         Try
                             Using sw As StreamWriter = New StreamWriter(strPath & "\" & strLogFile, True, System.Text.Encoding.Default)
@@ -385,6 +387,8 @@ Module modCommon
                             End Using
                             Exit Do
                         Catch ex As Exception
+                            intRetry += 1
+                            If intRetry = 500 Then Throw
                             System.Threading.Thread.Sleep(10)
                         End Try
                     Loop

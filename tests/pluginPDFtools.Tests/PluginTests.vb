@@ -34,6 +34,21 @@ Public Class PluginTests
         End Using
     End Sub
 
+    ''' <summary>A workflow log that another process holds locked: the job still runs and returns.</summary>
+    <Fact>
+    Public Sub AJobWhoseLogFileStaysLockedStillEnds()
+        Dim dir As String = NewDir("loglocked")
+        Dim source As String = MakePdf(IO.Path.Combine(dir, "a.pdf"), {"One"})
+        Dim logFolder As String = IO.Path.Combine(LogDir, "Daemon01", Date.Now.ToString("yyyy"), Date.Now.ToString("MM"), Date.Now.ToString("dd"))
+        IO.Directory.CreateDirectory(logFolder)
+        Using plugin As pluginPDFtools.comClass = NewPlugin("PDF_GetNumPages"), held As New IO.FileStream(IO.Path.Combine(logFolder, "WF1_Tests.log"), IO.FileMode.OpenOrCreate, IO.FileAccess.ReadWrite, IO.FileShare.None)
+            Dim job As New Threading.Thread(Sub() pluginPDFtools.modPDFGetNumPages.RunPDFGetNumPages(Data(source, ""), Data(source, "<Pages>"))) With {.IsBackground = True}
+            job.Start()
+            Assert.True(job.Join(TimeSpan.FromMinutes(1)), "the log write waited without end")
+            Assert.Equal("1", Variable(plugin, "Pages"))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The setup dialog opens as the manager opens it (Properties, not in test mode); the fields are filled and Ok
     ''' pressed, and the data string comes back in SettingsRuntime's SetupData.
