@@ -22,13 +22,13 @@ Module modPDFAddWatermarkImage
             Using objGdPicturePDF As New GdPicturePDF
                 If objGdPicturePDF.LoadFromFile(Data(1), False) <> GdPictureStatus.OK Then Throw New Exception("Unable to load PDF file [" & Data(1) & "]: " & objGdPicturePDF.GetStat.ToString)
 
-                ' The size is read once and applied to every page, so pages of a different size
-                ' get the same placement.
-                Dim w As Single = objGdPicturePDF.GetPageWidth
-                Dim h As Single = objGdPicturePDF.GetPageHeight
-
                 '--- Set the units used for measurement to cm
                 objGdPicturePDF.SetMeasurementUnit(PdfMeasurementUnit.PdfMeasurementUnitCentimeter)
+
+                ' The size is read once, in cm as the drawing below, and applied to every page, so
+                ' pages of a different size get the same placement.
+                Dim w As Single = objGdPicturePDF.GetPageWidth
+                Dim h As Single = objGdPicturePDF.GetPageHeight
 
                 '--- And the origin to bottom left corner of the paper
                 objGdPicturePDF.SetOrigin(PdfOrigin.PdfOriginBottomLeft)
