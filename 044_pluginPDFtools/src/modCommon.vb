@@ -629,8 +629,8 @@ Module modCommon
                 If CType(gDatabase.Item("LOGGING"), clsDatabase).Query("SELECT LogEntry FROM " & gSettingsRuntime.Rows(0)("LogTable").ToString & " ORDER BY LogEntry DESC") Then
                     Select Case CType(gDatabase.Item("LOGGING"), clsDatabase).dbDriver
                         Case DatabaseDriver.dbmsOracle
-                            If CType(gDatabase.Item("LOGGING"), clsDatabase).dbCONoracleoledb.Read.Read Then
-                                intLog = CInt(CType(gDatabase.Item("LOGGING"), clsDatabase).dbCONoracleoledb.Read()("LogEntry")) + 1
+                            If CType(gDatabase.Item("LOGGING"), clsDatabase).dbCONoraclems.Read.Read Then
+                                intLog = CInt(CType(gDatabase.Item("LOGGING"), clsDatabase).dbCONoraclems.Read()("LogEntry")) + 1
                             End If
                         Case DatabaseDriver.dbOracleODP
                             If CType(gDatabase.Item("LOGGING"), clsDatabase).dbCONoracle.Read.Read Then
