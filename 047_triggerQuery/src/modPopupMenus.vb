@@ -700,7 +700,7 @@ Module modPopupMenus
         Try
             ' With exactly one group, this returns False without inspecting that group.
             If gVarGroups.Count = 1 Then Return False
-            For Each _vargroup As clsVariable In gVarGroups
+            For Each _vargroup As clsGroups In gVarGroups
                 If _vargroup.varName <> "DEFAULT" Then
                     For Each _var As clsVariable In gVariables
                         If _var.varGroup = _vargroup.varName Then Return True
@@ -721,7 +721,7 @@ Module modPopupMenus
     Friend Function SharedGroupHasItems() As Boolean
         Try
             If gVarGroups.Count = 1 Then Return False
-            For Each _vargroup As clsVariable In gVarGroups
+            For Each _vargroup As clsGroups In gVarGroups
                 If _vargroup.varName <> "DEFAULT" Then
                     For Each _var As clsVariable In gVariablesShared
                         If _var.varGroup = _vargroup.varName Then Return True

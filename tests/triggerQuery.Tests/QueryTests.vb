@@ -133,6 +133,25 @@ Public Class QueryTests
         End Using
     End Sub
 
+    ''' <summary>With variables in a group besides DEFAULT, a field's menu gives the DEFAULT variables a submenu of their own.</summary>
+    <Fact>
+    Public Sub DefaultVariablesGetASubmenuWhenAnotherGroupHasVariables()
+        Using trigger As triggerQuery.comClass = NewTrigger()
+            Dim vars As DataTable = Variables("Customer", "x", "Region", "y")
+            vars.Rows(0)("varGroup") = "DEFAULT" : vars.Rows(1)("varGroup") = "SALES"
+            trigger.SetVariables(vars)
+            trigger.SetVariablesShared(vars)
+            Dim groups As New DataTable
+            groups.Columns.Add("varName") : groups.Rows.Add("DEFAULT") : groups.Rows.Add("SALES")
+            trigger.SetVariableGroups(groups)
+            Dim menu As Windows.Forms.ContextMenuStrip = triggerQuery.modPopupMenus.ContextPopupMenu()
+            For Each entry As String In {"Variables", "Shared Variables"}
+                Dim items = menu.Items.OfType(Of Windows.Forms.ToolStripMenuItem).First(Function(i) i.Text = entry).DropDownItems.OfType(Of Windows.Forms.ToolStripMenuItem).Select(Function(i) i.Text)
+                Assert.Equal({"DEFAULT", "SALES"}, items.Where(Function(t) t <> "New"))
+            Next
+        End Using
+    End Sub
+
     Private Shared Function Variables(ParamArray nameValue() As String) As DataTable
         Dim t As New DataTable
         For Each c As String In {"varName", "varGroup", "varValue"}
