@@ -147,21 +147,20 @@ Module modSetVariable
     End Sub
 
     ''' <summary>
-    ''' Decides whether DEFAULT variables need their own submenu. Any exception, including an
-    ''' element of lVarGroups that is not a clsVariable, yields False and the flat layout.
+    ''' Decides whether DEFAULT variables need their own submenu: True when a group other than
+    ''' DEFAULT in gvarGroups has variables. Any exception yields False and the flat layout.
     ''' </summary>
     Private Function GroupHasItems() As Boolean
 
         Try
             ' A single group means there is nothing to group.
-            If lVarGroups.Count = 1 Then
+            If gvarGroups.Count = 1 Then
                 Return False
             End If
-            For Each rGroup As clsVariable In lVarGroups
-                ' Names are checked against "Default", but variables are matched by varGroup.
-                If rGroup.varName <> "Default" Then
+            For Each rGroup As clsGroups In gvarGroups
+                If rGroup.varName <> "DEFAULT" Then
                     For Each rVariable As clsVariable In gVariables
-                        If rVariable.varGroup = rGroup.varGroup Then
+                        If rVariable.varGroup = rGroup.varName Then
                             Return True
                         End If
                     Next
@@ -177,18 +176,18 @@ Module modSetVariable
     End Function
 
     ''' <summary>
-    ''' Same test as GroupHasItems over the same lVarGroups, but against the shared variables.
+    ''' Same test as GroupHasItems over the same gvarGroups, but against the shared variables.
     ''' </summary>
     Private Function SharedGroupHasItems() As Boolean
 
         Try
-            If lVarGroups.Count = 1 Then
+            If gvarGroups.Count = 1 Then
                 Return False
             End If
-            For Each rGroup As clsVariable In lVarGroups
-                If rGroup.varName <> "Default" Then
+            For Each rGroup As clsGroups In gvarGroups
+                If rGroup.varName <> "DEFAULT" Then
                     For Each rVariable As clsVariable In gVariablesShared
-                        If rVariable.varGroup = rGroup.varGroup Then
+                        If rVariable.varGroup = rGroup.varName Then
                             Return True
                         End If
                     Next

@@ -84,4 +84,22 @@ Public Class PluginTests
             Assert.Equal(String.Join(sep, "/in/msg.p7m", "/out/msg.txt", "/keys/me.pfx", "pw_$PW$_", "1", "/keys/partner.cer"), plugin.SettingsRuntime.Rows(0)("SetupData").ToString())
         End Using
     End Sub
+
+    ''' <summary>In the SetVariable dialog's variable menu, DEFAULT variables get a submenu of their own when another group has variables.</summary>
+    <Fact>
+    Public Sub SetVariableMenuGivesDefaultVariablesASubmenuBesideAnotherGroup()
+        Using plugin As pluginTools.comClass = NewPlugin("")
+            Dim vars As New DataTable
+            For Each c As String In {"varName", "varGroup", "varValue"} : vars.Columns.Add(c) : Next
+            vars.Columns.Add("varReadOnly", GetType(Boolean)) : vars.Columns.Add("varHidden", GetType(Boolean))
+            vars.Rows.Add("Customer", "DEFAULT", "x", False, False) : vars.Rows.Add("Region", "SALES", "y", False, False)
+            plugin.SetVariables(vars) : plugin.SetVariablesShared(vars)
+            Dim groups As New DataTable
+            groups.Columns.Add("varName") : groups.Rows.Add("DEFAULT") : groups.Rows.Add("SALES")
+            plugin.SetVariableGroups(groups)
+            For Each entry As ToolStripMenuItem In pluginTools.modSetVariable.VariablePopupMenu().Items
+                Assert.Equal({"DEFAULT", "SALES"}, entry.DropDownItems.OfType(Of ToolStripMenuItem).Select(Function(i) i.Text))
+            Next
+        End Using
+    End Sub
 End Class
