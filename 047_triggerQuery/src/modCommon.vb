@@ -203,6 +203,9 @@ Module modCommon
                             If Not DirectoryExists(strLogDirectory) Then System.IO.Directory.CreateDirectory(strLogDirectory)
 
                             'Write to LOGFILE
+                            'Retry writing the log entry for about 5 seconds, as _FileCopy and _FileMove retry a
+                            'locked file; then the last error goes to the event log (Catch below)
+                            Dim intRetry As Integer = 0
                             Do While True
                                 Try
                                     Using sw As New StreamWriter(strLogDirectory & "\" & LoggingFile, True, Encoding.Default)
@@ -224,6 +227,8 @@ Module modCommon
                                     End Using
                                     Exit Do
                                 Catch ex As Exception
+                                    intRetry += 1
+                                    If intRetry = 500 Then Throw
                                     Thread.Sleep(10)
                                 End Try
                             Loop

@@ -81,6 +81,20 @@ Public Class QueryTests
         End Using
     End Sub
 
+    ''' <summary>A workflow log that another handle holds locked: a check that logs an error still returns.</summary>
+    <Fact>
+    Public Sub ACheckWhoseLogFileStaysLockedStillReturns()
+        Dim logFolder As String = Path.Combine(LogDir, "Daemon01", Date.Now.ToString("yyyy"), Date.Now.ToString("MM"), Date.Now.ToString("dd"))
+        Directory.CreateDirectory(logFolder)
+        Using trigger As triggerQuery.comClass = NewTrigger(), held As New FileStream(Path.Combine(logFolder, "WF001_Tests.log"), FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+            Dim fired As Boolean = True
+            Dim check As New Threading.Thread(Sub() fired = triggerQuery.modQuery.TriggerQuery(Numrec(NewData("Access", "SELECT 1;"), "GE", 0))) With {.IsBackground = True}
+            check.Start()
+            Assert.True(check.Join(TimeSpan.FromSeconds(30)), "the log write waited without end")
+            Assert.False(fired)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' The setup dialog opens as the manager opens it (Properties) on the stored driver's page; the check is
     ''' changed and Ok pressed, and the data string comes back in SettingsRuntime's SetupData.
