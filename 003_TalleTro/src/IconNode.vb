@@ -344,6 +344,7 @@ Public Class IconNode
         writer.Write(lStrikeout)
         writer.Write(tcolor)
         writer.Write(lIconLeft)
+        writer.Write(lParam1)
         ctx.SaveImage(imgIcon)
     End Sub
 
@@ -359,6 +360,7 @@ Public Class IconNode
         lStrikeout = reader.ReadBoolean()
         tcolor = reader.ReadString()
         lIconLeft = reader.ReadBoolean()
+        lParam1 = reader.ReadString()
         imgIcon = ctx.LoadImage()
     End Sub
 

@@ -32,6 +32,8 @@ Public Class MainMenuTests
                         ManagerTests.NewWorkflow("Copies")
                         Dim placed As IconNode = ManagerTests.DropCommand("LogMessage")
                         Dim count As Func(Of Integer) = Function() Main.diaWorkflow.Nodes.OfType(Of IconNode).Count(Function(n) n.Command = "LogMessage")
+                        ' Param1 (on pool nodes the autostart flag) goes with the copy.
+                        placed.Param1 = "1"
 
                         ' A right click on a command opens the diagram menu for it; its selection enables
                         ' Cut and Copy while the diagram has the focus (UpdateEditMenu), as in the window shown.
@@ -45,6 +47,7 @@ Public Class MainMenuTests
                         ' The pasted copy is the selection: cut it, then paste it back.
                         Dim copy As IconNode = Main.diaWorkflow.Selection.Items.OfType(Of IconNode).Single()
                         Assert.NotSame(placed, copy)
+                        Assert.Equal("1", copy.Param1)
                         Main.mnuWorkflowCut.Enabled = True
                         Manager.Click(Main.mnuWorkflowCut)
                         Assert.Equal(1, count())
