@@ -841,7 +841,7 @@ Public Class frmAccounts
             Dim n As Integer = 1
             Try
                 panelPrivs.Enabled = False
-                If gridServers.SelectedRows.Count = 1 And gridServers.SelectedRows(0).Cells(0).Value Is Nothing = False Then
+                If gridServers.SelectedRows.Count = 1 AndAlso gridServers.SelectedRows(0).Cells(0).Value Is Nothing = False Then
                     n = 2
                     For Each xAccount As clsServer In lServers
                         currentServer = xAccount

@@ -290,6 +290,30 @@ Public Class MainMenuTests
     End Sub
 
     ''' <summary>
+    ''' Options > Manage Accounts, an account with a saved server chosen (its server grid then has no
+    ''' selected row for a moment): no error box.
+    ''' </summary>
+    <Fact>
+    Public Sub ManageAccountsShowsAnAccountWithASavedServerWithoutAnError()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Dim accounts As String = Path.Combine(Application.StartupPath, "accounts.dat")
+                        File.WriteAllText(accounts, EncryptString128Bit(String.Join(MASTER_SEP_7, {"check", "1", "ops", "", "", "1:", New String("0"c, 23), "LOCALHOST:1]#[1:]#[100000000000]##["}) & vbNewLine, GetMachineID), Text.Encoding.Default)
+                        Try
+                            Manager.Expect("frmAccounts", Sub(f)
+                                                              CType(f, frmAccounts).listAccounts.SelectedIndex = 0
+                                                              Manager.Click(CType(f, frmAccounts).cmdCancel)
+                                                          End Sub)
+                            Main.mnuOptionsManageAccounts.Enabled = True
+                            Manager.Click(Main.mnuOptionsManageAccounts)
+                            Assert.DoesNotContain(Manager.MessageCaptions, Function(m) m.StartsWith("SelectionChanged"))
+                        Finally
+                            File.Delete(accounts)
+                        End Try
+                    End Sub)
+    End Sub
+
+    ''' <summary>
     ''' Options > Manage Databases, Properties of an Oracle preset on the OLE DB driver (neither the
     ''' Microsoft nor the ODP box ticked), then OK: the preset keeps its driver.
     ''' </summary>
