@@ -116,8 +116,8 @@ Partial Public Class frmCommandQueryDatabase
 
     Friend Function ExecutePreview(ByVal strHandle As String, ByVal strQuery As String) As Boolean
         Try
-            ' The result defaults to True, and only a failed open or a failed query sets it to
-            ' False. An empty query just clears the preview and returns True.
+            ' The result defaults to True, and only a failed open, a failed query or an error sets
+            ' it to False. An empty query just clears the preview and returns True.
             ExecutePreview = True
             gridPreview.DataSource = Nothing
             tsPreviewInfo.Text = ""
@@ -362,6 +362,7 @@ Partial Public Class frmCommandQueryDatabase
             MainCursorDefault()
             sbInfo.Text = ""
             MessageBox.Show(ex.Message, "ExecutePreview", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ExecutePreview = False
         End Try
     End Function
 

@@ -194,4 +194,24 @@ Public Class CommandFormTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' QueryDatabase's Run Batch in record-set mode on a dialog just opened (no earlier result to
+    ''' query): the failing query stops the batch, which is reported aborted.
+    ''' </summary>
+    <Fact>
+    Public Sub ARunBatchWhoseQueryFailsIsReportedAborted()
+        Manager.Run(Sub()
+                        Manager.Expect("frmCommandQueryDatabase", Sub(f)
+                                                                      Dim form As frmCommandQueryDatabase = CType(f, frmCommandQueryDatabase)
+                                                                      form.chkQueryRecordSet.Checked = True
+                                                                      form.listQueries.Items.Add("SELECT * FROM sales")
+                                                                      form.listQueries.SetItemChecked(0, True)
+                                                                      Manager.Click(form.tsRunbatch)
+                                                                      Manager.Click(form.cmdCancel)
+                                                                  End Sub)
+                        EditCommand("QueryDatabase", "sales")
+                        Assert.Contains(Manager.MessageCaptions, Function(m) m.StartsWith("Batch Aborted"))
+                    End Sub)
+    End Sub
+
 End Class
