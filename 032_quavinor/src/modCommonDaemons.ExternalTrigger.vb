@@ -342,7 +342,8 @@ Partial Module modCommonDaemons
         Finally
             ' Finally runs on every path, including the early Return False after the pairing
             ' check, so each late-bound plugin instance created above is disposed after one call.
-            If gConfiguration.PluginLateBinding Then gTriggers(instanceName).Control.Dispose()
+            ' An unregistered name has no instance to dispose.
+            If gConfiguration.PluginLateBinding AndAlso isValidTrigger(instanceName) Then gTriggers(instanceName).Control.Dispose()
             If gConfiguration.Pairing Then
                 If gActiveWorkflow.isPaired Then
                     P_ResetWorkflow("")
