@@ -31,8 +31,8 @@ Partial Module modCommonDaemons
         pluginCollection = Split(strProperties, MASTER_SEP_5, , CompareMethod.Text)
         Dim instanceName As String = pluginCollection(0).Replace(" ", "")
 
+        Dim result As Boolean = False
         Try
-            Dim result As Boolean = False
             ' FTP and Glacier inventory triggers skip the pairing gate. For others, a paired
             ' workflow that may not run returns before any plugin is started.
             If gConfiguration.Pairing Then
@@ -344,7 +344,9 @@ Partial Module modCommonDaemons
             ' check, so each late-bound plugin instance created above is disposed after one call.
             ' An unregistered name has no instance to dispose.
             If gConfiguration.PluginLateBinding AndAlso isValidTrigger(instanceName) Then gTriggers(instanceName).Control.Dispose()
-            If gConfiguration.Pairing Then
+            ' A trigger that fired keeps the pairing claim for the run that follows, which lets it
+            ' go when it ends.
+            If gConfiguration.Pairing And Not result Then
                 If gActiveWorkflow.isPaired Then
                     P_ResetWorkflow("")
                 End If
