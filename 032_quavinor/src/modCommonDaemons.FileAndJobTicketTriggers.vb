@@ -219,7 +219,7 @@ Partial Module modCommonDaemons
                         Case Else
                             If poTrigger.Enabled = 1 Then
                                 Select Case poTrigger.Trigger
-                                    Case "awsGlacier"
+                                    Case "AwsGlacier"
                                         ' The workflow's trigger kind is switched before
                                         ' Trigger_EXTERNAL is called and stays switched
                                         ' afterwards.
