@@ -168,20 +168,58 @@ Public Class WorkflowTests
     <Fact>
     Public Sub ExternalTriggerFiresThroughItsComClass()
         MySqlRun("DROP TABLE IF EXISTS q032_jobs", "CREATE TABLE q032_jobs (id INT PRIMARY KEY, status VARCHAR(20))")
-        Dim d(40) As String
-        For i As Integer = 0 To d.Length - 1
-            d(i) = ""
-        Next
-        d(0) = "Query" : d(1) = "MySQL" : d(17) = "SELECT id FROM q032_jobs WHERE status = 'ready';" : d(18) = "NUMREC" : d(19) = "GE" : d(20) = "1"
-        d(24) = "30" : d(25) = "60" : d(31) = MySqlServer : d(32) = MySqlDatabase : d(33) = MySqlUser : d(34) = MySqlPassword
-        Load(Workflow("Waiting", 8, "TIME", "60", "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "Query" & MASTER_SEP_1 & "Query", "1", "0", "0", String.Join(MASTER_SEP_5, d)),
-                      Cmd("Write2File", Path.Combine(NewDir("external"), "x.txt"), "x", "0", "0", "1", "")))
+        Load(Workflow("Waiting", 8, "TIME", "60", QueryTrigger(), Cmd("Write2File", Path.Combine(NewDir("external"), "x.txt"), "x", "0", "0", "1", "")))
         RegisterTrigger("Query", New triggerQuery.comClass)
         gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
         Assert.True(CBool(Engine("HasExtraTriggers")))
         Assert.False(CBool(Engine("CheckExtraTriggers", False)))
         MySqlRun("INSERT INTO q032_jobs VALUES (1, 'ready')")
         Assert.True(CBool(Engine("CheckExtraTriggers", False)))
+    End Sub
+
+    ''' <summary>The EXTRATRIGGER line of a Query trigger (triggerQuery's comClass, on MariaDB) waiting for a ready row of q032_jobs.</summary>
+    Private Shared Function QueryTrigger() As String
+        Dim d As String() = Enumerable.Repeat("", 41).ToArray()
+        d(0) = "Query" : d(1) = "MySQL" : d(17) = "SELECT id FROM q032_jobs WHERE status = 'ready';" : d(18) = "NUMREC" : d(19) = "GE" : d(20) = "1"
+        d(24) = "30" : d(25) = "60" : d(31) = MySqlServer : d(32) = MySqlDatabase : d(33) = MySqlUser : d(34) = MySqlPassword
+        Return "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "Query" & MASTER_SEP_1 & "Query", "1", "0", "0", String.Join(MASTER_SEP_5, d))
+    End Function
+
+    ''' <summary>
+    ''' A paired workflow whose Query trigger fires keeps the claim its trigger took in the hashing table (pairing
+    ''' on MariaDB, its driver in SQL Server mode for the bracketed names) for the run that follows.
+    ''' </summary>
+    <Fact>
+    Public Sub PairedWorkflowKeepsItsClaimWhenItsExternalTriggerFires()
+        MySqlRun("DROP TABLE IF EXISTS q032_jobs", "CREATE TABLE q032_jobs (id INT PRIMARY KEY, status VARCHAR(20))", "INSERT INTO q032_jobs VALUES (1, 'ready')", "DROP TABLE IF EXISTS q032_hash",
+                 "CREATE TABLE q032_hash (strHash varchar(50) PRIMARY KEY, strServer varchar(50), strInstance varchar(50), strWorkflowInfo varchar(1024), strStage int, strTimestamp datetime)")
+        Load(Workflow("Paired", 19, "TIME", "60", QueryTrigger(), Cmd("Write2File", Path.Combine(NewDir("paired"), "x.txt"), "x", "0", "0", "1", "")),
+             "[DATABASES]" & vbCrLf & "DATABASE=" & String.Join(MASTER_SEP_6, "PAIRING", "MYSQL", "", "", MySqlUser, MySqlPassword, MySqlDatabase & "; sqlservermode=true", "30", "60", "PAIRING", MySqlServer, "False", "False", "False"))
+        RegisterTrigger("Query", New triggerQuery.comClass)
+        gConfiguration.Pairing = True : gConfiguration.PairedHashingTable = "q032_hash"
+        Try
+            Assert.True(P_OpenDatabase(True))
+            gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
+            gActiveWorkflow.isPaired = True : gActiveWorkflow.PairingHash = "q032"
+            Assert.True(CBool(Engine("CheckExtraTriggers", False)))
+            Assert.Equal(1L, Convert.ToInt64(MySqlScalar("SELECT COUNT(*) FROM q032_hash WHERE strHash = 'q032' AND strStage = 5")))
+        Finally
+            P_CloseAll() : gConfiguration.Pairing = False
+        End Try
+    End Sub
+
+    ''' <summary>With late binding, an extra trigger that is not registered is logged and does not fire; the next trigger is still checked.</summary>
+    <Fact>
+    Public Sub UnregisteredExtraTriggerWithLateBindingLeavesTheNextTriggerChecked()
+        Dim ticket As String = Path.Combine(NewDir("latebinding"), "go.ticket")
+        File.WriteAllText(ticket, "")
+        Load(Workflow("Late", 20, "TIME", "60", "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "NoSuch" & MASTER_SEP_1 & "NoSuch", "1", "0", "0", "NoSuch") & vbCrLf &
+                      "EXTRATRIGGER=" & String.Join(MASTER_SEP_2, "JobTicket" & MASTER_SEP_1 & "JobTicket", "1", "0", "0", String.Join(MASTER_SEP_5, {ticket, "", "", "", "", "TICKET"})),
+                      Cmd("Write2File", ticket & ".txt", "x", "0", "0", "1", "")))
+        gConfiguration.PluginLateBinding = True
+        gActiveWorkflow = gWorkflows.Cast(Of clsWorkflow).First()
+        Assert.True(CBool(Engine("CheckExtraTriggers", False)))
+        Assert.Contains("Unknown or unregistered trigger: [Trigger.External.NoSuch]", WorkflowLog(20, "Late"))
     End Sub
 
     ''' <summary>An unknown command and a condition that cannot be evaluated are logged as errors; the workflow goes on.</summary>
