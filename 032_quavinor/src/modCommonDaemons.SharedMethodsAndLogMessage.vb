@@ -378,15 +378,19 @@ Partial Module modCommonDaemons
 
                     If gConfiguration.EnableLogging Then
                         If Not DirectoryExists(logDir) Then Directory.CreateDirectory(logDir)
-                        ' Waits with no timeout while another handle holds the file.
-                        While IsFileLocked(logDir & "\" & logFilename)
+                        ' Waits up to 5 seconds (1000 x 5 ms) while another handle holds the file.
+                        Dim intRetry As Integer = 0
+                        While IsFileLocked(logDir & "\" & logFilename) AndAlso intRetry < 1000
+                            intRetry += 1
                             Thread.Sleep(5)
                         End While
+                        intRetry = 0
                         While True
                             Try
                                 ' The lock check above and this open are separate steps, so the
-                                ' open can still fail; this loop retries every 10 ms, with no
-                                ' limit, while the failure is an IOException.
+                                ' open can still fail; this loop retries every 10 ms, up to 500
+                                ' times, while the failure is an IOException; the last one goes
+                                ' to the event log as any other error.
                                 Using writer As StreamWriter = New StreamWriter(logDir & "\" & logFilename, True, Encoding.Default)
                                     ' Blank lines are dropped, and each remaining line gets its
                                     ' own timestamp and prefix.
@@ -401,7 +405,8 @@ Partial Module modCommonDaemons
                                     Next
                                 End Using
                                 Exit While
-                            Catch ex As IOException
+                            Catch ex As IOException When intRetry < 500
+                                intRetry += 1
                                 Thread.Sleep(10)
                             Catch ex As Exception
                                 LogEvent(">>> ERROR_LogMessage[3] [" & ex.Message & "]", EventLogEntryType.Error)
@@ -411,8 +416,11 @@ Partial Module modCommonDaemons
 
                         'DISABLE_ALL_LOG
                         If Not gConfiguration.DisableAllLog Then
+                            ' The combined log waits up to 5 seconds (1000 x 5 ms) while another handle holds it.
+                            intRetry = 0
                             If Not gPool Is Nothing Then
-                                While IsFileLocked(gConfiguration.LogDirectory & "\" & gPool.varName & "\" & _AllLog)
+                                While IsFileLocked(gConfiguration.LogDirectory & "\" & gPool.varName & "\" & _AllLog) AndAlso intRetry < 1000
+                                    intRetry += 1
                                     Thread.Sleep(5)
                                 End While
                                 ' The combined log sits in the pool folder above the dated one,
@@ -427,7 +435,8 @@ Partial Module modCommonDaemons
                                     Next
                                 End Using
                             Else
-                                While IsFileLocked(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & _AllLog)
+                                While IsFileLocked(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & _AllLog) AndAlso intRetry < 1000
+                                    intRetry += 1
                                     Thread.Sleep(5)
                                 End While
                                 Using writer As StreamWriter = New StreamWriter(gConfiguration.LogDirectory & "\Daemon" & dInstance.PadLeft(2, "0"c) & "\" & _AllLog, True, Encoding.Default)

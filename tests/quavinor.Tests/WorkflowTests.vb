@@ -45,6 +45,19 @@ Public Class WorkflowTests
         Assert.Contains("Saving data to [" & target & "]", WorkflowLog(1, "First"))
     End Sub
 
+    ''' <summary>While another handle holds the workflow's log exclusively, a step the engine logs still ends.</summary>
+    <Fact>
+    Public Sub AWorkflowEndsWhileItsLogIsLocked()
+        Load(Workflow("Locked", 21, "TIME", "60", "", Cmd("NoSuchCommand", "x")))
+        Dim log As String = Path.Combine(LogDir, "Daemon01", Now.ToString("yyyy"), Now.ToString("MM"), Now.ToString("dd"), "WF021_Locked.log")
+        Directory.CreateDirectory(Path.GetDirectoryName(log))
+        Using File.Open(log, FileMode.OpenOrCreate, FileAccess.ReadWrite, FileShare.None)
+            Dim runner As New Threading.Thread(Sub() Run("Locked")) With {.IsBackground = True}
+            runner.Start()
+            Assert.True(runner.Join(30000))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A credential in the shared configuration without its optional last fields (daemons, remote control,
     ''' enabled) is loaded, and so is what follows it.
