@@ -117,6 +117,7 @@ Imports quavinor.modDatabaseObjects
         Catch ex As Exception
             lErrorMessage = ex.Message
             lTransaction = False
+            Throw
         End Try
     End Sub
 

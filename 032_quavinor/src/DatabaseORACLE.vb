@@ -147,6 +147,7 @@ Class DatabaseORACLE
 		Catch eox As Exception
 			lErrorMessage = eox.Message
 			lTransaction = False
+			Throw
 		End Try
 	End Sub
 

@@ -147,7 +147,7 @@ Friend Class DatabaseORACLEmicrosoft
             lTransaction = False
 
             ' On failure dbTrans keeps its previous value.
-            Exit Sub
+            Throw
         End Try
     End Sub
 

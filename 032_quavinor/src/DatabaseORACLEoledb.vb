@@ -134,6 +134,7 @@ Imports System.Data.OleDb
         Catch ex As Exception
             lErrorMessage = ex.Message
             lTransaction = False
+            Throw
         End Try
     End Sub
 

@@ -151,6 +151,7 @@ Imports System.IO
         Catch ex As Exception
             lErrorMessage = ex.Message
             lTransaction = False
+            Throw
         End Try
 
     End Sub

@@ -128,12 +128,13 @@ End Property
 Public Sub BeginTransaction()
     'this sub will initiate a new transaction
     Try
-        ' Failure is not raised: the message goes to ErrorMessage and the flag stays False.
+        ' On failure the message goes to ErrorMessage, the flag stays False and the error reaches the caller.
         dbTrans = dbCon.BeginTransaction
         lTransaction = True
     Catch ex As Exception
         lErrorMessage = ex.Message
         lTransaction = False
+        Throw
     End Try
 End Sub
 Public Sub CommitTransaction()

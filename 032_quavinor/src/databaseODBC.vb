@@ -157,6 +157,7 @@ Friend Class DatabaseODBC
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 			lTransaction = False
+			Throw
 		End Try
 	End Sub
 

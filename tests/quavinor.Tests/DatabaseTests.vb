@@ -186,6 +186,23 @@ Public Class DatabaseTests
         Assert.Equal(1, gWorkflows.Cast(Of clsWorkflow).First().ErrorCounter)
     End Sub
 
+    ''' <summary>
+    ''' A transaction begun on a handle whose connection the server has ended is an error of the workflow, not a
+    ''' transaction started.
+    ''' </summary>
+    <Fact>
+    Public Sub BeginTransactionOnALostConnectionIsAnError()
+        Load(Workflow("Opens", 21, "TIME", "60", "", Cmd("OpenDatabase", "TESTDB")) &
+             Workflow("Begins", 22, "TIME", "60", "", Cmd("BeginTransaction", "TESTDB"), Cmd("CloseHandle", "TESTDB")),
+             "[DATABASES]" & vbCrLf & MariaDb("TESTDB"), registered:={"pluginCore"})
+        Assert.True(Run("Opens"))
+        MySqlRun("KILL " & gDatabase("TESTDB").dbCONmysql.Connection.ServerThread.ToString)
+        Run("Begins")
+        Dim log As String = WorkflowLog(22, "Begins")
+        Assert.Contains(">>> ERROR in RunCommands[3]:", log)
+        Assert.DoesNotContain("Transaction started on [TESTDB]", log)
+    End Sub
+
     ''' <summary>A query line ending in a name such as cargo is not cut there as if it ended in GO.</summary>
     <Fact>
     Public Sub AQueryLineEndingInGoLettersIsNotSplit()
