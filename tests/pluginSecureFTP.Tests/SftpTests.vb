@@ -69,6 +69,21 @@ Public Class SftpTests
     End Sub
 
     <Fact>
+    Public Sub AFolderThatCannotBeMadeIsAnErrorAfterItsRetries()
+        Dim local As String = NewDir("sftpnofolder")
+        File.WriteAllText(Path.Combine(local, "a.txt"), "a")
+        Dim remote As String = Path.Combine(FtpHome, "sftpnofolder")
+        If Directory.Exists(remote) Then Directory.Delete(remote, True)
+        ' not handed to the FTP user, who may not make folders in it
+        Directory.CreateDirectory(remote)
+        Using plugin As pluginSecureFTP.comClass = NewPlugin("SFTPupload")
+            ' Data(9) makes the remote folder, Data(17) one retry; a warning alone would let the job pass with nothing sent
+            pluginSecureFTP.modsFTPcommon.RetrySFTPupload(SftpData(7, Path.Combine(local, "a.txt"), 8, "sftpnofolder/sub", 9, "1", 12, "OVERWRITE", 17, "1"), SftpData())
+            Assert.True(plugin.RunError)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AWrongPasswordIsAnError()
         Dim local As String = NewDir("sftpwrong")
         Using plugin As pluginSecureFTP.comClass = NewPlugin("SFTPdownload")
