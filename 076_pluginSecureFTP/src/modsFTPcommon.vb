@@ -18,7 +18,7 @@ Module modsFTPcommon
     Private lStableList As New Collection
     Private mainRoot As String = ""
     Private KeyStorage As TElSSHMemoryKeyStorage
-    Private iTotalSize As Integer = 0
+    Private iTotalSize As Long = 0
 
     Private WithEvents sFTPclient As TElSimpleSFTPClient
 
@@ -213,7 +213,7 @@ Module modsFTPcommon
 
         If modCommon.FileExists(LocalPath) Then
             Dim myFileInfo As New IO.FileInfo(LocalPath)
-            iTotalSize = iTotalSize + CInt(myFileInfo.Length)
+            iTotalSize = iTotalSize + myFileInfo.Length
             tmpString = "LocalPath:" & LocalPath & " (" & (CDbl(myFileInfo.Length / 1024)).ToString("N0") & " kb)"
             If RemotePath <> "" Then tmpString = "" & tmpString & ", RemotePath:" & RemotePath
             If Comment <> "" Then tmpString = "" & tmpString & ", " & Comment

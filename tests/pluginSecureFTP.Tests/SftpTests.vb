@@ -84,6 +84,24 @@ Public Class SftpTests
     End Sub
 
     <Fact>
+    Public Sub AFileOver2GBUploads()
+        Dim big As String = Path.Combine(NewDir("sftpbig"), "big.bin")
+        ' a sparse file: 2.15 GB long, next to nothing on disk
+        Using fs As New FileStream(big, FileMode.Create) : fs.SetLength(2150000000L) : End Using
+        Dim remote As String = RemoteDir("sftpbig")
+        Try
+            Using plugin As pluginSecureFTP.comClass = NewPlugin("SFTPupload")
+                pluginSecureFTP.modsFTPcommon.RetrySFTPupload(SftpData(7, big, 8, "sftpbig", 12, "OVERWRITE"), SftpData())
+                Assert.False(plugin.RunError, ErrorMessage(plugin))
+            End Using
+            Assert.Equal(2150000000L, New FileInfo(Path.Combine(remote, "big.bin")).Length)
+        Finally
+            Directory.Delete(remote, True)
+            File.Delete(big)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AWrongPasswordIsAnError()
         Dim local As String = NewDir("sftpwrong")
         Using plugin As pluginSecureFTP.comClass = NewPlugin("SFTPdownload")
