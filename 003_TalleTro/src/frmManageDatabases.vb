@@ -141,9 +141,14 @@ Public Class frmManageDatabases
         tmpList = New Collection
         handleList = New Collection
 
-        ' Every preset is put into tmpList and also recorded in handleList for the cleanup scan.
+        ' A copy of every preset is put into tmpList, so that Cancel leaves gDatabasePresets as it
+        ' was, and every preset is also recorded in handleList for the cleanup scan.
         For Each lPreset As clsDBpreset In gDatabasePresets
-            tmpList.Add(lPreset, lPreset.dbName)
+            Dim lCopy As New clsDBpreset
+            For Each lField As Reflection.FieldInfo In GetType(clsDBpreset).GetFields()
+                lField.SetValue(lCopy, lField.GetValue(lPreset))
+            Next
+            tmpList.Add(lCopy, lPreset.dbName)
             Dim lTemp As New clsHandleList
             lTemp.Name = lPreset.dbName
             lTemp.isShared = lPreset.isShared

@@ -1,0 +1,47 @@
+Imports System.Windows.Forms
+Imports TalleTro
+Imports Xunit
+
+''' <summary>
+''' Options > Manage Databases and Manage Accounts on an open configuration, as the user works them.
+''' </summary>
+Public Class ManageDatabasesAndAccountsTests
+
+    Private Shared ReadOnly Property Main As frmMain
+        Get
+            Return Manager.MainForm
+        End Get
+    End Property
+
+    Private Shared Function Preset(name As String, driver As String) As String
+        Return "Database=" & String.Join(MASTER_SEP_6, {name, driver, "", "", "scott", "tiger", "ORCL", "30", "300", "Orders", "127.0.0.1", "0", "0", "0"}) & vbCrLf
+    End Function
+
+    Private Shared Function Item(list As ComponentOwl.BetterListView.BetterListView, name As String) As ComponentOwl.BetterListView.BetterListViewItem
+        Return list.Items.Cast(Of ComponentOwl.BetterListView.BetterListViewItem).First(Function(i) CStr(i.Tag) = name)
+    End Function
+
+    ''' <summary>
+    ''' A system preset cleared and another preset's description edited, then Cancel: the presets
+    ''' stay as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub CancelKeepsThePresetsAsTheyWere()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration(Preset("LOGGING", "MYSQL") & Preset("orders", "MYSQL"))
+                        Manager.Expect("frmManageDatabases", Sub(f)
+                                                                 Dim manage As frmManageDatabases = CType(f, frmManageDatabases)
+                                                                 Item(manage.listSystem, "LOGGING").Selected = True
+                                                                 Manager.Click(manage.cmClear)
+                                                                 Item(manage.listDatabases, "orders").Selected = True
+                                                                 Manager.Expect("frmDatabaseProperties", Sub(p) Manager.Fill(p, "txtDescription", "Edited"))
+                                                                 Manager.Click(manage.cmProperties)
+                                                                 Manager.Click(manage.cmdCancel)
+                                                             End Sub)
+                        Manager.Click(Main.mnuOptionsManageDatabases)
+                        Assert.Equal(DatabaseDriver.dbMYSQL, CType(gDatabasePresets("LOGGING"), clsDBpreset).dbDriver)
+                        Assert.Equal("Orders", CType(gDatabasePresets("orders"), clsDBpreset).dbDescription)
+                    End Sub)
+    End Sub
+
+End Class
