@@ -645,6 +645,7 @@ Public Class frmManageDatabases
                             tmpDBpreset.dbType = lFrm.lDatabase.dbType
                             tmpDBpreset.dbUID = lFrm.lDatabase.dbUID
                             tmpDBpreset.dbUseLogonIdentity = lFrm.lDatabase.dbUseLogonIdentity
+                            tmpDBpreset.dbTrustedConnection = lFrm.lDatabase.dbTrustedConnection
                             lChanged = True
                             lSharedChanged = True
 

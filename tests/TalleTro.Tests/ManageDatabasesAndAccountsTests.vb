@@ -44,4 +44,24 @@ Public Class ManageDatabasesAndAccountsTests
                     End Sub)
     End Sub
 
+    ''' <summary>Properties of an Oracle preset, Trusted Connection ticked, then OK twice: the preset keeps it.</summary>
+    <Fact>
+    Public Sub AnOraclePresetKeepsItsTrustedConnectionThroughItsProperties()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration(Preset("orders", "ORACLE"))
+                        Manager.Expect("frmManageDatabases", Sub(f)
+                                                                 Dim manage As frmManageDatabases = CType(f, frmManageDatabases)
+                                                                 Item(manage.listDatabases, "orders").Selected = True
+                                                                 Manager.Expect("frmDatabaseProperties", Sub(p)
+                                                                                                            CType(p, frmDatabaseProperties).chkOracleTrusted.Checked = True
+                                                                                                            Manager.Fill(p)
+                                                                                                        End Sub)
+                                                                 Manager.Click(manage.cmProperties)
+                                                                 Manager.Click(manage.cmdOk)
+                                                             End Sub)
+                        Manager.Click(Main.mnuOptionsManageDatabases)
+                        Assert.True(CType(gDatabasePresets("orders"), clsDBpreset).dbTrustedConnection)
+                    End Sub)
+    End Sub
+
 End Class
