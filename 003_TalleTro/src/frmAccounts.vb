@@ -160,7 +160,7 @@ Public Class frmAccounts
                         For Each strItm In lstItemListBox.Items
                             xItem.LongText += strItm.ToString + ", "
                         Next
-                        xItem.LongText = xItem.LongText.Substring(0, xItem.LongText.Length - 2) + ")"
+                        xItem.LongText = xItem.LongText.Substring(0, Math.Max(1, xItem.LongText.Length - 2)) + ")"
                         xItem.Image = picPool.Image
                         listDaemons.Items.Add(xItem)
                         lAssignedDaemons += Split(strLine, MASTER_SEP_A, , CompareMethod.Text)(1) + ":"
@@ -879,7 +879,7 @@ Public Class frmAccounts
                                                 For Each strItm In lstItemListBox.Items
                                                     xItem.LongText += strItm.ToString + ", "
                                                 Next
-                                                xItem.LongText = xItem.LongText.Substring(0, xItem.LongText.Length - 2) + ")"
+                                                xItem.LongText = xItem.LongText.Substring(0, Math.Max(1, xItem.LongText.Length - 2)) + ")"
                                                 xItem.Image = picPool.Image
                                             End If
                                             listServerDaemons.Items.Add(xItem)

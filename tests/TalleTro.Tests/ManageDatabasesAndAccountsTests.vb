@@ -64,4 +64,32 @@ Public Class ManageDatabasesAndAccountsTests
                     End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A pool dropped on the pool diagram, no daemon linked to it yet, then Manage Accounts: the
+    ''' pool and every daemon are listed, without an error box.
+    ''' </summary>
+    <Fact>
+    Public Sub ManageAccountsListsAPoolWithoutDaemons()
+        Manager.Run(Sub()
+                        ManagerTests.OpenNewConfiguration()
+                        Try
+                            Dim pool As TreeNode = Main.tvPool.Nodes.Find("nodePool", True)(0)
+                            Dim p As Drawing.Point = Main.dvPools.PointToScreen(New Drawing.Point(100, 100))
+                            Manager.Raise("dvPools_DragDrop", New DragEventArgs(New DataObject(pool), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy))
+                            Dim listed As New List(Of String), before As Integer = Manager.MessageCaptions.Count
+                            Manager.Expect("frmAccounts", Sub(f)
+                                                              listed.AddRange(CType(f, frmAccounts).listDaemons.Items.Cast(Of ComponentFactory.Krypton.Toolkit.KryptonListItem).Select(Function(i) i.ShortText & " " & i.LongText))
+                                                              Manager.Click(CType(f, frmAccounts).cmdCancel)
+                                                          End Sub)
+                            Main.mnuOptionsManageAccounts.Enabled = True
+                            Manager.Click(Main.mnuOptionsManageAccounts)
+                            Assert.DoesNotContain(Manager.MessageCaptions.Skip(before), Function(m) m.StartsWith("ERROR in Load"))
+                            Assert.Contains(CType(gPools(1), clsPool).varName & " ()", listed)
+                            Assert.Equal(1 + gInfo.NumDaemons, listed.Count)
+                        Finally
+                            ManagerTests.OpenNewConfiguration()
+                        End Try
+                    End Sub)
+    End Sub
+
 End Class
