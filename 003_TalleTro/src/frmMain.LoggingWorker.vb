@@ -221,7 +221,7 @@ FinishAllDone:
                      varSTAT.Append(EmptyStat)
                   Finally
                      If (varSTAT.ToString.GetHashCode <> gLastLogHash) Then
-                        myHTML.Text = varSTAT.ToString
+                        Me.Invoke(New Action(Sub() myHTML.Text = varSTAT.ToString))
                         gLastLogHash = varSTAT.ToString.GetHashCode
                      End If
                   End Try
