@@ -42,7 +42,7 @@ Partial Public Class frmMain
                      ' Only a size of zero shows the placeholder. bDoUpdate may still be True, so
                      ' the render below can overwrite it.
                      If gLastLogSize = 0 Then
-                        myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"
+                        Me.Invoke(New Action(Sub() myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"))
                      End If
                   Else
                      ' A failed ping sets _LogDie and leaves bDoUpdate False, so nothing is
@@ -60,7 +60,7 @@ Partial Public Class frmMain
                         bDoUpdate = True
                      End If
                   Else
-                     myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"
+                     Me.Invoke(New Action(Sub() myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"))
                      bDoUpdate = False
                   End If
                End If
@@ -117,7 +117,7 @@ Partial Public Class frmMain
                            Next
                         End If
                      End If
-                     pageLogViewer.TextTitle = "Active Workflow Overview"
+                     Me.Invoke(New Action(Sub() pageLogViewer.TextTitle = "Active Workflow Overview"))
 
                      ' No statistics shows EmptyStat. The GoTo skips the table close, and the
                      ' Finally still publishes the text.
@@ -290,7 +290,7 @@ FinishAllDone:
                         _LogDie = True
                      End If
                      If varData = "" Then
-                        myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"
+                        Me.Invoke(New Action(Sub() myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"))
                         GoTo CleanUp
                      End If
                      ' "_NO_UPDATE_" ends the pass without rendering. Any other data jumps past
@@ -503,18 +503,18 @@ SkipLocalReader:
                   varHTML.Append("</body></html>")
 
                   If varHTML.ToString.GetHashCode <> gLastLogHash Then
-                     myHTML.Text = varHTML.ToString
+                     Me.Invoke(New Action(Sub() myHTML.Text = varHTML.ToString))
                      gLastLogHash = varHTML.ToString.GetHashCode
 
                      ' Scroll to end
-                     myHTML.ScrollToElement("findend")
+                     Me.Invoke(New Action(Sub() myHTML.ScrollToElement("findend")))
                   End If
 
                Else
 
                   ' No valid data
-                  pageLogViewer.TextTitle = "Monitor"
-                  myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"
+                  Me.Invoke(New Action(Sub() pageLogViewer.TextTitle = "Monitor"))
+                  Me.Invoke(New Action(Sub() myHTML.Text = "<html><body style='margin:5px;'><p style='font-family:consolas; font-size:10pt; color:#c05050;'><b>&nbsp;No logging data available!</b></p></body></html>"))
 
                End If
 
