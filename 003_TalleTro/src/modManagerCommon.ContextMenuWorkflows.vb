@@ -10,7 +10,8 @@ Partial Module modManagerCommon
     ''' <summary>
     ''' Puts the clicked item's text at the caret of the focused text box, or expands variables when
     ''' the item is "Replace Variables". Other controls, and any error, get the text through
-    ''' SendKeys, which reads + ^ % ~ ( ) { } as key codes rather than literal characters.
+    ''' SendKeys, with + ^ % ~ put in braces so that they are typed as they are; ( ) { } are still read
+    ''' as key codes.
     ''' </summary>
     Friend Sub myContextMenu_Click(sender As Object, e As EventArgs)
 
@@ -55,14 +56,14 @@ Partial Module modManagerCommon
                         CType(myActiveForm.ActiveControl, ComponentFactory.Krypton.Toolkit.KryptonTextBox).SelectionStart = cursorStart + CType(sender, ToolStripMenuItem).Text.Length
 
                     Else
-                        System.Windows.Forms.SendKeys.Send(CType(sender, ToolStripMenuItem).Text)
+                        System.Windows.Forms.SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(CType(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
 
                     End If
 
             End Select
 
         Catch ex As Exception
-            System.Windows.Forms.SendKeys.Send(CType(sender, ToolStripMenuItem).Text)
+            System.Windows.Forms.SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(CType(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
         End Try
 
     End Sub

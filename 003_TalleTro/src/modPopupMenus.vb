@@ -408,11 +408,11 @@ Module modPopupMenus
                 'Set the caret's position directly after the inserted text.
                 DirectCast(myActiveForm.ActiveControl, ComponentFactory.Krypton.Toolkit.KryptonTextBox).SelectionStart = lPos + DirectCast(sender, ToolStripMenuItem).Text.Length
             Else
-                SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text)
+                SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(DirectCast(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
             End If
 
         Catch ex As Exception
-            SendKeys.Send(DirectCast(sender, ToolStripMenuItem).Text)
+            SendKeys.Send(System.Text.RegularExpressions.Regex.Replace(DirectCast(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
         End Try
 
     End Sub

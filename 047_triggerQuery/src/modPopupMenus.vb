@@ -682,13 +682,14 @@ Module modPopupMenus
                 CType(myActiveForm.ActiveControl, KryptonTextBox).SelectionStart = iSelstart + CType(sender, ToolStripMenuItem).Text.Length
             Else
                 ' Any other focused control gets the caption as simulated keystrokes, typed
-                ' wherever keyboard focus is.
-                SendKeys.Send(CType(sender, ToolStripMenuItem).Text)
+                ' wherever keyboard focus is. SendKeys' modifier characters + ^ % ~ go in braces, so
+                ' that they are typed as they are.
+                SendKeys.Send(Regex.Replace(CType(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
             End If
         Catch ex As Exception
             ' Any exception above, for example when no form was given, falls back to typing the
             ' caption.
-            SendKeys.Send(CType(sender, ToolStripMenuItem).Text)
+            SendKeys.Send(Regex.Replace(CType(sender, ToolStripMenuItem).Text, "[+^%~]", "{$0}"))
         End Try
     End Sub
 
