@@ -160,6 +160,17 @@ Public Class RemoteControlTests
         Directory.Delete(folder, True)
     End Sub
 
+    <Fact>
+    Public Sub TextPresetEmptiesTheFileOfATableWhoseRowsAreAllDeleted()
+        Dim folder As String = TextFolder("[items.txt]" & vbCrLf & "Format=Delimited(;)" & vbCrLf & "Col1=id Integer" & vbCrLf)
+        File.WriteAllText(Path.Combine(folder, "items.txt"), "1" & vbCrLf & "2" & vbCrLf, Encoding.Default)
+
+        rc.Server.QueryDatabase(rc.SessionID, TextPreset("items", folder), "DELETE FROM items")
+        Assert.Equal("", rc.Server.Task(rc.SessionID, "querydatabasemessage"))
+        Assert.Empty(File.ReadAllLines(Path.Combine(folder, "items.txt"), Encoding.Default))
+        Directory.Delete(folder, True)
+    End Sub
+
     ' Job: a search in today's logs of a daemon gives each hit with its block, from its start to its end, as the
     ' manager shows it; a log line's text is shown as text.
     <Fact>
