@@ -116,15 +116,16 @@ Friend Class DatabaseMYSQL
             lTransaction = False
         End Try
     End Sub
-    Public Sub CommitTransaction()
+    Public Function CommitTransaction() As Boolean
         Try
             dbTrans.Commit()
+            CommitTransaction = True
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
-        ' Cleared whether or not Commit succeeded, so check ErrorMessage for the outcome.
+        ' Cleared whether or not Commit succeeded; the result and ErrorMessage give the outcome.
         lTransaction = False
-    End Sub
+    End Function
     Public Sub RollbackTransaction()
         Try
             dbTrans.Rollback()

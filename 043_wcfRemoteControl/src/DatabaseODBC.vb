@@ -116,16 +116,17 @@ Imports System.Data.Odbc
         End Try
     End Sub
 
-    Sub CommitTransaction()
+    Function CommitTransaction() As Boolean
         Try
             dbTrans.Commit()
+            CommitTransaction = True
         Catch e As Exception
             lErrorMessage = e.Message
         End Try
         ' The flag is cleared even if the commit threw, so the transaction is no longer tracked as
         ' open.
         lTransaction = False
-    End Sub
+    End Function
 
     Sub RollbackTransaction()
         Try

@@ -146,14 +146,15 @@ Imports System.Data.OleDb
 		End Try
 	End Sub
 	
-	Public Sub CommitTransaction()
+	Public Function CommitTransaction() As Boolean
 		Try
 			dbTrans.Commit()
+			CommitTransaction = True
 		Catch ex As Exception
 			lErrorMessage = ex.Message
 		End Try
 		lTransaction = False
-	End Sub
+	End Function
 	
 	Public Sub RollbackTransaction()
 		Try

@@ -129,14 +129,15 @@ Imports System.ComponentModel
   ''' With no transaction begun, dbTrans is Nothing and the error lands in ErrorMessage; the flag is
   ''' cleared either way.
   ''' </summary>
-  Public Sub CommitTransaction()
+  Public Function CommitTransaction() As Boolean
     Try
       dbTrans.Commit()
+      CommitTransaction = True
     Catch ex As Exception
       lErrorMessage = ex.Message
     End Try
     lTransaction = False
-  End Sub
+  End Function
   Public Sub RollbackTransaction()
     Try
       dbTrans.Rollback()

@@ -271,16 +271,17 @@ Class DatabaseSQLSERVER
             lTransaction = False
         End Try
     End Sub
-    Sub CommitTransaction()
+    Function CommitTransaction() As Boolean
         Try
             dbTrans.Commit()
+            CommitTransaction = True
         Catch ex As Exception
             lErrorMessage = ex.Message
         End Try
         ' Cleared even when Commit throws, so the flag only means a transaction was begun and not
         ' yet ended.
         lTransaction = False
-    End Sub
+    End Function
 
     Sub RollbackTransaction()
         Try
