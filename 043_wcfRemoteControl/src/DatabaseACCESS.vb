@@ -116,10 +116,9 @@ Imports System.Data.Odbc
 	End Property
 	
 	''' <summary>
-	''' On failure dbTrans keeps its earlier value and only the message is recorded, so callers must
-	''' check ErrorMessage.
+	''' On failure dbTrans keeps its earlier value, the message is recorded and False is returned.
 	''' </summary>
-	Public Sub BeginTransaction()
+	Public Function BeginTransaction() As Boolean
 		Try
 			dbTrans = dbCon.BeginTransaction
 			lTransaction = True
@@ -127,7 +126,8 @@ Imports System.Data.Odbc
 			lErrorMessage = ex.Message
 			lTransaction = False
 		End Try
-	End Sub
+		Return lTransaction
+	End Function
 	
 	Public Function CommitTransaction() As Boolean
 		Try

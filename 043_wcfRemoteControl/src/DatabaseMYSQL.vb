@@ -106,7 +106,7 @@ Friend Class DatabaseMYSQL
             dbQueryTimeout = Value
         End Set
     End Property
-    Public Sub BeginTransaction()
+    Public Function BeginTransaction() As Boolean
         Try
             ' Needs an open connection. On failure the flag stays False and the message is kept.
             dbTrans = dbCon.BeginTransaction
@@ -115,7 +115,8 @@ Friend Class DatabaseMYSQL
             lErrorMessage = ex.Message
             lTransaction = False
         End Try
-    End Sub
+        Return lTransaction
+    End Function
     Public Function CommitTransaction() As Boolean
         Try
             dbTrans.Commit()

@@ -105,7 +105,7 @@ Imports System.Data.Odbc
             dbQueryTimeout = Value
         End Set
     End Property
-    Sub BeginTransaction()
+    Function BeginTransaction() As Boolean
         Try
             dbTrans = dbCon.BeginTransaction()
             lTransaction = True
@@ -114,7 +114,8 @@ Imports System.Data.Odbc
             ' On failure no transaction is recorded, and the reason is left in ErrorMessage.
             lTransaction = False
         End Try
-    End Sub
+        BeginTransaction = lTransaction
+    End Function
 
     Function CommitTransaction() As Boolean
         Try

@@ -116,7 +116,7 @@ Imports System.ComponentModel
     End Set
   End Property
 
-  Public Sub BeginTransaction()
+  Public Function BeginTransaction() As Boolean
     Try
       ' This fails when the connection is not open; the error is kept and no transaction is
       ' flagged.
@@ -126,7 +126,8 @@ Imports System.ComponentModel
       lErrorMessage = ex.Message
       lTransaction = False
     End Try
-  End Sub
+    Return lTransaction
+  End Function
   ''' <summary>
   ''' With no transaction begun, dbTrans is Nothing and the error lands in ErrorMessage; the flag is
   ''' cleared either way.

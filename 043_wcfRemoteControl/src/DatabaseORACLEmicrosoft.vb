@@ -136,7 +136,7 @@ Imports System.Data.OleDb
 	''' On failure dbTrans keeps its earlier value. Commit and Rollback below clear the flag even
 	''' when they fail.
 	''' </summary>
-	Public Sub BeginTransaction()
+	Public Function BeginTransaction() As Boolean
 		Try
 			dbTrans = dbCon.BeginTransaction
 			lTransaction = True
@@ -144,7 +144,8 @@ Imports System.Data.OleDb
 			lErrorMessage = ex.Message
 			lTransaction = False
 		End Try
-	End Sub
+		Return lTransaction
+	End Function
 	
 	Public Function CommitTransaction() As Boolean
 		Try

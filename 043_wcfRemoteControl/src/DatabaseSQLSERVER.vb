@@ -260,7 +260,7 @@ Class DatabaseSQLSERVER
     End Property
 #End Region
 #Region "Class Methods"
-    Sub BeginTransaction()
+    Function BeginTransaction() As Boolean
         Try
             ' Fails if the connection is not open or a transaction is already pending, because
             ' SqlClient does not allow parallel transactions.
@@ -270,7 +270,8 @@ Class DatabaseSQLSERVER
             lErrorMessage = ex.Message
             lTransaction = False
         End Try
-    End Sub
+        Return lTransaction
+    End Function
     Function CommitTransaction() As Boolean
         Try
             dbTrans.Commit()

@@ -18,6 +18,14 @@ Public Class DatabaseDriverTests
         db.Close()
     End Sub
 
+    <Fact>
+    Public Sub ABeginOnADroppedConnectionFails()
+        Dim db As DatabaseMYSQL = OpenMariaDb()
+        Drop(db)
+        Assert.False(db.BeginTransaction())
+        db.Close()
+    End Sub
+
     Private Function OpenMariaDb() As DatabaseMYSQL
         Dim db As New DatabaseMYSQL
         db.Server = If(Environment.GetEnvironmentVariable("MYSQL_HOST"), "127.0.0.1") & ":" & If(Environment.GetEnvironmentVariable("MYSQL_PORT"), "3306")
